@@ -1,0 +1,155 @@
+using System;
+using System.ComponentModel;
+using System.Windows.Forms;
+using System.Drawing;
+using System.Windows.Forms.Design;
+using System.Windows.Forms.Design.Behavior;
+using System.ComponentModel.Design;
+using System.Drawing.Design;
+
+/// <summary>
+/// List-box form of the theme list used inside the property editor drop-down, with the same items,
+/// measuring and drawing as ThemeComboBox.
+/// </summary>
+internal class ThemeListBox : ListBox
+{
+    private bool _useDefaultTheme;
+
+    public ThemeListBox()
+    {
+        this.DrawMode = DrawMode.OwnerDrawVariable;
+        this.IntegralHeight = false;
+
+        if (this.Site == null)
+        {
+            // We have to initialize list manually because we can't
+            //   load state for windows control.
+            RefreshItems();
+        }
+    }
+
+    #region Implementation
+
+    /// <summary>
+    /// Scrolls with variable item heights only when needed. An item above the top becomes the top
+    /// one; otherwise the heights from TopIndex are summed to see whether it is already visible.
+    /// </summary>
+    private void BringItemToView(int itemIndex)
+    {
+        if (itemIndex == this.TopIndex)
+            return;
+
+        if (itemIndex < this.TopIndex)
+        {
+            this.TopIndex = itemIndex;
+            return;
+        }
+
+        int height = this.ClientSize.Height;
+        int num2 = 0;
+        int num3 = this.TopIndex;
+        while ((num3 < this.ThemeItems.Count) && ((num3 < itemIndex) && (num2 < height)))
+        {
+            num2 += this.GetItemHeight(num3);
+            num3++;
+        }
+
+        // Nothing to do when the rows before the item fit within the client height.
+        if ((num3 == itemIndex) && (num2 <= height))
+            return;
+
+        num2 = this.GetItemHeight(num3);
+        // If that row alone is at least as tall as the client area, the item is put at the top.
+        if (num2 >= height)
+        {
+            this.TopIndex = itemIndex;
+            return;
+        }
+
+        num3--;
+        while ((num3 >= 0) && (num2 < height))
+        {
+            num2 += this.GetItemHeight(num3);
+            num3--;
+        }
+
+        this.TopIndex = (num2 <= height) ? num3 : (num3 + 1);
+    }
+
+    #endregion
+
+    #region Event overrides
+
+    protected override void OnMeasureItem(MeasureItemEventArgs e)
+    {
+        ThemeListHelper.MeasureItem(ThemeItems, this.Font, e);
+
+        base.OnMeasureItem(e);
+    }
+
+    protected override void OnDrawItem(DrawItemEventArgs e)
+    {
+        ThemeListHelper.DrawItem(ThemeItems, this.Font, e);
+
+        base.OnDrawItem(e);
+    }
+
+    #endregion
+
+    #region Public members
+
+    public void RefreshItems()
+    {
+        this.BeginUpdate();
+        ThemeListHelper.PopulateThemeList(ThemeItems, _useDefaultTheme);
+        this.EndUpdate();
+    }
+
+    [Browsable(false)]
+    [DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+    public bool ShowDefaultItem
+    {
+        get
+        {
+            return _useDefaultTheme;
+        }
+        set
+        {
+            if (_useDefaultTheme == value) return;
+            _useDefaultTheme = value;
+
+            // Rebuilding clears the selection, so SelectedName must be set after this.
+            RefreshItems();
+        }
+    }
+
+    [Browsable(false)]
+    [DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+    public string SelectedName
+    {
+        get
+        {
+            return ThemeListHelper.GetItemName(ThemeItems, SelectedIndex);
+        }
+        set
+        {
+            SelectedIndex = ThemeListHelper.FindItemIndex(ThemeItems, value);
+
+            // Scrolls only when the name was found; an unknown name leaves the selection cleared.
+            if (SelectedIndex >= 0)
+            {
+                BringItemToView(SelectedIndex);
+            }
+        }
+    }
+
+    [Browsable(false)]
+    [EditorBrowsable(EditorBrowsableState.Never)]
+    [DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+    public ListBox.ObjectCollection ThemeItems
+    {
+        get { return Items; }
+    }
+
+    #endregion
+}

@@ -1,0 +1,298 @@
+Option Strict Off
+
+Imports Elribex.Foundation.Basics.PhysicalQuantities.Units
+Imports Elribex.Foundation.Basics.Acoustics
+
+Namespace PhysicalQuantities
+
+
+Public Class PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter
+    Inherits PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly
+    Implements IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter
+
+#Region "Constructor"
+
+    Public Sub New()
+    End Sub
+
+    Public Sub New(sourceObject As PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter)
+        MyBase.New(sourceObject)
+    End Sub
+
+    Public Sub New(sourceObject As PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly)
+        MyBase.New(sourceObject)
+    End Sub
+
+    Public Sub New(sourceObject As IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly)
+        MyBase.New(sourceObject)
+    End Sub
+
+    Public Sub New(invalue As Double)
+        MyBase.New(invalue)
+    End Sub
+
+#End Region 'Constructor
+
+#Region "IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly properties"
+
+    Public Overloads Sub SetAs(b As IPhysicalQuantityOfDouble_readonly(Of SoundPressureEquivalenceLevel_Z_Filter))
+        _value = b(UnitsEnum.DefaultAndBase)
+    End Sub
+
+
+    Public Overloads Property Value As Double Implements IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly.Value
+        Get
+            Return _value
+        End Get
+        Set(value As Double)
+            _value = value
+        End Set
+    End Property
+
+    Public Overloads Property Value(u As UnitsEnum) As Double Implements IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly.Value
+        Get
+            If (u = _baseunit.UnitsEnum Or u = UnitsEnum.DefaultAndBase) Then
+                Return _value
+            Else
+                Dim un As PhysicalUnit = PhysicalUnit.GetInstance(u)
+
+                If un.PhysicalQuantitiesEnum = PhysicalQuantities.SoundPressureEquivalenceLevel_Z_Filter Then
+                    Dim tqu As DerivedUnit = CType(un, DerivedUnit)
+                    Return tqu.ConvertInternalToDisplayed(_value)
+                Else
+                    Throw New NotImplementedException
+                End If
+            End If
+        End Get
+        Set(Value As Double)
+            If (u = _baseunit.UnitsEnum Or u = UnitsEnum.DefaultAndBase) Then
+                _value = Value
+            Else
+                Dim un As PhysicalUnit = PhysicalUnit.GetInstance(u)
+                If un.PhysicalQuantitiesEnum = PhysicalQuantities.SoundPressureEquivalenceLevel_Z_Filter Then
+                    Dim tqu As DerivedUnit = CType(un, DerivedUnit)
+                    _value = tqu.ConvertDisplayedToInternal(Value)
+                Else
+                    Throw New NotImplementedException
+                End If
+            End If
+        End Set
+    End Property
+
+#End Region 'IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly properties
+
+    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_SoundLevel Implements IDeepCloneable2.DeepCopy
+        Return Me.DeepCopy
+    End Function
+
+End Class
+
+
+Public Class PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly
+    Inherits PhysicalQuantityOfDouble(Of SoundPressureEquivalenceLevel_Z_Filter)
+    Implements IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly, IPhysicalQuantityOfDouble_LogLevelbonus, ISoundLevelOfDouble(Of Z_Filter, EquivalenceLevel)
+
+#Region "global"
+    Protected Shared ReadOnly _freqfilter As New Z_Filter
+    Protected Shared ReadOnly _timefilter As New EquivalenceLevel
+    Protected Shared ReadOnly _baseunit As BaseUnit = _physicalquantity.BaseUnit
+    Protected Shared ReadOnly _unitsystem As UnitSystem = _physicalquantity.UnitSystem
+#End Region 'global
+
+
+#Region "Constructor"
+    Public Sub New()
+    End Sub
+
+    Public Sub New(sourceObject As PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly)
+        MyBase.New(sourceObject)
+    End Sub
+
+    Public Sub New(sourceObject As IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly)
+        MyBase.New(sourceObject)
+    End Sub
+
+    Public Sub New(sourceObject As IPhysicalQuantityOfDouble_readonly(Of SoundPressureEquivalenceLevel_Z_Filter))
+        MyBase.New(sourceObject)
+    End Sub
+
+    Public Sub New(invalue As Double)
+        _value = invalue
+    End Sub
+
+#End Region 'Constructor
+
+#Region "Properties"
+
+
+    Public Overloads ReadOnly Property Value As Double Implements IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly.Value
+        Get
+            Return _value
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property Value(u As UnitsEnum) As Double Implements IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly.Value
+        Get
+            If (u = _baseunit.UnitsEnum Or u = UnitsEnum.DefaultAndBase) Then
+                Return _value
+            Else
+                Dim un As PhysicalUnit = PhysicalUnit.GetInstance(u)
+
+                If un.PhysicalQuantitiesEnum = PhysicalQuantities.SoundPressureEquivalenceLevel_Z_Filter Then
+                    Dim tqu As DerivedUnit = CType(un, DerivedUnit)
+                    Return tqu.ConvertInternalToDisplayed(_value)
+                Else
+                    Throw New NotImplementedException
+                End If
+            End If
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property BaseUnit() As BaseUnit
+        Get
+            Return _baseunit
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property UnitSystem As UnitSystem
+        Get
+            Return _unitsystem
+        End Get
+    End Property
+
+    Public Overrides ReadOnly Property IsLevel As Boolean
+        Get
+            Return _physicalquantity.IsLevel
+        End Get
+    End Property
+
+#End Region 'Properties
+
+    Public Shared Operator +(a As PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly, b As PhysicalQuantityOfDouble_LogLevelbonus_readonly) As PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter
+        Dim result As New PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter
+
+        result._value = a._value + b._value
+        Return result
+    End Operator
+
+
+    Public Shared Operator -(a As PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly, b As PhysicalQuantityOfDouble_LogLevelbonus_readonly) As PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter
+        Dim result As New PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter
+
+        result._value = a._value - b._value
+        Return result
+    End Operator
+
+#Region "Implementation of ISoundFilter(Of T As Z_Filter, U As ITimeseriesToSingleValueOperator) Interface"
+
+    Public ReadOnly Property FrequencyFilterEnum As FrequencyFilter.FrequencyWeighting Implements ISoundLevelOfDouble(Of Z_Filter, EquivalenceLevel).FrequencyFilterEnum
+        Get
+            Return _freqfilter.FrequencyFilterEnum
+        End Get
+    End Property
+
+    Public ReadOnly Property FrequencyFilterType As Type Implements ISoundLevelOfDouble(Of Z_Filter, EquivalenceLevel).FrequencyFilterType
+        Get
+            Return _freqfilter.FrequencyFilterType
+        End Get
+    End Property
+
+    Public ReadOnly Property FrequencyFilterSymbol As String Implements ISoundLevelOfDouble(Of Z_Filter, EquivalenceLevel).FrequencyFilterSymbol
+        Get
+            Return _freqfilter.FrequencyFilterSymbol
+        End Get
+    End Property
+
+    Public ReadOnly Property FrequencyFilterName As String Implements ISoundLevelOfDouble(Of Z_Filter, EquivalenceLevel).FrequencyFilterName
+        Get
+            Return _freqfilter.FrequencyFilterName
+        End Get
+    End Property
+
+#End Region 'Implementation of ISoundFilter(Of T As Z_Filter, U As ITimeseriesToSingleValueOperator) Interface
+
+#Region "Implementation of ITimeseriesToSingleValueOperator Interface"
+
+    Public ReadOnly Property TimeFilterEnum As TimeseriesToSingleValueOperator.Leveltype Implements ISoundLevelOfDouble(Of Z_Filter, EquivalenceLevel).TimeFilterEnum
+        Get
+            Return _timefilter.TimeFilterEnum
+        End Get
+    End Property
+
+    Public ReadOnly Property TimeFilterType As Type Implements ISoundLevelOfDouble(Of Z_Filter, EquivalenceLevel).TimeFilterType
+        Get
+            Return _timefilter.TimeFilterType
+        End Get
+    End Property
+
+    Public ReadOnly Property TimeFilterSymbol As String Implements ISoundLevelOfDouble(Of Z_Filter, EquivalenceLevel).TimeFilterSymbol
+        Get
+            Return _timefilter.TimeFilterSymbol
+        End Get
+    End Property
+
+    Public ReadOnly Property TimeFilterName As String Implements ISoundLevelOfDouble(Of Z_Filter, EquivalenceLevel).TimeFilterName
+        Get
+            Return _timefilter.TimeFilterName
+        End Get
+    End Property
+
+#End Region 'Implementation of ITimeseriesToSingleValueOperator Interface
+
+    Public Function DeepCopy() As PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter
+        If Not TypeOf Me Is PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly Then Throw New Exception("wrong DeepCopy called")
+        Dim result As New PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter(Me)
+        Return result
+    End Function
+
+
+    Protected Overrides Function IPhysicalQuantityOfDoubleBase_DeepCopy() As IPhysicalQuantityOfDoubleBase
+        Return Me.DeepCopy
+    End Function
+
+    Protected Overrides Function IPhysicalQuantityOfDouble_DeepCopy() As IPhysicalQuantityOfDouble(Of SoundPressureEquivalenceLevel_Z_Filter)
+        Return Me.DeepCopy
+    End Function
+
+
+    Protected Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() As IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundPressureEquivalenceLevel_Z_Filter) Implements IPhysicalQuantityOfDoubleWithUnitDefault_readonly.DeepCopy
+        Return Me.DeepCopy
+    End Function
+
+    Private Function IDeepCloneable_2_DeepCopy() As IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundPressureEquivalenceLevel_Z_Filter) Implements IDeepCloneable(Of IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundPressureEquivalenceLevel_Z_Filter)).DeepCopy
+        Return Me.IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy
+    End Function
+
+    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_SoundLevel Implements IDeepCloneable2.DeepCopy
+        Return Me.DeepCopy
+    End Function
+
+    Private Function IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly_DeepCopy() As IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter Implements IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly.DeepCopy
+        Return Me.DeepCopy
+    End Function
+    Private Function IDeepCloneable_1_DeepCopy() As IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter).DeepCopy
+        Return Me.DeepCopy
+    End Function
+
+    Protected Function IDeepCloneable3_DeepCopy() As ISoundLevelOfDouble(Of Z_Filter, EquivalenceLevel) Implements IDeepCloneable(Of ISoundLevelOfDouble(Of Z_Filter, EquivalenceLevel)).DeepCopy
+        Return Me.DeepCopy
+    End Function
+
+    Public Sub DeepCopyInPlace(target As PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter)
+        If Not target Is Nothing Then
+            target._value = _value
+        End If
+    End Sub
+
+    Private Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
+        Dim x As PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter = CType(target, PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter)
+        If Not x Is Nothing Then
+            x._value = _value
+        Else
+            Throw New Exception()
+        End If
+    End Sub
+
+End Class
+
+End Namespace

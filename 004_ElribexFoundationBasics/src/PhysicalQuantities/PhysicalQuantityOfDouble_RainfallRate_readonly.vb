@@ -1,0 +1,203 @@
+Imports System.ComponentModel.DataAnnotations
+Imports Elribex.Foundation.Basics.PhysicalQuantities
+Imports Elribex.Foundation.Basics.PhysicalQuantities.Units
+
+Namespace PhysicalQuantities
+   ''' <summary>
+   ''' Represents a physical quantity of the 'RainfallRate' class (see <see cref="Measures.PhysicalQuantityClass"/>).
+   ''' </summary>
+   Public Class PhysicalQuantityOfDouble_RainfallRate_readonly
+      Inherits PhysicalQuantityOfDouble(Of RainfallRate)
+      Implements IDeepCloneable(Of IPhysicalQuantityOfDoubleWithUnitDefault(Of RainfallRate)), IDeepCloneable(Of IPhysicalQuantityOfDouble_RainfallRate), IDeepCloneAndDeepCopy
+
+#Region "Construction"
+
+      ''' <summary>
+      ''' Caches the base unit and unit system once for the class. Value(u), BaseUnit and UnitSystem
+      ''' read these fields. The shared constructor runs before the first instance of this class or
+      ''' its editable subclass is created.
+      ''' </summary>
+      Shared Sub New()
+         _baseunit = _physicalquantity.BaseUnit
+         _unitsystem = _physicalquantity.UnitSystem
+      End Sub
+
+
+      ''' <summary>
+      ''' Creates the object with value = 0.
+      ''' </summary>
+      Public Sub New()
+      End Sub
+
+      ''' <summary>
+      ''' Copy constructor.
+      ''' </summary>
+      Public Sub New(sourceObject As PhysicalQuantityOfDouble_RainfallRate_readonly)
+         MyBase.New(sourceObject)
+      End Sub
+
+      ''' <summary>
+      ''' Copy constructor.
+      ''' </summary>
+      Public Sub New(sourceObject As IPhysicalQuantityOfDouble_RainfallRate_readonly)
+         MyBase.New(sourceObject)
+      End Sub
+
+      ''' <summary>
+      ''' Copy constructor.
+      ''' </summary>
+      Public Sub New(sourceObject As IPhysicalQuantityOfDouble_readonly(Of RainfallRate))
+         MyBase.New(sourceObject)
+      End Sub
+
+      ''' <summary>
+      ''' Creates teh object and sets its value.
+      ''' </summary>
+      ''' <param name="invalue">value in units of the physical quantity</param>
+      Public Sub New(invalue As Double)
+         ' Stored as given, in the base unit, with no check or conversion.
+         _value = invalue
+      End Sub
+
+#End Region  ' Construction
+
+#Region "Interface PhysicalQuantityOfDouble_RainfallRate_readonly"
+
+      ''' <summary>
+      ''' numeric value of the quantity in the default unit of the <see cref="PhysicalQuantitiesClass"/>.
+      ''' </summary>
+      <Display(AutoGenerateField:=False)>
+      Public Overloads ReadOnly Property Value As Double
+         Get
+            ' Gives the same number as Value(DefaultAndBase).
+            Return _value
+         End Get
+      End Property
+
+      ''' <summary>
+      ''' Contains the Display design of the values in the different Units of the <see cref="PhysicalQuantitiesClass"/>.
+      ''' </summary>
+      <Display(AutoGenerateField:=False)>
+      Public Overloads Overrides ReadOnly Property Value(ByVal u As UnitsEnum) As Double
+         Get
+            ' The base unit and DefaultAndBase return the stored number. Any other unit is looked
+            ' up and must belong to RainfallRate.
+            If (u = _baseunit.UnitsEnum) Or (u = UnitsEnum.DefaultAndBase) Then
+               Return _value
+            Else
+               Dim t As Units.PhysicalUnit
+               t = Units.PhysicalUnit.GetInstance(u)
+               If t.PhysicalQuantitiesEnum = PhysicalQuantities.RainfallRate Then
+                  Dim tt As Units.DerivedUnit = t
+                  ' Relies on every non-base RainfallRate unit converting to DerivedUnit, which
+                  ' supplies the display conversion.
+                  Return tt.ConvertInternalToDisplayed(_value)
+               Else
+                  ' A unit of another quantity is rejected instead of returning a meaningless
+                  ' number.
+                  Throw New System.NotImplementedException
+               End If
+            End If
+         End Get
+      End Property
+
+      Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+         Get
+            Return _baseunit
+         End Get
+      End Property
+
+      Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+         Get
+            Return _unitsystem
+         End Get
+      End Property
+
+      Public Overrides ReadOnly Property IsLevel As Boolean
+         Get
+            ' Read from the quantity definition on every call rather than cached.
+            Return _physicalquantity.IsLevel
+         End Get
+      End Property
+
+#End Region  ' Interface PhysicalQuantityOfDouble_RainfallRate_readonly
+
+#Region "Static Operators"
+
+      ''' <summary>
+      ''' Addition.
+      ''' </summary>
+      Public Shared Operator +(a As PhysicalQuantityOfDouble_RainfallRate_readonly, b As PhysicalQuantityOfDouble_RainfallRate_readonly) As PhysicalQuantityOfDouble_RainfallRate
+         ' Adds base-unit numbers, e.g. 2 + 3 gives 5. The result is always the editable type,
+         ' even for readonly operands. A Nothing operand throws NullReferenceException.
+         Dim c As New PhysicalQuantityOfDouble_RainfallRate
+         c._value = a._value + b._value
+         Return c
+      End Operator
+
+      ''' <summary>
+      ''' Subtraction.
+      ''' </summary>
+      Public Shared Operator -(a As PhysicalQuantityOfDouble_RainfallRate_readonly, b As PhysicalQuantityOfDouble_RainfallRate_readonly) As PhysicalQuantityOfDouble_RainfallRate
+         ' Subtracts base-unit numbers, e.g. 5 - 2 gives 3, returning the editable type.
+         Dim c As New PhysicalQuantityOfDouble_RainfallRate
+         c._value = a._value - b._value
+         Return c
+      End Operator
+
+#End Region  ' Static Operators
+
+#Region "Interface ICloneable_DeepCopy"
+
+      Public Shadows Function DeepCopy() As PhysicalQuantityOfDouble_RainfallRate
+         ' The type test is exact, so any subclass instance, the editable one included, throws
+         ' here.
+         If Not (Me.GetType Is GetType(PhysicalQuantityOfDouble_RainfallRate_readonly)) Then Throw New Exception("wrong DeepCopy called")
+         ' The copy is always editable, even when taken from a readonly instance.
+         Dim result As New PhysicalQuantityOfDouble_RainfallRate(Me)
+         Return result
+      End Function
+
+      Protected Overrides Function IPhysicalQuantityOfDoubleBase_DeepCopy() As IPhysicalQuantityOfDoubleBase
+         ' Every interface DeepCopy route ends in DeepCopy and so shares its exact-type check.
+         Return DeepCopy()
+      End Function
+
+      Protected Overrides Function IPhysicalQuantityOfDouble_DeepCopy() As IPhysicalQuantityOfDouble(Of RainfallRate)
+         Return DeepCopy()
+      End Function
+
+      Protected Overloads Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() As IPhysicalQuantityOfDoubleWithUnitDefault(Of RainfallRate)
+         Return DeepCopy()
+      End Function
+
+      Private Function IDeepCloneableWithUnitDefault_DeepCopy() As IPhysicalQuantityOfDoubleWithUnitDefault(Of RainfallRate) Implements IDeepCloneable(Of IPhysicalQuantityOfDoubleWithUnitDefault(Of RainfallRate)).DeepCopy
+         ' Goes through the protected overload, which calls DeepCopy, so the same check applies.
+         Return Me.IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy
+      End Function
+
+      Private Shadows Function IDeepCloneable_DeepCopy() As IPhysicalQuantityOfDouble_RainfallRate Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_RainfallRate).DeepCopy
+         Return DeepCopy()
+      End Function
+
+      Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDouble_RainfallRate)
+         ' A Nothing target is ignored. Only the value is copied.
+         If Not (target Is Nothing) Then target._value = Me._value
+      End Sub
+
+      Private Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
+         ' A target of another type fails this implicit conversion from Object.
+         Dim t As PhysicalQuantityOfDouble_RainfallRate = target
+         If t Is Nothing Then
+            ' Unlike the typed overload, this one throws on a Nothing target.
+            Throw New Exception
+         Else
+            t._value = Me._value
+         End If
+      End Sub
+
+#End Region  ' Interface ICloneable_DeepCopy
+
+   End Class  ' PhysicalQuantityOfDouble_RainfallRate_readonly
+
+End Namespace  ' PhysicalQuantities

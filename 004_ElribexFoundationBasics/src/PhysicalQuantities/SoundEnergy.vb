@@ -1,0 +1,200 @@
+Imports Elribex.Foundation.Basics.PhysicalQuantities.Units
+Imports Elribex.Foundation.Basics.Acoustics
+
+Namespace PhysicalQuantities
+
+    Public Class SoundEnergy_C_Filter
+        Inherits SoundValue
+
+        Public Enum Units As Integer
+            Soundenergy_C_Filter_Joul = 63
+        End Enum
+
+        Private Shared _baseunit As Soundenergy_C_Filter_Joul
+
+        Private Shared _unitsystem As UnitsOfSoundEnergy_C_Filter
+
+        Protected Shared _freqfilter As C_Filter
+        Protected Shared _timefilter As EventLevel
+
+        Shared Sub New()
+            _unitsystem = New UnitsOfSoundEnergy_C_Filter
+            _freqfilter = New C_Filter
+            _timefilter = New EventLevel
+
+            _baseunit = _unitsystem.BaseUnit
+        End Sub
+
+        Public Overrides ReadOnly Property PhysicalQuantitiesAll() As PhysicalQuantitiesAll
+            Get
+                Return PhysicalQuantitiesAll.SoundEnergy_C_Filter
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
+            Get
+                Return _baseunit
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property UnitSystem() As UnitSystem
+            Get
+                Return _unitsystem
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsLevel As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property FrequencyFilterEnum As FrequencyFilter.FrequencyWeighting
+            Get
+                Return _freqfilter.FrequencyFilterEnum
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property FrequencyFilterType As Type
+            Get
+                Return _freqfilter.FrequencyFilterType
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property FrequencyFilterSymbol As String
+            Get
+                Return _freqfilter.FrequencyFilterSymbol
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property FrequencyFilterName As String
+            Get
+                Return _freqfilter.FrequencyFilterName
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property TimeFilterEnum As TimeseriesToSingleValueOperator.Leveltype
+            Get
+                Return _timefilter.TimeFilterEnum
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property TimeFilterType As Type
+            Get
+                Return _timefilter.TimeFilterType
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property TimeFilterSymbol As String
+            Get
+                Return _timefilter.TimeFilterSymbol
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property TimeFilterName As String
+            Get
+                Return _timefilter.TimeFilterName
+            End Get
+        End Property
+
+    End Class
+
+    Public Class SoundEnergy_Z_Filter
+        Inherits SoundValue
+
+
+        Public Enum Units As Integer
+            Soundenergy_Z_Filter_Joul = 71
+        End Enum
+
+        Private Shared _baseunit As Soundenergy_Z_Filter_Joul
+
+        Private Shared _unitsystem As UnitsOfSoundEnergy_Z_Filter
+
+        Protected Shared _freqfilter As Z_Filter
+        Protected Shared _timefilter As EventLevel
+
+        Shared Sub New()
+
+            _unitsystem = New UnitsOfSoundEnergy_Z_Filter
+            _freqfilter = New Z_Filter
+            _timefilter = New EventLevel
+
+            _baseunit = _unitsystem.BaseUnit
+        End Sub
+
+        Public Overrides ReadOnly Property PhysicalQuantitiesAll() As PhysicalQuantitiesAll
+            Get
+                Return PhysicalQuantitiesAll.SoundEnergy_Z_Filter
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
+            Get
+                Return _baseunit
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property UnitSystem() As UnitSystem
+            Get
+                Return _unitsystem
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsLevel As Boolean
+            Get
+                Return False
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property FrequencyFilterEnum As FrequencyFilter.FrequencyWeighting
+            Get
+                Return _freqfilter.FrequencyFilterEnum
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property FrequencyFilterType As Type
+            Get
+                Return _freqfilter.FrequencyFilterType
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property FrequencyFilterSymbol As String
+            Get
+                Return _freqfilter.FrequencyFilterSymbol
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property FrequencyFilterName As String
+            Get
+                Return _freqfilter.FrequencyFilterName
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property TimeFilterEnum As TimeseriesToSingleValueOperator.Leveltype
+            Get
+                Return _timefilter.TimeFilterEnum
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property TimeFilterType As Type
+            Get
+                Return _timefilter.TimeFilterType
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property TimeFilterSymbol As String
+            Get
+                Return _timefilter.TimeFilterSymbol
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property TimeFilterName As String
+            Get
+                Return _timefilter.TimeFilterName
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

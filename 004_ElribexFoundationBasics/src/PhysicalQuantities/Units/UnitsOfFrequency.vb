@@ -1,0 +1,49 @@
+Namespace PhysicalQuantities.Units
+
+    ''' <summary>
+    ''' Unitsystem für die Frequenz
+    ''' </summary>
+    Public Class UnitsOfFrequency
+        Inherits UnitSystem
+
+        Private Shared _baseunit As Frequency_Hertz
+        Private Shared _lists As New List(Of UnitList)
+        Private Shared _listsreadonly As ObjectModel.ReadOnlyCollection(Of UnitList)
+
+        Shared Sub New()
+
+            Dim BaseList As UnitList = New UnitList_Frequency_Hertz
+
+            ' DefaultUnit must be a Frequency_Hertz. Any other type makes CType throw
+            ' InvalidCastException in the shared constructor, and type initialization of this
+            ' class fails.
+            _baseunit = CType(BaseList.DefaultUnit, Frequency_Hertz)
+
+            _lists.Add(BaseList)
+
+            ' Wraps _lists without copying, so it has to come after the Add.
+            _listsreadonly = New ObjectModel.ReadOnlyCollection(Of UnitList)(_lists)
+
+        End Sub
+
+        ''' <summary>
+        ''' Grundeinheit
+        ''' </summary>
+        Public Overrides ReadOnly Property BaseUnit() As BaseUnit
+            Get
+                Return _baseunit
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' liste der Einheiten des Einheitensystems
+        ''' </summary>
+        Public Overrides ReadOnly Property UnitLists() As ObjectModel.ReadOnlyCollection(Of UnitList)
+            Get
+                Return _listsreadonly
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

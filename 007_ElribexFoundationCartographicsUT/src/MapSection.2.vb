@@ -1,0 +1,2 @@
+Imports Elribex.Foundation.Geometry.TwoD.Class
+Imports Elribex.Foundation.Cartographics

@@ -1,0 +1,8 @@
+Imports Elribex.Foundation.Geometry.TwoD.Class
+
+''' <summary>
+''' Declares no members here. IMapControlContent and IMapSetFactory return this type.
+''' </summary>
+Public Class MapSet
+
+End Class

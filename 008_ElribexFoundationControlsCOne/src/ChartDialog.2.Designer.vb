@@ -1,0 +1,51 @@
+Partial Class ChartDialog
+    Inherits ccBaseRibbonForm
+
+    Friend WithEvents ribtxtAxisText2 As C1.Win.Ribbon.RibbonTextBox
+    Friend WithEvents RibbonToolBar12 As C1.Win.Ribbon.RibbonToolBar
+    Friend WithEvents RibbonSeparator12 As C1.Win.Ribbon.RibbonSeparator
+    Friend WithEvents ribtogAxisTitleVisible2 As C1.Win.Ribbon.RibbonToggleButton
+    Friend WithEvents ribgrpAxisScaling2 As C1.Win.Ribbon.RibbonGroup
+    Friend WithEvents ribnumAxisMin2 As C1.Win.Ribbon.RibbonNumericBox
+    Friend WithEvents ribnumAxisMax2 As C1.Win.Ribbon.RibbonNumericBox
+    Friend WithEvents RibbonSeparator32 As C1.Win.Ribbon.RibbonSeparator
+    Friend WithEvents ribbutAxisCalcScaling2 As C1.Win.Ribbon.RibbonButton
+    Friend WithEvents ribgrpAxisMajorGrid2 As C1.Win.Ribbon.RibbonGroup
+    Friend WithEvents ribcmbAxisMajorTicks2 As C1.Win.Ribbon.RibbonComboBox
+    Friend WithEvents ribchkAxisGridMajorVisible2 As C1.Win.Ribbon.RibbonCheckBox
+    Friend WithEvents ribcolAxisMajorGrid2 As C1.Win.Ribbon.RibbonColorPicker
+    Friend WithEvents ribgrpAxisGridMinor2 As C1.Win.Ribbon.RibbonGroup
+    Friend WithEvents ribcmbAxisMinorTicks2 As C1.Win.Ribbon.RibbonComboBox
+    Friend WithEvents ribchkAxisGridMinorVisible2 As C1.Win.Ribbon.RibbonCheckBox
+    Friend WithEvents ribcolAxisMinorGrid2 As C1.Win.Ribbon.RibbonColorPicker
+    Friend WithEvents ribgrpAxisLabel2 As C1.Win.Ribbon.RibbonGroup
+    Friend WithEvents ribcmbAxisLabels2 As C1.Win.Ribbon.RibbonComboBox
+    Friend WithEvents ribtabAxis1 As C1.Win.Ribbon.RibbonTab
+    Friend WithEvents ribgrpAxesView1 As C1.Win.Ribbon.RibbonGroup
+    Friend WithEvents ribtogAxesVisible1 As C1.Win.Ribbon.RibbonToggleButton
+    Friend WithEvents ribgrpAxisNaming1 As C1.Win.Ribbon.RibbonGroup
+    Friend WithEvents ribtolAxisNaming1 As C1.Win.Ribbon.RibbonToolBar
+    Friend WithEvents ribfonAxisFont1 As C1.Win.Ribbon.RibbonFontComboBox
+    Friend WithEvents ribcolAxis1 As C1.Win.Ribbon.RibbonColorPicker
+    Friend WithEvents ribnumAxisFontSize1 As C1.Win.Ribbon.RibbonNumericBox
+    Friend WithEvents ribtxtAxisText1 As C1.Win.Ribbon.RibbonTextBox
+    Friend WithEvents RibbonToolBar11 As C1.Win.Ribbon.RibbonToolBar
+    Friend WithEvents RibbonSeparator11 As C1.Win.Ribbon.RibbonSeparator
+    Friend WithEvents ribtogAxisTitleVisible1 As C1.Win.Ribbon.RibbonToggleButton
+    Friend WithEvents ribgrpAxisScaling1 As C1.Win.Ribbon.RibbonGroup
+    Friend WithEvents ribnumAxisMin1 As C1.Win.Ribbon.RibbonNumericBox
+    Friend WithEvents ribnumAxisMax1 As C1.Win.Ribbon.RibbonNumericBox
+    Friend WithEvents RibbonSeparator31 As C1.Win.Ribbon.RibbonSeparator
+    Friend WithEvents ribbutAxisCalcScaling1 As C1.Win.Ribbon.RibbonButton
+    Friend WithEvents ribgrpAxisMajorGrid1 As C1.Win.Ribbon.RibbonGroup
+    Friend WithEvents ribcmbAxisMajorTicks1 As C1.Win.Ribbon.RibbonComboBox
+    Friend WithEvents ribchkAxisGridMajorVisible1 As C1.Win.Ribbon.RibbonCheckBox
+    Friend WithEvents ribcolAxisMajorGrid1 As C1.Win.Ribbon.RibbonColorPicker
+    Friend WithEvents ribgrpAxisGridMinor1 As C1.Win.Ribbon.RibbonGroup
+    Friend WithEvents ribcmbAxisMinorTicks1 As C1.Win.Ribbon.RibbonComboBox
+    Friend WithEvents ribchkAxisGridMinorVisible1 As C1.Win.Ribbon.RibbonCheckBox
+    Friend WithEvents ribcolAxisMinorGrid1 As C1.Win.Ribbon.RibbonColorPicker
+    Friend WithEvents ribgrpAxisLabel1 As C1.Win.Ribbon.RibbonGroup
+    Friend WithEvents ribcmbAxisLabels1 As C1.Win.Ribbon.RibbonComboBox
+    Friend WithEvents ribtabChartArea As C1.Win.Ribbon.RibbonTab
+End Class

@@ -1,0 +1,6 @@
+''' <summary>
+''' Empty; DesignList keeps instances of it keyed by Integer.
+''' </summary>
+Public Class Design
+
+End Class

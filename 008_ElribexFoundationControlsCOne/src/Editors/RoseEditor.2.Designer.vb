@@ -1,0 +1,76 @@
+Namespace Editors
+Partial Class RoseEditor
+    Inherits ccEditorBase
+
+    Friend WithEvents chtRose As C1.Win.C1Chart.C1Chart
+    Friend WithEvents inppanRose As C1.Win.C1InputPanel.C1InputPanel
+    Friend WithEvents InputGroupHeader1 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents InputLabel1 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inptxtAnnulusCount As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents InputLabel2 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inptxtSectorCount As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents InputGroupHeader2 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents InputLabel3 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpcmbColorSystem As C1.Win.C1InputPanel.InputComboBox
+    Friend WithEvents InputLabel4 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpcmbRoseResolution As C1.Win.C1InputPanel.InputComboBox
+    Friend WithEvents InputLabel5 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpchkQuality As C1.Win.C1InputPanel.InputCheckBox
+    Friend WithEvents InputLabel6 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpchkShowArrows As C1.Win.C1InputPanel.InputCheckBox
+    Friend WithEvents InputLabel7 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpchkReversGroups As C1.Win.C1InputPanel.InputCheckBox
+    Friend WithEvents InputLabel9 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inptxtLabel As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents inpcmdEditNaming As C1.Win.C1InputPanel.InputButton
+    Friend WithEvents InputLabel8 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpchkLegende As C1.Win.C1InputPanel.InputCheckBox
+    Friend WithEvents InputLabel10 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpchkTitel As C1.Win.C1InputPanel.InputCheckBox
+    Friend WithEvents InputGroupHeader3 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents conContent As C1.Win.C1SplitContainer.C1SplitContainer
+    Friend WithEvents panRoseChart As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents panData As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents InputLabel11 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpchkShowGrid As C1.Win.C1InputPanel.InputCheckBox
+    Friend WithEvents grdData As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents InputLabel12 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpchkShowRoseChart As C1.Win.C1InputPanel.InputCheckBox
+    Friend WithEvents cmdCloseProperties As C1.Win.C1Input.C1Button
+    Friend WithEvents InputLabel13 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpchkAnnulusGrid As C1.Win.C1InputPanel.InputCheckBox
+    Friend WithEvents InputLabel14 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpchkSectorGrid As C1.Win.C1InputPanel.InputCheckBox
+    Friend WithEvents InputLabel15 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpcmbColorScaleMin As C1.Win.C1InputPanel.InputComboBox
+    Friend WithEvents InputLabel16 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpcmbColorScaleMax As C1.Win.C1InputPanel.InputComboBox
+    Friend WithEvents InputLabel17 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpcmbColorScaleStep As C1.Win.C1InputPanel.InputComboBox
+    Friend WithEvents InputGroupHeader4 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents RibbonTopToolBar1 As C1.Win.Ribbon.RibbonTopToolBar
+    Friend WithEvents RibbonBottomToolBar1 As C1.Win.Ribbon.RibbonBottomToolBar
+    Friend WithEvents RibbonTopToolBar2 As C1.Win.Ribbon.RibbonTopToolBar
+    Friend WithEvents RibbonBottomToolBar2 As C1.Win.Ribbon.RibbonBottomToolBar
+    Friend WithEvents RibbonTopToolBar3 As C1.Win.Ribbon.RibbonTopToolBar
+    Friend WithEvents RibbonBottomToolBar3 As C1.Win.Ribbon.RibbonBottomToolBar
+    Friend WithEvents RibTabRoseGraph As C1.Win.Ribbon.RibbonTab
+    Friend WithEvents RibbonTopToolBar4 As C1.Win.Ribbon.RibbonTopToolBar
+    Friend WithEvents RibbonBottomToolBar4 As C1.Win.Ribbon.RibbonBottomToolBar
+    Friend WithEvents RibbonTopToolBar5 As C1.Win.Ribbon.RibbonTopToolBar
+    Friend WithEvents RibbonBottomToolBar5 As C1.Win.Ribbon.RibbonBottomToolBar
+    Friend WithEvents RibbonTopToolBar6 As C1.Win.Ribbon.RibbonTopToolBar
+    Friend WithEvents RibbonBottomToolBar6 As C1.Win.Ribbon.RibbonBottomToolBar
+    Friend WithEvents RibbonTopToolBar7 As C1.Win.Ribbon.RibbonTopToolBar
+    Friend WithEvents RibbonBottomToolBar7 As C1.Win.Ribbon.RibbonBottomToolBar
+    Friend WithEvents RibbonTopToolBar8 As C1.Win.Ribbon.RibbonTopToolBar
+    Friend WithEvents RibbonBottomToolBar8 As C1.Win.Ribbon.RibbonBottomToolBar
+    Friend WithEvents RibbonTopToolBar9 As C1.Win.Ribbon.RibbonTopToolBar
+    Friend WithEvents RibbonBottomToolBar9 As C1.Win.Ribbon.RibbonBottomToolBar
+    Friend WithEvents ribgrpRibTabRoseGraphView As C1.Win.Ribbon.RibbonGroup
+    Friend WithEvents ribtogDataTable As C1.Win.Ribbon.RibbonToggleButton
+    Friend WithEvents RibbonTopToolBar10 As C1.Win.Ribbon.RibbonTopToolBar
+    Friend WithEvents RibbonBottomToolBar10 As C1.Win.Ribbon.RibbonBottomToolBar
+    Friend WithEvents RibbonTopToolBar11 As C1.Win.Ribbon.RibbonTopToolBar
+End Class
+End Namespace

@@ -1,0 +1,3 @@
+Partial Public Class UserControl1
+
+End Class

@@ -1,0 +1,11 @@
+namespace Elribex.Foundation.Numerics.VB.Complex
+{
+    /// <summary>
+    /// Polar form pair; copies on assignment.
+    /// </summary>
+    public struct Polar
+    {
+        public double value;
+        public double phase;
+    }
+}

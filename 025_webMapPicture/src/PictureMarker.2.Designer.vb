@@ -1,0 +1,56 @@
+Partial Class PictureMarker
+    Inherits Elribex.Foundation.Controls.COne.ccBaseRibbonForm
+
+    Friend WithEvents C1Ribbon1 As C1.Win.C1Ribbon.C1Ribbon
+    Friend WithEvents RibbonApplicationMenu1 As C1.Win.C1Ribbon.RibbonApplicationMenu
+    Friend WithEvents RibbonBottomToolBar1 As C1.Win.C1Ribbon.RibbonBottomToolBar
+    Friend WithEvents RibbonConfigToolBar1 As C1.Win.C1Ribbon.RibbonConfigToolBar
+    Friend WithEvents RibbonQat1 As C1.Win.C1Ribbon.RibbonQat
+    Friend WithEvents tabStart As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents riggrpFolder As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents RibbonTopToolBar1 As C1.Win.C1Ribbon.RibbonTopToolBar
+    Friend WithEvents conMain As C1.Win.C1SplitContainer.C1SplitContainer
+    Friend WithEvents panPictureList As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents grdPictureList As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents panPicture As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents picPicture As C1.Win.C1Input.C1PictureBox
+    Friend WithEvents ribbutFolderSelection As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents ribgrpPicture As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents ribbutReloadPicture As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents panMarker As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents conMarker As C1.Win.C1SplitContainer.C1SplitContainer
+    Friend WithEvents panCurrentMarker As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents inppanMarker As C1.Win.C1InputPanel.C1InputPanel
+    Friend WithEvents InputGroupHeader2 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents InputLabel2 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inptxtMarkerName As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents InputLabel3 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpnumLeft As C1.Win.C1InputPanel.InputNumericBox
+    Friend WithEvents InputLabel4 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpnumTop As C1.Win.C1InputPanel.InputNumericBox
+    Friend WithEvents InputLabel5 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpnumMarkerWidth As C1.Win.C1InputPanel.InputNumericBox
+    Friend WithEvents InputLabel7 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpcmbColor As C1.Win.C1InputPanel.InputComboBox
+    Friend WithEvents ribgrpStart As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents ribbutClose As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents panLocation As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents ribgrpView As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents ribchkPictureList As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents ribchkLocation As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents ribchkCurrentmarker As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents ribchkPicture As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents ribchkMap As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents ribbutDeleteUserComment As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents conLocation As C1.Win.C1SplitContainer.C1SplitContainer
+    Friend WithEvents panLocationList As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents panLocationProperties As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents ribtabEXIFInfo As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents ribgrpInfoExport As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents ribbutEXIFCopy As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents conHelp As C1.Win.C1SplitContainer.C1SplitContainer
+    Friend WithEvents panHelp As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents tabHelp As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents suplblHelp As C1.Win.C1SuperTooltip.C1SuperLabel
+    Friend WithEvents ribtabSearch As C1.Win.C1Ribbon.RibbonTab
+End Class

@@ -1,0 +1,57 @@
+Partial Class PictureMarker
+    Inherits Elribex.Foundation.Controls.COne.ccBaseRibbonForm
+
+    Friend WithEvents RibbonSeparator8 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents ribtxtWordHeader As C1.Win.C1Ribbon.RibbonTextBox
+    Friend WithEvents RibbonLabel1 As C1.Win.C1Ribbon.RibbonLabel
+    Private WithEvents ribchkNow As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents InputLabel22 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpnumMarkerHeight As C1.Win.C1InputPanel.InputNumericBox
+    Friend WithEvents panQRect As System.Windows.Forms.Panel
+    Friend WithEvents inpbutTriangleD As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpoptPlus As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpoptArrowrl As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpoptArrowlr As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpoptArrowtd As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpoptArrowut As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpbutIsometrisch As C1.Win.C1InputPanel.InputButton
+    Friend WithEvents inpchkFillShape As C1.Win.C1InputPanel.InputCheckBox
+    Friend WithEvents inpoptTextBottom As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpoptTextTop As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpoptTextRight As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpoptTextCenter As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents InputLabel25 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpnumFontsize As C1.Win.C1InputPanel.InputNumericBox
+    Friend WithEvents inpbutTriangleU As C1.Win.C1InputPanel.InputRadioButton
+    Private WithEvents inpoptCircle As C1.Win.C1InputPanel.InputRadioButton
+    Private WithEvents inpoptRectangle As C1.Win.C1InputPanel.InputRadioButton
+    Private WithEvents inpoptDiamond As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpoptTextLeft As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpcmbFontFamily As C1.Win.C1InputPanel.InputComboBox
+    Friend WithEvents ribbutExportClipboard As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents riblblFileStatus As C1.Win.C1Ribbon.RibbonLabel
+    Friend WithEvents ribtogStartWord As C1.Win.C1Ribbon.RibbonToggleButton
+    Friend WithEvents ribcmbFolderHistory As C1.Win.C1Ribbon.RibbonComboBox
+    Friend WithEvents RibbonSeparator9 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents RibbonLabel2 As C1.Win.C1Ribbon.RibbonLabel
+    Friend WithEvents panEXIFInformationen As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents panHiTag As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents conXML As C1.Win.C1SplitContainer.C1SplitContainer
+    Friend WithEvents panStoredHiTag As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents txtStoredXML As C1.Win.C1Input.C1TextBox
+    Friend WithEvents panCurrentHitag As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents txtXMLCurrent As C1.Win.C1Input.C1TextBox
+    Friend WithEvents panEXIF As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents grdEXIF As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents conInfomation As C1.Win.C1SplitContainer.C1SplitContainer
+    Friend WithEvents ribchkExifInformation As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents panHelpOfConMain As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents ribchkSearch As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents ribchkHelp As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents ribchkEvent As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents ribchkNotes As C1.Win.C1Ribbon.RibbonCheckBox
+    Friend WithEvents panEvent As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents panNotes As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents ribtabEvent As C1.Win.C1Ribbon.RibbonTab
+    Friend WithEvents ribgrpEventAssignEventFromList As C1.Win.C1Ribbon.RibbonGroup
+End Class

@@ -1,0 +1,63 @@
+Partial Class PictureMarker
+    Inherits Elribex.Foundation.Controls.COne.ccBaseRibbonForm
+
+    Friend WithEvents grdMarkerList As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents panListOfAllPictures As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents grdLocation As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents inppanLocation As C1.Win.C1InputPanel.C1InputPanel
+    Friend WithEvents InputGroupHeader12 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents inplblLocationName As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inptxtLocationName As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents InputGroupHeader13 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents inplblLocationLongitude As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inplblLocationLatitude As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inpnumLocationLatitude As C1.Win.C1InputPanel.InputNumericBox
+    Friend WithEvents InputGroupHeader14 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents inplblLocationListname As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inptxtLocationListname As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents conPictureSettings As C1.Win.C1SplitContainer.C1SplitContainer
+    Friend WithEvents panPictureProperties As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents panPictureNotes As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents inppanPicture As C1.Win.C1InputPanel.C1InputPanel
+    Friend WithEvents inptxtPicturename As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents inptxtHeightO As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents inptxtHeightC As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents inptxtWidthO As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents inptxtWidthC As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents inpnumLocationLongitude As C1.Win.C1InputPanel.InputNumericBox
+    Friend WithEvents InputGroupHeader4 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents inplblTitel As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents InputGroupHeader5 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents inplblHeightO As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inplblWidthO As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inplblHeightC As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inplblWidthC As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents InputGroupHeader7 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents inplblChangeAuthor As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inptxtChangeAuthor As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents inplblChangeDate As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inptxtChangeDate As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents ribbutEventDetachEvent As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents ribgrpLocationCurrentPicture As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents ribbutLocationAssignLocationFromList As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonSeparator101 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents ribbutLocationDetachLocation As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents ribgrpLocationPictureList As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents ribbutLocationAssignToAllinList As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents riggrpLocationMapSelect As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents ribcmbLocationMapSelect As C1.Win.C1Ribbon.RibbonComboBox
+    Friend WithEvents panListOfCurrentPicture As C1.Win.C1SplitContainer.C1SplitterPanel
+    Friend WithEvents grdMarkerCurrentPicture As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents InputLabel1 As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents InputGroupHeader1 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents InputGroupHeader3 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents InputGroupHeader6 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents InputGroupHeader15 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents inpoptTextUL As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpoptTextUR As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpoptTextLL As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents inpoptTextLR As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents InputGroupHeader17 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents InputGroupHeader16 As C1.Win.C1InputPanel.InputGroupHeader
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class PictureMarker
+    Inherits Elribex.Foundation.Controls.COne.ccBaseRibbonForm
+
+    Friend WithEvents InputGroupHeader18 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents inpoptNone As C1.Win.C1InputPanel.InputRadioButton
+    Friend WithEvents ribgrpMarkerLegend As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents ribnumMarkerLeft As C1.Win.C1Ribbon.RibbonNumericBox
+    Friend WithEvents RibbonSeparator14 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents ribnumMarkerTop As C1.Win.C1Ribbon.RibbonNumericBox
+    Friend WithEvents RibbonSeparator15 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents ribnumMarkerRowCount As C1.Win.C1Ribbon.RibbonNumericBox
+    Friend WithEvents ribfonMarkerLegendFont As C1.Win.C1Ribbon.RibbonFontComboBox
+    Friend WithEvents ribnumMarkerFontSize As C1.Win.C1Ribbon.RibbonNumericBox
+    Friend WithEvents ribcmbMarkerFontColor As C1.Win.C1Ribbon.RibbonComboBox
+    Friend WithEvents ringrpMarker As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents ribbutNewMarker As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents ribbutDeleteMarker As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents ribbutApplyPositionToMarker As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents RibbonSeparator2 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents ribbutStartSavePicture As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents ribgrpStartViewMarker As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents ribtogStartViewMarkerSymbol As C1.Win.C1Ribbon.RibbonToggleButton
+    Friend WithEvents ribtogStartMarkerLabelsShow As C1.Win.C1Ribbon.RibbonToggleButton
+    Friend WithEvents RibbonSeparator1 As C1.Win.C1Ribbon.RibbonSeparator
+    Friend WithEvents ribbutStartReReadFolder As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents InputGroupHeader19 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents inplblGPSLongitude As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inptxtGPSLongitude As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents inplblGPSLatitude As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inptxtGPSLatitude As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents ribbutLocationAssignLocationFromEXIF As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents ribgrpEXIFCurrentPicture As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents ribbutEXIFSaveLocoationInEXIFGPS As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents ribbutEXIFApplyDateToPicture As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents ribgrpEXIFCurrentPictures As C1.Win.C1Ribbon.RibbonGroup
+    Friend WithEvents ribbutEXIFSaveLocoationInEXIFGPSAll As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents ribbutEXIFApplyDateToPictureAll As C1.Win.C1Ribbon.RibbonButton
+    Friend WithEvents InputGroupHeader21 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents inplblFileDate As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inptxtFileDate As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents inplblFileLength As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inptxtFileLength As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents InputGroupHeader20 As C1.Win.C1InputPanel.InputGroupHeader
+    Friend WithEvents inplblEXIFDate As C1.Win.C1InputPanel.InputLabel
+    Friend WithEvents inptxtEXIFDate As C1.Win.C1InputPanel.InputTextBox
+    Friend WithEvents ribtogPictureVisible As C1.Win.C1Ribbon.RibbonToggleButton
+    Friend WithEvents C1TaskDialog1 As C1.Win.C1Win7Pack.C1TaskDialog
+    Friend WithEvents ribtogMarkerNumbers As C1.Win.C1Ribbon.RibbonToggleButton
+    Friend WithEvents ribtogMarkerSymbolText As C1.Win.C1Ribbon.RibbonToggleButton
+    Friend WithEvents ribtogMarkerShowLegend As C1.Win.C1Ribbon.RibbonToggleButton
+    Friend WithEvents ribtogMarkerSymbolVisible As C1.Win.C1Ribbon.RibbonToggleButton
+End Class
