@@ -18,7 +18,12 @@ Public Module GuidExtension
     ''' https://blogs.msdn.microsoft.com/oldnewthing/20080627-00/?p=21823
     ''' </remarks>
     Public Sub NewSequentialGUID(ByRef id As Guid)
-        If UuidCreateSequential(id) <> 0 Then id = Guid.NewGuid
+        Try
+            If UuidCreateSequential(id) <> 0 Then id = Guid.NewGuid
+        Catch ex As Exception When TypeOf ex Is DllNotFoundException OrElse TypeOf ex Is EntryPointNotFoundException
+            ' rpcrt4 exists on Windows only; elsewhere a random GUID is taken as on failure.
+            id = Guid.NewGuid
+        End Try
     End Sub
 
 #End Region

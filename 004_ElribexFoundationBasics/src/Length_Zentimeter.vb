@@ -18,7 +18,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' are metres and are scaled only for display. Example: 1.5 m internal shows as 150 cm.
     ''' </summary>
     Public Class Length_Zentimeter _
-        : Inherits BaseClasses.DerivedUnitProportional _
+        : Inherits DerivedUnitProportional _
         : Implements IPhysicalUnit(Of Length)
 
 #Region "Static"

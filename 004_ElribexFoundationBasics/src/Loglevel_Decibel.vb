@@ -16,7 +16,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' used without scaling.
     ''' </summary>
     Public Class Loglevel_Decibel _
-        : Inherits BaseClasses.BaseUnit _
+        : Inherits BaseUnit _
         : Implements IPhysicalUnit(Of LogLevel)
 
 #Region "Static"

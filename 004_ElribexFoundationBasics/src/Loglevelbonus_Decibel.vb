@@ -16,7 +16,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' are used without scaling.
     ''' </summary>
     Public Class Loglevelbonus_Decibel _
-        : Inherits BaseClasses.BaseUnit _
+        : Inherits BaseUnit _
         : Implements IPhysicalUnit(Of LogLevelbonus)
 
 #Region "Static"

@@ -18,7 +18,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' values are kilograms. Example: 0.25 kg internal shows as 250 g.
     ''' </summary>
     Public Class Mass_Gramm _
-        : Inherits BaseClasses.DerivedUnitProportional _
+        : Inherits DerivedUnitProportional _
         : Implements IPhysicalUnit(Of Mass)
 
 #Region "Static"
@@ -139,7 +139,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' from it, so it defines no conversions of its own.
     ''' </summary>
     Public Class Mass_Kilogramm _
-        : Inherits BaseClasses.BaseUnit _
+        : Inherits BaseUnit _
         : Implements IPhysicalUnit(Of Mass)
 
 #Region "Static"
@@ -216,7 +216,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' as 2.5 µg.
     ''' </summary>
     Public Class Mass_Mikrogramm _
-        : Inherits BaseClasses.DerivedUnitProportional _
+        : Inherits DerivedUnitProportional _
         : Implements IPhysicalUnit(Of Mass)
 
 #Region "Static"
@@ -336,7 +336,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' as 500 mg, and 250 mg entered is stored as 0.00025 kg.
     ''' </summary>
     Public Class Mass_Milligramm _
-        : Inherits BaseClasses.DerivedUnitProportional _
+        : Inherits DerivedUnitProportional _
         : Implements IPhysicalUnit(Of Mass)
 
 #Region "Static"

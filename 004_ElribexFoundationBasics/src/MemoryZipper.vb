@@ -81,6 +81,7 @@ Public MustInherit Class MemoryZipper
 
         PW = GetPassword(Mode, PW)
         If PW <> "" Then
+            ByteArray = CType(ByteArray.Clone(), Byte()) ' the caller's data stays as given
             Dim b As New ASCIIEncoding
             Dim p As Byte() = b.GetBytes(PW)
             Dim i As Integer

@@ -15,7 +15,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' value is the shown value.
     ''' </summary>
     Public Class Number_ _
-        : Inherits BaseClasses.BaseUnit _
+        : Inherits BaseUnit _
         : Implements IPhysicalUnit(Of Number)
 
 #Region "Static"

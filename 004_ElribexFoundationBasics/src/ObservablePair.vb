@@ -74,7 +74,7 @@ Public Class ObservablePair(Of Tx As {New, PhysicalQuantities.PhysicalQuantity},
     ''' <summary>
     ''' Produziert eine Kopie
     ''' </summary>
-    Public Function DeepCopy() As ObservablePair(Of Tx, Ty)
+    Public Function DeepCopy() As ObservablePair(Of Tx, Ty) Implements IDeepCloneable(Of ObservablePair(Of Tx, Ty)).DeepCopy
         ' Goes through the constructor, which deep-copies X and Y, so the copy shares no quantity
         ' objects with this pair.
         Return New ObservablePair(Of Tx, Ty)(X, Y)

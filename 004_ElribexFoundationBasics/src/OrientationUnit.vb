@@ -18,7 +18,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' values are radians. Example: π rad internal shows as 180°.
     ''' </summary>
     Public Class Orientation_Degree _
-        : Inherits BaseClasses.DerivedUnitProportional _
+        : Inherits DerivedUnitProportional _
         : Implements IPhysicalUnit(Of Orientation)
 
 #Region "Static"
@@ -134,7 +134,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' conversions itself.
     ''' </summary>
     Public Class Orientation_radiant _
-        : Inherits BaseClasses.BaseUnit _
+        : Inherits BaseUnit _
         : Implements IPhysicalUnit(Of Orientation)
 
 #Region "Static"

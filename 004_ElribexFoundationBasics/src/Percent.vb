@@ -16,7 +16,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' Percent_Gramm converts against it.
     ''' </summary>
     Public Class Percent_ _
-        : Inherits BaseClasses.BaseUnit _
+        : Inherits BaseUnit _
         : Implements IPhysicalUnit(Of Percent)
 
 #Region "Static"
@@ -91,7 +91,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' internal value times 1000. Example: 0.0025 internal shows as 2.5 g.
     ''' </summary>
     Public Class Percent_Gramm _
-        : Inherits BaseClasses.DerivedUnitProportional _
+        : Inherits DerivedUnitProportional _
         : Implements IPhysicalUnit(Of Percent)
 
 #Region "Static"

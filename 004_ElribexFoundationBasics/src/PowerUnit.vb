@@ -19,7 +19,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' input multiplies by 1000.
     ''' </summary>
     Public Class Power_Kilowatt _
-        : Inherits BaseClasses.DerivedUnitProportional _
+        : Inherits DerivedUnitProportional _
         : Implements IPhysicalUnit(Of Power)
 
 #Region "Static"
@@ -138,7 +138,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' entered is stored as 0.25 W.
     ''' </summary>
     Public Class Power_Milliwatt _
-        : Inherits BaseClasses.DerivedUnitProportional _
+        : Inherits DerivedUnitProportional _
         : Implements IPhysicalUnit(Of Power)
 
 #Region "Static"
@@ -254,7 +254,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' conversions of its own.
     ''' </summary>
     Public Class Power_Watt _
-        : Inherits BaseClasses.BaseUnit _
+        : Inherits BaseUnit _
         : Implements IPhysicalUnit(Of Power)
 
 #Region "Static"

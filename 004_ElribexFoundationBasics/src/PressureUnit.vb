@@ -19,7 +19,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' multiplies by 0.001 and input by 1000.
     ''' </summary>
     Public Class Pressure_Kilopascal _
-        : Inherits BaseClasses.DerivedUnitProportional _
+        : Inherits DerivedUnitProportional _
         : Implements IPhysicalUnit(Of Pressure)
 
 #Region "Static"
@@ -138,7 +138,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' 750 mPa entered is stored as 0.75 Pa.
     ''' </summary>
     Public Class Pressure_Millipascal _
-        : Inherits BaseClasses.DerivedUnitProportional _
+        : Inherits DerivedUnitProportional _
         : Implements IPhysicalUnit(Of Pressure)
 
 #Region "Static"
@@ -255,7 +255,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' conversions of its own.
     ''' </summary>
     Public Class Pressure_Pascal _
-        : Inherits BaseClasses.BaseUnit _
+        : Inherits BaseUnit _
         : Implements IPhysicalUnit(Of Pressure)
 
 #Region "Static"

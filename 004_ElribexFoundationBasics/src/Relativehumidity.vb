@@ -17,7 +17,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' corresponds to 45 %.
     ''' </summary>
     Public Class Relativehumidity_ _
-        : Inherits BaseClasses.BaseUnit _
+        : Inherits BaseUnit _
         : Implements IPhysicalUnit(Of RelativeHumidity)
 
 #Region "Static"
@@ -94,7 +94,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' is stored as 0.62.
     ''' </summary>
     Public Class Relativehumidity_Percent _
-        : Inherits BaseClasses.DerivedUnitProportional _
+        : Inherits DerivedUnitProportional _
         : Implements IPhysicalUnit(Of RelativeHumidity)
 
 #Region "Static"

@@ -16,7 +16,7 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' values are shown unscaled.
     ''' </summary>
     Public Class Soundenergylevel_A_Filter_Decibel _
-        : Inherits BaseClasses.BaseUnit _
+        : Inherits BaseUnit _
         : Implements IPhysicalUnit(Of SoundEnergyLevel_A_Filter)
 
 #Region "Static"

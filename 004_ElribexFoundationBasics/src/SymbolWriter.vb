@@ -24,7 +24,7 @@ Public Class SymbolWriter
     'Basic
     Private TextCharacterForSize As String = "B"
     Private BackColor As Color = Color.Transparent
-    Private Brush As Brush = Drawing.Brushes.Black
+    Private Brush As Brush = System.Drawing.Brushes.Black
     Private BMP As Bitmap = Nothing
     Private Width As Integer = 100
     Private Height As Integer = 40
@@ -132,7 +132,7 @@ Public Class SymbolWriter
         Dim sizeText As String = "font-size:" + FontNormal.Size.ToString + "pt; "
 
         ' The brush colour is read through a Pen built from the brush.
-        Dim colcolor As Drawing.Color = New Pen(Brush).Color
+        Dim colcolor As System.Drawing.Color = New Pen(Brush).Color
         Dim coltext As String = "color: rgb(" + colcolor.R.ToString + "," + colcolor.G.ToString + "," + colcolor.B.ToString + "); "
         colcolor = BackColor
         Dim colback As String = "background-color: rgb(" + colcolor.R.ToString + "," + colcolor.G.ToString + "," + colcolor.B.ToString + "); "

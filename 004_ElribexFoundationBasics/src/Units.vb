@@ -164,7 +164,7 @@ Public Enum StatusMessageIcon
     Ready = 1
     Busy = 2
     AcceptInput = 3
-    ErrorStatus = 4
+    [Error] = 4
     Information = 5
     StopStatus = 6
 

@@ -67,7 +67,7 @@ Public Class Help
     ''' Tried in array order by TryGetElribexServer. Each lookup takes the first entry whose
     ''' folder exists.
     ''' </summary>
-    Private ElribexSeverPossibleNames() As String = {"\\172.16.1.2", "\\172.16.1.3"}
+    Private ElribexSeverPossibleNames() As String = My.Settings.HelpServerNames.Split(";"c)
 
     Private Const SyllableElribex = "elribex."
     ''' <summary>

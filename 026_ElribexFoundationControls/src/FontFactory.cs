@@ -10,6 +10,8 @@ using System.IO;
 
 using System.Globalization;
 
+namespace Elribex.Foundation.Basics.Fonts;
+
 public class FontFactory
 {
 
@@ -17,7 +19,11 @@ public class FontFactory
     {
         none,
         installed,
-        special
+        special,
+        // GetListOfFonts leaves out the source given: the names below say what remains.
+        All = none,
+        InstalledOnly = special,
+        CollectionsOnly = installed
 
     }
 
@@ -274,10 +280,11 @@ public class FontFactory
         InstalledFontsNameList = new Dictionary<string, string>();
         InstalledFontsToIndex = new Dictionary<string, int>();
 
-        // Family names act as dictionary keys, so Add would throw if the installed collection
-        // reported the same name twice.
+        // Family names act as dictionary keys; a name the installed collection reports twice
+        // keeps its first index.
         for (int i = 0, loopTo = InstalledFonts.Families.Length - 1; i <= loopTo; i += 1)
         {
+            if (InstalledFontsNameList.ContainsKey(InstalledFonts.Families[i].Name)) continue;
             InstalledFontsNameList.Add(InstalledFonts.Families[i].Name, "InstalledFont");
             InstalledFontsToIndex.Add(InstalledFonts.Families[i].Name, i);
         }

@@ -53,7 +53,7 @@ Namespace Company
     ''' Kehrt im Erfolgfall die Bezeichnung einer der 16 Cervusfarben zurück.
     ''' </summary>
     ''' <remarks></remarks>
-    Public Shared Function GetElribexColorname(ByVal Color As Drawing.Color) As String
+    Public Shared Function GetElribexColorname(ByVal Color As System.Drawing.Color) As String
       CompileColorDictionary()
 
       ' Pairs the value at position cnt with the key at the same position, which holds because a

@@ -43,6 +43,18 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        ''' <summary>
+        ''' Server roots (separated by ";") that Help searches for its help files; by default this machine.
+        ''' </summary>
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("\\localhost")>
+        Public ReadOnly Property HelpServerNames() As String
+            Get
+                Return CType(Me("HelpServerNames"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -65,7 +65,7 @@ Public Class PhysicalQuantityOfDoublePresentation_SoundEnergy_C_Filter_readonly
         End Set
     End Property
 
-    Private _presentationSettings As PresentationSettingsOfDouble
+    Protected Friend _presentationSettings As PresentationSettingsOfDouble
 
     Public Property PresentationMinValue As Double
         Get
@@ -355,7 +355,7 @@ Public Class PhysicalQuantityOfDoublePresentation_SoundEnergy_Z_Filter
         End Set
     End Property
 
-    Private _presentationSettings As PresentationSettingsOfDouble
+    Protected Friend _presentationSettings As PresentationSettingsOfDouble
 
     Public Property PresentationMinValue As Double
         Get

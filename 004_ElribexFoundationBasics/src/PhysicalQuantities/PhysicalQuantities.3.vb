@@ -45,7 +45,7 @@ Namespace PhysicalQuantities
             Get
                 ' The base indexer converts the stored base value into the active unit on each
                 ' read.
-                Return MyBase.Item(PresentationUnit)
+                Return MyBase.Value(PresentationUnit)
             End Get
             Set(value As Double)
                 ' This is the read-only variant, so every write throws.
@@ -280,7 +280,7 @@ Namespace PhysicalQuantities
 
         ''' <summary>
         ''' Returns a string representation of the value in the current presentation unit. </summary>
-        Public Function ToString(format As String) As String Implements IPhysicalQuantityOfDoublePresentation_RainfallRate_readonly.ToString
+        Public Overloads Function ToString(format As String) As String Implements IPhysicalQuantityOfDoublePresentation_RainfallRate_readonly.ToString
             ' Unlike ToString(), this uses the caller's format and appends no unit symbol.
             Return Me(_presentationSettings.ActiveUnit).ToString(format)
         End Function
@@ -383,7 +383,7 @@ Namespace PhysicalQuantities
 
         Public Property PresentationValue As Double Implements IPhysicalQuantityOfDoublePresentation_Velocity_readonly.PresentationValue
             Get
-                Return MyBase.Item(PresentationUnit)
+                Return MyBase.Value(PresentationUnit)
             End Get
             Set(value As Double)
                 ' This is the read-only variant, so every write throws.
@@ -606,7 +606,7 @@ Namespace PhysicalQuantities
 
         ''' <summary>
         ''' Returns a string representation of the value in the current presentation unit. </summary>
-        Public Function ToString(format As String) As String Implements IPhysicalQuantityOfDoublePresentation_Velocity_readonly.ToString
+        Public Overloads Function ToString(format As String) As String Implements IPhysicalQuantityOfDoublePresentation_Velocity_readonly.ToString
             ' Unlike ToString(), this uses the caller's format and appends no unit symbol.
             Return Me(_presentationSettings.ActiveUnit).ToString(format)
         End Function

@@ -83,7 +83,7 @@ Namespace PhysicalQuantities
         ''' A unit of this quantity that is not a DerivedUnit makes the CType throw
         ''' InvalidCastException.
         ''' </summary>
-        Default Public Overrides ReadOnly Property Value(u As UnitsEnum) As Double
+        Public Overrides ReadOnly Property Value(u As UnitsEnum) As Double
             Get
                 If u = _baseunit.UnitsEnum Or u = UnitsEnum.DefaultAndBase Then Return _value
                 Dim dsp_u As PhysicalUnit = PhysicalUnit.GetInstance(u)
@@ -293,7 +293,7 @@ Namespace PhysicalQuantities
         ''' Inverse of the getter: a value given in a display unit is converted back to the base
         ''' unit before it is stored. This keeps _value in the base unit whichever unit is written.
         ''' </summary>
-        Overloads Default Property Value(u As UnitsEnum) As Double Implements Acoustics.ISoundValueOfDouble(Of Acoustics.Z_Filter, Acoustics.EventLevel).Value
+        Overloads Property Value(u As UnitsEnum) As Double Implements Acoustics.ISoundValueOfDouble(Of Acoustics.Z_Filter, Acoustics.EventLevel).Value
             Get
                 Return MyBase.Value(u)
             End Get
@@ -400,7 +400,7 @@ Namespace PhysicalQuantities
         ''' Base unit and DefaultAndBase return the stored number as is. Units of another quantity
         ''' throw NotImplementedException, and non-derived units fail the CType.
         ''' </summary>
-        Default Public Overrides ReadOnly Property Value(u As UnitsEnum) As Double
+        Public Overrides ReadOnly Property Value(u As UnitsEnum) As Double
             Get
                 If u = _baseunit.UnitsEnum Or u = UnitsEnum.DefaultAndBase Then Return _value
                 Dim dsp_u As PhysicalUnit = PhysicalUnit.GetInstance(u)
@@ -617,7 +617,7 @@ Namespace PhysicalQuantities
         ''' A value given in a display unit is converted to the base unit before storing, so _value
         ''' stays in the base unit.
         ''' </summary>
-        Overloads Default Property Value(u As UnitsEnum) As Double Implements Acoustics.ISoundLevelOfDouble(Of Acoustics.A_Filter, Acoustics.EventLevel).Value
+        Overloads Property Value(u As UnitsEnum) As Double Implements Acoustics.ISoundLevelOfDouble(Of Acoustics.A_Filter, Acoustics.EventLevel).Value
             Get
                 Return MyBase.Value(u)
             End Get
@@ -702,7 +702,7 @@ Namespace PhysicalQuantities
             End Set
         End Property
 
-        Overloads Default Property Value(u As UnitsEnum) As Double Implements Acoustics.ISoundLevelOfDouble(Of Acoustics.C_Filter, Acoustics.EventLevel).Value
+        Overloads Property Value(u As UnitsEnum) As Double Implements Acoustics.ISoundLevelOfDouble(Of Acoustics.C_Filter, Acoustics.EventLevel).Value
             Get
                 Return MyBase.Value(u)
             End Get

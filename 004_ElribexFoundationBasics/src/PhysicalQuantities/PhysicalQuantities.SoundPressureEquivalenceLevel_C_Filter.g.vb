@@ -7,7 +7,7 @@ Namespace PhysicalQuantities
 
 Public Class PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_C_Filter_readonly
     Inherits PhysicalQuantityOfDouble(Of SoundPressureEquivalenceLevel_C_Filter)
-     Implements IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_C_Filter_readonly, IPhysicalQuantityOfDouble_LogLevelbonus, ISoundLevelOfDouble(Of C_Filter, EquivalenceLevel)
+     Implements IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_C_Filter_readonly, IPhysicalQuantityOfDouble_LogLevelBase_readonly, ISoundLevelOfDouble(Of C_Filter, EquivalenceLevel)
 
 #Region "Global"
 
@@ -172,7 +172,7 @@ Public Class PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_C_Filter_rea
     End Function
 
 
-    Protected Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() As IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundPressureEquivalenceLevel_C_Filter) Implements IPhysicalQuantityOfDoubleWithUnitDefault_readonly.DeepCopy
+    Protected Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() As IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundPressureEquivalenceLevel_C_Filter)
         Return Me.DeepCopy
     End Function
 
@@ -180,7 +180,7 @@ Public Class PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_C_Filter_rea
         Return Me.IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy
     End Function
 
-    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_SoundLevel Implements IDeepCloneable2.DeepCopy
+    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_SoundLevel Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_SoundLevel).DeepCopy
         Return Me.DeepCopy
     End Function
 

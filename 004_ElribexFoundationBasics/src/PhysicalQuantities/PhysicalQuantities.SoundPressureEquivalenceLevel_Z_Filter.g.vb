@@ -81,7 +81,7 @@ Public Class PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter
 
 #End Region 'IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly properties
 
-    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_SoundLevel Implements IDeepCloneable2.DeepCopy
+    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_SoundLevel Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_SoundLevel).DeepCopy
         Return Me.DeepCopy
     End Function
 
@@ -90,7 +90,7 @@ End Class
 
 Public Class PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly
     Inherits PhysicalQuantityOfDouble(Of SoundPressureEquivalenceLevel_Z_Filter)
-    Implements IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly, IPhysicalQuantityOfDouble_LogLevelbonus, ISoundLevelOfDouble(Of Z_Filter, EquivalenceLevel)
+    Implements IPhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_readonly, IPhysicalQuantityOfDouble_LogLevelBase_readonly, ISoundLevelOfDouble(Of Z_Filter, EquivalenceLevel)
 
 #Region "global"
     Protected Shared ReadOnly _freqfilter As New Z_Filter
@@ -255,7 +255,7 @@ Public Class PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_rea
     End Function
 
 
-    Protected Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() As IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundPressureEquivalenceLevel_Z_Filter) Implements IPhysicalQuantityOfDoubleWithUnitDefault_readonly.DeepCopy
+    Protected Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() As IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundPressureEquivalenceLevel_Z_Filter)
         Return Me.DeepCopy
     End Function
 
@@ -263,7 +263,7 @@ Public Class PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_Z_Filter_rea
         Return Me.IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy
     End Function
 
-    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_SoundLevel Implements IDeepCloneable2.DeepCopy
+    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_SoundLevel Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_SoundLevel).DeepCopy
         Return Me.DeepCopy
     End Function
 

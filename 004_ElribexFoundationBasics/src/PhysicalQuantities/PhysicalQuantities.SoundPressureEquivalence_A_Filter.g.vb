@@ -81,7 +81,7 @@ Public Class PhysicalQuantityOfDouble_SoundPressureEquivalence_A_Filter
 
 #End Region 'IPhysicalQuantityOfDouble_SoundPressureEquivalence_A_Filter_readonly properties
 
-    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_SoundValue Implements IDeepCloneable2.DeepCopy
+    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_SoundValue Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_SoundValue).DeepCopy
         Return Me.DeepCopy
     End Function
 

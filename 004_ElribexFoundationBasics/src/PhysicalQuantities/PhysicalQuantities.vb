@@ -1,5 +1,6 @@
 Imports Elribex.Foundation.Basics.Acoustics
 Imports Elribex.Foundation.Basics.Acoustics.TimeseriesToSingleValueOperator
+Imports Elribex.Foundation.Basics.PhysicalQuantities.Units
 Namespace PhysicalQuantities
 
 #Region "Akustik"
@@ -16,13 +17,13 @@ Namespace PhysicalQuantities
         ''' This is Shared, so every instance reports the same base unit. The shared constructor
         ''' sets it once.
         ''' </summary>
-        Private Shared _baseunit As Units.Soundpower_A_Filter_Watt
+        Private Shared _baseunit As Soundpower_A_Filter_Watt
 
         ''' <summary>
         ''' One unit system object serves all instances of this class. It is created before the
         ''' shared constructor body runs.
         ''' </summary>
-        Private Shared _unitsystem As New Units.UnitsOfSoundPower_A_Filter
+        Private Shared _unitsystem As New UnitsOfSoundPower_A_Filter
 
         ''' <summary>
         ''' There is nothing to set up per instance, because every field of this class is Shared.
@@ -54,13 +55,13 @@ Namespace PhysicalQuantities
         ''' <summary>
         ''' Returns the shared base unit, so the value is the same for every instance.
         ''' </summary>
-        Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
             Get
                 Return _baseunit
             End Get
         End Property
 
-        Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+        Public Overrides ReadOnly Property UnitSystem As UnitSystem
             Get
                 Return _unitsystem
             End Get
@@ -167,9 +168,9 @@ Namespace PhysicalQuantities
     Public Class SoundPower_C_Filter
         Inherits SoundValue
 
-        Private Shared _baseunit As Units.Soundpower_C_Filter_Watt
+        Private Shared _baseunit As Soundpower_C_Filter_Watt
 
-        Private Shared _unitsystem As New Units.UnitsOfSoundPower_C_Filter
+        Private Shared _unitsystem As New UnitsOfSoundPower_C_Filter
 
         Public Sub New()
         End Sub
@@ -189,13 +190,13 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
             Get
                 Return _baseunit
             End Get
         End Property
 
-        Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+        Public Overrides ReadOnly Property UnitSystem As UnitSystem
             Get
                 Return _unitsystem
             End Get
@@ -287,9 +288,9 @@ Namespace PhysicalQuantities
     Public Class SoundPower_Z_Filter
         Inherits SoundValue
 
-        Private Shared _baseunit As Units.Soundpower_Z_Filter_Watt
+        Private Shared _baseunit As Soundpower_Z_Filter_Watt
 
-        Private Shared _unitsystem As New Units.UnitsOfSoundPower_Z_Filter
+        Private Shared _unitsystem As New UnitsOfSoundPower_Z_Filter
 
         Public Sub New()
         End Sub
@@ -309,13 +310,13 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
             Get
                 Return _baseunit
             End Get
         End Property
 
-        Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+        Public Overrides ReadOnly Property UnitSystem As UnitSystem
             Get
                 Return _unitsystem
             End Get
@@ -411,9 +412,9 @@ Namespace PhysicalQuantities
     Public Class SoundPressureEquivalenceLevel_A_Filter
         Inherits SoundLevel
 
-        Private Shared _baseunit As Units.Soundpressureequivalencelevel_A_Filter_Decibel
+        Private Shared _baseunit As Soundpressureequivalencelevel_A_Filter_Decibel
 
-        Private Shared _unitsystem As New Units.UnitsOfSoundPressureEquivalenceLevel_A_Filter
+        Private Shared _unitsystem As New UnitsOfSoundPressureEquivalenceLevel_A_Filter
 
         Public Sub New()
         End Sub
@@ -433,13 +434,13 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
             Get
                 Return _baseunit
             End Get
         End Property
 
-        Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+        Public Overrides ReadOnly Property UnitSystem As UnitSystem
             Get
                 Return _unitsystem
             End Get
@@ -530,9 +531,9 @@ Namespace PhysicalQuantities
     Public Class SoundPressureEquivalenceLevel_C_Filter
         Inherits SoundLevel
 
-        Private Shared _baseunit As Units.Soundpressureequivalencelevel_C_Filter_Decibel
+        Private Shared _baseunit As Soundpressureequivalencelevel_C_Filter_Decibel
 
-        Private Shared _unitsystem As New Units.UnitsOfSoundPressureEquivalenceLevel_C_Filter
+        Private Shared _unitsystem As New UnitsOfSoundPressureEquivalenceLevel_C_Filter
 
         Public Sub New()
         End Sub
@@ -552,13 +553,13 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
             Get
                 Return _baseunit
             End Get
         End Property
 
-        Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+        Public Overrides ReadOnly Property UnitSystem As UnitSystem
             Get
                 Return _unitsystem
             End Get
@@ -647,9 +648,9 @@ Namespace PhysicalQuantities
     Public Class SoundPressureEquivalenceLevel_Z_Filter
         Inherits SoundLevel
 
-        Private Shared _baseunit As Units.Soundpressureequivalencelevel_Z_Filter_Decibel
+        Private Shared _baseunit As Soundpressureequivalencelevel_Z_Filter_Decibel
 
-        Private Shared _unitsystem As New Units.UnitsOfSoundPressureEquivalenceLevel_Z_Filter
+        Private Shared _unitsystem As New UnitsOfSoundPressureEquivalenceLevel_Z_Filter
 
         Public Sub New()
         End Sub
@@ -669,13 +670,13 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
             Get
                 Return _baseunit
             End Get
         End Property
 
-        Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+        Public Overrides ReadOnly Property UnitSystem As UnitSystem
             Get
                 Return _unitsystem
             End Get
@@ -767,9 +768,9 @@ Namespace PhysicalQuantities
     Public Class SoundPressureEquivalence_A_Filter
         Inherits SoundValue
 
-        Private Shared _baseunit As Units.Soundpressureequivalence_A_Filter_Pascal
+        Private Shared _baseunit As Soundpressureequivalence_A_Filter_Pascal
 
-        Private Shared _unitsystem As New Units.UnitsOfSoundPressureEquivalence_A_Filter
+        Private Shared _unitsystem As New UnitsOfSoundPressureEquivalence_A_Filter
 
         Public Sub New()
         End Sub
@@ -789,13 +790,13 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
             Get
                 Return _baseunit
             End Get
         End Property
 
-        Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+        Public Overrides ReadOnly Property UnitSystem As UnitSystem
             Get
                 Return _unitsystem
             End Get
@@ -886,9 +887,9 @@ Namespace PhysicalQuantities
     Public Class SoundPressureEquivalence_C_Filter
         Inherits SoundValue
 
-        Private Shared _baseunit As Units.Soundpressureequivalence_C_Filter_Pascal
+        Private Shared _baseunit As Soundpressureequivalence_C_Filter_Pascal
 
-        Private Shared _unitsystem As New Units.UnitsOfSoundPressureEquivalence_C_Filter
+        Private Shared _unitsystem As New UnitsOfSoundPressureEquivalence_C_Filter
 
         Public Sub New()
         End Sub
@@ -908,13 +909,13 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
             Get
                 Return _baseunit
             End Get
         End Property
 
-        Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+        Public Overrides ReadOnly Property UnitSystem As UnitSystem
             Get
                 Return _unitsystem
             End Get
@@ -1001,9 +1002,9 @@ Namespace PhysicalQuantities
     Public Class SoundPressureEquivalence_Z_Filter
         Inherits SoundValue
 
-        Private Shared _baseunit As Units.Soundpressureequivalence_Z_Filter_Pascal
+        Private Shared _baseunit As Soundpressureequivalence_Z_Filter_Pascal
 
-        Private Shared _unitsystem As New Units.UnitsOfSoundPressureEquivalence_Z_Filter
+        Private Shared _unitsystem As New UnitsOfSoundPressureEquivalence_Z_Filter
 
         Public Sub New()
         End Sub
@@ -1023,13 +1024,13 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
             Get
                 Return _baseunit
             End Get
         End Property
 
-        Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+        Public Overrides ReadOnly Property UnitSystem As UnitSystem
             Get
                 Return _unitsystem
             End Get
@@ -1119,9 +1120,9 @@ Namespace PhysicalQuantities
     ''' </summary>
     Public Class Temperature
         Inherits PhysicalQuantity
-        Private Shared _baseunit As Units.Temperature_K
+        Private Shared _baseunit As Temperature_K
 
-        Private Shared _unitsystem As New Units.UnitsOfTemperature
+        Private Shared _unitsystem As New UnitsOfTemperature
 
         Public Sub New()
         End Sub
@@ -1142,13 +1143,13 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
             Get
                 Return _baseunit
             End Get
         End Property
 
-        Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+        Public Overrides ReadOnly Property UnitSystem As UnitSystem
             Get
                 Return _unitsystem
             End Get
@@ -1179,9 +1180,9 @@ Namespace PhysicalQuantities
     ''' </summary>
     Public Class Time
         Inherits PhysicalQuantity
-        Private Shared _baseunit As Units.Time_Sekunden
+        Private Shared _baseunit As Time_Sekunden
 
-        Private Shared _unitsystem As New Units.UnitsOfTime
+        Private Shared _unitsystem As New UnitsOfTime
 
         Public Sub New()
         End Sub
@@ -1201,13 +1202,13 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
             Get
                 Return _baseunit
             End Get
         End Property
 
-        Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+        Public Overrides ReadOnly Property UnitSystem As UnitSystem
             Get
                 Return _unitsystem
             End Get
@@ -1237,9 +1238,9 @@ Namespace PhysicalQuantities
     ''' </summary>
     Public Class RainfallRate
         Inherits PhysicalQuantity
-        Private Shared _baseunit As Units.RainfallRate_MillimeterproStunde
+        Private Shared _baseunit As RainfallRate_MillimeterproStunde
 
-        Private Shared _unitsystem As New Units.UnitsOfRainfallRate
+        Private Shared _unitsystem As New UnitsOfRainfallRate
 
         Public Sub New()
         End Sub
@@ -1259,13 +1260,13 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
             Get
                 Return _baseunit
             End Get
         End Property
 
-        Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+        Public Overrides ReadOnly Property UnitSystem As UnitSystem
             Get
                 Return _unitsystem
             End Get
@@ -1290,9 +1291,9 @@ Namespace PhysicalQuantities
     ''' </summary>
     Public Class Velocity
         Inherits PhysicalQuantity
-        Private Shared _baseunit As Units.Velocity_MeterproSekunde
+        Private Shared _baseunit As Velocity_MeterproSekunde
 
-        Private Shared _unitsystem As New Units.UnitsOfVelocity
+        Private Shared _unitsystem As New UnitsOfVelocity
 
         Public Sub New()
         End Sub
@@ -1312,13 +1313,13 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overrides ReadOnly Property BaseUnit As Units.BaseUnit
+        Public Overrides ReadOnly Property BaseUnit As BaseUnit
             Get
                 Return _baseunit
             End Get
         End Property
 
-        Public Overrides ReadOnly Property UnitSystem As Units.UnitSystem
+        Public Overrides ReadOnly Property UnitSystem As UnitSystem
             Get
                 Return _unitsystem
             End Get

@@ -273,7 +273,7 @@ Namespace PhysicalQuantities
 #If Not NoPresentation Then
         'PresentationUnity Dictionary muss für alle Objekte des Typs gleich sein 
         Protected Shared ReadOnly _presentationUnits As ObjectModel.ReadOnlyDictionary(Of Units.UnitsEnum, Units.PhysicalUnit) = _unitsystem.GetDictionary
-        Protected _presentationSettings As PresentationSettingsOfDouble
+        Protected Friend _presentationSettings As PresentationSettingsOfDouble
 
         Public Property PresentationUnit As Elribex.Foundation.Basics.PhysicalQuantities.Units.UnitsEnum
             Get

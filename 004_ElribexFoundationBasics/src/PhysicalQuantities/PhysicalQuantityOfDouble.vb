@@ -16,7 +16,7 @@ Namespace PhysicalQuantities
         ''' it is used to verify the position of Target Quantity of Values in an dictionary
         ''' </summary>
         ''' <remarks></remarks>
-        Shared _physicalquantity As T
+        Protected Friend Shared _physicalquantity As T
 #End Region
 
 
@@ -455,6 +455,8 @@ Namespace PhysicalQuantities
             ' TypeInitializationException. That closed type then stays unusable for the rest of
             ' the application domain.
             _physicalquantity = CType(PhysicalQuantity.GetInstance(quantityKind), T)
+            _baseunit = _physicalquantity.BaseUnit
+            _unitsystem = _physicalquantity.UnitSystem
         End Sub
 
         ''' <summary>
@@ -510,7 +512,7 @@ Namespace PhysicalQuantities
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Protected _value As Double
+        Protected Friend _value As Double
 
 #End Region
 

@@ -28,7 +28,7 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_EnergyDensity
     ''' the copy constructor deep-copies it, so changing the unit or format on a copy leaves the
     ''' source alone.
     ''' </summary>
-    Private _presentationSettings As PresentationSettingsOfDouble
+    Protected Friend _presentationSettings As PresentationSettingsOfDouble
 
     Public ReadOnly Property PresentationSettings As PresentationSettingsOfDouble
         Get

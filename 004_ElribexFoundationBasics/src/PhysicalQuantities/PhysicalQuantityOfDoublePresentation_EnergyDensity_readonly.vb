@@ -47,7 +47,7 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_EnergyDensity_readonly
         Get
             ' Read through the base class in the active unit; the stored value is in the base
             ' unit.
-            Return MyBase.Item(PresentationUnit)
+            Return MyBase.Value(PresentationUnit)
         End Get
     End Property
 
@@ -237,7 +237,7 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_EnergyDensity_readonly
     End Property
 
     Public Overloads Function ToString(format As String) As String
-        Return MyBase.Item(_presentationSettings.ActiveUnit).ToString(format)
+        Return MyBase.Value(_presentationSettings.ActiveUnit).ToString(format)
     End Function
 
 

@@ -15,7 +15,7 @@ Namespace PhysicalQuantities
         ''' other unit throws ArgumentException. Changing the unit only changes how values are
         ''' shown, because value, limits and increment stay stored in the base unit.
         ''' </summary>
-        Public Overloads Property PresentationUnit As Units.UnitsEnum Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.PresentationUnit, IPhysicalQuantityOfDoublePresentation_LogLevelbonus_readonly.PresentationUnit
+        Public Overloads Property PresentationUnit As Units.UnitsEnum Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.PresentationUnit
             Get
                 Return _presentationSettings.ActiveUnit
             End Get
@@ -32,15 +32,15 @@ Namespace PhysicalQuantities
         ''' Holds the name, active unit and format. Every Presentation* property reads its unit from
         ''' here.
         ''' </summary>
-        Protected _presentationSettings As PresentationSettingsOfDouble
-        Public ReadOnly Property PresentationSettings As PresentationSettingsOfDouble Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.PresentationSettings, IPhysicalQuantityOfDoublePresentation_LogLevelbonus_readonly.PresentationSettings
+        Protected Friend _presentationSettings As PresentationSettingsOfDouble
+        Public ReadOnly Property PresentationSettings As PresentationSettingsOfDouble Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.PresentationSettings
             Get
                 Return _presentationSettings
             End Get
         End Property
 
 
-        Public ReadOnly Property PresentationUnits As Collections.ObjectModel.ReadOnlyDictionary(Of Units.UnitsEnum, Units.PhysicalUnit) Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.PresentationUnits, IPhysicalQuantityOfDoublePresentation_LogLevelbonus_readonly.PresentationUnits
+        Public ReadOnly Property PresentationUnits As Collections.ObjectModel.ReadOnlyDictionary(Of Units.UnitsEnum, Units.PhysicalUnit) Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.PresentationUnits
             Get
                 Return _presentationUnits
             End Get
@@ -58,7 +58,7 @@ Namespace PhysicalQuantities
         ''' Reads and writes the base-unit value through the Value(unit) overload, using whichever
         ''' unit is active at the time of the call.
         ''' </summary>
-        Public Property PresentationValue As Double Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.PresentationValue, IPhysicalQuantityOfDoublePresentation_LogLevelbonus_readonly.PresentationValue
+        Public Property PresentationValue As Double Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.PresentationValue
             Get
                 Return Me.Value(PresentationUnit)
             End Get
@@ -67,7 +67,7 @@ Namespace PhysicalQuantities
             End Set
         End Property
 
-        Public Overloads Property PresentationFormat As String Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.PresentationFormat, IPhysicalQuantityOfDoublePresentation_LogLevelbonus_readonly.PresentationFormat
+        Public Overloads Property PresentationFormat As String Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.PresentationFormat
             Get
                 Return _presentationSettings.ActiveFormat
             End Get
@@ -193,7 +193,7 @@ Namespace PhysicalQuantities
         ''' Direct access to the stored limit in the base unit, with no conversion and no dependence
         ''' on the active unit.
         ''' </summary>
-        Public Property MinValueInBaseUnit As Double Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.MinValueInBaseUnit, IPhysicalQuantityOfDoublePresentation_LogLevelbonus_readonly.MinValueInBaseUnit
+        Public Property MinValueInBaseUnit As Double Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.MinValueInBaseUnit
             Get
                 Return _minValueInBaseUnit
             End Get
@@ -202,7 +202,7 @@ Namespace PhysicalQuantities
             End Set
         End Property
 
-        Public Property MaxValueInBaseUnit As Double Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.MaxValueInBaseUnit, IPhysicalQuantityOfDoublePresentation_LogLevelbonus_readonly.MaxValueInBaseUnit
+        Public Property MaxValueInBaseUnit As Double Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.MaxValueInBaseUnit
             Get
                 Return _maxValueInBaseUnit
             End Get
@@ -212,7 +212,7 @@ Namespace PhysicalQuantities
         End Property
 
 
-        Public Property IncrementInBaseUnit As Double Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.IncrementInBaseUnit, IPhysicalQuantityOfDoublePresentation_LogLevelbonus_readonly.IncrementInBaseUnit
+        Public Property IncrementInBaseUnit As Double Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.IncrementInBaseUnit
             Get
                 Return _incrementInBaseUnit
             End Get
@@ -226,7 +226,7 @@ Namespace PhysicalQuantities
         ''' indexer throw KeyNotFoundException. With the default format "######0.##", 1234.567 gives
         ''' "1234.57" and 3 gives "3", each followed by a space and the unit symbol.
         ''' </summary>
-        Public Overloads Overrides Function ToString() As String Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.ToString, IPhysicalQuantityOfDoublePresentation_LogLevelbonus_readonly.ToString
+        Public Overloads Overrides Function ToString() As String Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus.ToString
             Return PresentationValue.ToString(PresentationFormat) & " " & PresentationUnits(PresentationUnit).UnitSymbol
         End Function
 
@@ -285,7 +285,7 @@ Namespace PhysicalQuantities
 
 #Region "Implementation of IPhysicalQuantityOfDouble_LogLevelbonus_readonly (name, value, valueFormat)"
 
-        Public ReadOnly Property Name As String Implements IPhysicalQuantityOfDouble_LogLevelbonus_readonly.Name
+        Public ReadOnly Property Name As String Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus_readonly.Name
             Get
                 Return _presentationSettings.Name
             End Get
@@ -294,7 +294,7 @@ Namespace PhysicalQuantities
         ''' <summary>
         ''' Formats only the number in the active unit, without a unit symbol.
         ''' </summary>
-        Public Function ToString(format As String) As String Implements IPhysicalQuantityOfDouble_LogLevelbonus_readonly.ToString
+        Public Overloads Function ToString(format As String) As String Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus_readonly.ToString
             Return Me.Value(_presentationSettings.ActiveUnit).ToString(format)
         End Function
 

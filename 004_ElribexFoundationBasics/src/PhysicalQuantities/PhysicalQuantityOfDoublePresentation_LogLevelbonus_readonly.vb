@@ -264,13 +264,13 @@ Namespace PhysicalQuantities
 #Region "Implementation of IPhysicalQuantityOfDouble_LogLevelbonus_readonly (name, value, valueFormat)"
 
 
-        Public ReadOnly Property Name As String Implements IPhysicalQuantityOfDouble_LogLevelbonus_readonly.Name
+        Public ReadOnly Property Name As String Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus_readonly.Name
             Get
                 Return _presentationSettings.Name
             End Get
         End Property
 
-        Public Function ToString(format As String) As String Implements IPhysicalQuantityOfDouble_LogLevelbonus_readonly.ToString
+        Public Overloads Function ToString(format As String) As String Implements IPhysicalQuantityOfDoublePresentation_LogLevelbonus_readonly.ToString
             Return MyBase.Value(_presentationSettings.ActiveUnit).ToString(format)
         End Function
         ''' <summary>

@@ -212,7 +212,7 @@ Namespace PhysicalQuantities
 
 #Region "private variables"
 
-        Protected _presentationSettings As PresentationSettingsOfDouble
+        Protected Friend _presentationSettings As PresentationSettingsOfDouble
         ''' <summary>
         ''' Shared: one unit dictionary for all instances, filled once in the shared constructor.
         ''' </summary>

@@ -74,7 +74,7 @@ Namespace PhysicalQuantities
             Set(ByVal value As Double)
                 ' Unlike the read-only A-filter type, the value can be written here. It is read in
                 ' the active unit and stored in the base unit.
-                Value(PresentationUnit) = value
+                Me.Value(PresentationUnit) = value
             End Set
         End Property
 

@@ -14,7 +14,7 @@ Namespace PhysicalQuantities
         ''' Each instance has its own settings object: the constructors either create it or
         ''' deep-copy it from the source.
         ''' </summary>
-        Private _presentationSettings As PresentationSettingsOfDouble
+        Protected Friend _presentationSettings As PresentationSettingsOfDouble
 
 
         ''' <summary>

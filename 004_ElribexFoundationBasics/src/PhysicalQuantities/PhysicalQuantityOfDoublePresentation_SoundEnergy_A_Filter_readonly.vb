@@ -280,7 +280,7 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overloads Function ToString(format As String) As String Implements IPhysicalQuantity.ToString
+        Public Overloads Function ToString(format As String) As String Implements IEnhancedPhysicalQuantity.ToString
             ' Returns only the number in the active unit with the caller's format. No unit symbol
             ' is appended.
             Return MyBase.Value(_presentationSettings.ActiveUnit).ToString(format)

@@ -274,7 +274,7 @@ Namespace PhysicalQuantities
             End Get
         End Property
 
-        Public Overloads Function ToString(format As String) As String Implements IPhysicalQuantity.ToString
+        Public Overloads Function ToString(format As String) As String Implements IEnhancedPhysicalQuantity.ToString
             ' Returns only the number in the active unit with the caller's format. No unit symbol
             ' is appended.
             Return Value(_presentationSettings.ActiveUnit).ToString(format)
@@ -283,7 +283,7 @@ Namespace PhysicalQuantities
         ''' <summary>
         ''' Without a unit argument, the value is read and written in the base unit.
         ''' </summary>
-        Public Overloads Property Value As Double Implements IPhysicalQuantity.Value
+        Public Overloads Property Value As Double Implements IPhysicalQuantityOfDoubleBaseWithUnitDefault.Value
             Get
                 Return MyBase.Value
             End Get
@@ -291,7 +291,7 @@ Namespace PhysicalQuantities
                 MyBase.Value = Value
             End Set
         End Property
-        Public Overloads Property Value(u As UnitsEnum) As Double Implements IPhysicalQuantity.Value
+        Public Overloads Property Value(u As UnitsEnum) As Double Implements IPhysicalQuantityOfDoubleBase.Value
             Get
                 ' For a unit of another quantity this throws NotImplementedException, not the
                 ' InvalidCastException thrown by the range properties.

@@ -23,7 +23,7 @@ Namespace PhysicalQuantities
             End Set
         End Property
 
-        Public ReadOnly Property PresentationSettings() As Operations.PresentationSettingsOfDouble Implements IPhysicalQuantityOfDoublePresentation_SoundExposureLevel_C_Filter_readonly.PresentationSettings
+        Public ReadOnly Property PresentationSettings() As PresentationSettingsOfDouble Implements IPhysicalQuantityOfDoublePresentation_SoundExposureLevel_C_Filter_readonly.PresentationSettings
             Get
                 Return Me._presentationSettings
             End Get
@@ -133,7 +133,7 @@ Namespace PhysicalQuantities
             MyBase.New(valueInBaseUnit)
             ' The display starts in the base unit. With the format "######0.##", 85.456 shows as
             ' "85.46", 85 as "85" and 0.5 as "0.5".
-            _presentationSettings = New Operations.PresentationSettingsOfDouble(_baseunit.UnitsEnum, name, "######0.##")
+            _presentationSettings = New PresentationSettingsOfDouble(_baseunit.UnitsEnum, name, "######0.##")
             _maxValueInBaseUnit = maxValueInBaseUnit
             _minValueInBaseUnit = minValueInBaseUnit
             _incrementInBaseUnit = incrementInBaseUnit
@@ -141,13 +141,13 @@ Namespace PhysicalQuantities
 
         Public Sub New(name As String, valueInBaseUnit As IPhysicalQuantityOfDouble_SoundExposureLevel_C_Filter_readonly, Optional minValueInBaseUnit As Double = Double.NegativeInfinity, Optional maxValueInBaseUnit As Double = Double.PositiveInfinity, Optional incrementInBaseUnit As Double = 1.0R)
             MyBase.New(valueInBaseUnit)
-            _presentationSettings = New Operations.PresentationSettingsOfDouble(_baseunit.UnitsEnum, name, "######0.##")
+            _presentationSettings = New PresentationSettingsOfDouble(_baseunit.UnitsEnum, name, "######0.##")
             _maxValueInBaseUnit = maxValueInBaseUnit
             _minValueInBaseUnit = minValueInBaseUnit
             _incrementInBaseUnit = incrementInBaseUnit
         End Sub
 
-        Public Sub New(presentationSettings As Operations.PresentationSettingsOfDouble, valueInPresentationUnit As Double, Optional minValueInPresentationUnit As Double = Double.NegativeInfinity, Optional maxValueInPresentationUnit As Double = Double.PositiveInfinity, Optional incrementInPresentationUnit As Double = 1.0R)
+        Public Sub New(presentationSettings As PresentationSettingsOfDouble, valueInPresentationUnit As Double, Optional minValueInPresentationUnit As Double = Double.NegativeInfinity, Optional maxValueInPresentationUnit As Double = Double.PositiveInfinity, Optional incrementInPresentationUnit As Double = 1.0R)
             ' The value is converted with the unit from the passed settings before they are
             ' stored, because the instance conversion reads Me.PresentationUnit, which does not
             ' exist yet inside the base constructor call.

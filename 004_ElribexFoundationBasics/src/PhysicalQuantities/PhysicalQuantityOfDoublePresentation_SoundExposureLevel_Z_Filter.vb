@@ -23,7 +23,7 @@ Namespace PhysicalQuantities
             End Set
         End Property
 
-        Public ReadOnly Property PresentationSettings() As Operations.PresentationSettingsOfDouble Implements IPhysicalQuantityOfDoublePresentation_SoundExposureLevel_Z_Filter.PresentationSettings
+        Public ReadOnly Property PresentationSettings() As PresentationSettingsOfDouble Implements IPhysicalQuantityOfDoublePresentation_SoundExposureLevel_Z_Filter.PresentationSettings
             Get
                 Return Me._presentationSettings
             End Get
@@ -196,14 +196,14 @@ Namespace PhysicalQuantities
         ''' </summary>
         Public Sub New(iname As String, Optional invalue As Double = 0, Optional minValue As Double = Double.NegativeInfinity, Optional maxValue As Double = Double.PositiveInfinity, Optional increment As Double = 1.0R)
             MyBase.New(invalue)
-            _presentationSettings = New Operations.PresentationSettingsOfDouble(_baseunit.UnitsEnum, iname, "######0.##")
+            _presentationSettings = New PresentationSettingsOfDouble(_baseunit.UnitsEnum, iname, "######0.##")
             _maxValueInBaseUnit = maxValue
             _minValueInBaseUnit = minValue
             _incrementInBaseUnit = increment
         End Sub
         Public Sub New(iname As String, invalue As PhysicalQuantityOfDouble_SoundExposureLevel_Z_Filter_readonly, Optional minValue As Double = Double.NegativeInfinity, Optional maxValue As Double = Double.PositiveInfinity, Optional increment As Double = 1.0R)
             MyBase.New(invalue)
-            _presentationSettings = New Operations.PresentationSettingsOfDouble(_baseunit.UnitsEnum, iname, "######0.##")
+            _presentationSettings = New PresentationSettingsOfDouble(_baseunit.UnitsEnum, iname, "######0.##")
             _maxValueInBaseUnit = maxValue
             _minValueInBaseUnit = minValue
             _incrementInBaseUnit = increment

@@ -260,7 +260,7 @@ Public Class PhysicalQuantityOfDoublePresentation_SoundExposure_Z_Filter
     ''' <summary>
     ''' Settings for presentation
     ''' </summary>
-    Private ReadOnly _presentationSettings As PresentationSettingsOfDouble
+    Protected Friend ReadOnly _presentationSettings As PresentationSettingsOfDouble
 
 #End Region
 

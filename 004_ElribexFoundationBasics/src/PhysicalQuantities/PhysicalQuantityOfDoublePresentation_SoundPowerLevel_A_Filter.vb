@@ -1,6 +1,5 @@
 Imports System.Collections.ObjectModel
 Imports Elribex.Foundation.Basics.PhysicalQuantities.Units
-Imports Elribex.Foundation.Basics.PhysicalQuantities.Units.DerivedUnit
 
 Namespace PhysicalQuantities
 
@@ -281,12 +280,12 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundPowerLevel_A_Filt
             ' The base unit and DefaultAndBase return the stored value without calling a
             ' converter.
             If u = PhysicalQuantityOfDouble_SoundPowerLevel_A_Filter_readonly._baseunit.UnitsEnum Or u = UnitsEnum.DefaultAndBase Then Return Me._value
-            Return PhysicalUnit.GetInstance(u).DoublePhysicalQuantityConverterFromBaseUnits(Me.PhysicalQuantitiesEnum, Me._value)
+            Return CType(PhysicalUnit.GetInstance(u), DerivedUnit).ConvertInternalToDisplayed(Me._value)
         End Get
         Set(ByVal Value As Double)
             ' Converts the given number from unit u into the stored base value. Unlike the getter,
             ' this has no base-unit shortcut.
-            Me._value = DirectCast(PhysicalUnit.GetInstance(u), PhysicalUnit).DoublePhysicalQuantityConverterToBaseUnits(Me.PhysicalQuantitiesEnum, Value)
+            Me._value = CType(PhysicalUnit.GetInstance(u), DerivedUnit).ConvertDisplayedToInternal(Value)
         End Set
     End Property
 

@@ -79,7 +79,7 @@ Namespace PhysicalQuantities
             End Get
             Set(value As Double)
                 ' The given value is read in the active unit and stored in the base unit.
-                [Value](PresentationUnit) = value
+                Me.Value(PresentationUnit) = value
             End Set
         End Property
 

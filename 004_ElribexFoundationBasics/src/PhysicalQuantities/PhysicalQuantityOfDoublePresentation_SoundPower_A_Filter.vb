@@ -34,7 +34,7 @@ Namespace PhysicalQuantities
             End Set
         End Property
 
-        Protected _presentationSettings As PresentationSettingsOfDouble
+        Protected Friend _presentationSettings As PresentationSettingsOfDouble
         Public ReadOnly Property PresentationSettings() As PresentationSettingsOfDouble
             Get
                 Return _presentationSettings

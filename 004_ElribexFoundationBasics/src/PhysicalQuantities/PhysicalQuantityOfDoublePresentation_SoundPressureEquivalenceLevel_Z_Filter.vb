@@ -322,7 +322,7 @@ Namespace PhysicalQuantities
         ''' value in baseunit / contained in other class
         ''' </summary>
         ''' <returns></returns>
-        Public Overloads Property Value() As Double Implements IPhysicalQuantityOfDouble.Value
+        Public Overloads Property Value() As Double Implements IPhysicalQuantityOfDouble(Of SoundPressureEquivalenceLevel_Z_Filter).Value
             Get
                 ' This is the raw base-unit value, with no conversion and no check against the
                 ' limits.
@@ -339,7 +339,7 @@ Namespace PhysicalQuantities
         ''' <value></value>
         ''' <returns></returns>
         <CLSCompliant(False)>
-        Public Overloads Property Value(ByVal u As UnitsEnum) As Double Implements IPhysicalQuantityOfDouble.Value
+        Public Overloads Property Value(ByVal u As UnitsEnum) As Double Implements IPhysicalQuantityOfDouble(Of SoundPressureEquivalenceLevel_Z_Filter).Value
             Get
                 ' u does not have to be in PresentationUnits. Base and DefaultAndBase pass
                 ' through, units of this quantity convert via DerivedUnit, and other quantities

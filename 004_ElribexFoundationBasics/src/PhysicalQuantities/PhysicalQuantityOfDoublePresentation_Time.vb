@@ -379,7 +379,7 @@ Namespace PhysicalQuantities
         ''' <summary>
         ''' Value without a unit is always the base-unit value.
         ''' </summary>
-        Public Property Value() As Double Implements IPhysicalQuantityOfDouble_Time.Value
+        Public Shadows Property Value() As Double Implements IPhysicalQuantityOfDouble_Time.Value
             Get
                 Return _value
             End Get

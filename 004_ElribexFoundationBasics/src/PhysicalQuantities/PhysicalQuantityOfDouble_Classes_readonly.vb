@@ -164,7 +164,7 @@ Partial Public Class PhysicalQuantityOfDouble_Power_readonly : Inherits Physical
     ''' Serves callers that only know the combined power-or-energy interface, and still returns a
     ''' power copy.
     ''' </summary>
-    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_PowerOrEnergy Implements IDeepCloneable2(Of IPhysicalQuantityOfDouble_PowerOrEnergy).DeepCopy
+    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_PowerOrEnergy Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_PowerOrEnergy).DeepCopy
         Return DeepCopy()
     End Function
 

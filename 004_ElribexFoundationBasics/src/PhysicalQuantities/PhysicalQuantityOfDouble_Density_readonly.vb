@@ -56,7 +56,7 @@ Namespace PhysicalQuantities
         ''' <summary>
         ''' Returns the base value without consulting any unit.
         ''' </summary>
-        Public ReadOnly Property Value() As Double Implements IPhysicalQuantityOfDouble_readonly(Of Density).Value
+        Public Overloads ReadOnly Property Value() As Double Implements IPhysicalQuantityOfDouble_readonly(Of Density).Value
             Get
                 Return _value
             End Get

@@ -8,7 +8,7 @@ Namespace PhysicalQuantities
  ''' and DeepCopy return the editable subclass.
  ''' </summary>
  Public Class PhysicalQuantityOfDouble_Number_readonly
-    Inherits PhysicalQuantityOfDouble(Of PhysicalQuantities.Number)
+    Inherits PhysicalQuantityOfDouble(Of Number)
     Implements IPhysicalQuantityOfDouble_Number_readonly
 
     ''' <summary>
@@ -37,7 +37,7 @@ Namespace PhysicalQuantities
         MyBase.New(sourceObject)
     End Sub
 
-    Public Sub New(ByVal sourceObject As IPhysicalQuantityOfDouble_readonly(Of PhysicalQuantities.Number))
+    Public Sub New(ByVal sourceObject As IPhysicalQuantityOfDouble_readonly(Of Number))
         MyBase.New(sourceObject)
     End Sub
 
@@ -167,18 +167,18 @@ Namespace PhysicalQuantities
 
     End Function
 
-    Protected Overrides Function IPhysicalQuantityOfDouble_DeepCopy() As IPhysicalQuantityOfDouble(Of PhysicalQuantities.Number)
+    Protected Overrides Function IPhysicalQuantityOfDouble_DeepCopy() As IPhysicalQuantityOfDouble(Of Number)
         Return DeepCopy()
 
     End Function
 
     Protected Overloads Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() _
-                        As IPhysicalQuantityOfDoubleWithUnitDefault(Of PhysicalQuantities.Number) Implements IDeepCloneable(Of IPhysicalQuantityOfDoubleWithUnitDefault(Of PhysicalQuantities.Number)).DeepCopy
+                        As IPhysicalQuantityOfDoubleWithUnitDefault(Of Number) Implements IDeepCloneable(Of IPhysicalQuantityOfDoubleWithUnitDefault(Of Number)).DeepCopy
 
         Return DeepCopy()
 
     End Function
-    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_NumberOrPercentage Implements IDeepCloneable2.DeepCopy
+    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_NumberOrPercentage Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_NumberOrPercentage).DeepCopy
         Return Me.DeepCopy
     End Function
     Private Function IPhysicalQuantityOfDouble_Number_readonly_DeepCopy() As IPhysicalQuantityOfDouble_Number Implements IPhysicalQuantityOfDouble_Number_readonly.DeepCopy

@@ -45,7 +45,7 @@ Namespace PhysicalQuantities
     ''' Reads b in DefaultAndBase, so the stored value is in the base unit whatever unit b shows. A
     ''' Nothing b throws.
     ''' </summary>
-    Public Sub SetAs(ByVal b As IPhysicalQuantityOfDouble_readonly(Of PhysicalQuantities.Orientation))
+    Public Sub SetAs(ByVal b As IPhysicalQuantityOfDouble_readonly(Of Orientation))
 
         _value = b.Value(UnitsEnum.DefaultAndBase)
 
@@ -120,7 +120,7 @@ Namespace PhysicalQuantities
     ''' Routes to the class DeepCopy, so this interface also gives a new editable
     ''' PhysicalQuantityOfDouble_Orientation.
     ''' </summary>
-    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_AngleOrDirection Implements IDeepCloneable2.DeepCopy
+    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_AngleOrDirection Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_AngleOrDirection).DeepCopy
         Return Me.DeepCopy
     End Function
 

@@ -7,7 +7,7 @@ Namespace PhysicalQuantities
  ''' Operators and DeepCopy return the editable subclass.
  ''' </summary>
  Public Class PhysicalQuantityOfDouble_Orientation_readonly
-    Inherits PhysicalQuantityOfDouble(Of PhysicalQuantities.Orientation)
+    Inherits PhysicalQuantityOfDouble(Of Orientation)
     Implements IPhysicalQuantityOfDouble_Orientation_readonly
 
     ''' <summary>
@@ -36,7 +36,7 @@ Namespace PhysicalQuantities
         MyBase.New(sourceObject)
     End Sub
 
-    Public Sub New(ByVal sourceObject As IPhysicalQuantityOfDouble_readonly(Of PhysicalQuantities.Orientation))
+    Public Sub New(ByVal sourceObject As IPhysicalQuantityOfDouble_readonly(Of Orientation))
         MyBase.New(sourceObject)
     End Sub
 
@@ -165,12 +165,12 @@ Namespace PhysicalQuantities
 
     End Function
 
-    Protected Overrides Function IPhysicalQuantityOfDouble_DeepCopy() As IPhysicalQuantityOfDouble(Of PhysicalQuantities.Orientation)
+    Protected Overrides Function IPhysicalQuantityOfDouble_DeepCopy() As IPhysicalQuantityOfDouble(Of Orientation)
         Return DeepCopy()
 
     End Function
 
-    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_AngleOrDirection Implements IDeepCloneable2.DeepCopy
+    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_AngleOrDirection Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_AngleOrDirection).DeepCopy
         Return Me.DeepCopy
     End Function
     Private Function IPhysicalQuantityOfDouble_Orientation_readonly_DeepCopy() As IPhysicalQuantityOfDouble_Orientation Implements IPhysicalQuantityOfDouble_Orientation_readonly.DeepCopy

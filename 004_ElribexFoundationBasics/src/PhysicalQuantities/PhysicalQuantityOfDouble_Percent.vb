@@ -46,7 +46,7 @@ Namespace PhysicalQuantities
     ''' Reads b in DefaultAndBase, so the stored value is in the base unit whatever unit b shows. A
     ''' Nothing b throws.
     ''' </summary>
-    Public Sub SetAs(ByVal b As IPhysicalQuantityOfDouble_readonly(Of PhysicalQuantities.Percent))
+    Public Sub SetAs(ByVal b As IPhysicalQuantityOfDouble_readonly(Of Percent))
 
         _value = b.Value(UnitsEnum.DefaultAndBase)
 
@@ -118,7 +118,7 @@ Namespace PhysicalQuantities
     ''' Routes to the class DeepCopy, so this interface also gives a new editable
     ''' PhysicalQuantityOfDouble_Percent.
     ''' </summary>
-    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_NumberOrPercentage Implements IDeepCloneable2.DeepCopy
+    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_NumberOrPercentage Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_NumberOrPercentage).DeepCopy
         Return Me.DeepCopy
     End Function
 

@@ -7,7 +7,7 @@ Namespace PhysicalQuantities
  ''' and DeepCopy return the editable subclass.
  ''' </summary>
  Public Class PhysicalQuantityOfDouble_Percent_readonly
-    Inherits PhysicalQuantityOfDouble(Of PhysicalQuantities.Percent)
+    Inherits PhysicalQuantityOfDouble(Of Percent)
     Implements IPhysicalQuantityOfDouble_Percent_readonly
 
     ''' <summary>
@@ -36,7 +36,7 @@ Namespace PhysicalQuantities
         MyBase.New(sourceObject)
     End Sub
 
-    Public Sub New(ByVal sourceObject As IPhysicalQuantityOfDouble_readonly(Of PhysicalQuantities.Percent))
+    Public Sub New(ByVal sourceObject As IPhysicalQuantityOfDouble_readonly(Of Percent))
         MyBase.New(sourceObject)
     End Sub
 
@@ -166,18 +166,18 @@ Namespace PhysicalQuantities
 
     End Function
 
-    Protected Overrides Function IPhysicalQuantityOfDouble_DeepCopy() As IPhysicalQuantityOfDouble(Of PhysicalQuantities.Percent)
+    Protected Overrides Function IPhysicalQuantityOfDouble_DeepCopy() As IPhysicalQuantityOfDouble(Of Percent)
         Return DeepCopy()
 
     End Function
 
     Protected Overloads Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() _
-                        As IPhysicalQuantityOfDoubleWithUnitDefault(Of PhysicalQuantities.Percent) Implements IDeepCloneable(Of IPhysicalQuantityOfDoubleWithUnitDefault(Of PhysicalQuantities.Percent)).DeepCopy
+                        As IPhysicalQuantityOfDoubleWithUnitDefault(Of Percent) Implements IDeepCloneable(Of IPhysicalQuantityOfDoubleWithUnitDefault(Of Percent)).DeepCopy
 
         Return DeepCopy()
 
     End Function
-    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_NumberOrPercentage Implements IDeepCloneable2.DeepCopy
+    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_NumberOrPercentage Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_NumberOrPercentage).DeepCopy
         Return Me.DeepCopy
     End Function
     Private Function IPhysicalQuantityOfDouble_Percent_readonly_DeepCopy() As IPhysicalQuantityOfDouble_Percent Implements IPhysicalQuantityOfDouble_Percent_readonly.DeepCopy

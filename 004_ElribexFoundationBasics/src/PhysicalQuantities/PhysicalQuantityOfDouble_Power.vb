@@ -46,7 +46,7 @@ Namespace PhysicalQuantities
     ''' Reads b in DefaultAndBase, so the stored value is in the base unit whatever unit b shows. A
     ''' Nothing b throws.
     ''' </summary>
-    Public Sub SetAs(ByVal b As IPhysicalQuantityOfDouble_readonly(Of PhysicalQuantities.Power))
+    Public Sub SetAs(ByVal b As IPhysicalQuantityOfDouble_readonly(Of Power))
 
         _value = b.Value(UnitsEnum.DefaultAndBase)
 
@@ -116,7 +116,7 @@ Namespace PhysicalQuantities
     ''' <summary>
     ''' Routes to the class DeepCopy, so this interface also gives an editable Power copy.
     ''' </summary>
-    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_PowerOrEnergy Implements IDeepCloneable2.DeepCopy
+    Private Function IDeepCloneable2_DeepCopy() As IPhysicalQuantityOfDouble_PowerOrEnergy Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_PowerOrEnergy).DeepCopy
         Return Me.DeepCopy
     End Function
 

@@ -150,16 +150,16 @@ Namespace PhysicalQuantities
 #Region "Interface ICloneable_DeepCopy"
 
       Public Shadows Function DeepCopy() As PhysicalQuantityOfDouble_RainfallRate
-         ' The type test is exact, so any subclass instance, the editable one included, throws
-         ' here.
-         If Not (Me.GetType Is GetType(PhysicalQuantityOfDouble_RainfallRate_readonly)) Then Throw New Exception("wrong DeepCopy called")
+         ' Instances of this class and of its subclasses, the editable one included, are
+         ' copied.
+         If Not (TypeOf Me Is PhysicalQuantityOfDouble_RainfallRate_readonly) Then Throw New Exception("wrong DeepCopy called")
          ' The copy is always editable, even when taken from a readonly instance.
          Dim result As New PhysicalQuantityOfDouble_RainfallRate(Me)
          Return result
       End Function
 
       Protected Overrides Function IPhysicalQuantityOfDoubleBase_DeepCopy() As IPhysicalQuantityOfDoubleBase
-         ' Every interface DeepCopy route ends in DeepCopy and so shares its exact-type check.
+         ' Every interface DeepCopy route ends in DeepCopy and so shares its type check.
          Return DeepCopy()
       End Function
 

@@ -12,7 +12,7 @@ Namespace PhysicalQuantities
     Public Class PhysicalQuantityOfDouble_SoundExposure_A_Filter_readonly
         Inherits PhysicalQuantityOfDouble(Of SoundExposure_A_Filter)
         Implements IPhysicalQuantityOfDouble_SoundExposure_A_Filter_readonly,
-            IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundExposure_A_Filter),
+            IPhysicalQuantityOfDoubleWithUnitDefault_readonly(Of SoundExposure_A_Filter),
             ISoundValueOfDouble(Of Acoustics.A_Filter, EventLevel),
             IDeepCloneable(Of PhysicalQuantityOfDouble_SoundExposure_A_Filter),
             IDeepCloneAndDeepCopy
@@ -60,7 +60,7 @@ Namespace PhysicalQuantities
 
         Protected Overloads Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() _
             As IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundExposure_A_Filter) _
-            Implements IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundExposure_A_Filter).DeepCopy
+            Implements IDeepCloneable(Of IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundExposure_A_Filter)).DeepCopy
             Return DeepCopy()
         End Function
 
@@ -104,7 +104,7 @@ Namespace PhysicalQuantities
 #Region "Value"
 
         Protected Friend _value As Double
-        Public ReadOnly Property Value As Double Implements IPhysicalQuantityOfDouble_SoundExposure_A_Filter_readonly.Value, Acoustics.ISoundValueOfDoubleGeneral.Value
+        Public Overloads ReadOnly Property Value As Double Implements IPhysicalQuantityOfDouble_SoundExposure_A_Filter_readonly.Value, Acoustics.ISoundValueOfDoubleGeneral.Value
             Get
                 Return _value
             End Get

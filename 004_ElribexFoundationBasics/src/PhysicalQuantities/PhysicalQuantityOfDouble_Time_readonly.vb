@@ -148,16 +148,16 @@ Namespace PhysicalQuantities
 #Region "Interface ICloneable_DeepCopy"
 
       Public Shadows Function DeepCopy() As PhysicalQuantityOfDouble_Time
-         ' The type test is exact, so an instance of any subclass, the editable one included,
-         ' throws.
-         If Not (Me.GetType Is GetType(PhysicalQuantityOfDouble_Time_readonly)) Then Throw New Exception("wrong DeepCopy called")
+         ' Instances of this class and of its subclasses, the editable one included, are
+         ' copied.
+         If Not (TypeOf Me Is PhysicalQuantityOfDouble_Time_readonly) Then Throw New Exception("wrong DeepCopy called")
          ' The copy is always editable, even when taken from a readonly instance.
          Dim result As New PhysicalQuantityOfDouble_Time(Me)
          Return result
       End Function
 
       Protected Overrides Function IPhysicalQuantityOfDoubleBase_DeepCopy() As IPhysicalQuantityOfDoubleBase
-         ' Routes to DeepCopy and so inherits its exact-type check.
+         ' Routes to DeepCopy and so inherits its type check.
          Return DeepCopy()
       End Function
 

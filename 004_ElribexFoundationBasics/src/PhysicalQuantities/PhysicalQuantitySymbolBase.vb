@@ -26,7 +26,7 @@ Namespace PhysicalQuantities
         ' explicite symbol eventually with defaults
         Inherits IPhysicalQuantityOfDoubleBase_readonly
 
-        ReadOnly Property Value As Double
+        Overloads ReadOnly Property Value As Double
 
     End Interface
 
@@ -35,7 +35,7 @@ Namespace PhysicalQuantities
         ' explicite symbol eventually with defaults
         Inherits IPhysicalQuantityOfDoubleBaseWithUnitDefault_readonly
 
-        Shadows Property Value As Double
+        Overloads Property Value As Double
 
     End Interface
 

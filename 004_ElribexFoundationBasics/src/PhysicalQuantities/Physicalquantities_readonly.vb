@@ -1,3 +1,4 @@
+Imports Elribex.Foundation.Basics.Acoustics
 Namespace PhysicalQuantities
 
 ''' <summary>
@@ -7,7 +8,7 @@ Namespace PhysicalQuantities
 Public Class PhysicalQuantityOfDouble_SoundEnergyLevel_Z_Filter_readonly
     Inherits PhysicalQuantityOfDouble(Of SoundEnergyLevel_Z_Filter)
     Implements IPhysicalQuantityOfDouble_SoundEnergyLevel_Z_Filter_readonly
-    Implements IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundEnergyLevel_Z_Filter)
+    Implements IPhysicalQuantityOfDoubleWithUnitDefault_readonly(Of SoundEnergyLevel_Z_Filter)
 
     ''' <summary>
     ''' The weightings are shared by every instance and never change, so they are not copied by
@@ -55,7 +56,7 @@ Public Class PhysicalQuantityOfDouble_SoundEnergyLevel_Z_Filter_readonly
     ''' <summary>
     ''' This property returns the value in desired units
     ''' </summary>
-    Default Public Overrides ReadOnly Property Value(ByVal u As Units.UnitsEnum) As Double
+    Public Overrides ReadOnly Property Value(ByVal u As Units.UnitsEnum) As Double
         Get
             Dim y As Units.PhysicalUnit
             ' Both the base unit and DefaultAndBase return the stored number unchanged. Every
@@ -331,7 +332,7 @@ End Class
 Public Class PhysicalQuantityOfDouble_SoundEnergy_A_Filter_readonly
     Inherits PhysicalQuantityOfDouble(Of SoundEnergy_A_Filter)
     Implements IPhysicalQuantityOfDouble_SoundEnergy_A_Filter_readonly
-    Implements IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundEnergy_A_Filter)
+    Implements IPhysicalQuantityOfDoubleWithUnitDefault_readonly(Of SoundEnergy_A_Filter)
 
     ''' <summary>
     ''' Shared by all instances and never replaced, so copies do not carry their own filter objects.
@@ -370,7 +371,7 @@ Public Class PhysicalQuantityOfDouble_SoundEnergy_A_Filter_readonly
     ''' <summary>
     ''' This property returns the value in desired units
     ''' </summary>
-    Default Public Overrides ReadOnly Property Value(ByVal u As Units.UnitsEnum) As Double
+    Public Overrides ReadOnly Property Value(ByVal u As Units.UnitsEnum) As Double
         Get
             Dim y As Units.PhysicalUnit
             If u = Me._baseunit.UnitsEnum Or u = Units.UnitsEnum.DefaultAndBase Then
@@ -612,7 +613,7 @@ End Class
 Public Class PhysicalQuantityOfDouble_SoundEnergy_C_Filter_readonly
     Inherits PhysicalQuantityOfDouble(Of SoundEnergy_C_Filter)
     Implements IPhysicalQuantityOfDouble_SoundEnergy_C_Filter_readonly
-    Implements IPhysicalQuantityOfDoubleWithUnitDefault(Of SoundEnergy_C_Filter)
+    Implements IPhysicalQuantityOfDoubleWithUnitDefault_readonly(Of SoundEnergy_C_Filter)
 
     Private Shared ReadOnly _freqfilter As Acoustics.C_Filter = New Acoustics.C_Filter
     Private Shared ReadOnly _timefilter As Acoustics.EventLevel = New Acoustics.EventLevel
@@ -649,7 +650,7 @@ Public Class PhysicalQuantityOfDouble_SoundEnergy_C_Filter_readonly
     ''' <summary>
     ''' This property returns the value in desired units
     ''' </summary>
-    Default Public Overrides ReadOnly Property Value(ByVal u As Units.UnitsEnum) As Double
+    Public Overrides ReadOnly Property Value(ByVal u As Units.UnitsEnum) As Double
         Get
             Dim y As Units.PhysicalUnit
             If u = Me._baseunit.UnitsEnum Or u = Units.UnitsEnum.DefaultAndBase Then

@@ -246,10 +246,10 @@ Namespace PhysicalQuantities
             ' The format "######0.##" always shows at least one integer digit and at most two
             ' decimals. For example, 65.456 shows as 65.46, 0.5 as 0.5, and 70 as 70.
             _presentationSettings = New PresentationSettingsOfDouble(
-                baseUnit:=PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_A_Filter_readonly._baseunit.
+                activeUnit:=PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_A_Filter_readonly._baseunit.
                                                     UnitsEnum,
                 name:=iname,
-                format:="######0.##")
+                activeFormat:="######0.##")
             ' The limits are assigned after the base constructor and are not compared with the
             ' value or with each other.
             _maxValueInBaseUnit = maxValue
@@ -266,10 +266,10 @@ Namespace PhysicalQuantities
             ' The source quantity gives the value. The name, limits and format are set fresh here.
             MyBase.New(invalue)
             _presentationSettings = New PresentationSettingsOfDouble(
-                baseUnit:=PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_A_Filter_readonly._baseunit.
+                activeUnit:=PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_A_Filter_readonly._baseunit.
                                                     UnitsEnum,
                 name:=iname,
-                format:="######0.##")
+                activeFormat:="######0.##")
             _maxValueInBaseUnit = maxValue
             _minValueInBaseUnit = minValue
             _incrementInBaseUnit = increment
@@ -557,10 +557,10 @@ Namespace PhysicalQuantities
 
             MyBase.New(valueInBaseUnit)
             _presentationSettings = New PresentationSettingsOfDouble(
-                baseUnit:=PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_A_Filter_readonly._baseunit.
+                activeUnit:=PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_A_Filter_readonly._baseunit.
                                                     UnitsEnum,
                 name:=name,
-                format:="######0.##")
+                activeFormat:="######0.##")
             _maxValueInBaseUnit = maxValueInBaseUnit
             _minValueInBaseUnit = minValueInBaseUnit
             _incrementInBaseUnit = incrementInBaseUnit
@@ -575,10 +575,10 @@ Namespace PhysicalQuantities
 
             MyBase.New(valueInBaseUnit)
             _presentationSettings = New PresentationSettingsOfDouble(
-                baseUnit:=PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_A_Filter_readonly._baseunit.
+                activeUnit:=PhysicalQuantityOfDouble_SoundPressureEquivalenceLevel_A_Filter_readonly._baseunit.
                                                     UnitsEnum,
                 name:=name,
-                format:="######0.##")
+                activeFormat:="######0.##")
             _maxValueInBaseUnit = maxValueInBaseUnit
             _minValueInBaseUnit = minValueInBaseUnit
             _incrementInBaseUnit = incrementInBaseUnit

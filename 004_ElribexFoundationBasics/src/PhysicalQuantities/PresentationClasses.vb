@@ -641,7 +641,7 @@ Namespace PhysicalQuantities
 #Region "Repräsentationseinheit"
 
         'Eigenschaften für den Namen und Formatierung der Repräsentations-Konstante 
-        Dim _presentationSettings As PresentationSettingsOfDouble
+        Protected Friend _presentationSettings As PresentationSettingsOfDouble
 
         ' Maximalwert
         Dim _maxValueInBaseUnit As Double

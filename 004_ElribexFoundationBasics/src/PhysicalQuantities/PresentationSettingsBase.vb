@@ -10,7 +10,7 @@ Namespace PhysicalQuantities
 
     Public MustInherit Class PresentationSettingsBase : Implements INamed_readonly, IDeepCloneAndDeepCopy(Of PresentationSettingsBase)
 
-        Protected _label As Basics.Label
+        Protected _label As Label
         Property ActiveUnit As UnitsEnum
 
 
@@ -25,10 +25,10 @@ Namespace PhysicalQuantities
 
         Sub New(ByVal activeUnit As UnitsEnum, ByVal name As String)
             _ActiveUnit = activeUnit
-            _label = New Basics.Label(name)
+            _label = New Label(name)
         End Sub
 
-        Sub New(ByVal activeUnit As UnitsEnum, ByVal label As Basics.Label)
+        Sub New(ByVal activeUnit As UnitsEnum, ByVal label As Label)
             _ActiveUnit = activeUnit
             _label = label.DeepCopy
         End Sub

@@ -320,7 +320,7 @@ Public Class PhysicalQuantityOfDoublePresentation_SoundPressureEquivalence_Z_Fil
 
 #Region "Formattable"
 
-  Public Overloads Function ToString(ByVal format As String) As String Implements IFormattable.ToString
+  Public Overloads Function ToString(ByVal format As String) As String Implements IPresentationOfDouble.ToString
     ' Formats the value in the active unit with the given format; unlike ToString(), no unit
     ' symbol is appended.
     Return Me.Value(Me._presentationSettings.ActiveUnit).ToString(format)
@@ -632,7 +632,7 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundPressureEquivalen
 #End Region
 
 #Region "IFormattable"
-  Public Overloads Function ToString(ByVal format As String) As String Implements IFormattable.ToString
+  Public Overloads Function ToString(ByVal format As String) As String Implements IPresentationOfDouble.ToString
     Return Me.Value(Me._presentationSettings.ActiveUnit).ToString(format)
   End Function
 #End Region

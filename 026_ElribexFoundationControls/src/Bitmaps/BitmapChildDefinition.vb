@@ -16,7 +16,7 @@ Namespace Elribex.Foundation.Controls.Bitmaps
         Public Property IsPredefinedForm As Boolean = False
         Public Property Form As FormEnumeration = FormEnumeration.none
         Public Property FormStretchY As Boolean = False
-        Public Property FillColor As ColorMeaning = ColorMeaning.BackLight01
+        Public Property FillColor As ColorMeaning = ColorMeaning.Text_dark_1
         Public Property FillColorOpaqueness As Integer = 100
         Public Property FillStyle As HatchStyle = HatchStyle.Cross
         ''' <summary>
@@ -24,7 +24,7 @@ Namespace Elribex.Foundation.Controls.Bitmaps
         ''' enabled.
         ''' </summary>
         Public Property ApplyFillStyle As Boolean = False
-        Public Property OutlineColor As ColorMeaning = ColorMeaning.BackLight01
+        Public Property OutlineColor As ColorMeaning = ColorMeaning.Text_dark_1
         Public Property OutlineLineWidth As Integer = 1
         Public Property LineStyle As DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
         Public Property LineColorOpaqueness As Integer = 100
@@ -32,7 +32,7 @@ Namespace Elribex.Foundation.Controls.Bitmaps
         Public Property CharacterFontSize As Single = 8.25
         Public Property CharacterFontStyle As System.Drawing.FontStyle = FontStyle.Regular
         Public Property CharacterCode As Integer = 0
-        Public Property GradientColor As ColorMeaning = ColorMeaning.Normal05
+        Public Property GradientColor As ColorMeaning = ColorMeaning.Accent_1
         Public Property GradientColorOpaqueness As Integer = 100
         ''' <summary>
         ''' Defaults to False, so GradientColor and its opaqueness stay unused until this is set.

@@ -21,14 +21,14 @@ Public Class BitmapDefinition
 
     Public Property ColorTheme As Drawing.ColorTheme = Drawing.ColorTheme.Preset()
     Public Property ColorThemeImportant As Boolean = False
-    Public Property ColorTransformation As Drawing.ColorTheme.ColorThemeTransfomation = Drawing.ColorTheme.ColorThemeTransfomation.None
+    Public Property ColorTransformation As Drawing.ColorTheme.ColorThemeTransfomation = Drawing.ColorTheme.ColorThemeTransfomation.normal
 
     Public Property BackgroundTransparent As Boolean = False
-    Public Property BackgroundColor As Drawing.ColorMeaning = Drawing.ColorMeaning.Bright1
+    Public Property BackgroundColor As Drawing.ColorMeaning = Drawing.ColorMeaning.Text_bright_1
     Public Property ApplyBackgroundGradient As Boolean = False
     Public Property BackgroundColorOpaqueness As Integer = 100
     Public Property BackgroundGradientOpaqueness As Integer = 100
-    Public Property BackgroundGradientColor As Drawing.ColorMeaning = Drawing.ColorMeaning.Bright1
+    Public Property BackgroundGradientColor As Drawing.ColorMeaning = Drawing.ColorMeaning.Text_bright_1
     Public Property BackgroundGradientAngle As Single = 0
 
     Public Property Children As New Dictionary(Of Integer, BitmapChildDefinition)
@@ -63,6 +63,7 @@ Public Class BitmapDefinition
     Public Function AddNewForm() As Integer
         Dim NewChild As New BitmapChildDefinition
         NewChild.IsPredefinedForm = True
+        NewChild.Parent = Me
         NewChild.Form = FormEnumeration.Arrow
 
         ' The new key is Children.Count, which stays unique only while keys run 0..Count-1 without
@@ -78,6 +79,7 @@ Public Class BitmapDefinition
     Public Function AddNewCharacter() As Integer
         Dim NewChild As New BitmapChildDefinition
         NewChild.IsPredefinedForm = False
+        NewChild.Parent = Me
         NewChild.CharacterCode = Asc("@")
 
         ' Same key rule as AddNewForm: keys must stay contiguous from 0.
@@ -591,28 +593,28 @@ Public Class BitmapDefinition
                             Case "Text_dark_1", "Td1"
                                 CurColorTheme.ThemeColors(Drawing.ColorMeaning.Text_dark_1) = Color.FromArgb(XMLReader.ReadContentAsInt)
                             Case "Text_bright_1", "Tb1"
-                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Bright1) = Color.FromArgb(XMLReader.ReadContentAsInt)
+                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Text_bright_1) = Color.FromArgb(XMLReader.ReadContentAsInt)
                             Case "Text_dark_2", "Td2"
                                 CurColorTheme.ThemeColors(Drawing.ColorMeaning.Text_dark_2) = Color.FromArgb(XMLReader.ReadContentAsInt)
                             Case "Text_bright_2", "Tb2"
-                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Bright2) = Color.FromArgb(XMLReader.ReadContentAsInt)
+                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Text_bright_2) = Color.FromArgb(XMLReader.ReadContentAsInt)
 
                             Case "Accent_1", "Ac1"
-                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Accent1) = Color.FromArgb(XMLReader.ReadContentAsInt)
+                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Accent_1) = Color.FromArgb(XMLReader.ReadContentAsInt)
                             Case "Accent_2", "Ac2"
-                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Accent2) = Color.FromArgb(XMLReader.ReadContentAsInt)
+                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Accent_2) = Color.FromArgb(XMLReader.ReadContentAsInt)
                             Case "Accent_3", "Ac3"
-                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Accent3) = Color.FromArgb(XMLReader.ReadContentAsInt)
+                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Accent_3) = Color.FromArgb(XMLReader.ReadContentAsInt)
                             Case "Accent_4", "Ac4"
-                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Accent4) = Color.FromArgb(XMLReader.ReadContentAsInt)
+                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Accent_4) = Color.FromArgb(XMLReader.ReadContentAsInt)
                             Case "Accent_5", "Ac5"
-                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Accent5) = Color.FromArgb(XMLReader.ReadContentAsInt)
+                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Accent_5) = Color.FromArgb(XMLReader.ReadContentAsInt)
                             Case "Accent_6", "Ac6"
-                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Accent6) = Color.FromArgb(XMLReader.ReadContentAsInt)
+                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Accent_6) = Color.FromArgb(XMLReader.ReadContentAsInt)
                             Case "Hyperlink", "Hyp"
                                 CurColorTheme.ThemeColors(Drawing.ColorMeaning.Hyperlink) = Color.FromArgb(XMLReader.ReadContentAsInt)
                             Case "Visited_Hyperlink", "VHp"
-                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.VisitedHyperlink) = Color.FromArgb(XMLReader.ReadContentAsInt)
+                                CurColorTheme.ThemeColors(Drawing.ColorMeaning.Visited_Hyperlink) = Color.FromArgb(XMLReader.ReadContentAsInt)
                             Case "ColorThemeImportant"
                                 RetDef.ColorThemeImportant = XMLReader.ReadContentAsBoolean
                             Case "ColorTransformation"

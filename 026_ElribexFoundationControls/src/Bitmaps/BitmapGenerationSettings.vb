@@ -13,9 +13,9 @@ Namespace Elribex.Foundation.Controls.Bitmaps
         ''' The initializer runs per instance, so each settings object gets its own ColorTheme
         ''' rather than a shared one.
         ''' </summary>
-        Public Property ColorTheme As ColorTheme = New ColorTheme(PredefinedColorThemeNames.Empty)
+        Public Property ColorTheme As ColorTheme = New ColorTheme(PredefinedColorThemeNames.Preset)
         Public Property BackgroundTransparent As Boolean = False
-        Public Property BackColor As ColorMeaning = ColorMeaning.Normal01
+        Public Property BackColor As ColorMeaning = ColorMeaning.Text_bright_1
         Public Property FormOverCharacter As Boolean = False
 
         Public Property FormSelected As FormEnumeration = FormEnumeration.Elribex_Logo_CC
@@ -27,8 +27,8 @@ Namespace Elribex.Foundation.Controls.Bitmaps
         Public Property FormScale As Single = 1
         Public Property FormFill As Boolean = True
         Public Property FormOutline As Boolean = False
-        Public Property FormFillColor As ColorMeaning = ColorMeaning.BackLight01
-        Public Property FormOutlineColor As ColorMeaning = ColorMeaning.BackLight01
+        Public Property FormFillColor As ColorMeaning = ColorMeaning.Text_dark_1
+        Public Property FormOutlineColor As ColorMeaning = ColorMeaning.Text_dark_1
         Public Property FormOutlineLineWidth As Integer = 1
 
         Public Property CharacterRotation As Single = 0
@@ -41,19 +41,19 @@ Namespace Elribex.Foundation.Controls.Bitmaps
         Public Property CharacterShiftX As Single = 0
         Public Property CharacterShiftY As Single = 0
         Public Property CharacterScale As Single = 1
-        Public Property CharacterColor As ColorMeaning = ColorMeaning.BackLight01
+        Public Property CharacterColor As ColorMeaning = ColorMeaning.Text_dark_1
 
-        Public Property ColorTransformation As ColorThemeTransfomation = ColorThemeTransfomation.None
+        Public Property ColorTransformation As ColorThemeTransfomation = ColorThemeTransfomation.normal
 
         ''' <summary>
-        ''' Leaves CharacterFont as Nothing and the theme at Empty. Use the themed constructor to
+        ''' Leaves CharacterFont as Nothing and the theme at Preset. Use the themed constructor to
         ''' get a default font.
         ''' </summary>
         Public Sub New()
         End Sub
 
         ''' <summary>
-        ''' Replaces the Empty theme with the chosen one and creates an Arial 8.25 font matching
+        ''' Replaces the Preset theme with the chosen one and creates an Arial 8.25 font matching
         ''' BitmapChildDefinition's defaults.
         ''' </summary>
         Public Sub New(ByVal Theme As PredefinedColorThemeNames)

@@ -518,7 +518,9 @@ Namespace Elribex.Foundation.Controls.Bitmaps
 
       ' The stream is left open because an image loaded with Image.FromStream needs its stream for
       ' as long as the image lives.
-      bmp.MakeTransparent()
+      ' As on .NET, a lower-left pixel that is already transparent leaves the colours as they are;
+      ' Mono would otherwise also clear every black pixel.
+      If bmp.GetPixel(0, bmp.Height - 1).A = 255 Then bmp.MakeTransparent()
       Dim a As New System.IO.MemoryStream
       bmp.Save(a, Imaging.ImageFormat.Png)
 

@@ -265,13 +265,13 @@ Namespace Elribex.Foundation.Controls.Bitmaps
 #End Region
 #Region "ElribexLogo"
         ''' <summary>
-        ''' Builds a transparent, square, light-theme definition with a single filled logo form.
+        ''' Builds a transparent, square, Elribex-theme definition with a single filled logo form.
         ''' </summary>
         Public Shared Function GetDesignedBMP_ElribexLogo(ByVal Size As Integer) As Bitmap
             Dim bd As New BitmapDefinition
 
             bd.BackgroundTransparent = True
-            bd.ColorTheme = New ColorTheme(PredefinedColorThemeNames.Light)
+            bd.ColorTheme = New ColorTheme(PredefinedColorThemeNames.Elribex)
             bd.ColorThemeImportant = True
             bd.Height = Size
             bd.Width = Size
@@ -288,7 +288,7 @@ Namespace Elribex.Foundation.Controls.Bitmaps
             Dim bd As New BitmapDefinition
 
             bd.BackgroundTransparent = True
-            bd.ColorTheme = New ColorTheme(PredefinedColorThemeNames.Light)
+            bd.ColorTheme = New ColorTheme(PredefinedColorThemeNames.Elribex)
             bd.ColorThemeImportant = True
             bd.Height = Size
             bd.Width = Size

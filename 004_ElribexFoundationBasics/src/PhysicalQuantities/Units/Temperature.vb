@@ -3,7 +3,7 @@ Namespace PhysicalQuantities.Units
 
     ''' <summary>
     '''   Celsius ist zwar eigentlich eine Basis-Einheit, muß aber als
-    '''   abgeleitete Einheit deklariert werden, um die Verschiebung von 273,13 mit zu berücksichtigen.
+    '''   abgeleitete Einheit deklariert werden, um die Verschiebung von 273,15 mit zu berücksichtigen.
     '''   In den meisten Fällen würde der gleiche Errechnungsfaktor zu Kelvin genügen, die Verschiebung 
     '''   ist aber für Einheiten etwa durch Pumpstromrechnungen wichtig. Offiziell ist die abgeleitete Einheit in Deutschland
     '''   als "Grad Celsius" definiert.
@@ -87,7 +87,7 @@ Namespace PhysicalQuantities.Units
 
         Public Overrides ReadOnly Property Shift() As Double
             Get
-                Return 273.13
+                Return 273.15
             End Get
         End Property
 

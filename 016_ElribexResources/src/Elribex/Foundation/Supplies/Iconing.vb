@@ -344,7 +344,7 @@ Optional OutputDefinitionOnly As Boolean = False) As Image
                 End If
                 'Change the colors:
                 If IconingSettings IsNot Nothing Then
-                    If IconingSettings.SVGNewColor.Count > 0 OrElse Not IconingSettings.ColorTheme = PredefinedColorThemeNames.none Then
+                    If IconingSettings.SVGNewColor.Count > 0 OrElse Not IconingSettings.ColorTheme = PredefinedColorThemeNames.Preset Then
                         textresource = ReplaceColors(textresource, IconingSettings)
                     End If
                 End If
@@ -401,7 +401,7 @@ Optional OutputDefinitionOnly As Boolean = False) As Image
                     End If
                     Dim colorOverwrite As ColorTheme = Nothing
                     If IconingSettings IsNot Nothing Then
-                        If IconingSettings.ColorTheme <> PredefinedColorThemeNames.none Then
+                        If IconingSettings.ColorTheme <> PredefinedColorThemeNames.Preset Then
                             colorOverwrite = New ColorTheme(IconingSettings.ColorTheme)
                         End If
                     End If
@@ -583,7 +583,7 @@ Optional OutputDefinitionOnly As Boolean = False) As Image
             Dim Result = S
             '(1) Preperation
             If IconingSettings IsNot Nothing Then
-                If IconingSettings.SVGNewColor.Count > 0 OrElse Not IconingSettings.ColorTheme = PredefinedColorThemeNames.none Then
+                If IconingSettings.SVGNewColor.Count > 0 OrElse Not IconingSettings.ColorTheme = PredefinedColorThemeNames.Preset Then
                     Dim TS As String = ""
                     Dim PositionList As List(Of Integer) = Nothing
                     Dim SVGParts As New List(Of String)
@@ -631,7 +631,7 @@ Optional OutputDefinitionOnly As Boolean = False) As Image
                     If IconingSettings.SVGNewColor.Count > 0 Then
                         'svgNewColor
                         newColorSetting = IconingSettings.SVGNewColor.ToArray
-                    ElseIf Not IconingSettings.ColorTheme = PredefinedColorThemeNames.none Then
+                    ElseIf Not IconingSettings.ColorTheme = PredefinedColorThemeNames.Preset Then
                         'using color Theme:
                         Dim themeS = New ColorTheme(IconingSettings.ColorTheme)
                         Dim templateColors As New List(Of Color)
@@ -692,7 +692,7 @@ Optional OutputDefinitionOnly As Boolean = False) As Image
         Property ZoomFactor As Double = 1
         Property IconSize As Integer = 0
         Property SVGNewColor As New List(Of Color)
-        Property ColorTheme As PredefinedColorThemeNames = PredefinedColorThemeNames.none
+        Property ColorTheme As PredefinedColorThemeNames = PredefinedColorThemeNames.Preset
 
         Public Sub New()
             MyBase.New
