@@ -1,4 +1,3 @@
-Imports Elribex.Foundation.Numerics.VB.ILogarithmicSpectrum
 
 ''' <summary>
 ''' Die Schnittstelle für logarithmische Spektren

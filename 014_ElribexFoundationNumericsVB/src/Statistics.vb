@@ -9,9 +9,10 @@ Module Statistics
     Public Function GetRandomGaussNumber(ByVal Mean As Double, ByVal Sigma As Double) As Double
         'BoxMüller nach Abramowski/Stegun und Späth
         Dim v1, v2, s As Double
+        Static seeded As Boolean
         '------ Ziehe Zufallszahlen v1 und v2, die im Quadrat kleiner 1 sind (Polarkoordinaten)
         Do
-            Randomize(Timer)
+            If Not seeded Then Randomize(Timer) : seeded = True
             v1 = -1.0F + 2.0F * Rnd()
             v2 = -1.0F + 2.0F * Rnd()
             s = v1 * v1 + v2 * v2

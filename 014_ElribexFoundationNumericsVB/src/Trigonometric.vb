@@ -22,7 +22,7 @@ Public Module Trigonometric
         'Teste ob der Winkel im oberen Halbkreis liegt
         Do While angle > Math.PI : angle -= Math.PI * 2 : Loop
         Do While angle < -Math.PI : angle += Math.PI * 2 : Loop
-        ' Exactly 0 and exactly pi both count as not up.
+        ' Exactly 0 counts as not up; exactly pi is left as it is and counts as up.
         Return angle > 0
     End Function
     Public Function Is_Pointing_Right(ByVal angle As Double) As Boolean

@@ -85,7 +85,7 @@ Public Class VectorOfDouble
     End Function
 
 #Region "TypeSafeDeepcopy"
-    Public Overridable Sub DeepCopyInPlace(target As Object)
+    Public Overridable Sub DeepCopyInPlace(target As Object) Implements Foundation.Basics.IDeepCloneAndDeepCopy.DeepCopyInPlace
         ' TypeOf on Nothing is False, so a null target also reaches the throw. Any type other than
         ' VectorOfDouble raises NotSupportedException.
         If target IsNot Nothing And TypeOf target Is VectorOfDouble Then
@@ -98,7 +98,7 @@ Public Class VectorOfDouble
     ''' The target gets a new array of equal length. An empty or missing source leaves the target's
     ''' data as Nothing.
     ''' </summary>
-    Public Sub DeepCopyInPlace(target As VectorOfDouble)
+    Public Sub DeepCopyInPlace(target As VectorOfDouble) Implements Foundation.Basics.IDeepCloneAndDeepCopy(Of VectorOfDouble).DeepCopyInPlace
         If internal.Data IsNot Nothing AndAlso internal.Data.Length > 0 Then
             ReDim target.internal.data(0 To internal.Data.Length - 1)
             internal.Data.CopyTo(target.internal.data, 0)

@@ -57,6 +57,8 @@ Public Interface IVectorOfComplex_readonly
     ''' Gets the radius and argument.
     ''' </summary>
     ReadOnly Property Polar(index As Integer) As Complex.Polar
+    ReadOnly Property Magnitude(index As Integer) As Double
+    ReadOnly Property Phase(index As Integer) As Double
 End Interface
 
 

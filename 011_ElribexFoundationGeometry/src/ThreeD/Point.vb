@@ -31,7 +31,7 @@ Namespace Struct
 #Region "Concrete Interface Implementation"
 
 
-        Public Property x As Double Implements IPoint_and_Vector.x
+        Public Property x As Double Implements IPoint_and_Vector.x, IPoint_and_Vector_readonly.x
             Set(value As Double)
                 dat.x = value
             End Set
@@ -41,7 +41,7 @@ Namespace Struct
         End Property
 
 
-        Public Property y As Double Implements IPoint_and_Vector.y
+        Public Property y As Double Implements IPoint_and_Vector.y, IPoint_and_Vector_readonly.y
             Set(value As Double)
                 dat.y = value
             End Set
@@ -51,7 +51,7 @@ Namespace Struct
         End Property
 
 
-        Public Property z As Double Implements IPoint_and_Vector.z
+        Public Property z As Double Implements IPoint_and_Vector.z, IPoint_and_Vector_readonly.z
             Set(value As Double)
                 dat.z = value
             End Set
@@ -180,7 +180,7 @@ Namespace Struct
         ''' CStr formats with the current culture, so the decimal mark may be a comma; "; " keeps
         ''' the components apart in that case, e.g. "1,5; 2; 3".
         ''' </summary>
-        Public Overrides Function ToString() As String
+        Public Overrides Function ToString() As String Implements IPoint_and_Vector_readonly.ToString
             Return CStr(x) & "; " & CStr(y) & "; " & CStr(z)
         End Function
 

@@ -28,7 +28,7 @@ Namespace Struct
 #Region "Concrete Interface Implementation"
 
 
-        Public Property x As Double Implements IPoint_and_Vector.x
+        Public Property x As Double Implements IPoint_and_Vector.x, IPoint_and_Vector_readonly.x
             Set(value As Double)
                 dat.x = value
             End Set
@@ -38,7 +38,7 @@ Namespace Struct
         End Property
 
 
-        Public Property y As Double Implements IPoint_and_Vector.y
+        Public Property y As Double Implements IPoint_and_Vector.y, IPoint_and_Vector_readonly.y
             Set(value As Double)
                 dat.y = value
             End Set
@@ -48,7 +48,7 @@ Namespace Struct
         End Property
 
 
-        Public Property z As Double Implements IPoint_and_Vector.z
+        Public Property z As Double Implements IPoint_and_Vector.z, IPoint_and_Vector_readonly.z
             Set(value As Double)
                 dat.z = value
             End Set
@@ -152,7 +152,7 @@ Namespace Struct
         End Function
 
 
-        Public Overrides Function ToString() As String
+        Public Overrides Function ToString() As String Implements IPoint_and_Vector_readonly.ToString
             Return CStr(x) & "; " & CStr(y) & "; " & CStr(z)
         End Function
 
@@ -215,7 +215,7 @@ Namespace Struct
         End Sub
 
 
-        Public Sub Multiply(a As Double)
+        Public Sub Multiply(a As Double) Implements IPoint_and_Vector.Multiply
             Datastruct.MultiplyBy(dat, a)
         End Sub
 
@@ -223,7 +223,7 @@ Namespace Struct
         ''' <summary>
         ''' A divisor of 0 yields infinite or NaN components.
         ''' </summary>
-        Public Sub Divide(a As Double)
+        Public Sub Divide(a As Double) Implements IPoint_and_Vector.Divide
             Datastruct.DivideBy(dat, a)
         End Sub
 

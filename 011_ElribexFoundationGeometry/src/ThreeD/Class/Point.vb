@@ -116,7 +116,7 @@ Namespace ThreeD.Class
 #End Region
 
 #Region "vector operations"
-        Public Property x As Double Implements IPoint_and_Vector.x
+        Public Property x As Double Implements IPoint_and_Vector.x, IPoint_and_Vector_readonly.x
             Get
                 Return dat.x
             End Get
@@ -125,7 +125,7 @@ Namespace ThreeD.Class
             End Set
         End Property
 
-        Public Property y As Double Implements IPoint_and_Vector.y
+        Public Property y As Double Implements IPoint_and_Vector.y, IPoint_and_Vector_readonly.y
             Get
                 Return dat.y
             End Get
@@ -134,7 +134,7 @@ Namespace ThreeD.Class
             End Set
         End Property
 
-        Public Property z As Double Implements IPoint_and_Vector.z
+        Public Property z As Double Implements IPoint_and_Vector.z, IPoint_and_Vector_readonly.z
             Get
                 Return dat.z
             End Get
@@ -147,7 +147,7 @@ Namespace ThreeD.Class
         ''' This is the length of the position vector, i.e. the distance from (0,0,0). Example: (3,
         ''' 4, 0) gives 5.
         ''' </summary>
-        Public Function GetOriginDistance() As Double Implements IPoint_and_Vector_readonly.Norm
+        Public Function GetOriginDistance() As Double Implements IPoint_readonly.GetOriginDistance
             Return Datastruct.Norm(dat)
         End Function
 
@@ -232,7 +232,7 @@ Namespace ThreeD.Class
             Datastruct.Subtract(dat, a.dat)
         End Sub
 
-        Public Sub Translate(ByVal translation As IVector_readonly)
+        Public Sub Translate(ByVal translation As IVector_readonly) Implements IPoint.Translate
             x -= translation.x
             y -= translation.y
             z -= translation.z

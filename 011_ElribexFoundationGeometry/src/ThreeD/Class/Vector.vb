@@ -115,7 +115,7 @@ Namespace ThreeD.Class
 
 #Region "vector operations"
 
-        Public Property x As Double Implements IVector.x
+        Public Property x As Double Implements IVector.x, IPoint_and_Vector_readonly.x
             Get
                 Return dat.x
             End Get
@@ -124,7 +124,7 @@ Namespace ThreeD.Class
             End Set
         End Property
 
-        Public Property y As Double Implements IVector.y
+        Public Property y As Double Implements IVector.y, IPoint_and_Vector_readonly.y
             Get
                 Return dat.y
             End Get
@@ -133,7 +133,7 @@ Namespace ThreeD.Class
             End Set
         End Property
 
-        Public Property z As Double Implements IVector.z
+        Public Property z As Double Implements IVector.z, IPoint_and_Vector_readonly.z
             Get
                 Return dat.z
             End Get

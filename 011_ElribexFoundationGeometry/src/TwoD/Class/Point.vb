@@ -34,7 +34,7 @@ Public Class Point
     End Sub
 
 #Region "IPoint"
-    Public Property x As Double Implements Elribex.Foundation.Geometry.IPoint_and_Vector.x
+    Public Property x As Double Implements Elribex.Foundation.Geometry.IPoint_and_Vector.x, IPoint_and_Vector_readonly.x
         Get
             Return datastruct.x
         End Get
@@ -43,7 +43,7 @@ Public Class Point
         End Set
     End Property
 
-    Public Property y As Double Implements Elribex.Foundation.Geometry.IPoint_and_Vector.y
+    Public Property y As Double Implements Elribex.Foundation.Geometry.IPoint_and_Vector.y, IPoint_and_Vector_readonly.y
         Get
             Return datastruct.y
         End Get
@@ -52,7 +52,7 @@ Public Class Point
         End Set
     End Property
 
-    Public Property Data As Double() Implements IPoint_and_Vector.Data
+    Public Property Data As Double() Implements IPoint_and_Vector.Data, IPoint_and_Vector_readonly.Data
         Get
             ' Returns a new array on every call, so writing into the returned array does not
             ' change the point.
@@ -66,7 +66,7 @@ Public Class Point
         End Set
     End Property
 
-    Public Property Val(index As Integer) As Double Implements IPoint_and_Vector.Val
+    Public Property Val(index As Integer) As Double Implements IPoint_and_Vector.Val, IPoint_and_Vector_readonly.Val
         Get
             ' Valid indices are 0 (x) and 1 (y) only, matching Count = 2.
             Select Case index
@@ -90,7 +90,7 @@ Public Class Point
         End Set
     End Property
 
-    Public ReadOnly Property Count As Integer Implements IPoint_and_Vector.Count
+    Public ReadOnly Property Count As Integer Implements IPoint_and_Vector.Count, IPoint_and_Vector_readonly.Count
         Get
             Return 2
         End Get
@@ -112,11 +112,11 @@ Public Class Point
         datastruct.MirrorAtOrigin()
     End Sub
 
-    Public Sub MirrorAtXAxis() Implements Elribex.Foundation.Geometry.IPoint_and_Vector.MirrorAtXAxis
+    Public Sub MirrorAtXAxis()
         datastruct.MirrorAtXAxis()
     End Sub
 
-    Public Sub MirrorAtYAxis() Implements Elribex.Foundation.Geometry.IPoint_and_Vector.MirrorAtYAxis
+    Public Sub MirrorAtYAxis()
         datastruct.MirrorAtYAxis()
     End Sub
 
@@ -148,7 +148,7 @@ Public Class Point
         datastruct.Translate(Translation)
     End Sub
 
-    Public Function IsValid() As Boolean Implements Elribex.Foundation.Geometry.IPoint_and_Vector.IsValid
+    Public Function IsValid() As Boolean Implements Elribex.Foundation.Geometry.IPoint_and_Vector.IsValid, IPoint.IsValid
         Return Elribex.Foundation.Geometry.TwoD.Point_and_Vector.IsValid(Me)
     End Function
 #End Region

@@ -29,7 +29,7 @@ Public Class Vector
     End Sub
 
 #Region "IPoint"
-    Public Property x As Double Implements Elribex.Foundation.Geometry.IPoint_and_Vector.x
+    Public Property x As Double Implements Elribex.Foundation.Geometry.IPoint_and_Vector.x, IPoint_and_Vector_readonly.x
         Get
             Return datastruct.x
         End Get
@@ -38,7 +38,7 @@ Public Class Vector
         End Set
     End Property
 
-    Public Property y As Double Implements Elribex.Foundation.Geometry.IPoint_and_Vector.y
+    Public Property y As Double Implements Elribex.Foundation.Geometry.IPoint_and_Vector.y, IPoint_and_Vector_readonly.y
         Get
             Return datastruct.y
         End Get
@@ -47,7 +47,7 @@ Public Class Vector
         End Set
     End Property
 
-    Public Property Data As Double() Implements IVector.Data
+    Public Property Data As Double() Implements IVector.Data, IPoint_and_Vector_readonly.Data
         Get
             ' Returns a new array on every call; writing into it does not change the vector.
             Return New Double() {x, y}
@@ -58,7 +58,7 @@ Public Class Vector
         End Set
     End Property
 
-    Public Property Val(index As Integer) As Double Implements IVector.Val
+    Public Property Val(index As Integer) As Double Implements IVector.Val, IPoint_and_Vector_readonly.Val
         Get
             Select Case index
                 Case 0
@@ -81,7 +81,7 @@ Public Class Vector
         End Set
     End Property
 
-    Public ReadOnly Property Count As Integer Implements IVector.Count
+    Public ReadOnly Property Count As Integer Implements IVector.Count, IPoint_and_Vector_readonly.Count
         Get
             Return 2
         End Get
@@ -147,11 +147,11 @@ Public Class Vector
         datastruct.MirrorAtOrigin()
     End Sub
 
-    Public Sub MirrorAtXAxis() Implements Elribex.Foundation.Geometry.IPoint_and_Vector.MirrorAtXAxis
+    Public Sub MirrorAtXAxis()
         datastruct.MirrorAtXAxis()
     End Sub
 
-    Public Sub MirrorAtYAxis() Implements Elribex.Foundation.Geometry.IPoint_and_Vector.MirrorAtYAxis
+    Public Sub MirrorAtYAxis()
         datastruct.MirrorAtYAxis()
     End Sub
 
