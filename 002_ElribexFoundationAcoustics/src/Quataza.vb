@@ -252,7 +252,7 @@ Public Class Quataza
         Dim ThisEinzahlValueMax As Double = 0.0
         ' Level types other than these four leave ThisEinzahlValueMax at 0.
         Select Case Leveltype
-            Case TimeseriesToSingleValueOperator.Leveltype.SEL  ' SEL
+            Case TimeseriesToSingleValueOperator.Leveltype.X  ' SEL
                 ThisEinzahlValueMax = ThisEinzahlValue.SEL
             Case TimeseriesToSingleValueOperator.Leveltype.Fmax  ' Fmax
                 ThisEinzahlValueMax = ThisEinzahlValue.Fmax
@@ -291,9 +291,9 @@ Public Class Quataza
                 If AbsorptionConsiderFlag = True Then
                     Dim Frequency As Double = ThirdOctaveSpectrum.GetMiddleFrequency(BandStart)
                     If AbsorptionPureToneFlag = True Then
-                        absorptioncorrection = -(Abstand - Result.QuatazaRadius) * Acoustics.GetAtmosphericAbsorptionCoefficientPureTone(Frequency, myAtmosphere.DefaultPressure, myAtmosphere.DefaultHumidity, myAtmosphere.DefaultTemperature, Acoustics.NormativeReference.ISO9613_1)
+                        absorptioncorrection = -(Abstand - Result.QuatazaRadius) * Acoustics.GetAtmosphericAbsorptionCoefficientPureTone(Frequency, myAtmosphere.DefaultPressure.Value, myAtmosphere.DefaultHumidity.Value, myAtmosphere.DefaultTemperature.Value, Acoustics.NormativeReference.ISO9613)
                     Else
-                        absorptioncorrection = -(Abstand - Result.QuatazaRadius) * Acoustics.GetAtmosphericAbsorptionCoefficientThirdOctave(Frequency, myAtmosphere.DefaultPressure, myAtmosphere.DefaultHumidity, myAtmosphere.DefaultTemperature, Acoustics.NormativeReference.ISO9613_1)
+                        absorptioncorrection = -(Abstand - Result.QuatazaRadius) * Acoustics.GetAtmosphericAbsorptionCoefficientThirdOctave(Frequency, myAtmosphere.DefaultPressure.Value, myAtmosphere.DefaultHumidity.Value, myAtmosphere.DefaultTemperature.Value, Acoustics.NormativeReference.ISO9613)
                     End If
                 End If
 
@@ -312,7 +312,7 @@ Public Class Quataza
 
             ' Energie Addition / Pegel Addition:
             Select Case Leveltype
-                Case TimeseriesToSingleValueOperator.Leveltype.SEL  ' SEL
+                Case TimeseriesToSingleValueOperator.Leveltype.X  ' SEL
                     ' Both sums carry the same spreading and weighting, so their difference is
                     ' only the absorption as seen through the weighted spectrum. With absorption
                     ' off the two sums are equal and the difference is 0.
@@ -447,7 +447,7 @@ Public Class Quataza
     Private Shared Function GetQuatazaAVonFrequenzComplex(Radius As Double, Frequenz As Double) As CartesianClass
         ' The speed of sound here comes from the atmosphere temperature, not from c0_Quataza. The
         ' time signal and the spectral energy functions can therefore use different speeds.
-        Dim c0 As Double = Acoustics.SchallgeschwindigkeitLuftIso1996_2(myAtmosphere.DefaultTemperature)
+        Dim c0 As Double = Acoustics.SchallgeschwindigkeitLuftIso1996_2(myAtmosphere.DefaultTemperature.Value)
 
         Dim w As Double = 2 * Math.PI * Frequenz
         Dim Term1 As Double = 3 * c0 / Radius
@@ -911,7 +911,7 @@ Public Class Quataza
 
                 Dim sourceSELSpectral As Double = Acoustics.Watt2dB(
                     Quataza.GetSpectralEnergy(radius, thirdOctaveLowerFrequency, thirdOctaveUpperFrequency, Quataza.Rho0_Quataza, Quataza.c0_Quataza))
-                Dim absorption As Double = (distance - radius) * Acoustics.GetAtmosphericAbsorptionCoefficientThirdOctave(thirdOctaveMiddleFrequency, myAtmosphere.DefaultPressure, myAtmosphere.DefaultHumidity, myAtmosphere.DefaultTemperature, Acoustics.NormativeReference.ISO9613_1)
+                Dim absorption As Double = (distance - radius) * Acoustics.GetAtmosphericAbsorptionCoefficientThirdOctave(thirdOctaveMiddleFrequency, myAtmosphere.DefaultPressure.Value, myAtmosphere.DefaultHumidity.Value, myAtmosphere.DefaultTemperature.Value, Acoustics.NormativeReference.ISO9613)
                 Dim weightingFilter As Double = 0.0
                 Select Case weighting
                     Case FrequencyFilter.FrequencyWeighting.A
@@ -1127,7 +1127,7 @@ Public Class Quataza
             ' The band search uses a fixed 500 m and fixed 101300, 0.7 and 290.0 atmosphere
             ' arguments, independent of myAtmosphere.
             Dim Abs_facor As Double = Abstand * Acoustics.GetAtmosphericAbsorptionCoefficientThirdOctave(TerzFrequency,
-                                                                                                         101300.0, 0.7, 290.0, Acoustics.NormativeReference.DIN_ISO_9613_1)
+                                                                                                         101300.0, 0.7, 290.0, Acoustics.NormativeReference.ISO9613)
 
             Dim ELZ As Double = Lz - Abs_facor
             Dim ELA As Double = Lz + LA - Abs_facor
@@ -1158,11 +1158,11 @@ Public Class Quataza
 
         ' Absorptionsfaktoren [dB/km] berechnen:
         AbsorptionA = 1000 * Acoustics.GetAtmosphericAbsorptionCoefficientThirdOctave(FreqThirdOctaveA, 101300.0, 0.7, 290.0,
-                                                                                      Acoustics.NormativeReference.DIN_ISO_9613_1)
+                                                                                      Acoustics.NormativeReference.ISO9613)
         AbsorptionC = 1000 * Acoustics.GetAtmosphericAbsorptionCoefficientThirdOctave(FreqThirdOctaveC, 101300.0, 0.7, 290.0,
-                                                                                      Acoustics.NormativeReference.DIN_ISO_9613_1)
+                                                                                      Acoustics.NormativeReference.ISO9613)
         AbsorptionZ = 1000 * Acoustics.GetAtmosphericAbsorptionCoefficientThirdOctave(FreqThirdOctaveZ, 101300.0, 0.7, 290.0,
-                                                                                      Acoustics.NormativeReference.DIN_ISO_9613_1)
+                                                                                      Acoustics.NormativeReference.ISO9613)
 
         ' -----------  Energie Deltas zwischen den Einzahlwerten ----------------
 

@@ -24,7 +24,7 @@ Public MustInherit Class Atmosphere_Stratified_2D_BaseType
     ''' <summary>
     ''' This mirrors DefaultSoundspeed from the base type.
     ''' </summary>
-    Public ReadOnly Property c0 As PhysicalQuantities.IPhysicalQuantityOfDouble_Velocity_readonly Implements IAtmosphere_Stratified_2D_readonly.c0
+    Public ReadOnly Property c0 As IPhysicalQuantityOfDouble_Velocity_readonly Implements IAtmosphere_Stratified_2D_readonly.c0
         Get
             Return Me.DefaultSoundspeed
         End Get
@@ -40,7 +40,7 @@ Public MustInherit Class Atmosphere_Stratified_2D_BaseType
     Public ReadOnly Property TemperaturCelsius As Double Implements IAtmosphere_Stratified_2D_readonly.TemperaturCelsius
         Get
             ' The temperature is converted to Celsius on every read.
-            Return DefaultTemperature.Value(UnitsEnum.DegreeCelsius)
+            Return DefaultTemperature.Value(UnitsEnum.Temperature_C)
         End Get
     End Property
 
@@ -48,7 +48,7 @@ Public MustInherit Class Atmosphere_Stratified_2D_BaseType
     ''' Each read returns a new object, so a caller cannot alter a shared default. The default
     ''' is 1.0.
     ''' </summary>
-    Public Overridable ReadOnly Property DisplacementHeight As PhysicalQuantities.IPhysicalQuantityOfDouble_Length_readonly Implements IAtmosphere_Stratified_2D_readonly.DisplacementHeight
+    Public Overridable ReadOnly Property DisplacementHeight As IPhysicalQuantityOfDouble_Length_readonly Implements IAtmosphere_Stratified_2D_readonly.DisplacementHeight
         Get
             Return New PhysicalQuantityOfDouble_Length(1.0#)
         End Get
@@ -57,7 +57,7 @@ Public MustInherit Class Atmosphere_Stratified_2D_BaseType
     ''' <summary>
     ''' Sigma²
     ''' </summary>
-    Public Overridable ReadOnly Property TurbulenceStrength As PhysicalQuantities.IPhysicalQuantityOfDouble_Number_readonly Implements IAtmosphere_Stratified_2D_readonly.TurbulenceStrength
+    Public Overridable ReadOnly Property TurbulenceStrength As IPhysicalQuantityOfDouble_Number_readonly Implements IAtmosphere_Stratified_2D_readonly.TurbulenceStrength
         Get
             ' The default is 1e-6; each read returns a new object.
             Return New PhysicalQuantityOfDouble_Number(0.000001)
@@ -65,17 +65,17 @@ Public MustInherit Class Atmosphere_Stratified_2D_BaseType
     End Property
 
 
-    Public ReadOnly Property UmkehrschichtHoehe As PhysicalQuantities.IPhysicalQuantityOfDouble_Length_readonly Implements IAtmosphere_Stratified_2D_readonly.UmkehrschichtHoehe
+    Public ReadOnly Property UmkehrschichtHoehe As IPhysicalQuantityOfDouble_Length_readonly Implements IAtmosphere_Stratified_2D_readonly.UmkehrschichtHoehe
         Get
             ' Infinite height means no inversion layer limits the profile.
             Return New PhysicalQuantityOfDouble_Length_readonly(Double.PositiveInfinity)
         End Get
     End Property
 
-    Public ReadOnly Property DefaultRadius As PhysicalQuantities.IPhysicalQuantityOfDouble_Length_readonly Implements IAtmosphere_Stratified_2D_readonly.DefaultRadius
+    Public ReadOnly Property DefaultRadius As IPhysicalQuantityOfDouble_Length_readonly Implements IAtmosphere_Stratified_2D_readonly.DefaultRadius
         Get
             ' This is recomputed on every read from this instance.
-            Return New PhysicalQuantities.PhysicalQuantityOfDouble_Length_readonly(Radius.Kruemmungsradius_horizontal(Me, 2))
+            Return New PhysicalQuantityOfDouble_Length_readonly(Radius.Kruemmungsradius_horizontal(Me, 2))
         End Get
     End Property
 
@@ -93,7 +93,7 @@ Public MustInherit Class Atmosphere_Stratified_2D_BaseType
     Public MustOverride Function c(ByVal h() As Double) As Double() Implements IAtmosphere_Stratified_2D_readonly.c
     Public MustOverride Function dc_dh(ByVal h() As Double) As Double() Implements IAtmosphere_Stratified_2D_readonly.dc_dh
     Public MustOverride Function dc_dh(ByVal h As Double) As Double Implements IAtmosphere_Stratified_2D_readonly.dc_dh
-    Public Shadows Function Clone() As Object
+    Public Shadows Function Clone() As Object Implements ICloneable.Clone
         Return DeepCopy()
     End Function
 
@@ -123,7 +123,7 @@ Public MustInherit Class Atmosphere_Stratified_2D_BaseType
         If target IsNot Nothing AndAlso TypeOf target Is Atmosphere_Stratified_2D_BaseType Then
             DeepCopyInPlace(CType(target, Atmosphere_Stratified_2D_BaseType))
         Else
-            Throw ExceptionThrower.ForcedException
+            Throw ExceptionThrower.ForcedException(Nothing)
         End If
     End Sub
 

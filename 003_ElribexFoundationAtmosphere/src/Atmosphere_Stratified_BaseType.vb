@@ -71,7 +71,7 @@ Partial Public MustInherit Class Atmosphere_Stratified_BaseType
     ''' <summary>
     ''' Only rejects a null target. Nothing is copied at this level.
     ''' </summary>
-    Public Overridable Sub DeepCopyInPlace(ByVal target As Object) Implements IDeepCloneAndDeepCopy(Of Atmosphere_Stratified_BaseType).DeepCopyInPlace
+    Public Overridable Sub DeepCopyInPlace(ByVal target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
         If target Is Nothing Then Throw ExceptionThrower.ForcedException(Nothing)
     End Sub
 

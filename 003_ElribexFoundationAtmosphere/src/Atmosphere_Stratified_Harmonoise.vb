@@ -189,7 +189,7 @@ Public Class Atmosphere_Stratified_Harmonoise
             ' This is the wind angle relative to the profile, turned by pi. When
             ' sceneorientation equals the wind direction, vx is minus the full speed. A
             ' quarter turn either way gives vx of 0.
-            windorientation = sceneorientation - _winddirection.Value(Units.UnitsEnum.Radian) + PI
+            windorientation = sceneorientation - _winddirection.Value(Units.UnitsEnum.Orientation_radiant) + PI
             ' Only max_v_10m of the wind speed class enters the projection.
             windspeed = _windspeedclass.max_v_10m.Value
             vx = windspeed * Cos(windorientation)

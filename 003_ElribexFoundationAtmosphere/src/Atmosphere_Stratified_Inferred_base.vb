@@ -244,11 +244,11 @@ Public MustInherit Class Atmosphere_Stratified_Inferred_base
 
 #Region "Deep Copy"
     Public Shadows Function DeepCopy() As Atmosphere_Stratified_Inferred_base Implements IDeepCloneAndDeepCopy(Of Atmosphere_Stratified_Inferred_base).DeepCopy
-        Throw ExceptionThrower.ForcedException()
+        Throw ExceptionThrower.ForcedException(Nothing)
     End Function
 
     Public Overloads Sub DeepCopyInPlace(target As Atmosphere_Stratified_Inferred_base) Implements IDeepCloneAndDeepCopy(Of Atmosphere_Stratified_Inferred_base).DeepCopyInPlace
-        If target Is Nothing Then Throw ExceptionThrower.ForcedException()
+        If target Is Nothing Then Throw ExceptionThrower.ForcedException(Nothing)
         MyBase.DeepCopyInPlace(target)
 
         Throw ExceptionThrower.ForcedException("not implemented")
@@ -345,7 +345,7 @@ Public MustInherit Class Stratum_Temperature_base
         Dim dp As Double = dpressure_dh(h)
 
         Dim f3 As Double = (R_trockene_Luft / c_p_trockene_Luft) * (p / p0_dry_adiabatic) ^ (R_trockene_Luft / c_p_trockene_Luft - 1) / p0_dry_adiabatic ' df/dp
-        Return dTheta_dh(h) * f3 * dp
+        Return dTheta_dh(h) * (p / p0_dry_adiabatic) ^ (R_trockene_Luft / c_p_trockene_Luft) + Theta(h) * f3 * dp
     End Function
 
 End Class

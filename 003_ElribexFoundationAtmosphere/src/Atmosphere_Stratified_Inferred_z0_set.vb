@@ -504,17 +504,17 @@ Public Class Atmosphere_Stratified_Inferred_z0_set
         If target IsNot Nothing AndAlso TypeOf target Is Atmosphere_Stratified_Inferred_z0_set Then
             Me.DeepCopyInPlace(CType(target, Atmosphere_Stratified_Inferred_z0_set))
         Else
-            Throw ExceptionThrower.ForcedException
+            Throw ExceptionThrower.ForcedException(Nothing)
         End If
     End Sub
     ''' <summary>
     ''' This class declares no fields of its own, so all copying is done by the base.
     ''' </summary>
-    Public Sub DeepCopyInPlace(target As Atmosphere_Stratified_Inferred_z0_set)
+    Public Sub DeepCopyInPlace(target As Atmosphere_Stratified_Inferred_z0_set) Implements Basics.IDeepCloneAndDeepCopy(Of Atmosphere_Stratified_Inferred_z0_set).DeepCopyInPlace
         If target IsNot Nothing Then
             MyBase.DeepCopyInPlace(target)
         Else
-            Throw ExceptionThrower.ForcedException
+            Throw ExceptionThrower.ForcedException(Nothing)
         End If
     End Sub
 #End Region

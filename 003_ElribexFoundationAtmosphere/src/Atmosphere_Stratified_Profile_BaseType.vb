@@ -19,6 +19,7 @@ Public MustInherit Class Atmosphere_Stratified_Profile_BaseType
     Public MustOverride Function logarithmic_term() As Double Implements IAtmosphere_Stratified_Profile_BaseType_readonly.logarithmic_term
 
     Public MustOverride Sub DeepCopyInPlace(target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
+    Public MustOverride Function Clone() As Object Implements ICloneable.Clone
 
 
     Protected Sub New()
@@ -31,7 +32,7 @@ End Class
 ''' </summary>
 Public Class Atmosphere_Stratified_Profile_Const
     Inherits Atmosphere_Stratified_Profile_BaseType
-    Implements IAtmosphere_Stratified_Profile_Const, IDeepCloneAndDeepCopy(Of Atmosphere_Stratified_Profile_Const)
+    Implements IAtmosphere_Stratified_Profile_Const, IDeepCloneAndDeepCopy(Of Atmosphere_Stratified_Profile_Const), IAtmosphere_Stratified_Profile_BaseType_readonly
 
     Public Property constval As Double Implements IAtmosphere_Stratified_Profile_Const.constval
 
@@ -80,7 +81,7 @@ Public Class Atmosphere_Stratified_Profile_Const
         Return 0
     End Function
 
-    Public Function Clone() As Object Implements ICloneable.Clone
+    Public Overrides Function Clone() As Object
         Return DeepCopy()
     End Function
 
@@ -95,14 +96,14 @@ Public Class Atmosphere_Stratified_Profile_Const
     ''' Throws on Nothing or on a target of another type, while the typed overload below returns
     ''' silently on Nothing.
     ''' </summary>
-    Public Overrides Sub DeepCopyInPlace(target As Object) Implements IDeepCloneAndDeepCopy(Of Atmosphere_Stratified_Profile_Const).DeepCopyInPlace
-        If target IsNot Nothing AndAlso TypeOf target Is Atmosphere_Stratified_Profile_Const Then DeepCopyInPlace(CType(target, Atmosphere_Stratified_Profile_Const)) Else Throw ExceptionThrower.ForcedException()
+    Public Overrides Sub DeepCopyInPlace(target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
+        If target IsNot Nothing AndAlso TypeOf target Is Atmosphere_Stratified_Profile_Const Then DeepCopyInPlace(CType(target, Atmosphere_Stratified_Profile_Const)) Else Throw ExceptionThrower.ForcedException(Nothing)
     End Sub
     ''' <summary>
     ''' Writes into the existing target, so every holder of a reference to target sees the new
     ''' value.
     ''' </summary>
-    Public Overloads Sub DeepCopyInPlace(target As Atmosphere_Stratified_Profile_Const)
+    Public Overloads Sub DeepCopyInPlace(target As Atmosphere_Stratified_Profile_Const) Implements IDeepCloneAndDeepCopy(Of Atmosphere_Stratified_Profile_Const).DeepCopyInPlace
         If target Is Nothing Then Exit Sub
         target.constval = constval
     End Sub

@@ -59,7 +59,7 @@ Public Class Atmosphere_Stratified_Profile_LogLin
         Return _LogFac
     End Function
 
-    Public Function Clone() As Object
+    Public Overrides Function Clone() As Object
         Return DeepCopy()
     End Function
 
@@ -78,7 +78,7 @@ Public Class Atmosphere_Stratified_Profile_LogLin
         If target IsNot Nothing AndAlso TypeOf target Is Atmosphere_Stratified_Profile_LogLin Then
             DeepCopyInPlace(CType(target, Atmosphere_Stratified_Profile_LogLin))
         Else
-            Throw ExceptionThrower.ForcedException
+            Throw ExceptionThrower.ForcedException(Nothing)
         End If
     End Sub
     Public Overloads Sub DeepCopyInPlace(ByVal target As Atmosphere_Stratified_Profile_LogLin) Implements IDeepCloneAndDeepCopy(Of Atmosphere_Stratified_Profile_LogLin).DeepCopyInPlace
@@ -177,7 +177,7 @@ Public Class Atmosphere_Stratified_Profile_Legendre
         Throw New NotImplementedException
     End Function
 
-    Public Function Clone() As Object
+    Public Overrides Function Clone() As Object
         Return DeepCopy()
     End Function
 
@@ -189,7 +189,7 @@ Public Class Atmosphere_Stratified_Profile_Legendre
         If target IsNot Nothing AndAlso TypeOf target Is Atmosphere_Stratified_Profile_Legendre Then
             DeepCopyInPlace(CType(target, Atmosphere_Stratified_Profile_Legendre))
         Else
-            Throw ExceptionThrower.ForcedException
+            Throw ExceptionThrower.ForcedException(Nothing)
         End If
     End Sub
     ''' <summary>

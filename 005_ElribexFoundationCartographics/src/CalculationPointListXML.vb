@@ -35,7 +35,9 @@ Public Class CalculationPointListXML
 
         Try
             With myXMLWriter
-                .WriteEndElement()
+                ' WriteElementPointList closes the root element itself; WriteEndDocument closes
+                ' only what is still open, so the writer is flushed and closed.
+                .WriteEndDocument()
                 .Flush()
                 .Close()
                 Return True

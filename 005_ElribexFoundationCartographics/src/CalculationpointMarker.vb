@@ -86,7 +86,7 @@ Public Class CalculationpointMarker
 	''' <summary>
 	''' Hard, round or target shape of the tooltip
 	''' </summary>
-	Public Property ToolTipShape As ToolTipShape = Cartographics.ToolTipShape.Schild
+	Public Property ToolTipShape As ToolTipShape = Elribex.Foundation.Cartographics.ToolTipShape.Schild
 	''' <summary>
 	''' Marker for Google-Earth, (Does not work yet!)
 	''' </summary>

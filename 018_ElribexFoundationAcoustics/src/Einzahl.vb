@@ -39,7 +39,7 @@ Partial Public Class Einzahl
         End Set
     End Property
 
-    Public ReadOnly Property Levels As Result Implements IResult_Levels_Event_readonly.Levels
+    Public ReadOnly Property Levels As Result
         Get
             Return Me.myLevels
         End Get

@@ -172,7 +172,7 @@ Public MustInherit Class LevelConversionEstimation
 
         ' Checked before the table is touched, so an unweighted call throws without loading
         ' the table.
-        If Not FrequencyWeighting = FrequencyWeighting.Unweighted Then
+        If Not FrequencyWeighting = FrequencyWeighting.unspezified Then
             ' The enum's numeric value is used directly as the row index. The weighting
             ' members must therefore carry the numbers of their rows in the table layout: 1
             ' unweighted, 2 A-weighted, 3 C-weighted. A value above 3 raises

@@ -23,6 +23,15 @@ Public Class ComplexFourierSpectrum
     End Sub
 
     ''' <summary>
+    ''' Single-sided spectrum of a periodic time series (energy scaling of Fourier.ForwardTransform):
+    ''' N samples give N/2 + 1 lines spaced SamplingRate/N apart.
+    ''' </summary>
+    Public Sub New(timeseries As PeriodicTimeSeries)
+        MyBase.New(timeseries.Count \ 2 + 1, timeseries.SamplingRate / timeseries.Count)
+        Data = Fourier.ForwardTransform(timeseries.Data)
+    End Sub
+
+    ''' <summary>
     ''' Both operands must have the same line count and the same delta_f, otherwise an exception is
     ''' thrown. The result is a new spectrum.
     ''' </summary>

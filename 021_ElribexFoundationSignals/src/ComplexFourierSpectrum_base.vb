@@ -87,7 +87,7 @@ Public MustInherit Class ComplexFourierSpectrum_base
             Return 2 * (Count - 1)
         End Get
     End Property
-    Public ReadOnly Property SignalTimeLength() As Double Implements IComplexFourierSpectrum_readonly.SignalTimeLength
+    Public ReadOnly Property SignalTimeLength() As Double
         Get
             ' There is no zero check here. A rate of 0 yields NaN or infinity.
             Return NumberOfSamples / SamplingRate

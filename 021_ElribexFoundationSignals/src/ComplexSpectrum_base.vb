@@ -80,7 +80,7 @@ Public MustInherit Class ComplexSpectrum_base
     ''' <summary>
     ''' An index outside the spectrum range throws through Internal_Index.
     ''' </summary>
-    Public Property Real(index As Integer) As Double
+    Public Property Real(index As Integer) As Double Implements IVectorOfComplex.Real, IVectorOfComplex_readonly.Real
         Get
             Dim i = Internal_Index(index)
             Real = _data(i).Real
@@ -92,7 +92,7 @@ Public MustInherit Class ComplexSpectrum_base
             End If
         End Set
     End Property
-    Public Property Imaginary(index As Integer) As Double
+    Public Property Imaginary(index As Integer) As Double Implements IVectorOfComplex.Imaginary, IVectorOfComplex_readonly.Imaginary
         Get
             Dim i = Internal_Index(index)
             Imaginary = _data(i).Imaginary
@@ -108,7 +108,7 @@ Public MustInherit Class ComplexSpectrum_base
     ''' The struct is filled from the stored value. Changing the returned struct does not change the
     ''' spectrum; assign it back through the setter.
     ''' </summary>
-    Public Property Cartesian(index As Integer) As Cartesian
+    Public Property Cartesian(index As Integer) As Cartesian Implements IVectorOfComplex.Cartesian, IVectorOfComplex_readonly.Cartesian
         Get
             Dim i = Internal_Index(index)
             Dim erg As Cartesian
@@ -126,7 +126,7 @@ Public MustInherit Class ComplexSpectrum_base
     ''' <summary>
     ''' Phase comes from System.Numerics.Complex.Phase, in radians within -π to π.
     ''' </summary>
-    Public Property Polar(index As Integer) As Polar
+    Public Property Polar(index As Integer) As Polar Implements IVectorOfComplex.Polar, IVectorOfComplex_readonly.Polar
         Get
             Dim i = Internal_Index(index)
             Dim erg As Polar
@@ -143,7 +143,7 @@ Public MustInherit Class ComplexSpectrum_base
         End Set
     End Property
 
-    Public Sub SetVal(index As Integer, in_r As Double, in_i As Double)
+    Public Sub SetVal(index As Integer, in_r As Double, in_i As Double) Implements IVectorOfComplex.SetVal
         Dim i = Internal_Index(index)
         If i > 0 AndAlso i < Data.Length Then
             _data(i) = New System.Numerics.Complex(in_r, in_i)
@@ -171,6 +171,11 @@ Public MustInherit Class ComplexSpectrum_base
     Public ReadOnly Property Abscissa(index As Integer) As Double Implements IDiscreteFunctionOfComplex2D_readonly.Abscissa
         Get
             Abscissa = Frequency(index)
+        End Get
+    End Property
+    Public ReadOnly Property Ordinate(index As Integer) As Cartesian Implements IDiscreteFunctionOfComplex2D_readonly.Ordinate
+        Get
+            Return Cartesian(index)
         End Get
     End Property
 

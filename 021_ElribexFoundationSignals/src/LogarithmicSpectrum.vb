@@ -54,9 +54,9 @@ Public MustInherit Class LogarithmicSpectrum
     End Function
 
     Public MustOverride ReadOnly Property FrequencyStepType As ILogarithmicSpectrum.FrequencyStepTypes Implements ILogarithmicSpectrum.FrequencyStepType
-    Public MustOverride Function LowerFrequencyEdge(index As Integer) As Double
-    Public MustOverride Function MiddleFrequency(index As Integer) As Double
-    Public MustOverride Function UpperFrequencyEdge(index As Integer) As Double
+    Public MustOverride Function LowerFrequencyEdge(index As Integer) As Double Implements ILogarithmicSpectrum.LowerFrequencyEdge, IDiscreteFunctionOfDefinedBands_readonly.BandLowerEdge
+    Public MustOverride Function MiddleFrequency(index As Integer) As Double Implements ILogarithmicSpectrum.MiddleFrequency
+    Public MustOverride Function UpperFrequencyEdge(index As Integer) As Double Implements ILogarithmicSpectrum.UpperFrequencyEdge, IDiscreteFunctionOfDefinedBands_readonly.BandUpperEdge
 
     Protected Function CalcualateTotalFromLevels() As Double
         Return Levels.SumOfLevels(data)

@@ -29,6 +29,14 @@ Public Class PeriodicTimeSeries
     End Sub
 
     ''' <summary>
+    ''' The time signal of a single-sided spectrum (Fourier.InverseTransform): L lines give 2·(L − 1)
+    ''' samples at the spectrum's sampling rate.
+    ''' </summary>
+    Public Sub New(ByVal spectrum As ComplexFourierSpectrum)
+        MyBase.New(spectrum.SamplingRate, Fourier.InverseTransform(spectrum.Data))
+    End Sub
+
+    ''' <summary>
     ''' スペクトルを計算します．
     ''' </summary>
     Public ReadOnly Property Spectrum As ComplexFourierSpectrum

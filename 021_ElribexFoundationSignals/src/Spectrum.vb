@@ -12,8 +12,8 @@ Public MustInherit Class Spectrum
     Protected n_lines As Integer
     Protected min_i As Integer
 
-    Public MustOverride Function Frequency(index As Integer) As Double
-    Public MustOverride Function GetBand(Frequenz As Double) As Integer
+    Public MustOverride Function Frequency(index As Integer) As Double Implements ISpectrum_readonly.Frequency
+    Public MustOverride Function GetBand(Frequenz As Double) As Integer Implements ISpectrum_readonly.GetBand
 
 #Region "Constructor"
 
@@ -76,15 +76,15 @@ Public MustInherit Class Spectrum
         End Get
     End Property
 
-    Public Function Number_of_Lines() As Integer
+    Public Function Number_of_Lines() As Integer Implements ISpectrum_readonly.Number_of_Lines
         Return n_lines
     End Function
 
-    Public Overloads Function TypeOfAbscissa() As Type
-        Return GetType(PhysicalQuantities.Frequency)
+    Public Overloads Function TypeOfAbscissa() As Type Implements ISpectrum_readonly.TypeOfAbscissa
+        Return GetType(Frequency)
     End Function
 
-    Public Overridable Overloads Function TypeOfOrdinate() As Type
+    Public Overridable Overloads Function TypeOfOrdinate() As Type Implements ISpectrum_readonly.TypeOfOrdinate
         Return GetType(Number)
         'Unterklassen sollten dagegen überschreiben
     End Function
@@ -120,6 +120,10 @@ Public MustInherit Class Spectrum
     ''' <param name="target"></param>
     ''' <exception cref=""></exception>
     ''' <remarks></remarks>
+    Public Sub DeepCopyInPlace(ByVal target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
+        DeepCopyInPlace(CType(target, Spectrum))
+    End Sub
+
     Protected Sub DeepCopyInPlace(ByVal target As Spectrum) Implements IDeepCloneAndDeepCopy(Of Spectrum).DeepCopyInPlace
         ' The base has no values to copy and only checks the shape. A null target, a different
         ' line count or a different start index throws.

@@ -37,19 +37,19 @@ Public MustInherit Class TimeSeries
 
 #Region "TimeSeriesFoundationSignalInterface"
 
-    Public Overridable Overloads Function TypeOfAbscissa() As Type
-        Return GetType(PhysicalQuantities.Number)
+    Public Overridable Overloads Function TypeOfAbscissa() As Type Implements ITimeSeries.TypeOfAbscissa
+        Return GetType(Number)
     End Function
 
-    Function TypeOfOrdinate() As Type
-        Return GetType(PhysicalQuantities.Time)
+    Function TypeOfOrdinate() As Type Implements ITimeSeries.TypeOfOrdinate
+        Return GetType(Time)
     End Function
 
-    Overloads Function GetLowerBound() As Integer
+    Overloads Function GetLowerBound() As Integer Implements ITimeSeries.GetLowerBound
         Return 0
     End Function
 
-    Overloads Function GetUpperBound() As Integer
+    Overloads Function GetUpperBound() As Integer Implements ITimeSeries.GetUpperBound
         Return Count - 1
     End Function
 
@@ -74,10 +74,20 @@ Public MustInherit Class TimeSeries
             Return Val(index)
         End Get
     End Property
+    Public ReadOnly Property Ordinate(index As Integer) As Double Implements IDiscreteFunctionOfDoubles2D_readonly.Ordinate
+        Get
+            Return Val(index)
+        End Get
+    End Property
+    Public ReadOnly Property ReadonlyVal(index As Integer) As Double Implements IDiscreteFunctionOfDoubles2D.ReadonlyVal
+        Get
+            Return Val(index)
+        End Get
+    End Property
     ''' <summary>
     ''' Example: index 480 at 48000 Hz lies at 0.01 s. The index is not checked against Count.
     ''' </summary>
-    Public ReadOnly Property SampleTime(index As Integer) As Double
+    Public ReadOnly Property SampleTime(index As Integer) As Double Implements ITimeSeries.SampleTime
         Get
             If SamplingRate <> 0 Then
                 Return index / SamplingRate

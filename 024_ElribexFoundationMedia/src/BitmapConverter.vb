@@ -317,9 +317,9 @@ Public MustInherit Class BitmapConverter
       Dim PictureGfx As Graphics = Graphics.FromImage(PicBmpOut)
       ' These settings affect only this 1:1 draw. The enlargement above uses the Graphics
       ' inside GetScaledPicture.
-      PictureGfx.SmoothingMode = Drawing.Drawing2D.SmoothingMode.None
-      PictureGfx.InterpolationMode = Drawing.Drawing2D.InterpolationMode.NearestNeighbor
-      PictureGfx.CompositingQuality = Drawing.Drawing2D.CompositingQuality.HighQuality
+      PictureGfx.SmoothingMode = Drawing2D.SmoothingMode.None
+      PictureGfx.InterpolationMode = Drawing2D.InterpolationMode.NearestNeighbor
+      PictureGfx.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
 
       PictureGfx.DrawImage(CroppedPicture, 0, 0)
       PictureGfx.Dispose()

@@ -148,7 +148,7 @@ Public Class MapTile
                     ' The element holds the GZip-compressed pixels as Base64. Load reverses both
                     ' steps in the opposite order.
                     Dim tmpArray As Byte() = MemoryZipper.Zip(_image,
-                                             MemoryZipper.ZipMode.GZipStream,
+                                             MemoryZipper.ZipMode.Standard,
                                              "")
 
                     .WriteBase64(tmpArray, 0, tmpArray.Length)
@@ -233,9 +233,9 @@ Public Class MapTile
                                     Dim tmp_value As String = .Value
                                     If tmp_value <> String.Empty Then
                                         _image = MemoryZipper.UnZipToByteArray(Convert.FromBase64String(tmp_value),
-                                                                                MemoryZipper.ZipMode.GZipStream,
+                                                                                MemoryZipper.ZipMode.Standard,
                                                                                 "",
-                                                                                MemoryZipper.UnZipErrorTreatment.ThrowException)
+                                                                                MemoryZipper.UnZipErrorTreatment.ThrowExeption)
                                     End If
 
                             End Select
@@ -257,10 +257,10 @@ Public Class MapTile
     ''' Width, Height and PixelFormat must be set, through the properties or Load, and must fit the
     ''' length of the pixel data.
     ''' </summary>
-    Public Function GetImageAsBitmap() As Drawing.Bitmap
+    Public Function GetImageAsBitmap() As Bitmap
 
 
-        Dim _bm As Drawing.Bitmap = BitmapConverter.GetPictureFromPixelValueArray(_image, Width, Height, PixelFormat)
+        Dim _bm As Bitmap = BitmapConverter.GetPictureFromPixelValueArray(_image, Width, Height, PixelFormat)
 
         Return _bm
 

@@ -112,7 +112,7 @@ Public Class ScreenVideo
                 ' Converting to 32bpp ARGB gives every stored frame the same pixel format whatever
                 ' Screen used.
                 Dim bmp = Frame.BitMap.Clone(New Rectangle(New Point(0, 0), Frame.BitMap.Size), PixelFormat.Format32bppArgb)
-                Frame.CompressedData = MemoryZipper.Zip(BitmapConverter.GetPixelValuesAsIntegerArrayFromPicture(bmp), MemoryZipper.ZipMode.GZip, "")
+                Frame.CompressedData = MemoryZipper.Zip(BitmapConverter.GetPixelValuesAsIntegerArrayFromPicture(bmp), MemoryZipper.ZipMode.Standard, "")
                 Frame.Size = bmp.Size
                 Frame.PixelFormat = bmp.PixelFormat
                 Frame.BitMap = Nothing
@@ -129,7 +129,7 @@ Public Class ScreenVideo
                     ReDim PreviuosAbsoluteFrameData(Frame.BitmapData.Length - 1)
                     Frame.BitmapData.CopyTo(PreviuosAbsoluteFrameData, 0)
                     If VideoMode = VideoStoreMode.compresseddifference Then
-                        Frame.CompressedData = MemoryZipper.Zip(Frame.BitmapData, MemoryZipper.ZipMode.GZip, "")
+                        Frame.CompressedData = MemoryZipper.Zip(Frame.BitmapData, MemoryZipper.ZipMode.Standard, "")
                         Frame.BitmapData = Nothing
                     End If
                 Else
@@ -149,7 +149,7 @@ Public Class ScreenVideo
                         End If
                     Next
                     If VideoMode = VideoStoreMode.compresseddifference Then
-                        Frame.CompressedData = MemoryZipper.Zip(Frame.BitmapData, MemoryZipper.ZipMode.GZip, "")
+                        Frame.CompressedData = MemoryZipper.Zip(Frame.BitmapData, MemoryZipper.ZipMode.Standard, "")
                         Frame.BitmapData = Nothing
                     End If
                 End If
@@ -170,7 +170,7 @@ Public Class ScreenVideo
                     Return Frames(FrameNumber).BitMap
                 Case VideoStoreMode.compressed
                     Dim CurFrame = Frames(FrameNumber)
-                    Dim bmp = BitmapConverter.GetPictureFromPixelValueArray(MemoryZipper.UnZipToINT32Array(CurFrame.CompressedData, MemoryZipper.ZipMode.GZip, "", MemoryZipper.UnZipErrorTreatment.ReturnNothing), CurFrame.Size.Width, CurFrame.Size.Height, CurFrame.PixelFormat)
+                    Dim bmp = BitmapConverter.GetPictureFromPixelValueArray(MemoryZipper.UnZipToINT32Array(CurFrame.CompressedData, MemoryZipper.ZipMode.Standard, "", MemoryZipper.UnZipErrorTreatment.ReturnNothing), CurFrame.Size.Width, CurFrame.Size.Height, CurFrame.PixelFormat)
                     Return bmp
                 Case VideoStoreMode.difference, VideoStoreMode.compresseddifference
                     Dim CurFrame = Frames(FrameNumber)
@@ -180,7 +180,7 @@ Public Class ScreenVideo
                         Dim temp = Frames(0)
                         ' The first frame is unpacked only for the copy and released again
                         ' afterwards, so only the compressed form stays in memory.
-                        If VideoMode = VideoStoreMode.compresseddifference Then temp.BitmapData = MemoryZipper.UnZipToINT32Array(temp.CompressedData, MemoryZipper.ZipMode.GZip, "", MemoryZipper.UnZipErrorTreatment.ReturnNothing) 'hier gibts vorerst kuein Unzipping Fehlersuchprozess 
+                        If VideoMode = VideoStoreMode.compresseddifference Then temp.BitmapData = MemoryZipper.UnZipToINT32Array(temp.CompressedData, MemoryZipper.ZipMode.Standard, "", MemoryZipper.UnZipErrorTreatment.ReturnNothing) 'hier gibts vorerst kuein Unzipping Fehlersuchprozess 
                         ReDim PreviuosAbsoluteFrameData(temp.BitmapData.Length - 1)
                         temp.BitmapData.CopyTo(PreviuosAbsoluteFrameData, 0)
                         PreviuosAbsoluteFrameDataFrameNumber = 0
@@ -198,7 +198,7 @@ Public Class ScreenVideo
                         Next
                         PreviuosAbsoluteFrameDataFrameNumber = FrameNumber - 1
                     End If
-                    If VideoMode = VideoStoreMode.compresseddifference Then CurFrame.BitmapData = MemoryZipper.UnZipToINT32Array(CurFrame.CompressedData, MemoryZipper.ZipMode.GZip, "", MemoryZipper.UnZipErrorTreatment.ReturnNothing) 'hier gibts vorerst keinen UNzipping Fehlersuchprozess 
+                    If VideoMode = VideoStoreMode.compresseddifference Then CurFrame.BitmapData = MemoryZipper.UnZipToINT32Array(CurFrame.CompressedData, MemoryZipper.ZipMode.Standard, "", MemoryZipper.UnZipErrorTreatment.ReturnNothing) 'hier gibts vorerst keinen UNzipping Fehlersuchprozess 
                     ' Every value that is not the marker overwrites the rebuilt picture, and
                     ' marker pixels keep the earlier value.
                     For i = 0 To CurFrame.BitmapData.Length - 1

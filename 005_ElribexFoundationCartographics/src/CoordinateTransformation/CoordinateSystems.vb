@@ -1226,9 +1226,7 @@ Public Class CoordinateSystems
 #End Region
 
     ''' <summary>
-    ''' Point and result are in degrees, height in metres. Only pairs with WGS84 on one side are
-    ''' converted; for any other pair TrafoPunkt stays as newly created and gets only the degree
-    ''' conversion.
+    ''' Point and result are in degrees, height in metres. A pair without WGS84 goes through WGS84.
     ''' </summary>
     Public Shared Function ProjectSPHTransDatum(ByVal Point As GeodeticPoint, ByVal Datum As GeoDatum, ByVal DestinationDatum As GeoDatum) As GeodeticPoint
         Dim TempPoint As New GeodeticPoint
@@ -1242,6 +1240,9 @@ Public Class CoordinateSystems
             TrafoPunkt.Lat = TempPoint.Lat
             TrafoPunkt.Height = TempPoint.Height
         Else
+            If Datum <> GeoDatum.WGS84 AndAlso DestinationDatum <> GeoDatum.WGS84 Then
+                Return ProjectSPHTransDatum(ProjectSPHTransDatum(Point, Datum, GeoDatum.WGS84), GeoDatum.WGS84, DestinationDatum)
+            End If
             If Datum = GeoDatum.WGS84 Then
                 Dim System As CoordinateSystem
                 Select Case DestinationDatum

@@ -238,7 +238,7 @@ Namespace CoordinateTransformation
         '------------------------
         'IDeepCloneAndDeepCopy
         '------------------------
-        Public Sub DeepCopyInPlace(target As Object) Implements Foundation.Basics.IDeepClone.DeepCopyInPlace
+        Public Sub DeepCopyInPlace(target As Object) Implements Foundation.Basics.IDeepCloneAndDeepCopy.DeepCopyInPlace
             ' Only a PlanePoint target is accepted. Nothing or any other type throws.
             If target IsNot Nothing Then
                 If TypeOf target Is PlanePoint Then
@@ -248,11 +248,11 @@ Namespace CoordinateTransformation
             End If
             Throw Foundation.Basics.ExceptionThrower.ForcedException(Nothing)
         End Sub
-        Public Function DeepCopy() As PlanePoint Implements Foundation.Basics.IDeepCopy(Of PlanePoint).DeepCopy
+        Public Function DeepCopy() As PlanePoint Implements Foundation.Basics.IDeepCloneable(Of PlanePoint).DeepCopy
             ' The copy constructor takes the four values but not the cached geodetic point.
             Return New PlanePoint(Me)
         End Function
-        Public Sub DeepCopyInPlace(target As PlanePoint) Implements Foundation.Basics.IDeepCopyInPlace(Of PlanePoint).DeepCopyInPlace
+        Public Sub DeepCopyInPlace(target As PlanePoint) Implements Foundation.Basics.IDeepCloneAndDeepCopy(Of PlanePoint).DeepCopyInPlace
             ' A Nothing target is ignored without an error.
             If target IsNot Nothing Then
                 ' Copying through the setters also clears the target's cached geodetic point.

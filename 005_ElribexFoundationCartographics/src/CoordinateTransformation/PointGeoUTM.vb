@@ -14,7 +14,7 @@ Namespace CoordinateTransformation
         ''' the coordinates can represent Easting, Northing and Height
         ''' </summary>
         Friend dat As Datastruct
-        Public Property Easting As Double Implements IPoint_and_Vector_readonly.x
+        Public Property Easting As Double Implements IPoint_and_Vector.x, IPoint_and_Vector_readonly.x
             Get
                 Return dat.x
             End Get
@@ -22,7 +22,7 @@ Namespace CoordinateTransformation
                 dat.x = value
             End Set
         End Property
-        Public Property Northing As Double Implements IPoint_and_Vector_readonly.y
+        Public Property Northing As Double Implements IPoint_and_Vector.y, IPoint_and_Vector_readonly.y
             Get
                 Return dat.y
             End Get
@@ -30,7 +30,7 @@ Namespace CoordinateTransformation
                 dat.y = value
             End Set
         End Property
-        Public Property Height As Double Implements IPoint_and_Vector_readonly.z
+        Public Property Height As Double Implements IPoint_and_Vector.z, IPoint_and_Vector_readonly.z
             Get
                 Return dat.z
             End Get
@@ -110,7 +110,7 @@ Namespace CoordinateTransformation
         ''' Valid indices are 0 (Easting), 1 (Northing) and 2 (Height). Any other index throws in
         ''' both get and set.
         ''' </summary>
-        Public Property Val(ByVal index As Integer) As Double Implements IPoint_and_Vector.Val, IPoint_and_Vector_readonly.Val
+        Public Property Val(ByVal index As Integer) As Double Implements IPoint_and_Vector.Val
             Get
                 Select Case index
                     Case 0
@@ -139,16 +139,16 @@ Namespace CoordinateTransformation
         ''' <summary>
         ''' Always 3, because Height is counted as a coordinate even when it is NaN.
         ''' </summary>
-        Public ReadOnly Property Count As Integer Implements IPoint_and_Vector.Count, IPoint_and_Vector_readonly.Count
+        Public ReadOnly Property Count As Integer Implements IPoint_and_Vector.Count
             Get
                 Return 3
             End Get
         End Property
-        Public Function IsValid() As Boolean
+        Public Function IsValid() As Boolean Implements IPoint_base_readonly.IsValid
             Return Point_and_Vector.IsValid(Me)
         End Function
 
-        Public Overrides Function ToString() As String
+        Public Overrides Function ToString() As String Implements IPoint_and_Vector_readonly.ToString
             Return "Easting = " & Easting.ToString() & ", Northing = " & Northing.ToString() & ", H = " & Height.ToString()
         End Function
 
@@ -159,7 +159,7 @@ Namespace CoordinateTransformation
             Return Datastruct.Norm(dat)
         End Function
 
-        Public Function GetNormalizedI() As IVector Implements IPoint.GetNormalizedI
+        Public Function GetNormalizedI() As IVector Implements IPoint_and_Vector_readonly.GetNormalized
             Return New Struct.Vector(Datastruct.Normalized(dat))
         End Function
 
@@ -199,23 +199,23 @@ Namespace CoordinateTransformation
             Datastruct.DivideBy(dat, a)
         End Sub
 
-        Public Sub AddI(ByVal a As IVector_readonly) Implements IVector.AddI
+        Public Sub AddI(ByVal a As IVector_readonly) Implements IPoint_and_Vector.Add
             Datastruct.AddI(dat, a)
         End Sub
 
-        Public Sub Add(ByVal a As Struct.Vector) Implements IVector.Add
+        Public Sub Add(ByVal a As Struct.Vector)
             Datastruct.Add(dat, a.dat)
         End Sub
 
-        Public Sub SubtractI(ByVal a As IVector_readonly) Implements IVector.SubtractI
+        Public Sub SubtractI(ByVal a As IVector_readonly) Implements IPoint_and_Vector.Subtract
             Datastruct.SubtractI(dat, a)
         End Sub
 
-        Public Sub Subtract(ByVal a As Struct.Vector) Implements IVector.Subtract
+        Public Sub Subtract(ByVal a As Struct.Vector)
             Datastruct.Subtract(dat, a.dat)
         End Sub
 
-        Public Sub Translate(ByVal translation As IVector_readonly) Implements IVector.Translate
+        Public Sub Translate(ByVal translation As IVector_readonly) Implements IPoint.Translate
             dat.x -= translation.x
             dat.y -= translation.y
             dat.z -= translation.z
@@ -229,7 +229,7 @@ Namespace CoordinateTransformation
             Return Me - a
         End Function
 
-        Public Function GetPointDistanceI(ByVal point As IPoint_readonly) As Double Implements IPoint.GetPointDistanceI
+        Public Function GetPointDistanceI(ByVal point As IPoint_readonly) As Double Implements IPoint_readonly.GetPointDistance
             Return (Me - point).Norm
         End Function
 
@@ -237,49 +237,49 @@ Namespace CoordinateTransformation
             Return Datastruct.Distance(dat, point.dat)
         End Function
 
-        Public Function PlusI(ByVal a As IVector_readonly) As IPoint_and_Vector Implements IPoint.PlusI
+        Public Function PlusI(ByVal a As IVector_readonly) As IPoint_and_Vector Implements IPoint_and_Vector_readonly.Plus
             Dim Result As New PointGeoUTM
             Datastruct.PlusI(dat, a, Result.dat)
             Return Result
         End Function
 
-        Public Overloads Function Plus(ByVal a As Struct.Vector) As PointGeoUTM Implements IPoint.Plus
+        Public Overloads Function Plus(ByVal a As Struct.Vector) As PointGeoUTM
             Dim Result As PointGeoUTM
             Datastruct.Plus(dat, a.dat, Result.dat)
             Return Result
         End Function
 
-        Public Function MinusI(ByVal a As IVector_readonly) As IPoint_and_Vector Implements IPoint.MinusI
+        Public Function MinusI(ByVal a As IVector_readonly) As IPoint_and_Vector Implements IPoint_and_Vector_readonly.Minus
             Dim Result As New PointGeoUTM
             Datastruct.MinusI(dat, a, Result.dat)
             Return Result
         End Function
 
-        Public Overloads Function Minus(ByVal a As Struct.Vector) As PointGeoUTM Implements IPoint.Minus
+        Public Overloads Function Minus(ByVal a As Struct.Vector) As PointGeoUTM
             Dim Result As PointGeoUTM
             Datastruct.Minus(dat, a.dat, Result.dat)
             Return Result
         End Function
 
-        Public Function TimesI(ByVal a As Double) As Foundation.Geometry.ThreeD.IPoint_and_Vector Implements Foundation.Geometry.ThreeD.IPoint_and_Vector_readonly.TimesI
+        Public Function TimesI(ByVal a As Double) As Foundation.Geometry.ThreeD.IPoint_and_Vector Implements Foundation.Geometry.ThreeD.IPoint_and_Vector_readonly.Times
             Dim Result As New PointGeoUTM
             Datastruct.Times(a, dat, Result.dat)
             Return Result
         End Function
 
-        Public Overloads Function Times(ByVal a As Double) As PointGeoUTM Implements Foundation.Geometry.ThreeD.IPoint_and_Vector_readonly.Times
+        Public Overloads Function Times(ByVal a As Double) As PointGeoUTM
             Dim Result As PointGeoUTM
             Datastruct.Times(a, dat, Result.dat)
             Return Result
         End Function
 
-        Public Function DividedByI(ByVal a As Double) As Foundation.Geometry.ThreeD.IPoint_and_Vector Implements Foundation.Geometry.ThreeD.IPoint_and_Vector_readonly.DividedByI
+        Public Function DividedByI(ByVal a As Double) As Foundation.Geometry.ThreeD.IPoint_and_Vector Implements Foundation.Geometry.ThreeD.IPoint_and_Vector_readonly.DividedBy
             Dim Result As New PointGeoUTM
             Datastruct.DividedBy(dat, a, Result.dat)
             Return Result
         End Function
 
-        Public Overloads Function DividedBy(ByVal a As Double) As PointGeoUTM Implements Foundation.Geometry.ThreeD.IPoint_and_Vector_readonly.DividedBy
+        Public Overloads Function DividedBy(ByVal a As Double) As PointGeoUTM
             Dim Result As PointGeoUTM
             Datastruct.DividedBy(dat, a, Result.dat)
             Return Result
