@@ -13,7 +13,7 @@ Public MustInherit Class AnyTheme
 
 #Region " Allgemeine Eigenschaften "
 
-    Protected _ParentMap As Cartographics.OSM.OSMMap
+    Protected _ParentMap As OSMMap
 
     Protected _Text As String = ""
     Protected _Name As String = ""
@@ -41,7 +41,7 @@ Public MustInherit Class AnyTheme
 
 #Region " Konstruktor "
 
-    Public Sub New(ByVal Map As Cartographics.OSM.OSMMap)
+    Public Sub New(ByVal Map As OSMMap)
 
         _ParentMap = Map
         ThemeDefinitionOSMTags = New List(Of OSMTag)
@@ -327,7 +327,7 @@ Public MustInherit Class AnyTheme
 #End Region
 
 #Region " Zugehörige Karte "
-    Public ReadOnly Property Map As Cartographics.OSM.OSMMap
+    Public ReadOnly Property Map As OSMMap
         Get
             Return _ParentMap
         End Get
@@ -376,7 +376,7 @@ Public MustInherit Class AnyTheme
             ' The style is built lazily, only when none exists. The theme subclasses assign one in
             ' their constructors.
             If _DrawStyle Is Nothing Then
-                _DrawStyle = New DrawStyle(AttributeType.Both)
+                _DrawStyle = New DrawStyle(AttributeType.Line Or AttributeType.Area)
                 With _DrawStyle
                     .InitializeAreaStyle()
                     .InitializeLineStyle()

@@ -9,7 +9,7 @@ Imports Elribex.Foundation.Drawing
 Public Class CommercialAreaTheme
     Inherits AnyTheme
 
-    Public Sub New(ByVal Map As Cartographics.OSM.OSMMap)
+    Public Sub New(ByVal Map As OSMMap)
         MyBase.New(Map)
 
         ThemeDefinitionOSMTags.Add(New OSMTag(LandUseTag, "commercial"))
@@ -65,7 +65,7 @@ Public Class CommercialAreaTheme
             .LineAttribute = New LineAttribute
             With .LineAttribute
                 .Color = Color.DarkBlue
-                .Width = DrawingLineWidth.Px1
+                .Width = DrawingLineWidth._1_Pixel
                 .DashStyle = Drawing2D.DashStyle.Solid
             End With
         End With

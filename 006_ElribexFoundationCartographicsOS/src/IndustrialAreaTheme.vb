@@ -8,7 +8,7 @@ Imports Elribex.Foundation.Drawing
 Public Class IndustrialAreaTheme
     Inherits AnyTheme
 
-    Public Sub New(ByVal Map As Cartographics.OSM.OSMMap)
+    Public Sub New(ByVal Map As OSMMap)
         MyBase.New(Map)
 
         ThemeDefinitionOSMTags.Add(New OSMTag(LandUseTag, "industrial"))
@@ -66,7 +66,7 @@ Public Class IndustrialAreaTheme
             .LineAttribute = New LineAttribute
             With .LineAttribute
                 .Color = Color.Bisque
-                .Width = DrawingLineWidth.Px1
+                .Width = DrawingLineWidth._1_Pixel
                 .DashStyle = Drawing2D.DashStyle.Solid
             End With
         End With

@@ -9,7 +9,7 @@ Imports Elribex.Foundation.Drawing
 Public Class MilitaryAreaTheme
     Inherits AnyTheme
 
-    Public Sub New(ByVal Map As Cartographics.OSM.OSMMap)
+    Public Sub New(ByVal Map As OSMMap)
         MyBase.New(Map)
 
         ThemeDefinitionOSMTags.Add(New OSMTag(LandUseTag, "military"))
@@ -67,7 +67,7 @@ Public Class MilitaryAreaTheme
             .LineAttribute = New LineAttribute
             With .LineAttribute
                 .Color = Color.Magenta
-                .Width = DrawingLineWidth.Px1
+                .Width = DrawingLineWidth._1_Pixel
                 .DashStyle = Drawing2D.DashStyle.Solid
             End With
         End With

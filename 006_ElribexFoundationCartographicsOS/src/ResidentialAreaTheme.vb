@@ -8,7 +8,7 @@ Imports Elribex.Foundation.Drawing
 Public Class ResidentialAreaTheme
     Inherits AnyTheme
 
-    Public Sub New(ByVal Map As Cartographics.OSM.OSMMap)
+    Public Sub New(ByVal Map As OSMMap)
         MyBase.New(Map)
 
         ThemeDefinitionOSMTags.Add(New OSMTag(LandUseTag, "residential"))
@@ -66,7 +66,7 @@ Public Class ResidentialAreaTheme
             .LineAttribute = New LineAttribute
             With .LineAttribute
                 .Color = Color.Gray
-                .Width = DrawingLineWidth.Px1
+                .Width = DrawingLineWidth._1_Pixel
                 .DashStyle = Drawing2D.DashStyle.Solid
             End With
         End With

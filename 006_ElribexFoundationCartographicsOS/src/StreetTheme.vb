@@ -8,7 +8,7 @@ Imports Elribex.Foundation.Drawing
 Public Class StreetTheme
     Inherits AnyTheme
 
-    Public Sub New(ByVal Map As Cartographics.OSM.OSMMap)
+    Public Sub New(ByVal Map As OSMMap)
         MyBase.New(Map)
 
         ThemeDefinitionOSMTags.Add(New OSMTag(HighwayTag, "residential"))
@@ -61,7 +61,7 @@ Public Class StreetTheme
             .LineAttribute = New LineAttribute
             With .LineAttribute
                 .Color = Color.Gold
-                .Width = DrawingLineWidth.Px1
+                .Width = DrawingLineWidth._1_Pixel
                 .DashStyle = Drawing2D.DashStyle.Solid
             End With
         End With

@@ -9,7 +9,7 @@ Imports Elribex.Foundation.Drawing
 Public Class ThroughRoadTheme
     Inherits AnyTheme
 
-    Public Sub New(ByVal Map As Cartographics.OSM.OSMMap)
+    Public Sub New(ByVal Map As OSMMap)
         MyBase.New(Map)
 
         ThemeDefinitionOSMTags.Add(New OSMTag(HighwayTag, "motorway"))
@@ -64,7 +64,7 @@ Public Class ThroughRoadTheme
             .LineAttribute = New LineAttribute
             With .LineAttribute
                 .Color = Color.Yellow
-                .Width = DrawingLineWidth.Px2
+                .Width = DrawingLineWidth._2_Pixel
                 .DashStyle = Drawing2D.DashStyle.Solid
             End With
         End With

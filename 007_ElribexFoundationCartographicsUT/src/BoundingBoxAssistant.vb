@@ -18,19 +18,19 @@ Public Class BoundingBoxAssistant
             Dim geodeticBB As New BoundingBox(Of GeodeticPoint)
 
             With geodeticBB.LowerLeft
-                CoordinateSystems.ProjectUTM2SPH(utmBB.LowerLeft.Easting, utmBB.LowerLeft.Northing, utmBB.LowerLeft.Zone, .Lon, .Lat)
+                CoordinateSystems.ProjectUTM2SPH(utmBB.LowerLeft.Easting, utmBB.LowerLeft.Northing, utmBB.LowerLeft.Zone, .Lon, .Lat, GeoDatum.WGS84)
             End With
 
             With geodeticBB.LowerRight
-                CoordinateSystems.ProjectUTM2SPH(utmBB.LowerRight.Easting, utmBB.LowerRight.Northing, utmBB.LowerRight.Zone, .Lon, .Lat)
+                CoordinateSystems.ProjectUTM2SPH(utmBB.LowerRight.Easting, utmBB.LowerRight.Northing, utmBB.LowerRight.Zone, .Lon, .Lat, GeoDatum.WGS84)
             End With
 
             With geodeticBB.UpperRight
-                CoordinateSystems.ProjectUTM2SPH(utmBB.UpperRight.Easting, utmBB.UpperRight.Northing, utmBB.UpperRight.Zone, .Lon, .Lat)
+                CoordinateSystems.ProjectUTM2SPH(utmBB.UpperRight.Easting, utmBB.UpperRight.Northing, utmBB.UpperRight.Zone, .Lon, .Lat, GeoDatum.WGS84)
             End With
 
             With geodeticBB.UpperLeft
-                CoordinateSystems.ProjectUTM2SPH(utmBB.UpperLeft.Easting, utmBB.UpperLeft.Northing, utmBB.UpperLeft.Zone, .Lon, .Lat)
+                CoordinateSystems.ProjectUTM2SPH(utmBB.UpperLeft.Easting, utmBB.UpperLeft.Northing, utmBB.UpperLeft.Zone, .Lon, .Lat, GeoDatum.WGS84)
             End With
 
             If IsValidGeodeticBoundingBox(geodeticBB) Then Return geodeticBB
@@ -176,19 +176,19 @@ Public Class BoundingBoxAssistant
             Dim utmBB As New BoundingBox(Of PlanePoint)
 
             With utmBB.LowerLeft
-                CoordinateSystems.ProjectSPH2UTM(geodeticBB.LowerLeft.Lon, geodeticBB.LowerLeft.Lat, .Easting, .Northing, .Zone, zn_out:=zn)
+                CoordinateSystems.ProjectSPH2UTM(geodeticBB.LowerLeft.Lon, geodeticBB.LowerLeft.Lat, .Easting, .Northing, .Zone, GeoDatum.WGS84, zn)
             End With
 
             With utmBB.LowerRight
-                CoordinateSystems.ProjectSPH2UTM(geodeticBB.LowerRight.Lon, geodeticBB.LowerRight.Lat, .Easting, .Northing, .Zone, zn_out:=zn)
+                CoordinateSystems.ProjectSPH2UTM(geodeticBB.LowerRight.Lon, geodeticBB.LowerRight.Lat, .Easting, .Northing, .Zone, GeoDatum.WGS84, zn)
             End With
 
             With utmBB.UpperRight
-                CoordinateSystems.ProjectSPH2UTM(geodeticBB.UpperRight.Lon, geodeticBB.UpperRight.Lat, .Easting, .Northing, .Zone, zn_out:=zn)
+                CoordinateSystems.ProjectSPH2UTM(geodeticBB.UpperRight.Lon, geodeticBB.UpperRight.Lat, .Easting, .Northing, .Zone, GeoDatum.WGS84, zn)
             End With
 
             With utmBB.UpperLeft
-                CoordinateSystems.ProjectSPH2UTM(geodeticBB.UpperLeft.Lon, geodeticBB.UpperLeft.Lat, .Easting, .Northing, .Zone, zn_out:=zn)
+                CoordinateSystems.ProjectSPH2UTM(geodeticBB.UpperLeft.Lon, geodeticBB.UpperLeft.Lat, .Easting, .Northing, .Zone, GeoDatum.WGS84, zn)
             End With
 
             If IsValidUTMBoundingBox(utmBB) Then Return utmBB

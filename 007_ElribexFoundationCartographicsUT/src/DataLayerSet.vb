@@ -34,7 +34,7 @@ Public Class DataLayerSet
     Protected Friend Sub New(Optional layerSetName As String = Nothing,
                    Optional utmZone As Integer = 32,
                    Optional mapSetBb As BoundingBox(Of VectorLayerPoint) = Nothing,
-                   Optional lpp As PrecisionOfPeano = PrecisionOfPeano.PeanoPrecision10,
+                   Optional lpp As PrecisionOfPeano = PrecisionOfPeano.P0_9765625m,
                    Optional lzl As Integer = 0,
                    Optional dataLayers As List(Of DataLayer) = Nothing,
                    Optional tilePixels As Integer = 256,

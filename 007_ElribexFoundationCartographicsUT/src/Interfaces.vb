@@ -81,9 +81,9 @@ Public Class DataLayer
     Property PeanoPrecision As PrecisionOfPeano Implements IDataLayer.PeanoPrecision
     Property ZoomLevel As Integer Implements IDataLayer.ZoomLevel
     ''' <summary>
-    ''' A layer built without arguments gets PeanoPrecision10 and zoom level 0.
+    ''' A layer built without arguments gets P0_9765625m and zoom level 0.
     ''' </summary>
-    Friend Sub New(Optional pp As PrecisionOfPeano = PrecisionOfPeano.PeanoPrecision10, Optional zl As Integer = 0)
+    Friend Sub New(Optional pp As PrecisionOfPeano = PrecisionOfPeano.P0_9765625m, Optional zl As Integer = 0)
         Me.PeanoPrecision = pp
         Me.ZoomLevel = zl
     End Sub

@@ -25,11 +25,11 @@ Public Class Map
     Public Property ZoomLevel As Integer Implements IMap.ZoomLevel
 
     ''' <summary>
-    ''' Defaults are precision _8 and zoom level 0. Sections stays Nothing when no list is
+    ''' Defaults are precision P3_90625m and zoom level 0. Sections stays Nothing when no list is
     ''' passed.
     ''' </summary>
     Friend Sub New(Optional peanoMapSections As List(Of MapSection) = Nothing,
-                   Optional pp As PrecisionOfPeano = PrecisionOfPeano._8,
+                   Optional pp As PrecisionOfPeano = PrecisionOfPeano.P3_90625m,
                    Optional zl As Integer = 0)
         If peanoMapSections IsNot Nothing Then
             Sections = peanoMapSections
@@ -40,7 +40,7 @@ Public Class Map
 
     ''' <summary>
     ''' SharpSerializer needs a public parameterless constructor to rebuild instances. This one
-    ''' leaves PeanoPrecision at the enum's zero value, not _8, and ZoomLevel at 0.
+    ''' leaves PeanoPrecision at the enum's zero value, not P3_90625m, and ZoomLevel at 0.
     ''' </summary>
     Public Sub New()
     End Sub

@@ -45,7 +45,7 @@ Public MustInherit Class MapControlContentFactory(Of ContentType As MapControlCo
         If IO.Directory.Exists(pathToMapSetFolder) Then
             For Each folderString As String In IO.Directory.GetDirectories(pathToMapSetFolder, searchPattern, System.IO.SearchOption.TopDirectoryOnly)
                 Dim score As Double = 0
-                Dim mapSet As Cartographics.MapSet = DeserializeMapSet(folderString)
+                Dim mapSet As MapSet = DeserializeMapSet(folderString)
 
                 If mapSet IsNot Nothing AndAlso mapSet.Zone = selectedBoundingBox.UpperLeft.UTMZone Then
                     If Not IsNothing(mapSet) Then
@@ -100,7 +100,7 @@ Public MustInherit Class MapControlContentFactory(Of ContentType As MapControlCo
         Dim mapSets As List(Of MapSet) = New List(Of MapSet)
         If IO.Directory.Exists(pathToMapSetFolder) Then
             For Each folderPath As String In IO.Directory.GetDirectories(pathToMapSetFolder, searchPattern, System.IO.SearchOption.TopDirectoryOnly)
-                Dim mapSet As Cartographics.MapSet = DeserializeMapSet(folderPath)
+                Dim mapSet As MapSet = DeserializeMapSet(folderPath)
                 If Not IsNothing(mapSet) AndAlso (tag Is Nothing OrElse mapSet.Tags?.Contains(tag)) Then
                     mapSets.Add(mapSet)
                 End If

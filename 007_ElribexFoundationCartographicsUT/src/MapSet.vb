@@ -123,7 +123,7 @@ Public Class MapSet
                    Optional utmZone As Short = 32,
                    Optional geodeticMapSetBB As BoundingBox(Of CoordinateTransformation.GeodeticPoint) = Nothing,
                    Optional utmMapSetBB As BoundingBox(Of CoordinateTransformation.PlanePoint) = Nothing,
-                   Optional lpp As Peano.PrecisionOfPeano = Peano.PrecisionOfPeano.Level08OrMeter4,
+                   Optional lpp As Peano.PrecisionOfPeano = Peano.PrecisionOfPeano.P3_90625m,
                    Optional lzl As Integer = 0,
                    Optional peanoMaps As List(Of Map) = Nothing,
                    Optional tilePixels As Integer = 256,

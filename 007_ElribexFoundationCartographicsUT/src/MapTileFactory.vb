@@ -99,7 +99,7 @@ Public Class MapTileFactory
 			' wins. A section listed twice makes Add throw.
 			Dim loadedCharts = PcMap.PcMap.Charts.LoadCharts(Me.sourceFolder, True)
 			If Not loadedCharts Is Nothing AndAlso loadedCharts.Count > 0 Then
-				For Each ms In map.Sections
+				For Each ms As MapSection In map.Sections
 					If TypeOf ms.SourceMap Is SourceMap Then
 						Dim cm = (From c In loadedCharts Where (CType(ms.SourceMap, SourceMap)).FileName.ToLower = c.FileName.ToLower).FirstOrDefault
 						If cm IsNot Nothing Then
@@ -161,7 +161,7 @@ Public Class MapTileFactory
 		' and reused for every tile.
 		Using singleSection = New Bitmap(My.Resources.BW256, Me.pixelsOfTilePerDimension, Me.pixelsOfTilePerDimension)
 
-			sourceLock = singleSection.LockBits(New Rectangle(0, 0, Me.pixelsOfTilePerDimension, Me.pixelsOfTilePerDimension), ImageLockMode.[ReadOnly], PixelFormat.Format32bppArgb)
+			sourceLock = singleSection.LockBits(New System.Drawing.Rectangle(0, 0, Me.pixelsOfTilePerDimension, Me.pixelsOfTilePerDimension), ImageLockMode.[ReadOnly], PixelFormat.Format32bppArgb)
 			sourcePointer = sourceLock.Scan0
 			ReDim sourceContent(Math.Abs(sourceLock.Stride) * sourceLock.Height - 1)
 			Marshal.Copy(sourcePointer, sourceContent, 0, Math.Abs(sourceLock.Stride) * sourceLock.Height)
@@ -180,7 +180,7 @@ Public Class MapTileFactory
 
 								Using mapTile = New Bitmap(Me.pixelsOfTilePerDimension, Me.pixelsOfTilePerDimension, PixelFormat.Format32bppArgb)
 
-									Dim mapTileLock As BitmapData = mapTile.LockBits(New Rectangle(0, 0, Me.pixelsOfTilePerDimension, Me.pixelsOfTilePerDimension), ImageLockMode.[WriteOnly], PixelFormat.Format32bppArgb)
+									Dim mapTileLock As BitmapData = mapTile.LockBits(New System.Drawing.Rectangle(0, 0, Me.pixelsOfTilePerDimension, Me.pixelsOfTilePerDimension), ImageLockMode.[WriteOnly], PixelFormat.Format32bppArgb)
 									Dim P As IntPtr = mapTileLock.Scan0
 
 									Dim Content() As Byte
@@ -267,7 +267,7 @@ Public Class MapTileFactory
 		If background IsNot Nothing Then
 			Dim mapTile = New Bitmap(background.Width, background.Height, PixelFormat.Format32bppArgb)
 			Using canvas = System.Drawing.Graphics.FromImage(mapTile)
-				canvas.DrawImage(background, New Rectangle(0, 0, background.Width, background.Height), 0, 0,
+				canvas.DrawImage(background, New System.Drawing.Rectangle(0, 0, background.Width, background.Height), 0, 0,
 								   background.Width, background.Height, GraphicsUnit.Pixel, Me.backgroundStyleAttributes)
 			End Using
 			Return mapTile

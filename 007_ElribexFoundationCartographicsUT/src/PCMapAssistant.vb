@@ -108,10 +108,10 @@ Public NotInheritable Class PCMapAssistant
             ' Copies the first NCCL coefficients of each transform array. Every array must
             ' have at least NCCL entries, or indexing throws.
             For i As Integer = 0 To candidate.Chart.ChartHeader.Transform.NCCL - 1
-                sourceMap.CL.Add(candidate.Chart.ChartHeader.Transform.CL(i))
-                sourceMap.RP.Add(candidate.Chart.ChartHeader.Transform.RP(i))
-                sourceMap.LC.Add(candidate.Chart.ChartHeader.Transform.LC(i))
-                sourceMap.PR.Add(candidate.Chart.ChartHeader.Transform.PR(i))
+                CType(sourceMap.CL, List(Of Double)).Add(candidate.Chart.ChartHeader.Transform.CL(i))
+                CType(sourceMap.RP, List(Of Double)).Add(candidate.Chart.ChartHeader.Transform.RP(i))
+                CType(sourceMap.LC, List(Of Double)).Add(candidate.Chart.ChartHeader.Transform.LC(i))
+                CType(sourceMap.PR, List(Of Double)).Add(candidate.Chart.ChartHeader.Transform.PR(i))
             Next
             Return sourceMap
         Else
@@ -254,7 +254,7 @@ Public NotInheritable Class PCMapAssistant
                 ' In memory, Format32bppArgb stores bytes as B, G, R, A, which is the order
                 ' written below.
                 Dim bm As Bitmap = New Bitmap(previewPixelsPerDimension, previewPixelsPerDimension, Imaging.PixelFormat.Format32bppArgb)
-                Dim bmd As Imaging.BitmapData = bm.LockBits(New Rectangle(0, 0, previewPixelsPerDimension, previewPixelsPerDimension), Imaging.ImageLockMode.WriteOnly, Imaging.PixelFormat.Format32bppArgb)
+                Dim bmd As Imaging.BitmapData = bm.LockBits(New System.Drawing.Rectangle(0, 0, previewPixelsPerDimension, previewPixelsPerDimension), Imaging.ImageLockMode.WriteOnly, Imaging.PixelFormat.Format32bppArgb)
                 Dim scan As IntPtr = bmd.Scan0
                 ' For 32 bpp the stride equals width × 4, so the index formula below matches
                 ' the locked buffer.

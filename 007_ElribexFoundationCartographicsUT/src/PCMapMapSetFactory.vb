@@ -272,6 +272,7 @@ Partial Public Class PCMapMapSetFactory
                                                                         End Sub)
 
                 End If
+                Return isWritingSuccessful AndAlso bagSuccessWriting.All(Function(written) written)
             End If
         End If
         Return False

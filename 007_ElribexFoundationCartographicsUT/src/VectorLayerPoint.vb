@@ -94,7 +94,7 @@ Public Class VectorLayerPoint
 	''' arguments are then ignored. Otherwise easting, northing and zone are required, else
 	''' ArgumentNullException.
 	''' </summary>
-	Public Sub New(utmZone As Short?, geoLat As Double?, geoLong As Double?, utmEasting As Double?, utmNorthing As Double?, Optional name As String = Nothing, Optional ByVal id As System.Guid? = Nothing)
+	Public Sub New(utmZone As Short?, Optional geoLat As Double? = Nothing, Optional geoLong As Double? = Nothing, Optional utmEasting As Double? = Nothing, Optional utmNorthing As Double? = Nothing, Optional name As String = Nothing, Optional ByVal id As System.Guid? = Nothing)
 
 		If geoLat.HasValue And geoLong.HasValue And utmZone.HasValue Then
 			Me.Name = name

@@ -80,8 +80,8 @@ Namespace UTMPeanoMap
 						Next
 					End If
 
-					If mto.Areas?.Holes?.Any Then
-						For Each hole In mto.Areas.Holes
+					If mto.Areas?.InnerAreas?.Any Then
+						For Each hole In mto.Areas.InnerAreas
 							If hole?.Any Then
 
 								If IsPolygon(hole) Then
@@ -177,7 +177,7 @@ Namespace UTMPeanoMap
 
 						For i = 0 To pts.Count - 1
 
-							vlps(i) = New VectorLayerPoint(utmZone, pts(i).X, pts(i).Y)
+							vlps(i) = New VectorLayerPoint(utmZone, pts(i).Y, pts(i).X)
 
 						Next
 

@@ -26,7 +26,7 @@ Namespace Global.Elribex.Foundation.Cartographics.GeoOSMMapping
         ''' on the given WGS84 point, rotated by RotationAngle degrees. Drawing uses y upward, so
         ''' the bitmap is flipped vertically before it is returned.
         ''' </summary>
-        Public Function DrawThemesWithRotation(BitmapSize As Size, ByVal CenterPointAsLongitideLatitudeWGS84 As Location, ByVal WidthAsMeter As Double, ByVal HeightAsMeter As Double, ByVal RotationAngle As Double) As Bitmap
+        Public Function DrawThemesWithRotation(BitmapSize As System.Drawing.Size, ByVal CenterPointAsLongitideLatitudeWGS84 As Location, ByVal WidthAsMeter As Double, ByVal HeightAsMeter As Double, ByVal RotationAngle As Double) As Bitmap
 
             Dim _DrawBrush As Brush = Nothing
             Dim _DrawPen As Pen = Nothing
@@ -114,7 +114,7 @@ Namespace Global.Elribex.Foundation.Cartographics.GeoOSMMapping
         ''' Fits the region box onto the bitmap. Points are scaled as longitude and latitude
         ''' degrees, with no projection, and the north arrow is never rotated.
         ''' </summary>
-        Public Function DrawThemes(BitmapSize As Size, Region As OSMBounds) As Bitmap
+        Public Function DrawThemes(BitmapSize As System.Drawing.Size, Region As OSMBounds) As Bitmap
 
             Dim _DrawBrush As Brush = Nothing
             Dim _DrawPen As Pen = Nothing
@@ -305,7 +305,7 @@ Namespace Global.Elribex.Foundation.Cartographics.GeoOSMMapping
             Dim UTMZone As Integer = 32
             Dim myAreaScaled = New PointF(Area.Value.Count - 1) {}
             Dim myAreaUTM = New PointF(Area.Value.Count - 1) {}
-            Dim MapFromCS As New CoordinateSystem(GeoDatum.WGS84, GeoProjection.Geodaetic)
+            Dim MapFromCS As New CoordinateSystem(GeoDatum.WGS84, GeoProjection.GEO)
             Dim MapToCS As New CoordinateSystem(GeoDatum.WGS84, GeoProjection.UTM)
             ' beim ersten Mal die UTM-Coordinaten berechnen, danach immer benutzen
             Dim UTMStore As Dictionary(Of Long, PointF()) = Nothing
