@@ -35,9 +35,10 @@ Public Class IconingTests
     End Sub
 
     <Fact>
-    Public Sub CCIconResourceRendersAtTheAskedSize()
+    Public Sub LibraryResourcesRenderAtTheAskedSize()
         Dim img = Iconing.GetImageAsPNG(Elribex.Resources.External.SYVORAIcons.dia_mon_Form, New IconingSettings(24))
         Assert.Equal(New Size(24, 24), img.Size)
+        Assert.Equal(New Size(20, 20), Iconing.GetImageAsPNG(Elribex.Resources.ShoMo.Ribbon.ControlImages.Luftabsorption, New IconingSettings(20)).Size)
     End Sub
 
     <Fact>
