@@ -205,21 +205,21 @@ Public Class AirabsorptionCalculator
                             If CalcOptionISO = 0 Then ' ISO
                                 ' The factor 1000 scales the returned coefficient to the dB/km
                                 ' shown in the unit row.
-                                DataRow(index) = Format(1000 * Acoustics.Acoustics.GetAtmosphericAbsorptionCoefficientBand(Freq, Press, Hum, TempK, Acoustics.Acoustics.Bandwidth.OneThird, Acoustics.Acoustics.NormativeReference.ISO), "0.000")
+                                DataRow(index) = Format(1000 * Acoustics.Acoustics.GetAtmosphericAbsorptionCoefficientBand(Freq, Press, Hum, TempK, Acoustics.Acoustics.Bandwidth.ThirdOctave, Acoustics.Acoustics.NormativeReference.ISO9613), "0.000")
                             Else ' ANSI
-                                DataRow(index) = Format(1000 * Acoustics.Acoustics.GetAtmosphericAbsorptionCoefficientBand(Freq, Press, Hum, TempK, Acoustics.Acoustics.Bandwidth.OneThird, Acoustics.Acoustics.NormativeReference.ANSI), "0.000")
+                                DataRow(index) = Format(1000 * Acoustics.Acoustics.GetAtmosphericAbsorptionCoefficientBand(Freq, Press, Hum, TempK, Acoustics.Acoustics.Bandwidth.ThirdOctave, Acoustics.Acoustics.NormativeReference.ANSI_S26), "0.000")
                             End If
                         Case 1 ' Oktav
                             If CalcOptionISO = 0 Then ' ISO
-                                DataRow(index) = Format(1000 * Acoustics.Acoustics.GetAtmosphericAbsorptionCoefficientBand(Freq, Press, Hum, TempK, Acoustics.Acoustics.Bandwidth.OneOctave, Acoustics.Acoustics.NormativeReference.ISO), "0.000")
+                                DataRow(index) = Format(1000 * Acoustics.Acoustics.GetAtmosphericAbsorptionCoefficientBand(Freq, Press, Hum, TempK, Acoustics.Acoustics.Bandwidth.Octave, Acoustics.Acoustics.NormativeReference.ISO9613), "0.000")
                             Else ' ANSI
-                                DataRow(index) = Format(1000 * Acoustics.Acoustics.GetAtmosphericAbsorptionCoefficientBand(Freq, Press, Hum, TempK, Acoustics.Acoustics.Bandwidth.OneOctave, Acoustics.Acoustics.NormativeReference.ANSI), "0.000")
+                                DataRow(index) = Format(1000 * Acoustics.Acoustics.GetAtmosphericAbsorptionCoefficientBand(Freq, Press, Hum, TempK, Acoustics.Acoustics.Bandwidth.Octave, Acoustics.Acoustics.NormativeReference.ANSI_S26), "0.000")
                             End If
                         Case 2 ' Einzelton
                             If CalcOptionISO = 0 Then ' ISO
-                                DataRow(index) = Format(1000 * Acoustics.Acoustics.GetAtmosphericAbsorptionCoefficientBand(Freq, Press, Hum, TempK, Acoustics.Acoustics.Bandwidth.SingleTone, Acoustics.Acoustics.NormativeReference.ISO), "0.000")
+                                DataRow(index) = Format(1000 * Acoustics.Acoustics.GetAtmosphericAbsorptionCoefficientBand(Freq, Press, Hum, TempK, Acoustics.Acoustics.Bandwidth.PureTone, Acoustics.Acoustics.NormativeReference.ISO9613), "0.000")
                             Else ' ANSI
-                                DataRow(index) = Format(1000 * Acoustics.Acoustics.GetAtmosphericAbsorptionCoefficientBand(Freq, Press, Hum, TempK, Acoustics.Acoustics.Bandwidth.SingleTone, Acoustics.Acoustics.NormativeReference.ANSI), "0.000")
+                                DataRow(index) = Format(1000 * Acoustics.Acoustics.GetAtmosphericAbsorptionCoefficientBand(Freq, Press, Hum, TempK, Acoustics.Acoustics.Bandwidth.PureTone, Acoustics.Acoustics.NormativeReference.ANSI_S26), "0.000")
                             End If
                     End Select
 

@@ -126,9 +126,9 @@ Public Class AppInfo
                 InputButton1.Visibility = C1.Win.C1InputPanel.Visibility.Hidden
                 InputButton2.Visibility = C1.Win.C1InputPanel.Visibility.Hidden
                 Dim ImgBMP As System.Drawing.Bitmap =
-                    New Drawing.Bitmap(inpPanInfo.Width, inpPanInfo.Height)
+                    New System.Drawing.Bitmap(inpPanInfo.Width, inpPanInfo.Height)
                 inpPanInfo.DrawToBitmap(ImgBMP,
-                                        New Drawing.Rectangle(0, 0,
+                                        New System.Drawing.Rectangle(0, 0,
                                         inpPanInfo.Width, inpPanInfo.Height))
                 InputButton1.Visibility = C1.Win.C1InputPanel.Visibility.Visible
                 InputButton2.Visibility = C1.Win.C1InputPanel.Visibility.Visible

@@ -33,7 +33,7 @@ Public Class ApplicationForm
     ''' <summary>
     ''' Program is set before InitializeControl runs, because the About button text reads it.
     ''' </summary>
-    Public Sub New(ByVal TheProgram As Application, ByVal Optional ShowStartUpFormOnLoad As Boolean = True)
+    Public Sub New(ByVal TheProgram As Startup.Application, ByVal Optional ShowStartUpFormOnLoad As Boolean = True)
 
         ' Dieser Aufruf ist erforderlich.
         Program = TheProgram
@@ -95,7 +95,7 @@ Public Class ApplicationForm
 
     End Sub
 
-    Protected Property Program As Application
+    Protected Property Program As Startup.Application
 
     Protected Sub ShowAboutForm(ByVal sender As Object, ByVal e As System.EventArgs)
 

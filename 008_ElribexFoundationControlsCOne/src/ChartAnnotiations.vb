@@ -157,7 +157,7 @@ Public Class ChartAnnotiations
         Me.Text = "Dialog zur Bearbeitung von Kommentaren und Beschriftungen auf einem Diagramm"
         Labels = Me.chtChart.ChartLabels
         Alarms = Me.chtChart.ChartArea.PlotArea.AlarmZones
-        Dim Settings As New BitmapGenerationSettings(PredefinedColorThemeNames.WindowTitle)
+        Dim Settings As New BitmapGenerationSettings(PredefinedColorThemeNames.Preset)
         Settings.Height = 16
         Settings.Width = 16
         Labels.AutoArrangement.Method = AutoLabelArrangementMethodEnum.Adjust
@@ -556,7 +556,7 @@ Public Class ChartAnnotiations
     End Sub
 
     Private Sub ribbutLabelCCLogo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ribbutLabelCCLogo.Click
-        Dim Settings As New BitmapGenerationSettings(PredefinedColorThemeNames.WindowTitle)
+        Dim Settings As New BitmapGenerationSettings(PredefinedColorThemeNames.Preset)
         Settings.Height = 500
         Settings.Width = 500
         ' The logo is generated at 500 pixels and can be scaled down with the size boxes.

@@ -186,7 +186,7 @@ Partial Public Class ChartDialog
 
         Me.Text = "Ausgabe eines Diagramms"
 
-        Dim BMP_Settings As New Bitmaps.BitmapGenerationSettings(Elribex.Foundation.Basics.Drawing.PredefinedColorThemeNames.Standard)
+        Dim BMP_Settings As New Bitmaps.BitmapGenerationSettings(Elribex.Foundation.Basics.Drawing.PredefinedColorThemeNames.Office_Standard)
 
         ' The preview panel starts hidden while the preview button is enabled. The panel is
         ' shown only on request.
@@ -207,7 +207,7 @@ Partial Public Class ChartDialog
         CloseButton = New C1.Win.Ribbon.RibbonButton
         CloseButton.Text = "Schließen"
 
-        Dim s As New Bitmaps.BitmapGenerationSettings(Elribex.Foundation.Basics.Drawing.PredefinedColorThemeNames.Standard)
+        Dim s As New Bitmaps.BitmapGenerationSettings(Elribex.Foundation.Basics.Drawing.PredefinedColorThemeNames.Office_Standard)
         s.Height = 16
         s.Width = 16
         s.FormRotation = 270.0F

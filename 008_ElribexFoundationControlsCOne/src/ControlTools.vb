@@ -352,7 +352,7 @@ Public MustInherit Class ControlTools
       info.ControlTypeName = ic.GetType.Name
       Dim le As Integer = Len(info.ControlTypeName)
       info.ControlName = ic.Name
-      If Left(info.ControlName, le) = info.ControlTypeName Then info.Shorty = Mid(info.ControlName, le + 1)
+      If Strings.Left(info.ControlName, le) = info.ControlTypeName Then info.Shorty = Mid(info.ControlName, le + 1)
 
       ' This matches the exact runtime type name. Derived classes fall into Case Else and carry
       ' no value.
@@ -378,7 +378,7 @@ Public MustInherit Class ControlTools
       info.ControlTypeName = ic.GetType.Name
       Dim le As Integer = Len(info.ControlTypeName)
       info.ControlName = ic.Name
-      If Left(info.ControlName, le) = info.ControlTypeName Then info.Shorty = Mid(info.ControlName, le + 1)
+      If Strings.Left(info.ControlName, le) = info.ControlTypeName Then info.Shorty = Mid(info.ControlName, le + 1)
       Return info
     End If
 
@@ -387,7 +387,7 @@ Public MustInherit Class ControlTools
       info.ControlTypeName = ic.GetType.Name
       Dim le As Integer = Len(info.ControlTypeName)
       info.ControlName = ic.Name
-      If Left(info.ControlName, le) = info.ControlTypeName Then info.Shorty = Mid(info.ControlName, le + 1)
+      If Strings.Left(info.ControlName, le) = info.ControlTypeName Then info.Shorty = Mid(info.ControlName, le + 1)
 
       Select Case info.ControlTypeName
         Case "RibbonToggleButton"

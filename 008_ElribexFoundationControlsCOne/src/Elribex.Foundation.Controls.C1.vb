@@ -85,9 +85,9 @@ Public Class ChartSettings
 
         With Settings.Area
             .Forecolor = Company.Colors.DarkBlue
-            .Backcolor = Drawing.Color.Transparent
+            .Backcolor = System.Drawing.Color.Transparent
             ' Only this preset sets Backcolor2. The Word presets leave it unchanged.
-            .Backcolor2 = Drawing.Color.Transparent
+            .Backcolor2 = System.Drawing.Color.Transparent
 
             With .LegendStyle
                 .Fontcolor = Company.Colors.DarkBlue
@@ -105,7 +105,7 @@ Public Class ChartSettings
 
             ' The diagram background is opaque white here, while the plot area stays
             ' transparent.
-            .BackColor = Drawing.Color.White
+            .BackColor = System.Drawing.Color.White
             With .FooterStyle
                 .Fontcolor = Company.Colors.DarkBlue
                 .Fontname = "Arial"
@@ -135,46 +135,46 @@ Public Class ChartSettings
     Public Shared Sub ApplyElribexWordSettings(ByVal Settings As ChartSettings)
 
         With Settings.Axes.AxesSetting("X")
-            .TitelFontcolor = Drawing.Color.Black
+            .TitelFontcolor = System.Drawing.Color.Black
             .TitelFontname = "Arial"
             .TitelFontsize = 10
             .MajorTicks = ChartAxisTicks.innen
             .MinorTicks = ChartAxisTicks.innen
 
-            .MajorGridcolor = Drawing.Color.Black
-            .MinorGridcolor = Drawing.Color.Black
+            .MajorGridcolor = System.Drawing.Color.Black
+            .MinorGridcolor = System.Drawing.Color.Black
         End With
 
         With Settings.Axes.AxesSetting("Y")
-            .TitelFontcolor = Drawing.Color.Black
+            .TitelFontcolor = System.Drawing.Color.Black
             .TitelFontname = "Arial"
             .TitelFontsize = 10
 
             .MajorTicks = ChartAxisTicks.innen
             .MinorTicks = ChartAxisTicks.innen
 
-            .MajorGridcolor = Drawing.Color.Black
-            .MinorGridcolor = Drawing.Color.Black
+            .MajorGridcolor = System.Drawing.Color.Black
+            .MinorGridcolor = System.Drawing.Color.Black
         End With
 
         With Settings.Axes.AxesSetting("Y2")
-            .TitelFontcolor = Drawing.Color.Black
+            .TitelFontcolor = System.Drawing.Color.Black
             .TitelFontname = "Arial"
             .TitelFontsize = 10
 
             .MajorTicks = ChartAxisTicks.innen
             .MinorTicks = ChartAxisTicks.innen
 
-            .MajorGridcolor = Drawing.Color.Black
-            .MinorGridcolor = Drawing.Color.Black
+            .MajorGridcolor = System.Drawing.Color.Black
+            .MinorGridcolor = System.Drawing.Color.Black
         End With
 
         With Settings.Area
-            .Forecolor = Drawing.Color.Black
-            .Backcolor = Drawing.Color.Transparent
+            .Forecolor = System.Drawing.Color.Black
+            .Backcolor = System.Drawing.Color.Transparent
 
             With .LegendStyle
-                .Fontcolor = Drawing.Color.Black
+                .Fontcolor = System.Drawing.Color.Black
                 .Fontname = "Arial"
                 .Fontsize = 10
             End With
@@ -182,14 +182,14 @@ Public Class ChartSettings
 
         With Settings.Diagram
             With .HeaderStyle
-                .Fontcolor = Drawing.Color.Black
+                .Fontcolor = System.Drawing.Color.Black
                 .Fontname = "Arial"
                 .Fontsize = 10
             End With
 
-            .BackColor = Drawing.Color.Transparent
+            .BackColor = System.Drawing.Color.Transparent
             With .FooterStyle
-                .Fontcolor = Drawing.Color.Black
+                .Fontcolor = System.Drawing.Color.Black
                 .Fontname = "Arial"
                 .Fontsize = 14
             End With
@@ -213,46 +213,46 @@ Public Class ChartSettings
         Dim FontSize As Single = 10
         Dim Fontname As String = "Calibri"
         With Settings.Axes.AxesSetting("X")
-            .TitelFontcolor = Drawing.Color.Black
+            .TitelFontcolor = System.Drawing.Color.Black
             .TitelFontname = Fontname
             .TitelFontsize = FontSize
             .MajorTicks = ChartAxisTicks.innen
             .MinorTicks = ChartAxisTicks.innen
 
-            .MajorGridcolor = Drawing.Color.Black
-            .MinorGridcolor = Drawing.Color.Black
+            .MajorGridcolor = System.Drawing.Color.Black
+            .MinorGridcolor = System.Drawing.Color.Black
         End With
 
         With Settings.Axes.AxesSetting("Y")
-            .TitelFontcolor = Drawing.Color.Black
+            .TitelFontcolor = System.Drawing.Color.Black
             .TitelFontname = Fontname
             .TitelFontsize = FontSize
 
             .MajorTicks = ChartAxisTicks.innen
             .MinorTicks = ChartAxisTicks.innen
 
-            .MajorGridcolor = Drawing.Color.Black
-            .MinorGridcolor = Drawing.Color.Black
+            .MajorGridcolor = System.Drawing.Color.Black
+            .MinorGridcolor = System.Drawing.Color.Black
         End With
 
         With Settings.Axes.AxesSetting("Y2")
-            .TitelFontcolor = Drawing.Color.Black
+            .TitelFontcolor = System.Drawing.Color.Black
             .TitelFontname = Fontname
             .TitelFontsize = FontSize
 
             .MajorTicks = ChartAxisTicks.innen
             .MinorTicks = ChartAxisTicks.innen
 
-            .MajorGridcolor = Drawing.Color.Black
-            .MinorGridcolor = Drawing.Color.Black
+            .MajorGridcolor = System.Drawing.Color.Black
+            .MinorGridcolor = System.Drawing.Color.Black
         End With
 
         With Settings.Area
-            .Forecolor = Drawing.Color.Black
-            .Backcolor = Drawing.Color.Transparent
+            .Forecolor = System.Drawing.Color.Black
+            .Backcolor = System.Drawing.Color.Transparent
 
             With .LegendStyle
-                .Fontcolor = Drawing.Color.Black
+                .Fontcolor = System.Drawing.Color.Black
                 .Fontname = Fontname
                 .Fontsize = FontSize
             End With
@@ -260,7 +260,7 @@ Public Class ChartSettings
 
         With Settings.Diagram
             With .HeaderStyle
-                .Fontcolor = Drawing.Color.Black
+                .Fontcolor = System.Drawing.Color.Black
                 ' A header already below 7 pt is kept small at 6 pt; any other size takes the
                 ' preset size. For example, 5 becomes 6, and the default 24 becomes 10.
                 If .Fontsize < 7 Then
@@ -271,9 +271,9 @@ Public Class ChartSettings
                 .Fontname = Fontname
             End With
 
-            .BackColor = Drawing.Color.Transparent
+            .BackColor = System.Drawing.Color.Transparent
             With .FooterStyle
-                .Fontcolor = Drawing.Color.Black
+                .Fontcolor = System.Drawing.Color.Black
                 ' This uses the same rule as the header: below 7 pt becomes 6 pt, and anything
                 ' else becomes FontSize.
                 If .Fontsize < 7 Then
@@ -327,7 +327,7 @@ End Class
 Public Class ChartStyle
     Public Property Fontname As String = "Arial"
     Public Property Fontsize As Single = 24
-    Public Property Fontcolor As Drawing.Color = Drawing.Color.Black
+    Public Property Fontcolor As System.Drawing.Color = System.Drawing.Color.Black
 
     ''' <summary>
     ''' These repeat the property initializers with the same values. Changing a default means
@@ -335,7 +335,7 @@ Public Class ChartStyle
     ''' </summary>
     Sub New()
         Fontsize = 24
-        Fontcolor = Drawing.Color.Black
+        Fontcolor = System.Drawing.Color.Black
         Fontname = "Arial"
     End Sub
 End Class
@@ -352,20 +352,20 @@ Public Class SeriesSettings
     ''' Fehlt bei Marker!
     ''' </summary>
     ''' <returns></returns>
-    Public Property LineColor As Drawing.Color = Drawing.Color.AliceBlue
+    Public Property LineColor As System.Drawing.Color = System.Drawing.Color.AliceBlue
     Public Property LineStyle As LinePatternEnum = LinePatternEnum.Solid
     Public Property LineWidth As Integer = 1
 
     Public Property LegendLabel As String = ""
     Public Property LegendVisible As Boolean = False
 
-    Public Property SymbolColor As Drawing.Color = Drawing.Color.Bisque
+    Public Property SymbolColor As System.Drawing.Color = System.Drawing.Color.Bisque
 
     Public Property SymbolSize As Integer = 1
 
     Public Property SymbolShape As SymbolShapeEnum = SymbolShapeEnum.InvertedTri
 
-    Public Property AreaColor As Drawing.Color = Drawing.Color.BlanchedAlmond
+    Public Property AreaColor As System.Drawing.Color = System.Drawing.Color.BlanchedAlmond
 
 End Class
 
@@ -374,7 +374,7 @@ Public Class ChartDiagramSettings
     ''' <summary>
     ''' Hintergrund-Farbe
     ''' </summary>
-    Public Property BackColor As Drawing.Color = Drawing.Color.Transparent
+    Public Property BackColor As System.Drawing.Color = System.Drawing.Color.Transparent
 
     ''' <summary>
     ''' Überschrift

@@ -3,7 +3,6 @@ Option Strict On
 
 Imports Elribex.Foundation.Basics
 Imports Elribex.Foundation.Media.WAV
-Imports System.Windows.Forms
 
 
 ''' <summary>
@@ -117,10 +116,10 @@ Public MustInherit Class HelpProcessor
                     Exit Do
                 End If
 
-                ' Only the first seven characters are compared, lower-cased, so the
+                ' Only the first eight characters ("elribex.") are compared, lower-cased, so the
                 ' namespace's casing does not matter; Left returns the whole name when it is
                 ' shorter.
-                If LCase(Left(xActiveControl.GetType.FullName, 7)) <> xElribexNameSpace Then
+                If LCase(Left(xActiveControl.GetType.FullName, 8)) <> xElribexNameSpace Then
                     xActiveControl = xActiveControl.Parent
                 Else
                     xReturn = ProcessHelpOnControl(xActiveControl, GenerateHelpSupport)

@@ -10,18 +10,11 @@ Imports System.Windows.Forms
 Public Class HtmlLabel
     Inherits C1.Win.C1SuperTooltip.C1SuperLabel
 
-    Public Enum IntroControlLinkType
-        None
-        Email
-        Download
-        Url
-        Hilfe
-    End Enum
-
     Private _LinkType As IntroControlLinkType = IntroControlLinkType.None
 
     Public Sub New()
         MyBase.New()
+        InitializeComponent()
         Me.AutoSize = True
     End Sub
 

@@ -11,7 +11,7 @@ Partial Public Class PredictionFilterEdit
     ''' declared WithEvents, assigning a new filter moves the PropertyChanged and
     ''' PropertyChangeRefused handlers from the old object to the new one.
     ''' </summary>
-    Private WithEvents _PredictionFilter As New AssessmentTimeFilter(PredictionStandardFilter.all)
+    Private WithEvents _PredictionFilter As New AssessmentTimeFilter(PredictionStandardFilter.allHours)
 #End Region
 #Region "Konstruktor und Initialisierung"
     ''' <summary>
@@ -348,23 +348,23 @@ Partial Public Class PredictionFilterEdit
     ''' check boxes are updated through the filter's PropertyChanged.
     ''' </summary>
     Private Sub inpbutAll_Click(sender As Object, e As EventArgs) Handles inpbutAll.Click
-        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.all)
+        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.allHours)
     End Sub
 
     Private Sub inpbutWorkdayDay_Click(sender As Object, e As EventArgs) Handles inpbutWorkdayDay.Click
-        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.workDayDay)
+        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.WorkingdaysDay)
     End Sub
 
     Private Sub inpbutWorkDayNight_Click(sender As Object, e As EventArgs) Handles inpbutWorkDayNight.Click
-        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.workDayNight)
+        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.WorkingdaysNight)
     End Sub
 
     Private Sub inpbutSundayDay_Click(sender As Object, e As EventArgs) Handles inpbutSundayDay.Click
-        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.sundayDay)
+        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.SundaysDay)
     End Sub
 
     Private Sub inpbutSundayNight_Click(sender As Object, e As EventArgs) Handles inpbutSundayNight.Click
-        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.sundayNight)
+        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.SundaysNight)
     End Sub
 
 #End Region
@@ -518,9 +518,9 @@ Partial Public Class PredictionFilterEdit
 #End Region
 #Region "Jahreszeitvoreinstellungen"
     Private Sub inpbutAllSeasons_Click(sender As Object, e As EventArgs) Handles inpbutAllSeasons.Click
-        ' The season buttons use allMonths, not all. This is the month-group counterpart of the
+        ' The season buttons use allSeasons, not allHours. This is the month-group counterpart of the
         ' "alle Stunden einschließen" button.
-        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.allMonths)
+        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.allSeasons)
     End Sub
 
     Private Sub inpbutSpring_Click(sender As Object, e As EventArgs) Handles inpbutSpring.Click
@@ -545,11 +545,11 @@ Partial Public Class PredictionFilterEdit
     ''' live here.
     ''' </summary>
     Private Sub inpbutSensibleHoursEvening_Click(sender As Object, e As EventArgs) Handles inpbutSensibleHoursEvening.Click
-        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.sensibleHourEvening)
+        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.SensibleHoursEvening)
     End Sub
 
     Private Sub inpbutSpecialHour_Click(sender As Object, e As EventArgs) Handles inpbutSpecialHour.Click
-        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.specialHour)
+        _PredictionFilter.SetToStandardFilter(PredictionStandardFilter.SpecialHour22To23)
     End Sub
 
 

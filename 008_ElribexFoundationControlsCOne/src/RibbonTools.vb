@@ -209,12 +209,12 @@ Public MustInherit Class RibbonTools
    Public Overloads Shared Sub setRibbongroupMembersFeatures(ByVal RibbonGroup As RibbonGroup, ByVal Enabled As Boolean3, ByVal Visible As Boolean3)
       Dim RI As RibbonItem
       For Each RI In RibbonGroup.Items
-         ' IgnoreThis leaves the property untouched. Other Boolean3 members go through CBool,
+         ' Undefined leaves the property untouched. Other Boolean3 members go through CBool,
          ' so any nonzero underlying value means True.
-         If Not Enabled = Boolean3.IgnoreThis Then
+         If Not Enabled = Boolean3.Undefined Then
             RI.Enabled = CBool(Enabled)
          End If
-         If Not Visible = Boolean3.IgnoreThis Then
+         If Not Visible = Boolean3.Undefined Then
             RI.Visible = CBool(Visible)
          End If
       Next

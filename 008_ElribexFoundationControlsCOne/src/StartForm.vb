@@ -8,7 +8,7 @@ Imports Elribex.Foundation.Supplies
 Public Class StartForm
     Inherits ccBaseRibbonForm
 
-    Public Sub New(ByVal program As Application, ByVal Optional ParentWindow As Form = Nothing)
+    Public Sub New(ByVal program As Startup.Application, ByVal Optional ParentWindow As Form = Nothing)
 
         InitializeComponent()
 

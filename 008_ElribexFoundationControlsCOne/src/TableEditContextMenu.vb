@@ -198,6 +198,15 @@ Public Class TableEditContextMenu
             itemlist.add(tempItem)
             AddHandler .Click, AddressOf AutoSizeSelectedCols
         End With
+
+        tempItem = New ToolStripMenuItem
+        with tempItem
+            .Text = "Layout, Ausgabe und Sortierung ..."
+            .ToolTipText = "Öffnet den Dialog für Layout, Ausgabe und Sortierung der Tabelle"
+            .Tag = SourceGrid
+            itemlist.add(tempItem)
+            AddHandler .Click, AddressOf ShowPropertyWindow
+        End With
         return itemlist.ToArray
     End Function
 

@@ -416,7 +416,7 @@ Public Class XMLLoggerViewer
                         Add = True
                     End If
                     ' Unspecified messages are always listed, whatever the two toggles say.
-                    If msg.LogType = XMLLoggingLogType.NotSpecified Then
+                    If msg.LogType = XMLLoggingLogType.unset Then
                         Add = True
                     End If
                     If Add Then
@@ -430,7 +430,7 @@ Public Class XMLLoggerViewer
                                 objRow(ColMes.MessageType) = "Fehler"
                             Case XMLLoggingLogType.Information
                                 objRow(ColMes.MessageType) = "Info"
-                            Case XMLLoggingLogType.NotSpecified
+                            Case XMLLoggingLogType.unset
                                 objRow(ColMes.MessageType) = "?"
                         End Select
                         objRow(ColMes.Context) = msg.Context

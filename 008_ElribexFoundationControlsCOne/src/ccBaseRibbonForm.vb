@@ -675,10 +675,10 @@ Partial Public Class ccBaseRibbonForm
 
     Protected Property ToolTipsActive As Boolean
         Get
-            Return TooltipManager(Me.Ribbon)
+            Return TooltipManager.ToolTipsActive(Me.Ribbon)
         End Get
         Set(value As Boolean)
-            TooltipManager(Me.Ribbon) = value
+            TooltipManager.ToolTipsActive(Me.Ribbon) = value
         End Set
     End Property
 

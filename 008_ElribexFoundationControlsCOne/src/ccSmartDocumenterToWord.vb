@@ -12,6 +12,7 @@ Imports C1.Win.C1Chart
 Imports C1.Win.FlexChart.Axis
 Imports C1.Win.C1SplitContainer
 Imports System.IO.Path
+Imports Elribex.Foundation.Controls.COne.RibbonTools
 
 Imports Elribex.Foundation.Drawing
 Imports Elribex.Foundation.Drawing.CvImages
@@ -444,7 +445,7 @@ Public Class ccSmartDocumenterToWord
 
 							Dim i1 As Integer = aRibbonGroup.Items.IndexOf(ribbonitem)
 
-							Dim RibbonItemIcon As Drawing.Image = Word.ElribexLogo
+							Dim RibbonItemIcon As System.Drawing.Image = Word.ElribexLogo
 							Dim pic4 As RtfPicture = Nothing
 							Dim ItemTable As RtfTable = Word.Get1Row3ColTable
 							ItemTable(0, 0).Width = Word.CMToWordUnits * 1

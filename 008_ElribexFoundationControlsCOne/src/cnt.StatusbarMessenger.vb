@@ -31,7 +31,7 @@ Public Class cntStatusBarMessenger : Inherits CCBaseControl
         ' imgbutStatus, so every icon value other than None needs an entry here.
         StatusButtonImages.Add(StatusMessageIcon.Ready, imgbutReady)
         StatusButtonImages.Add(StatusMessageIcon.Busy, imgbutBusy)
-        StatusButtonImages.Add(StatusMessageIcon.Stop, imgbutStop)
+        StatusButtonImages.Add(StatusMessageIcon.StopStatus, imgbutStop)
         StatusButtonImages.Add(StatusMessageIcon.AcceptInput, imgbutAcceptInput)
         StatusButtonImages.Add(StatusMessageIcon.Error, imgbutError)
 
@@ -78,7 +78,7 @@ Public Class cntStatusBarMessenger : Inherits CCBaseControl
     End Sub
 
     Private Sub RefreshProgressbar()
-        If (CurrentMessage.Action And StatusMessageAction.BeginMessage) <> StatusMessageAction.None AndAlso _
+        If (CurrentMessage.Action And StatusMessageAction.NewMessage) <> StatusMessageAction.None AndAlso _
           CurrentMessage.Progressbar.Valid Then
             barProgress.Maximum = CurrentMessage.Progressbar.Max
             barProgress.Minimum = CurrentMessage.Progressbar.Min
@@ -86,7 +86,7 @@ Public Class cntStatusBarMessenger : Inherits CCBaseControl
             barProgress.Step = CType((barProgress.Maximum - barProgress.Minimum) / 50.0, Integer)
         End If
 
-        If (CurrentMessage.Action And StatusMessageAction.Change) <> StatusMessageAction.None Then
+        If (CurrentMessage.Action And StatusMessageAction.MessageChanged) <> StatusMessageAction.None Then
             ' If setting the value fails, the range is taken from the message again and the value
             ' set once more; a second failure is not caught.
             Try
@@ -106,9 +106,9 @@ Public Class cntStatusBarMessenger : Inherits CCBaseControl
         Select Case CurrentMessage.Cursor
             Case StatusMessageCursor.Normal
                 NewCursor = Cursors.Default
-            Case StatusMessageCursor.Hand
+            Case StatusMessageCursor.NotSet
                 NewCursor = Cursors.Default
-            Case StatusMessageCursor.Wait
+            Case StatusMessageCursor.Hourglass
                 NewCursor = Cursors.WaitCursor
             Case Else
                 NewCursor = Cursors.Default
@@ -147,10 +147,10 @@ Public Class cntStatusBarMessenger : Inherits CCBaseControl
 
             ' Action is a flag set; adding before removing means a message that both begins and
             ' ends in one call leaves the list unchanged.
-            If Meldung.Action And StatusMessageAction.BeginMessage Then
+            If Meldung.Action And StatusMessageAction.NewMessage Then
                 Status.Add(Meldung)
             End If
-            If Meldung.Action And StatusMessageAction.EndMessage OrElse
+            If Meldung.Action And StatusMessageAction.Removed OrElse
                 Meldung.InValid Then
                 Status.Remove(Meldung)
             End If

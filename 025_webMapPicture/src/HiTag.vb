@@ -752,7 +752,7 @@ Public Class HiTag
                         PictureName = UmlauteToANSI(Node.InnerText)
                         WidthO = CType(Node.Attributes.GetNamedItem("Width").InnerText, Integer)
                         HeightO = CType(Node.Attributes.GetNamedItem("Height").InnerText, Integer)
-                    Case "Legende"
+                    Case "Legend", "Legende"
                         TagLegend = New HiTagLegend
                         ' VB converts a numeric string to Boolean by value, so "0" reads as False
                         ' and any other number, including "-1", reads as True.
@@ -1050,7 +1050,7 @@ Public Class HiTag
         s = Replace(s, oa, "Ö", 1)
         s = Replace(s, oe, "ö", 1)
         s = Replace(s, ss, "ß", 1)
-        Return s
+        Return If(s, "")
     End Function
 
 

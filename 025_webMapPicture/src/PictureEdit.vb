@@ -149,8 +149,8 @@ Public Class PictureEdit
             ' renaming or moving.
             Dim Picture2 As System.Drawing.Bitmap = New System.Drawing.Bitmap(img.Width, img.Height, img.PixelFormat)
 
-            Using g As Drawing.Graphics = Drawing.Graphics.FromImage(Picture2)
-                g.DrawImage(img, New Drawing.Rectangle(New Drawing.Point(0, 0), img.Size))
+            Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(Picture2)
+                g.DrawImage(img, New System.Drawing.Rectangle(New System.Drawing.Point(0, 0), img.Size))
             End Using
 
             img.Dispose()

@@ -152,7 +152,7 @@ Partial Public Class PictureMarker
         WORDFlags.DoStartWORD = ribtogStartWord.Pressed
     End Sub
 
-    Private Sub ribchkWordShow_CheckedChanged(sender As Object, e As EventArgs) Handles ribchkNow.CheckedChanged, ribchkWordShowFilename.CheckedChanged, ribchkWordShowPicturename.CheckedChanged, ribchkWordShowLocation.CheckedChanged, ribchkWordShowEvent.CheckedChanged, ribchkWordShowPicture.CheckedChanged, ribchkWordShowMarkername.CheckedChanged, ribchkWordShowMarker.CheckedChanged
+    Private Sub ribchkWordShow_CheckedChanged(sender As Object, e As EventArgs) Handles ribchkNow.CheckedChanged, ribchkWordShowFilename.CheckedChanged, ribchkWordShowPicturename.CheckedChanged, ribchkWordShowLocation.CheckedChanged, ribchkWordShowEvent.CheckedChanged, ribchkWordShowPicture.CheckedChanged, ribchkWordShowMarkername.CheckedChanged, ribchkWordShowMarker.CheckedChanged, ribchkWordShowDate.CheckedChanged, ribchkWordShowRemark.CheckedChanged
         If InternalCall = True Then Exit Sub
         With WORDFlags
             .EventName = ribchkWordShowEvent.Checked
@@ -264,7 +264,7 @@ Partial Public Class PictureMarker
         Dim derow As Row = Nothing
         Dim glcoord As GPSLatitudeLongitude = Nothing
 
-        grdExif = grdEXIF
+        grdExif = Me.grdEXIF
         With grdExif
             ' Drawing is paused until all rows are filled, so the grid repaints once rather than
             ' once per added row.

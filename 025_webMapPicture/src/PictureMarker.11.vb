@@ -195,7 +195,7 @@ Partial Public Class PictureMarker
         InternalCall = False
 
 
-        If grdPictureList.Rows.Count > 1 Then
+        If grdPictureList.Rows.Count >= 1 Then
             grdPictureList.Row = 0
             CurrentPictureFilename = CType(grdPictureList.Rows(grdPictureList.Row).UserData, HiTag).Filename
             CurrentPicture = CType(grdPictureList.Rows(grdPictureList.Row).UserData, HiTag)

@@ -281,8 +281,8 @@ Partial Public Class PictureMarker
         SetTooltips()
         SetIcons()
 
-        RibbonTools.setRibbongroupMembersFeatures(ribgrpPicture, Boolean3.BooleanUndefined, Boolean3.BooleanUndefined)
-        RibbonTools.setRibbongroupMembersFeatures(ribgrpView, Boolean3.BooleanUndefined, Boolean3.BooleanUndefined)
+        RibbonTools.setRibbongroupMembersFeatures(ribgrpPicture, Boolean3.Undefined, Boolean3.Undefined)
+        RibbonTools.setRibbongroupMembersFeatures(ribgrpView, Boolean3.Undefined, Boolean3.Undefined)
 
         ribtogPictureVisible.Visible = True
         ribtogPictureVisible.Enabled = True

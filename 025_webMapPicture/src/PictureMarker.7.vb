@@ -33,7 +33,7 @@ Partial Public Class PictureMarker
             Dim g As Graphics = Graphics.FromImage(myBitmap)
 
             g.SmoothingMode = SmoothingMode.AntiAlias
-            g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
+            g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAliasGridFit
             g.TextContrast = 5
 
             If CurrentPicture IsNot Nothing Then

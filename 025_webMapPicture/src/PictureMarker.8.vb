@@ -21,7 +21,7 @@ Partial Public Class PictureMarker
     If InternalCall Then Return
     If CurrentPicture Is Nothing Then Return
     If CurrentMarker Is Nothing Then Return
-    CurrentMarker.MarkerPosition = MarkerPositionEN()(inpoptTextBottom.SelectedIndex)
+    CurrentMarker.MarkerPosition = ZenviTiaFactory.MarkerPositionEN()(inpoptTextBottom.SelectedIndex)
     CurrentPicture.Dirty = True
     NewMarker()
   End Sub
@@ -31,7 +31,7 @@ Partial Public Class PictureMarker
     If CurrentPicture Is Nothing Then Return
     If CurrentMarker Is Nothing Then Return
     Dim onumericBox As InputNumericBox = sender
-    If IsValueValid(onumericBox) Then
+    If ZenviTiaFactory.IsValueValid(onumericBox) Then
       CurrentMarker.FontSizePoints = onumericBox.Value
       onumericBox.Value = onumericBox.Value
       CurrentPicture.Dirty = True
@@ -52,7 +52,7 @@ Partial Public Class PictureMarker
     If InternalCall Then Return
     If CurrentMarker Is Nothing Then Return
     Dim index As Integer = inpoptCircle.SelectedIndex
-    CurrentMarker.Shape = ShapesEN()(inpoptCircle.SelectedIndex)
+    CurrentMarker.Shape = ZenviTiaFactory.ShapesEN()(inpoptCircle.SelectedIndex)
     CurrentPicture.Dirty = True
     NewMarker()
   End Sub
@@ -402,7 +402,7 @@ Partial Public Class PictureMarker
     ' The marker list is replaced, not reordered in place.
     CurrentPicture.Markers = New List(Of HiMarker)
     Dim i As Integer = 0
-    For Each Tag In SL.Values
+    For Each Tag As HiMarker In SL.Values
       i += 1
       Tag.Index = i
       CurrentPicture.Markers.Add(Tag)

@@ -23,7 +23,7 @@ Imports System.Drawing.Imaging
 Namespace Editors
 
 Partial Public Class BitmapEnhancedEditor
-    Inherits Windows.ccBaseRibbonForm
+    Inherits ccBaseRibbonForm
 
     ''' <summary>
     ''' Field initializers such as OSize and Definition run before InitializeComponent, so they see

@@ -261,12 +261,12 @@ Namespace Editors
             ' Dictionary.Add throws ArgumentException on a repeated key, so each FormEnumeration
             ' value may be listed only once.
             Link = New Dictionary(Of FormEnumeration, String)
-            Link.Add(FormEnumeration.Empty, "-")
-            Link.Add(FormEnumeration.ElribexLogo, "Elribex Logo")
-            Link.Add(FormEnumeration.CMitPfeil, "C mit Pfeil")
-            Link.Add(FormEnumeration.ElribexAvatar, "Elribex Avatar")
+            Link.Add(FormEnumeration.none, "-")
+            Link.Add(FormEnumeration.Elribex_Logo_CC, "Elribex Logo")
+            Link.Add(FormEnumeration.Elribex_C_Arrow, "C mit Pfeil")
+            Link.Add(FormEnumeration.Elribex_Avatar_Basic, "Elribex Avatar")
             Link.Add(FormEnumeration.Windrose, "Windrose")
-            Link.Add(FormEnumeration.ElribexC, "Elribex C")
+            Link.Add(FormEnumeration.Elribex_C, "Elribex C")
             Link.Add(FormEnumeration.Arrow, "Pfeil")
 
             ' The number stored with each option is its position in the combo, not the numeric

@@ -117,8 +117,8 @@ Partial Public Class BitmapEnhancedEditor
             Me.inpchkBackgroundTransparent.Checked = Definition.BackgroundTransparent
 
             ' Auflistung der Masken für die anzeigen der Farbe nach Alterative Paar aufgrund von vordefinierten Formen
-            inpchkInvertColors.Checked = Definition.ColorTransformation.HasFlag(ColorTheme.ColorThemeTransfomation.AlternatePair)
-            inpchkAlternatePair.Checked = Definition.ColorTransformation.HasFlag(ColorTheme.ColorThemeTransfomation.Dissolve)
+            inpchkInvertColors.Checked = Definition.ColorTransformation.HasFlag(ColorTheme.ColorThemeTransfomation.inverted)
+            inpchkAlternatePair.Checked = Definition.ColorTransformation.HasFlag(ColorTheme.ColorThemeTransfomation.alternate)
             'Div. Werte für die Größe
             inpnumHeight.Value = DevHeight
             inpnumWidth.Value = DevWidth
@@ -154,18 +154,18 @@ Partial Public Class BitmapEnhancedEditor
             lblBGradientColor.ForeColor = Definition.ColorTheme.GetThemeColor(Definition.BackgroundGradientColor, Definition.ColorTransformation)
 
             ' Aktualisieren der Theme Buttons in der Farbauswahl
-            RefreshThemeControl(inpbutDark1, Definition.ColorTheme.GetThemeColor(ColorMeaning.Dark1, ColorTheme.ColorThemeTransfomation.None))
-            RefreshThemeControl(inpbutBright1, Definition.ColorTheme.GetThemeColor(ColorMeaning.Bright1, ColorTheme.ColorThemeTransfomation.None))
-            RefreshThemeControl(inpbutDark2, Definition.ColorTheme.GetThemeColor(ColorMeaning.Dark2, ColorTheme.ColorThemeTransfomation.None))
-            RefreshThemeControl(inpbutBright2, Definition.ColorTheme.GetThemeColor(ColorMeaning.Bright2, ColorTheme.ColorThemeTransfomation.None))
-            RefreshThemeControl(inpbutAccent1, Definition.ColorTheme.GetThemeColor(ColorMeaning.Accent1, ColorTheme.ColorThemeTransfomation.None))
-            RefreshThemeControl(inpbutAccent2, Definition.ColorTheme.GetThemeColor(ColorMeaning.Accent2, ColorTheme.ColorThemeTransfomation.None))
-            RefreshThemeControl(inpbutAccent3, Definition.ColorTheme.GetThemeColor(ColorMeaning.Accent3, ColorTheme.ColorThemeTransfomation.None))
-            RefreshThemeControl(inpbutAccent4, Definition.ColorTheme.GetThemeColor(ColorMeaning.Accent4, ColorTheme.ColorThemeTransfomation.None))
-            RefreshThemeControl(inpbutAccent5, Definition.ColorTheme.GetThemeColor(ColorMeaning.Accent5, ColorTheme.ColorThemeTransfomation.None))
-            RefreshThemeControl(inpbutAccent6, Definition.ColorTheme.GetThemeColor(ColorMeaning.Accent6, ColorTheme.ColorThemeTransfomation.None))
-            RefreshThemeControl(inpbutHyperlink, Definition.ColorTheme.GetThemeColor(ColorMeaning.Hyperlink, ColorTheme.ColorThemeTransfomation.None))
-            RefreshThemeControl(inpbutVisitedHyperlink, Definition.ColorTheme.GetThemeColor(ColorMeaning.VisitedHyperlink, ColorTheme.ColorThemeTransfomation.None))
+            RefreshThemeControl(inpbutDark1, Definition.ColorTheme.GetThemeColor(ColorMeaning.Text_dark_1, ColorTheme.ColorThemeTransfomation.normal))
+            RefreshThemeControl(inpbutBright1, Definition.ColorTheme.GetThemeColor(ColorMeaning.Text_bright_1, ColorTheme.ColorThemeTransfomation.normal))
+            RefreshThemeControl(inpbutDark2, Definition.ColorTheme.GetThemeColor(ColorMeaning.Text_dark_2, ColorTheme.ColorThemeTransfomation.normal))
+            RefreshThemeControl(inpbutBright2, Definition.ColorTheme.GetThemeColor(ColorMeaning.Text_bright_2, ColorTheme.ColorThemeTransfomation.normal))
+            RefreshThemeControl(inpbutAccent1, Definition.ColorTheme.GetThemeColor(ColorMeaning.Accent_1, ColorTheme.ColorThemeTransfomation.normal))
+            RefreshThemeControl(inpbutAccent2, Definition.ColorTheme.GetThemeColor(ColorMeaning.Accent_2, ColorTheme.ColorThemeTransfomation.normal))
+            RefreshThemeControl(inpbutAccent3, Definition.ColorTheme.GetThemeColor(ColorMeaning.Accent_3, ColorTheme.ColorThemeTransfomation.normal))
+            RefreshThemeControl(inpbutAccent4, Definition.ColorTheme.GetThemeColor(ColorMeaning.Accent_4, ColorTheme.ColorThemeTransfomation.normal))
+            RefreshThemeControl(inpbutAccent5, Definition.ColorTheme.GetThemeColor(ColorMeaning.Accent_5, ColorTheme.ColorThemeTransfomation.normal))
+            RefreshThemeControl(inpbutAccent6, Definition.ColorTheme.GetThemeColor(ColorMeaning.Accent_6, ColorTheme.ColorThemeTransfomation.normal))
+            RefreshThemeControl(inpbutHyperlink, Definition.ColorTheme.GetThemeColor(ColorMeaning.Hyperlink, ColorTheme.ColorThemeTransfomation.normal))
+            RefreshThemeControl(inpbutVisitedHyperlink, Definition.ColorTheme.GetThemeColor(ColorMeaning.Visited_Hyperlink, ColorTheme.ColorThemeTransfomation.normal))
 
             ' Betimmungen der einzelnen PictureBoxes
             FillBitmaps(Definition)

@@ -30,19 +30,19 @@ Partial Public Class BitmapEnhancedEditor
     ' Buttons are matched by their Name, so renaming one in the designer makes its click do
     ' nothing, with no error.
     Select Case MyButCtrl.Name
-      Case "inpbutDark1" : EditThemeColor(ColorMeaning.DarkColor1)
-      Case "inpbutDark2" : EditThemeColor(ColorMeaning.DarkColor2)
-      Case "inpbutBright1" : EditThemeColor(ColorMeaning.BrightColor1)
-      Case "inpbutBright2" : EditThemeColor(ColorMeaning.BrightColor2)
-      Case "inpbutAccent1" : EditThemeColor(ColorMeaning.Accent1)
+      Case "inpbutDark1" : EditThemeColor(ColorMeaning.Text_dark_1)
+      Case "inpbutDark2" : EditThemeColor(ColorMeaning.Text_dark_2)
+      Case "inpbutBright1" : EditThemeColor(ColorMeaning.Text_bright_1)
+      Case "inpbutBright2" : EditThemeColor(ColorMeaning.Text_bright_2)
+      Case "inpbutAccent1" : EditThemeColor(ColorMeaning.Accent_1)
 
-      Case "inpbutAccent2" : EditThemeColor(ColorMeaning.Accent2)
-      Case "inpbutAccent3" : EditThemeColor(ColorMeaning.Accent3)
-      Case "inpbutAccent4" : EditThemeColor(ColorMeaning.Accent4)
-      Case "inpbutAccent5" : EditThemeColor(ColorMeaning.Accent5)
-      Case "inpbutAccent6" : EditThemeColor(ColorMeaning.Accent6)
-      Case "inpbutHyperlink" : EditThemeColor(ColorMeaning.HyperlinkColor)
-      Case "inpbutVisitedHyperlink" : EditThemeColor(ColorMeaning.VisitedHyperlinkColor)
+      Case "inpbutAccent2" : EditThemeColor(ColorMeaning.Accent_2)
+      Case "inpbutAccent3" : EditThemeColor(ColorMeaning.Accent_3)
+      Case "inpbutAccent4" : EditThemeColor(ColorMeaning.Accent_4)
+      Case "inpbutAccent5" : EditThemeColor(ColorMeaning.Accent_5)
+      Case "inpbutAccent6" : EditThemeColor(ColorMeaning.Accent_6)
+      Case "inpbutHyperlink" : EditThemeColor(ColorMeaning.Hyperlink)
+      Case "inpbutVisitedHyperlink" : EditThemeColor(ColorMeaning.Visited_Hyperlink)
     End Select
   End Sub
 
@@ -69,11 +69,11 @@ Partial Public Class BitmapEnhancedEditor
     If InternalCall Then Exit Sub
 
     If inpchkInvertColors.Checked AndAlso inpchkAlternatePair.Checked Then
-      Definition.ColorTransformation = ColorTheme.ColorThemeTransfomation.InvertAndAlternateHueAndLuminance
+      Definition.ColorTransformation = ColorTheme.ColorThemeTransfomation.inverted Or ColorTheme.ColorThemeTransfomation.alternate
     ElseIf inpchkInvertColors.Checked Then
-      Definition.ColorTransformation = ColorTheme.ColorThemeTransfomation.InvertColors
+      Definition.ColorTransformation = ColorTheme.ColorThemeTransfomation.inverted
     ElseIf inpchkAlternatePair.Checked Then
-      Definition.ColorTransformation = ColorTheme.ColorThemeTransfomation.AlternateHueAndLuminance
+      Definition.ColorTransformation = ColorTheme.ColorThemeTransfomation.alternate
     Else
       Definition.ColorTransformation = ColorTheme.ColorThemeTransfomation.Normal
     End If

@@ -170,10 +170,10 @@ Namespace Editors
             Const xmlext As String = ".xml"
             Const icoext As String = ".ico"
             Dim ZipFileName As String = ""
-            Dim codecInfo As Drawing.Imaging.ImageCodecInfo = GetEncoderInfo("image/tiff")
-            Dim saveParameters As Drawing.Imaging.EncoderParameters = Nothing
-            Dim saveParameter As Drawing.Imaging.EncoderParameter = Nothing
-            Dim ssaveParameter As Drawing.Imaging.EncoderParameter = Nothing
+            Dim codecInfo As System.Drawing.Imaging.ImageCodecInfo = GetEncoderInfo("image/tiff")
+            Dim saveParameters As System.Drawing.Imaging.EncoderParameters = Nothing
+            Dim saveParameter As System.Drawing.Imaging.EncoderParameter = Nothing
+            Dim ssaveParameter As System.Drawing.Imaging.EncoderParameter = Nothing
             Dim SaveList As New List(Of String)
             Dim singlepages As Image = Nothing
             Dim SaveFolder As String = System.IO.Path.GetTempPath
@@ -228,37 +228,37 @@ Namespace Editors
                         SaveList.Add(icoFileName)
                         OwnStream.Close()
                     End If
-                    png.Save(pngFileName, Drawing.Imaging.ImageFormat.Png)
+                    png.Save(pngFileName, System.Drawing.Imaging.ImageFormat.Png)
                     SaveList.Add(pngFileName)
                     If DoTotalImage Then
                         Dim TifFile As String = IO.Path.Combine(IO.Path.GetDirectoryName(FileName), IO.Path.GetFileNameWithoutExtension(FileName) & tifext)
-                        png.Save(tifFileName, Drawing.Imaging.ImageFormat.Tiff)
+                        png.Save(tifFileName, System.Drawing.Imaging.ImageFormat.Tiff)
 
                         ' The first frame opens the multi-page TIFF with LZW compression, and
                         ' later sizes are appended as pages. The Flush after the loop finalizes
                         ' the file, so this order must be kept.
                         If singlepages Is Nothing Then
-                            saveParameters = New Drawing.Imaging.EncoderParameters(2)
-                            saveParameter = New Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Compression, Drawing.Imaging.EncoderValue.CompressionLZW)
+                            saveParameters = New System.Drawing.Imaging.EncoderParameters(2)
+                            saveParameter = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Compression, System.Drawing.Imaging.EncoderValue.CompressionLZW)
                             singlepages = New Bitmap(tifFileName)
                             saveParameters.Param(0) = saveParameter
-                            saveParameter = New Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.SaveFlag, Drawing.Imaging.EncoderValue.MultiFrame)
+                            saveParameter = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.SaveFlag, System.Drawing.Imaging.EncoderValue.MultiFrame)
                             saveParameters.Param(1) = saveParameter
                             Try
                                 singlepages.Save(TifFile, codecInfo, saveParameters)
                             Catch
                             End Try
                         Else
-                            saveParameters = New Drawing.Imaging.EncoderParameters(2)
-                            ssaveParameter = New Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.SaveFlag, Drawing.Imaging.EncoderValue.FrameDimensionPage)
-                            Dim CompressionParameter As Drawing.Imaging.EncoderParameter = New Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Compression, Drawing.Imaging.EncoderValue.CompressionLZW)
+                            saveParameters = New System.Drawing.Imaging.EncoderParameters(2)
+                            ssaveParameter = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.SaveFlag, System.Drawing.Imaging.EncoderValue.FrameDimensionPage)
+                            Dim CompressionParameter As System.Drawing.Imaging.EncoderParameter = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Compression, System.Drawing.Imaging.EncoderValue.CompressionLZW)
                             saveParameters.Param(0) = CompressionParameter
                             saveParameters.Param(1) = ssaveParameter
                             Try
-                                singlepages.SaveAdd(Drawing.Image.FromFile(tifFileName), saveParameters)
+                                singlepages.SaveAdd(System.Drawing.Image.FromFile(tifFileName), saveParameters)
                             Catch
                             End Try
-                            Dim Count As Integer = singlepages.GetFrameCount(Drawing.Imaging.FrameDimension.Page)
+                            Dim Count As Integer = singlepages.GetFrameCount(System.Drawing.Imaging.FrameDimension.Page)
                         End If
                     End If
                     png = Nothing
@@ -307,8 +307,8 @@ Namespace Editors
             ' calls.
             If DoTotalImage Then
                 ' save any additional frames.
-                ssaveParameter = New Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.SaveFlag, Drawing.Imaging.EncoderValue.Flush)
-                saveParameters = New Drawing.Imaging.EncoderParameters(1)
+                ssaveParameter = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.SaveFlag, System.Drawing.Imaging.EncoderValue.Flush)
+                saveParameters = New System.Drawing.Imaging.EncoderParameters(1)
                 saveParameters.Param(0) = ssaveParameter
                 Try
                     singlepages.SaveAdd(saveParameters)
@@ -325,12 +325,12 @@ Namespace Editors
         ''' Returns the first installed encoder with the given MIME type, or Nothing when none
         ''' matches.
         ''' </summary>
-        Private Function GetEncoderInfo(ByVal mimeType As String) As Drawing.Imaging.ImageCodecInfo
+        Private Function GetEncoderInfo(ByVal mimeType As String) As System.Drawing.Imaging.ImageCodecInfo
 
             Dim j As Integer
-            Dim encoders() As Drawing.Imaging.ImageCodecInfo
+            Dim encoders() As System.Drawing.Imaging.ImageCodecInfo
 
-            encoders = Drawing.Imaging.ImageCodecInfo.GetImageEncoders()
+            encoders = System.Drawing.Imaging.ImageCodecInfo.GetImageEncoders()
 
             For j = 0 To encoders.Length - 1
 

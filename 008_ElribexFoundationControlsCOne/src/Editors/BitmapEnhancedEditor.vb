@@ -63,7 +63,7 @@ Partial Public Class BitmapEnhancedEditor
     ''' <summary>
     ''' Die Schriftart, die für die Symbolschrift in der XML-Datei verwendet wird.
     ''' </summary>
-    Private Symbol As System.Windows.Media.GlyphTypeface
+    Private Symbol As System.Drawing.FontFamily
 
     ''' <summary>
     ''' Legt fest, welchen Teil welcher Link in den Websites zuewist wird.

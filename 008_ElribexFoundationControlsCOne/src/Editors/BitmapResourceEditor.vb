@@ -78,10 +78,10 @@ Public Class BitmapResourceEditor
 
                 Dim s = ""
                 Dim T As ResourceType = Nothing
-                ' s and T are filled by reference. Only entries reported as EncapsulatedBitmap are
+                ' s and T are filled by reference. Only entries reported as CCIcon (vector icon XML) are
                 ' kept, and s then holds their XML.
                 Iconing.GetImageAsPNG(icon, Nothing, s, T, True)
-                If T = ResourceType.EncapsulatedBitmap Then
+                If T = ResourceType.CCIcon Then
                     Dim sXML As String = s
                     Dim NBMP As BitmapDefinition = BitmapDefinition.FromXML(sXML)
                     ' The set name is prefixed so equal entry names in both sets do not collide,

@@ -30,7 +30,7 @@ Public Class Directivity
   End Sub
 
   Private _AngleUnit As AngleUnit = AngleUnit.Radians
-  Private _ValueUnit As Basics.Measure = Basics.Measure.omni
+  Private _ValueUnit As Basics.Measure = Basics.Measure.Number
   Private _ValueCount As Integer = 0
   Private _AngleStep As Double = 0.0#
 
@@ -44,17 +44,17 @@ Public Class Directivity
       Exit Sub
     End If
 
-    _DirectivityValue(Index).Y.Value(UnitsEnum.Unknown) = Value
+    _DirectivityValue(Index).Y.Value(UnitsEnum.DefaultAndBase) = Value
 
   End Sub
   Public Function GetAngle(Index As Integer) As Double
 
-    Return _DirectivityValue(Index).X.Value(UnitsEnum.Unknown)
+    Return _DirectivityValue(Index).X.Value(UnitsEnum.DefaultAndBase)
 
   End Function
   Public Function GetValue(Index As Integer) As Double
 
-    Return _DirectivityValue(Index).Y.Value(UnitsEnum.Unknown)
+    Return _DirectivityValue(Index).Y.Value(UnitsEnum.DefaultAndBase)
 
   End Function
   Public Function GetValueObservable(Index As Integer) As PhysicalQuantities.IPhysicalQuantityOfDouble(Of PhysicalQuantities.Power)
@@ -115,8 +115,8 @@ Public Class Directivity
 
     For n As Integer = 0 To _ValueCount - 1
       _DirectivityValue(n) = New ObservablePair(Of PhysicalQuantities.Angle, PhysicalQuantities.Power)(Nothing, Nothing)
-      _DirectivityValue(n).X.Value(UnitsEnum.Unknown) = n * _AngleStep
-      _DirectivityValue(n).Y.Value(UnitsEnum.Unknown) = 1.0#
+      _DirectivityValue(n).X.Value(UnitsEnum.DefaultAndBase) = n * _AngleStep
+      _DirectivityValue(n).Y.Value(UnitsEnum.DefaultAndBase) = 1.0#
     Next
 
   End Sub
@@ -171,7 +171,7 @@ Public Class Directivity
     ' The levels alternate between variation and variation + 0.5. For example, 0.5 gives 0.5, 1.0,
     ' 0.5, 1.0, and so on.
     For i As Integer = 0 To ValueCount - 1
-      new_Directivity.GetValueObservable(i).Value(UnitsEnum.Unknown) = 0.5 * (i Mod 2) + variation
+      new_Directivity.GetValueObservable(i).Value(UnitsEnum.DefaultAndBase) = 0.5 * (i Mod 2) + variation
     Next
 
     Return new_Directivity

@@ -132,7 +132,7 @@ Partial Public Class DirectivityEditor
                 Me(myIndex) = neuItem
                 Call SelectItem(myIndex)
             Else
-                myIndex = _ItemList.Count + 1
+                myIndex = _ItemList.Add(neuItem)
                 Me(myIndex) = neuItem
                 Call SelectItem(myIndex)
             End If
@@ -143,7 +143,7 @@ Partial Public Class DirectivityEditor
 
     Public Sub SelectItem(Index As Integer)
         ' Only _SelectedItem changes here; use SelectedIndex to keep index and item in step.
-        If Not _ItemList.Items(Index) Is Nothing Then
+        If Not _ItemList.Item(Index) Is Nothing Then
             _SelectedItem = _ItemList.Item(Index)
         End If
     End Sub
@@ -167,7 +167,7 @@ Partial Public Class DirectivityEditor
         End Get
         Set(value As Directivity)
             ' Items not contained in the list are ignored and the selection stays as it was.
-            If _ItemList.Contains(value) Then
+            If _ItemList.ContainsItem(value) Then
                 _SelectedItem = value
                 _SelectedIndex = _ItemList.GetIndex(SelectedItem)
             End If

@@ -262,10 +262,10 @@ Public Class DrawStyleEditor : Inherits ccBaseRibbonForm
         ' One colour editor serves all three colour buttons. Each click loads the current colour
         ' into it before showing it.
         ColorEditor = New KnownColorEditor(CType(0, System.Drawing.KnownColor), "", False)
-        ' The dash and width editors start at Solid and DrawingLineWidth1, not at the style's
+        ' The dash and width editors start at Solid and DrawingLineWidth._1_Pixel, not at the style's
         ' values. The sample images in RefreshControls show the editor's selection.
         LineDashEditor = New LineDashEditor(System.Drawing.Drawing2D.DashStyle.Solid)
-        LineWidthEditor = New LineWidthEditor(DrawingLineWidth.DrawingLineWidth1, "")
+        LineWidthEditor = New LineWidthEditor(DrawingLineWidth._1_Pixel, "")
     End Sub
 #Region "Properties"
     ''' <summary>

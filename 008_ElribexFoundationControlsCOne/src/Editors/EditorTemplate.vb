@@ -6,6 +6,7 @@ Namespace Editors
         Overloads Shared Function DefaultEditorTemplate() As EditorTemplate
 
             Dim x = New EditorTemplate
+            x.Labeling = New Basics.Naming
 
             With x.Labeling
                 .Name = "Default-Richtcharakteristik"

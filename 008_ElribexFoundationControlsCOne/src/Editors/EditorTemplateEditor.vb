@@ -42,7 +42,7 @@ Partial Public Class EditorTemplateEditor
     End Sub
 
     Sub SelectItem(Index As Integer)
-        If _ItemList.Items(Index) IsNot Nothing Then _SelectedItem = _ItemList.Item(Index)
+        If _ItemList.Item(Index) IsNot Nothing Then _SelectedItem = _ItemList.Item(Index)
     End Sub
 
     Public Overloads Property SelectedIndex As Integer

@@ -36,6 +36,8 @@ Public Class FontEditor
         Dim Grid As C1.Win.C1FlexGrid.C1FlexGrid = Nothing
         Dim Tabcnt As Integer = 0
 
+        ' The base constructor calls this before FontEditor's controls exist; New calls it again after InitializeComponent.
+        If tabSymbols Is Nothing Then Return
         MyBase.InitializeControl()
         InternalCall = True
         TabDirty = New Dictionary(Of Integer, Boolean)

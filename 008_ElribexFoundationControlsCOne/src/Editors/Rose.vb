@@ -16,7 +16,7 @@ Namespace Editors
         Private _SectorCount As Integer = 0
         Private _RoseData(,) As Double
         Private _AnnulusStep As IPhysicalQuantityOfDoublePresentation_Number
-        Private _RoseDataUnit As Measure = Measure.Rohdaten
+        Private _RoseDataUnit As Measure = Measure.Number
         Private _AnnulusUnitString As String = "m"
         Private _Rotation As Double = 0.0
         Private _ReversedRevolution As Boolean
@@ -39,8 +39,8 @@ Namespace Editors
 
         Public Sub New(AnnulusCount As Integer, SectorCount As Integer,
                        Optional AnnulusValueName As String = "Rosenwert", Optional AnnulusValue As Double = 1,
-                       Optional AnnulusValueUnit As Measure = Measure.Rohdaten,
-                       Optional RoseDataUnit As Measure = Measure.Rohdaten,
+                       Optional AnnulusValueUnit As Measure = Measure.Number,
+                       Optional RoseDataUnit As Measure = Measure.Number,
                        Optional RotationAngle As Double = 0.0, Optional ReversedRevolution As Boolean = False)
 
             ' With a count of zero or less nothing is set: both counts stay 0 and the data array
@@ -223,8 +223,8 @@ Namespace Editors
         Overloads Shared Function DefaultNoiseRose() As Rose
 
             ' 10 rings of 12 sectors. The ring step is named "Pegel" with value 200 in
-            ' Measure.Terzen, and cell data is in Measure.Pegel.
-            Dim x = New Rose(10, 12, "Pegel", 200, Measure.Terzen, Measure.Pegel)
+            ' Measure.Frequency, and cell data is in Measure.Level.
+            Dim x = New Rose(10, 12, "Pegel", 200, Measure.Frequency, Measure.Level)
             x.Labeling = New Naming
 
             With x.Labeling

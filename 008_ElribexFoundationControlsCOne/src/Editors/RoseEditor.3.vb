@@ -541,7 +541,7 @@ Partial Public Class RoseEditor
             For i As Integer = 0 To _selectedItem.AnnulusCount - 1
                 r0 = .Rows(i + 2)
                 For k As Integer = 0 To _selectedItem.SectorCount - 1
-                    r0(k + 1) = Format(_selectedItem.Item(i, k), _formatRoseData)
+                    r0(k + 1) = Format(_selectedItem(i, k), _formatRoseData)
                 Next k
             Next i
 
@@ -674,7 +674,7 @@ Partial Public Class RoseEditor
                                 ' The colour depends on the current min and max, so
                                 ' ScaleColorSystem or ConsolidateColorSystem must run before the
                                 ' chart is rebuilt.
-                                Dim c As Color = ColorScales.GetColor(_selectedItem.Item(i, k), _selectedColorScale, _colorScaleMin, _colorScaleMax)
+                                Dim c As Color = ColorScales.GetColor(_selectedItem(i, k), _selectedColorScale, _colorScaleMin, _colorScaleMax)
                                 .Label = ""
                                 .LegendEntry = False
                                 .AutoEnumerate = True

@@ -1,7 +1,7 @@
 Namespace Editors
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Class SimplePointEdit
-    Inherits Global.Elribex.Foundation.Controls.COne.Editors.ccBaseRibbonForm
+    Inherits Global.Elribex.Foundation.Controls.COne.ccBaseRibbonForm
 
     'Das Formular überschreibt den Löschvorgang, um die Komponentenliste zu bereinigen.
     <System.Diagnostics.DebuggerNonUserCode()> _

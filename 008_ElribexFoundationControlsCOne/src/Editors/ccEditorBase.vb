@@ -30,7 +30,7 @@ Partial Public Class ccEditorBase
   ''' Program is assigned before InitializeControl runs, because the About caption reads
   ''' Program.ProductName while the ribbon is being built.
   ''' </summary>
-  Sub New(TheProgram As Application, Optional ShowStartUpFormOnLoad As Boolean = True)
+  Sub New(TheProgram As Startup.Application, Optional ShowStartUpFormOnLoad As Boolean = True)
 
     ' Dieser Aufruf ist für den Designer erforderlich.
     Program = TheProgram
@@ -95,16 +95,16 @@ Partial Public Class ccEditorBase
 
   End Sub
 
-  Private _Program As Application
+  Private _Program As Startup.Application
   ''' <summary>
   ''' The About caption is fixed when the ribbon is built, so setting Program later does not change
   ''' it.
   ''' </summary>
-  Protected Property Program() As Application
+  Protected Property Program() As Startup.Application
     Get
       Return _Program
     End Get
-    Set(TheProgram As Application)
+    Set(TheProgram As Startup.Application)
       _Program = TheProgram
     End Set
   End Property

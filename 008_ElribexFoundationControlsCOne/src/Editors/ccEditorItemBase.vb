@@ -1,5 +1,6 @@
 Imports Elribex.Foundation.Basics
 Imports Elribex.Foundation.Drawing
+Imports Elribex.Foundation.Supplies
 
 Namespace Editors
 

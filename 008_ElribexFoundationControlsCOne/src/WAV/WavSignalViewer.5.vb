@@ -362,7 +362,7 @@ Partial Public Class WavSignalViewer
     ''' </summary>
     Private Sub inpbutResetTrigger_Click(sender As Object, e As EventArgs) Handles inpbutResetTrigger.Click
         'Trigger auf 0 , Dauer auf alle Zeiten
-        WAV.Retrigger(0, WAV.OrigDuration, 1, 0, Weighting:=FrequencyWeighting.Z)
+        WAV.Retrigger(0, WAV.OrigDuration, 1, 0, AcuWeighthing:=FrequencyWeighting.Z)
         ConsolidateSignals(WAV)
         ReEvalResults = True
         RefreshControls()

@@ -7,7 +7,7 @@ Namespace WAV
 ''' </summary>
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class WavSignalViewer
-    Inherits Elribex.Foundation.Controls.ccBaseRibbonForm
+    Inherits ccBaseRibbonForm
 
     'Wird vom Windows Form-Designer benötigt.
     Private components As System.ComponentModel.IContainer

@@ -54,7 +54,7 @@ Public Class FileSelectSpecial
         Dim Row As Row = Nothing
 
         Dim FileList As List(Of String) =
-            System.IO.Directory.GetFiles(Folder, _Extension, IO.SearchOption.TopDirectoryOnly).ToList()
+            System.IO.Directory.GetFiles(Folder, "*" & _Extension, IO.SearchOption.TopDirectoryOnly).ToList()
 
         Row = grdFiles.Rows.Add
         Row.IsNode = True

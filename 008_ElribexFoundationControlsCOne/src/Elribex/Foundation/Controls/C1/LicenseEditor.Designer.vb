@@ -1,5 +1,5 @@
 Imports Elribex.Foundation.Controls.COne
-Namespace Global.Elribex.Foundation.Controls.C1
+Namespace Global.Elribex.Foundation.Controls.COne
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class LicenseEditor
     Inherits Global.System.Windows.Forms.Form

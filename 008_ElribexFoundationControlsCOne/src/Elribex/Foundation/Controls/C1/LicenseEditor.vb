@@ -1,5 +1,5 @@
 Imports Elribex.Foundation.Controls.COne
-Namespace Global.Elribex.Foundation.Controls.C1
+Namespace Global.Elribex.Foundation.Controls.COne
 Public Class LicenseEditor
 
     Private _License As New Elribex.Foundation.Basics.License

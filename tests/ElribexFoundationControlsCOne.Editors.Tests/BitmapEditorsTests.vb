@@ -1,0 +1,44 @@
+Imports System.Drawing
+Imports System.Windows.Forms
+Imports Elribex.Foundation.Controls.COne.Editors
+Imports Xunit
+
+Public Class BitmapEditorsTests
+
+    Private Shared Function Inked(B As Bitmap) As Integer
+        Dim N As Integer = 0
+        For x As Integer = 0 To B.Width - 1
+            For y As Integer = 0 To B.Height - 1
+                If B.GetPixel(x, y).A > 0 Then N += 1
+            Next
+        Next
+        Return N
+    End Function
+
+    <Fact>
+    Public Sub AddingAFormDrawsItInThePreviews()
+        Using E As New BitmapEnhancedEditor()
+            E.Show()
+            Pump()
+            Click(E, E.ribbutAddForm)
+            Dim B As New Bitmap(E.pic48.Width, E.pic48.Height)
+            E.pic48.DrawToBitmap(B, New Rectangle(0, 0, B.Width, B.Height))
+            Assert.NotNull(E.pic48.Image)
+            Assert.True(Inked(CType(E.pic48.Image, Bitmap)) > 0)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResourcePickerListsTheVectorIconsAndReturnsTheChosenOne()
+        Using E As New BitmapResourceEditor()
+            E.Show()
+            Pump()
+            Assert.True(E.lstViewItem.Items.Count > 0)
+            E.lstViewItem.Items(0).Selected = True
+            Raise(E.lstViewItem, "OnDoubleClick", EventArgs.Empty)
+            Assert.False(E.Visible)
+            Assert.NotNull(E.SelectedItem)
+        End Using
+    End Sub
+
+End Class

@@ -1,0 +1,54 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Elribex.Foundation.Controls.COne.WAV
+Imports Xunit
+
+Public Class WavTests
+
+    <Fact>
+    Public Sub TestSignalShowsItsLevelsInTheChannelResults()
+        Using V As New WavViewer()
+            V.Show()
+            Pump()
+            ' Default test signal: a sine of 1 Pa amplitude, 100 Hz, 1 s at 20000 samples per second.
+            Click(V, V.inpbutAddTestSignal)
+            Pump()
+            Dim Viewer As WavSignalViewer = All(V).OfType(Of WavSignalViewer).Last
+            If Not Viewer.inpchkViewLevelResults.Checked Then Click(Viewer, Viewer.inpchkViewLevelResults)
+            Dim Grid As C1.Win.C1FlexGrid.C1FlexGrid = Viewer.grdResult
+            ' Two header rows, then the signal's row: name, weighting, Fmax, Smax, peak level.
+            Assert.Equal("S1", CStr(Grid(2, 1)))
+            Assert.Equal("Z", CStr(Grid(2, 2)))
+            ' Peak 1 Pa is 20 log10(1 / 20 µPa) = 94.0 dB.
+            Assert.Equal("94.0", CStr(Grid(2, 5)))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A 16-bit stereo file: the signal of the chosen track, one sample per frame, at the file's rate.
+    ''' </summary>
+    <Fact>
+    Public Sub WavFileTrackIsReadSampleByFrame()
+        Dim F As String = Path.Combine(Path.GetTempPath, "editors-test.wav")
+        Using W As New BinaryWriter(File.Create(F))
+            Dim Frames As Integer = 8
+            W.Write("RIFF".ToCharArray) : W.Write(36 + Frames * 4) : W.Write("WAVE".ToCharArray)
+            W.Write("fmt ".ToCharArray) : W.Write(16) : W.Write(CShort(1)) : W.Write(CShort(2)) : W.Write(8000) : W.Write(8000 * 4) : W.Write(CShort(4)) : W.Write(CShort(16))
+            W.Write("data".ToCharArray) : W.Write(Frames * 4)
+            For i As Integer = 0 To Frames - 1
+                W.Write(CShort(i * 1000)) : W.Write(CShort(-16384))
+            Next
+        End Using
+        Dim Left As New WAVSignal(F, WavChannel.WavCH1, OscarChannel.CH1)
+        Dim Right As New WAVSignal(F, WavChannel.WavCH2, OscarChannel.CH2)
+        Assert.True(Left.Valid)
+        Assert.Equal(8000, Left.OrigSamplingRate)
+        Assert.Equal(8, Left.OrigSampleCount)
+        Assert.Equal(3000 / 32768.0, Left.OrigSamples(3), 9)
+        Assert.Equal(-0.5, Right.OrigSamples(5), 9)
+        Assert.Equal(5 / 8000.0, Right.OrigTimeBase(5), 9)
+        Assert.False(New WAVSignal(Path.GetTempFileName, WavChannel.WavCH1, OscarChannel.CH1).Valid)
+        File.Delete(F)
+    End Sub
+
+End Class
