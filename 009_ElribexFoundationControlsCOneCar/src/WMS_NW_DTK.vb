@@ -2,7 +2,7 @@ Imports System.Globalization
 Imports GMap.NET
 Imports GMap.NET.MapProviders
 Public Class WMS_NW_DTK
-	Inherits GMapProvider
+	Inherits MapProviders.GMapProvider
 	Implements IMapProvider
 
 	''' <summary>
@@ -12,7 +12,7 @@ Public Class WMS_NW_DTK
 	''' </summary>
 	Shared Sub New()
 		Dim fi = GetType(GMapProviders).GetField("DbHash", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
-		Dim db = DirectCast(fi.GetValue(Instance), Dictionary(Of Integer, GMapProvider))
+		Dim db = DirectCast(fi.GetValue(Instance), Dictionary(Of Integer, MapProviders.GMapProvider))
 		db.Add(Instance.DbId, Instance)
 		Instance.ActiveLayers = New List(Of String) From {"nw_dtk_sw"}
 	End Sub
@@ -36,11 +36,11 @@ Public Class WMS_NW_DTK
 		End Get
 	End Property
 
-	Private _overlays As GMapProvider()
-	Public Overrides ReadOnly Property Overlays() As GMapProvider()
+	Private _overlays As MapProviders.GMapProvider()
+	Public Overrides ReadOnly Property Overlays() As MapProviders.GMapProvider()
 		Get
 			If _overlays Is Nothing Then
-				_overlays = New GMapProvider() {Me}
+				_overlays = New MapProviders.GMapProvider() {Me}
 			End If
 
 			Return _overlays

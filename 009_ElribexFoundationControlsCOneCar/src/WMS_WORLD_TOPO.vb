@@ -3,7 +3,7 @@ Imports GMap.NET
 Imports GMap.NET.MapProviders
 
 Public Class WMS_WORLD_TOPO
-	Inherits GMapProvider
+	Inherits MapProviders.GMapProvider
 	Implements IMapProvider
 
 	''' <summary>
@@ -12,7 +12,7 @@ Public Class WMS_WORLD_TOPO
 	''' </summary>
 	Shared Sub New()
 		Dim fi = GetType(GMapProviders).GetField("DbHash", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
-		Dim db = DirectCast(fi.GetValue(Instance), Dictionary(Of Integer, GMapProvider))
+		Dim db = DirectCast(fi.GetValue(Instance), Dictionary(Of Integer, MapProviders.GMapProvider))
 		db.Add(Instance.DbId, Instance)
 		' AvailableLayers builds a new list on each call, so later edits to the active list
 		' leave AvailableLayers unchanged.
@@ -46,13 +46,13 @@ Public Class WMS_WORLD_TOPO
 		MaxZoom = 20
 	End Sub
 
-	Private overlaysField() As GMapProvider
+	Private overlaysField() As MapProviders.GMapProvider
 
-	Private _overlays As GMapProvider()
-	Public Overrides ReadOnly Property Overlays() As GMapProvider()
+	Private _overlays As MapProviders.GMapProvider()
+	Public Overrides ReadOnly Property Overlays() As MapProviders.GMapProvider()
 		Get
 			If _overlays Is Nothing Then
-				_overlays = New GMapProvider() {Me}
+				_overlays = New MapProviders.GMapProvider() {Me}
 			End If
 
 			Return _overlays

@@ -1090,7 +1090,7 @@ namespace C1.Win.C1Chart
             return bmp;
         }
         /// <summary>Puts a picture of the chart on the clipboard.</summary>
-        public void SaveImage(ImageFormat format, Size size) { using (var bmp = Render(size)) Clipboard.SetImage(bmp); }
+        public void SaveImage(ImageFormat format, Size size) { Clipboard.SetImage(Render(size)); }
         public void SaveImage(string fileName, ImageFormat format, Size size) { using (var bmp = Render(size)) bmp.Save(fileName, format); }
         public void SaveImage(Stream stream, ImageFormat format, Size size) { using (var bmp = Render(size)) bmp.Save(stream, format); }
         public Image GetImage(ImageFormat format, Size size) { return Render(size); }

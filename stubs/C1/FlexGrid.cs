@@ -133,11 +133,13 @@ namespace C1.Win.C1FlexGrid
         /// <summary>A copy of the set values (drawing and queries make these, so it tells the grid nothing).</summary>
         internal CellStyle Clone(CellStyle parent)
         {
-            var c = new CellStyle(Name, parent, null);
-            c.ParseString(BuildString());
-            c.Grid = Grid;
+            var c = (CellStyle)MemberwiseClone();
+            c.Parent = parent;
+            if (_border != null) c._border = Copy(_border);
             return c;
         }
+        /// <summary>Sets the alignment of a style made for drawing, without redrawing the grid.</summary>
+        internal CellStyle Aligned(TextAlignEnum a) { _align = a; return this; }
     }
 
     public class CellStyleCollection : IEnumerable<CellStyle>
@@ -183,11 +185,11 @@ namespace C1.Win.C1FlexGrid
     }
 
     /// <summary>A cell block from (r1, c1) to (r2, c2).</summary>
-    public class CellRange
+    /// <summary>A value: a default (or New) range has no grid and is not valid.</summary>
+    public struct CellRange
     {
         internal C1FlexGrid Grid;
-        public CellRange() { r1 = c1 = r2 = c2 = -1; }
-        internal CellRange(C1FlexGrid grid, int row1, int col1, int row2, int col2) { Grid = grid; r1 = row1; c1 = col1; r2 = row2; c2 = col2; }
+        internal CellRange(C1FlexGrid grid, int row1, int col1, int row2, int col2) : this() { Grid = grid; r1 = row1; c1 = col1; r2 = row2; c2 = col2; }
         public int r1 { get; set; }
         public int c1 { get; set; }
         public int r2 { get; set; }
@@ -210,7 +212,8 @@ namespace C1.Win.C1FlexGrid
             {
                 if (!IsValid) return null;
                 var s = Grid.GetCellStyle(TopRow, LeftCol);
-                bool shared = s != null && Enumerable.Range(TopRow, BottomRow - TopRow + 1).All(r => Enumerable.Range(LeftCol, RightCol - LeftCol + 1).All(c => Grid.GetCellStyle(r, c) == s));
+                var me = this;
+                bool shared = s != null && Enumerable.Range(TopRow, BottomRow - TopRow + 1).All(r => Enumerable.Range(me.LeftCol, me.RightCol - me.LeftCol + 1).All(c => me.Grid.GetCellStyle(r, c) == s));
                 if (!shared || s.Name == null || !s.Name.StartsWith("Range(")) s = Grid.Styles.Add($"Range({TopRow},{LeftCol},{BottomRow},{RightCol})#{Guid.NewGuid():N}", Grid.GetCellStyleDisplay(TopRow, LeftCol));
                 for (int r = TopRow; r <= BottomRow; r++) for (int c = LeftCol; c <= RightCol; c++) Grid.SetCellStyle(r, c, s);
                 return s;
@@ -234,7 +237,7 @@ namespace C1.Win.C1FlexGrid
         public int Add(CellRange range) { _list.Add(range); _grid.Invalidate(); return _list.Count - 1; }
         public void Remove(CellRange range) { _list.Remove(range); _grid.Invalidate(); }
         public void Clear() { _list.Clear(); _grid.Invalidate(); }
-        internal CellRange Find(int row, int col) { return _list.LastOrDefault(r => r.Contains(row, col)); }
+        internal CellRange? Find(int row, int col) { return _list.Where(r => r.Contains(row, col)).Cast<CellRange?>().LastOrDefault(); }
         public IEnumerator<CellRange> GetEnumerator() { return _list.GetEnumerator(); }
         IEnumerator IEnumerable.GetEnumerator() { return GetEnumerator(); }
     }
@@ -501,7 +504,7 @@ namespace C1.Win.C1FlexGrid
         internal CellStyle ColumnStyle(Column c, bool fixedCell)
         {
             var s = (fixedCell ? Styles.Fixed : c.Style ?? Styles.Normal).Clone(fixedCell ? Styles.Fixed : c.Style ?? Styles.Normal);
-            if (fixedCell ? c.HasAlignFixed : c.HasAlign) s.TextAlign = fixedCell ? c.TextAlignFixed : c.TextAlign;
+            if (fixedCell ? c.HasAlignFixed : c.HasAlign) s.Aligned(fixedCell ? c.TextAlignFixed : c.TextAlign);
             return s;
         }
         /// <summary>The style a cell is drawn with: its own, else its row's, else its column's, else Normal or Fixed.</summary>
@@ -513,10 +516,10 @@ namespace C1.Win.C1FlexGrid
             var s = own.Clone(own);
             if (own == c.Style || own == Styles.Normal || own == Styles.Fixed)
             {
-                if (fix && c.HasAlignFixed) s.TextAlign = c.TextAlignFixed;
-                else if (!fix && c.HasAlign) s.TextAlign = c.TextAlign;
-                if (r.HasAlign && !fix) s.TextAlign = r.TextAlign;
-                if (r.HasAlignFixed && fix) s.TextAlign = r.TextAlignFixed;
+                if (fix && c.HasAlignFixed) s.Aligned(c.TextAlignFixed);
+                else if (!fix && c.HasAlign) s.Aligned(c.TextAlign);
+                if (r.HasAlign && !fix) s.Aligned(r.TextAlign);
+                if (r.HasAlignFixed && fix) s.Aligned(r.TextAlignFixed);
             }
             return s;
         }
@@ -526,7 +529,7 @@ namespace C1.Win.C1FlexGrid
         public CellRange GetMergedRange(int row, int col)
         {
             var allow = row < Rows.Fixed ? AllowMergingFixed : AllowMerging;
-            if (allow != AllowMergingEnum.None) { var m = MergedRanges.Find(row, col); if (m != null) return new CellRange(this, m.TopRow, m.LeftCol, m.BottomRow, m.RightCol); }
+            if (allow != AllowMergingEnum.None) { var m = MergedRanges.Find(row, col); if (m.HasValue) return new CellRange(this, m.Value.TopRow, m.Value.LeftCol, m.Value.BottomRow, m.Value.RightCol); }
             return GetCellRange(row, col);
         }
 
@@ -696,7 +699,8 @@ namespace C1.Win.C1FlexGrid
         {
             if (!_redraw) return;
             int w = Cols.Where(c => c.Visible).Sum(c => c.WidthDisplay), h = Rows.Where(r => r.IsVisible).Sum(r => r.HeightDisplay);
-            AutoScrollMinSize = new Size((_scrollBars & ScrollBars.Horizontal) != 0 ? w : 0, (_scrollBars & ScrollBars.Vertical) != 0 ? h : 0);
+            var min = new Size((_scrollBars & ScrollBars.Horizontal) != 0 ? w : 0, (_scrollBars & ScrollBars.Vertical) != 0 ? h : 0);
+            if (min != AutoScrollMinSize) AutoScrollMinSize = min;
         }
 
         /// <summary>Scrolls so that a cell is in view.</summary>
@@ -936,7 +940,7 @@ namespace C1.Win.C1FlexGrid
                                 var m = GetMergedRange(r, c);
                                 if (!m.IsSingleCell)
                                 {
-                                    if (drawnMerges.Add(MergedRanges.Find(r, c)))
+                                    if (drawnMerges.Add(MergedRanges.Find(r, c).Value))
                                     {
                                         var a = GetCellRect(m.TopRow, m.LeftCol); var b = GetCellRect(m.BottomRow, m.RightCol);
                                         DrawCell(g, m.TopRow, m.LeftCol, Rectangle.FromLTRB(a.Left, a.Top, b.Right, b.Bottom), highlight && sel.Contains(m.TopRow, m.LeftCol) && m.TopRow >= Rows.Fixed && m.LeftCol >= Cols.Fixed);

@@ -58,7 +58,8 @@ namespace C1.Win.C1InputPanel
         private string _text = "";
         private bool _enabled = true;
         private Visibility _visibility;
-        private int _width = -1, _height = -1, _elementWidth = -1, _elementHeight = -1;
+        private int _width = -1, _height = -1, _elementHeight = -1;
+        internal int _elementWidth = -1;
         private BreakType _break;
         private Font _font;
         private Color _foreColor = Color.Empty;
@@ -85,7 +86,8 @@ namespace C1.Win.C1InputPanel
         public Visibility Visibility { get { return _visibility; } set { _visibility = value; Relayout(); } }
         public int Width { get { return _width; } set { _width = value; Relayout(); } }
         public int Height { get { return _height; } set { _height = value; Relayout(); } }
-        public int ElementWidth { get { return _elementWidth; } set { _elementWidth = value; Relayout(); } }
+        /// <summary>The width the element is shown in: as set, else the item's Width, else its control's.</summary>
+        public int ElementWidth { get { return _elementWidth > 0 ? _elementWidth : _width > 0 ? _width : ItemControl != null ? ItemControl.Width : 0; } set { _elementWidth = value; Relayout(); } }
         public int ElementHeight { get { return _elementHeight; } set { _elementHeight = value; Relayout(); } }
         public BreakType Break { get { return _break; } set { _break = value; Relayout(); } }
         public Font Font { get { return _font ?? InputPanel?.Font ?? Control.DefaultFont; } set { _font = value; SyncNow(); } }
@@ -124,9 +126,30 @@ namespace C1.Win.C1InputPanel
         internal void RaiseClick() { OnClick(EventArgs.Empty); }
 
         /// <summary>The value a data binding reads and writes (the text, or the value of value items).</summary>
-        public virtual object BoundValue { get { return Text; } set { Text = value == null || value is DBNull ? "" : Convert.ToString(value); } }
+        public object BoundValue { get { return GetBoundValue(); } set { _pushing = true; try { SetBoundValue(value); } finally { _pushing = false; } } }
+        internal virtual object GetBoundValue() { return Text; }
+        internal virtual void SetBoundValue(object value) { Text = value == null || value is DBNull ? "" : Convert.ToString(value); }
+        private bool _pushing;
         public event EventHandler BoundValueChanged;
-        protected void OnBoundValueChanged() { BoundValueChanged?.Invoke(this, EventArgs.Empty); }
+        /// <summary>A change of the value (not one the binding itself makes) is written to the bound data at once.</summary>
+        protected void OnBoundValueChanged()
+        {
+            BoundValueChanged?.Invoke(this, EventArgs.Empty);
+            if (!_pushing && _bindings != null) foreach (Binding b in _bindings) if (b.IsBinding) b.WriteValue();
+        }
+        /// <summary>Attaches the bindings not yet bound (the panel now has its binding context); those bound to
+        /// the panel's old data source move to the new one.</summary>
+        internal void Rebind(object oldSource, object newSource)
+        {
+            if (_bindings == null) return;
+            foreach (var b in _bindings.Cast<Binding>().ToList())
+            {
+                bool move = oldSource != null && newSource != null && b.DataSource == oldSource;
+                if (!move && b.IsBinding) continue;
+                _bindings.Remove(b);
+                _bindings.Add(move ? new Binding(b.PropertyName, newSource, b.BindingMemberInfo.BindingMember, b.FormattingEnabled, b.DataSourceUpdateMode, b.NullValue, b.FormatString, b.FormatInfo) : b);
+            }
+        }
 
         // Data binding as the designer sets it up.
         public ControlBindingsCollection DataBindings { get { return _bindings ?? (_bindings = new ControlBindingsCollection(this)); } }
@@ -346,7 +369,8 @@ namespace C1.Win.C1InputPanel
             catch (FormatException) { s = v.ToString("F" + Math.Max(0, _decimals)); }
             return string.IsNullOrEmpty(CurrencySymbol) || s.Contains(CurrencySymbol) ? s : s + " " + CurrencySymbol;
         }
-        public override object BoundValue { get { return _isNull ? (object)DBNull.Value : _value; } set { if (value == null || value is DBNull) ValueIsNull = true; else Value = Convert.ToDecimal(value); } }
+        internal override object GetBoundValue() { return _isNull ? (object)DBNull.Value : _value; }
+        internal override void SetBoundValue(object value) { if (value == null || value is DBNull) ValueIsNull = true; else Value = Convert.ToDecimal(value); }
         public event EventHandler ValueChanged;
         public event SpinButtonClickEventHandler SpinButtonClick;
         internal void OnSpin(bool up) { SpinButtonClick?.Invoke(this, new SpinButtonClickEventArgs(up)); }
@@ -379,7 +403,8 @@ namespace C1.Win.C1InputPanel
         private bool _checked;
         public InputCheckBox() : base(BreakType.Row) { }
         public bool Checked { get { return _checked; } set { if (_checked != value) { _checked = value; SyncNow(); OnBoundValueChanged(); if (!Quiet) CheckedChanged?.Invoke(this, EventArgs.Empty); } } }
-        public override object BoundValue { get { return _checked; } set { Checked = value != null && !(value is DBNull) && Convert.ToBoolean(value); } }
+        internal override object GetBoundValue() { return _checked; }
+        internal override void SetBoundValue(object value) { Checked = value != null && !(value is DBNull) && Convert.ToBoolean(value); }
         public CheckState CheckState { get { return _checked ? CheckState.Checked : CheckState.Unchecked; } set { Checked = value != CheckState.Unchecked; } }
         public event EventHandler CheckedChanged;
         internal override Control CreateControl()
@@ -559,7 +584,8 @@ namespace C1.Win.C1InputPanel
         private bool _syncing;
         public InputDatePicker() : base(BreakType.None) { }
         public DateTime Value { get { return _value; } set { if (_value != value) { _value = value; SyncNow(); OnBoundValueChanged(); if (!Quiet) ValueChanged?.Invoke(this, EventArgs.Empty); } } }
-        public override object BoundValue { get { return _value; } set { if (value != null && !(value is DBNull)) Value = Convert.ToDateTime(value); } }
+        internal override object GetBoundValue() { return _value; }
+        internal override void SetBoundValue(object value) { if (value != null && !(value is DBNull)) Value = Convert.ToDateTime(value); }
         public event EventHandler ValueChanged;
         internal override Control CreateControl()
         {
@@ -833,7 +859,12 @@ namespace C1.Win.C1InputPanel
         public float DesignScaleFactor { get; set; } = 1f;
         public VisualStyle VisualStyle { get; set; }
         public TextRenderingHint TextRenderingHint { get; set; }
-        public object DataSource { get; set; }
+        private object _dataSource;
+        /// <summary>The data the items' bindings read; setting it moves the bindings made to the old source.</summary>
+        public object DataSource { get { return _dataSource; } set { var old = _dataSource; _dataSource = value; RebindItems(old, value); } }
+        private void RebindItems(object oldSource, object newSource) { foreach (var i in AllItems().ToList()) i.Rebind(oldSource, newSource); }
+        protected override void OnBindingContextChanged(EventArgs e) { base.OnBindingContextChanged(e); RebindItems(null, null); }
+        protected override void OnParentChanged(EventArgs e) { base.OnParentChanged(e); RebindItems(null, null); }
         public Size ChildSpacing { get; set; } = new Size(4, 4);
         public int GroupIndent { get; set; } = 8;
         public int BorderThickness { get; set; } = 1;
@@ -859,7 +890,7 @@ namespace C1.Win.C1InputPanel
             _layoutPending = true;
             BeginInvoke((Action)ArrangeItems);
         }
-        protected override void OnHandleCreated(EventArgs e) { base.OnHandleCreated(e); ArrangeItems(); }
+        protected override void OnHandleCreated(EventArgs e) { base.OnHandleCreated(e); RebindItems(null, null); ArrangeItems(); }
         protected override void OnResize(EventArgs e) { base.OnResize(e); RequestLayout(); }
 
         /// <summary>Places the items' controls: Break None keeps the row, Row starts a new row, Column a new
@@ -898,7 +929,7 @@ namespace C1.Win.C1InputPanel
                     continue;
                 }
                 var def = item.DefaultSize(c);
-                int w = item.Width > 0 ? item.Width : item.ElementWidth > 0 ? item.ElementWidth : def.Width;
+                int w = item.Width > 0 ? item.Width : item._elementWidth > 0 ? item._elementWidth : def.Width;
                 int h = item.Height > 0 ? item.Height : item.ElementHeight > 0 ? item.ElementHeight : def.Height;
                 if (item is InputSeparator && item.Break != BreakType.Column && item.Width <= 0) w = Math.Max(2, left + width - x);
                 c.SetBounds(x + item.Padding.Left, rowY + item.Padding.Top, Math.Max(1, w), Math.Max(1, h));

@@ -412,8 +412,9 @@ namespace C1.Win.Ribbon
         public string Format { get; set; } = "";
         public string CurrencySymbol { get; set; } = "";
         public ContextMenuStrip ContextMenuStrip { get; set; }
-        public decimal Minimum { get { return _min; } set { _min = value; Sync(); } }
-        public decimal Maximum { get { return _max; } set { _max = value; Sync(); } }
+        /// <summary>A new limit moves the value into the range (raising no event).</summary>
+        public decimal Minimum { get { return _min; } set { _min = value; _max = Math.Max(_max, value); _value = Math.Max(_value, value); Sync(); } }
+        public decimal Maximum { get { return _max; } set { _max = value; _min = Math.Min(_min, value); _value = Math.Min(_value, value); Sync(); } }
         public decimal Increment { get { return _inc; } set { _inc = value; Sync(); } }
         public int DecimalPlaces { get { return _decimals; } set { _decimals = value; Sync(); } }
         public decimal Value
@@ -424,7 +425,7 @@ namespace C1.Win.Ribbon
         public override string Text
         {
             get { return _value.ToString("F" + Math.Max(0, _decimals)) + CurrencySymbol; }
-            set { decimal d; if (decimal.TryParse((value ?? "").Replace(CurrencySymbol ?? "", "").Trim(), out d)) Value = d; }
+            set { decimal d; if (decimal.TryParse(string.IsNullOrEmpty(CurrencySymbol) ? (value ?? "").Trim() : (value ?? "").Replace(CurrencySymbol, "").Trim(), out d)) Value = d; }
         }
         public event EventHandler ValueChanged;
         internal override Control CreateEditor()

@@ -256,7 +256,7 @@ Partial Public Class AreaDigitizer
                 ' differ from the zone-32 values used for area and length.
                 Dim _Zone As Integer = Elribex.Foundation.Cartographics.Cartographics.GetUTMZone(P.Lng)
                 Dim geo As New GeodeticPoint(P.Lng, P.Lat, 0.0)
-                Dim pla As PlanePoint = CoordinateSystems.ProjectSPH2UTM(geo, GeoDatum.WGS_84, CShort(_Zone))
+                Dim pla As PlanePoint = CoordinateSystems.ProjectSPH2UTM(geo, GeoDatum.WGS84, CShort(_Zone))
 
                 ribtxtLatitude1.Text = Format(P.Lat, "0.00000") & " °"
                 ribtxtLongitude1.Text = Format(P.Lng, "0.00000") & " °"
@@ -264,7 +264,7 @@ Partial Public Class AreaDigitizer
                 ribtxtEasting1.Text = Format(pla.Easting, "0.0") & " m"
                 ribtxtNorthing1.Text = Format(pla.Northing, "0.0") & " m"
 
-                ribtxtUTMMessage1.Text = Replace(CoordinateSystems.ProjectUTM2UTMREF(pla.x, pla.y, CShort(_Zone), GeoDatum.WGS_84, 5, True), " ", "")
+                ribtxtUTMMessage1.Text = Replace(CoordinateSystems.ProjectUTM2UTMREF(pla.x, pla.y, CShort(_Zone), GeoDatum.WGS84, 5, True), " ", "")
             End If
 
             Select Case Mode
@@ -1067,7 +1067,7 @@ Partial Public Class AreaDigitizer
         Dim P = gmapMAP.FromLocalToLatLng(aP.X, aP.Y)
         Dim _Zone As Integer = Elribex.Foundation.Cartographics.Cartographics.GetUTMZone(P.Lng)
         Dim geo As New GeodeticPoint(P.Lng, P.Lat, 0.0)
-        Dim pla As PlanePoint = CoordinateSystems.ProjectSPH2UTM(geo, GeoDatum.WGS_84, CShort(_Zone))
+        Dim pla As PlanePoint = CoordinateSystems.ProjectSPH2UTM(geo, GeoDatum.WGS84, CShort(_Zone))
 
         ribtxtLatitude.Text = Format(P.Lat, "0.00000") & " °"
         ribtxtLongitude.Text = Format(P.Lng, "0.00000") & " °"
@@ -1075,16 +1075,16 @@ Partial Public Class AreaDigitizer
         ribtxtEasting.Text = Format(pla.Easting, "0.0") & " m"
         ribtxtNorthing.Text = Format(pla.Northing, "0.0") & " m"
 
-        ribtxtUTMMessage.Text = Replace(CoordinateSystems.ProjectUTM2UTMREF(pla.x, pla.y, CShort(_Zone), GeoDatum.WGS_84, 5, True), " ", "")
+        ribtxtUTMMessage.Text = Replace(CoordinateSystems.ProjectUTM2UTMREF(pla.x, pla.y, CShort(_Zone), GeoDatum.WGS84, 5, True), " ", "")
 
         If Not ReferencePoint.IsEmpty Then
             ' Both the reference point and the cursor are projected into the cursor's zone, so
             ' their differences are in metres of one grid.
             Dim geoR As New GeodeticPoint(ReferencePoint.Lng, ReferencePoint.Lat)
-            Dim plaR As PlanePoint = CoordinateSystems.ProjectSPH2UTM(geoR, GeoDatum.WGS_84, CShort(_Zone))
+            Dim plaR As PlanePoint = CoordinateSystems.ProjectSPH2UTM(geoR, GeoDatum.WGS84, CShort(_Zone))
 
             Dim geoC As New GeodeticPoint(P.Lng, P.Lat)
-            Dim plaC As PlanePoint = CoordinateSystems.ProjectSPH2UTM(geoC, GeoDatum.WGS_84, CShort(_Zone))
+            Dim plaC As PlanePoint = CoordinateSystems.ProjectSPH2UTM(geoC, GeoDatum.WGS84, CShort(_Zone))
 
             ribtxtDistanceReReferenceX.Text = Format(plaC.x - plaR.x, "0.0") & " m"
             ribtxtDistanceReReferenceY.Text = Format(plaC.y - plaR.y, "0.0") & " m"
@@ -1364,8 +1364,8 @@ Partial Public Class AreaDigitizer
         Dim aPoints As New List(Of PlanePoint)
         For Each P In Points
             Dim geo As New GeodeticPoint(P.Lng, P.Lat, H)
-            Dim pla As PlanePoint = CoordinateSystems.ProjectSPH2UTM(geo, GeoDatum.WGS_84, _Zone)
-            Dim L As New Location(P.Lng, P.Lat, H, _Zone, GeoProjection.UTM, GeoDatum.WGS_84)
+            Dim pla As PlanePoint = CoordinateSystems.ProjectSPH2UTM(geo, GeoDatum.WGS84, _Zone)
+            Dim L As New Location(P.Lng, P.Lat, H, _Zone, GeoProjection.UTM, GeoDatum.WGS84)
             ' Easting and northing are rounded to whole metres. Math.Round without a mode rounds
             ' halves to even.
             pla.Northing = Math.Round(pla.Northing, 0)
@@ -1470,7 +1470,7 @@ Partial Public Class AreaDigitizer
             ' Parses the grid reference into zone, easting and northing, which are then converted
             ' back to latitude and longitude.
             CoordinateSystems.ProjectUTMREF2UTM(UTMMessage, Easting, Northing, Zone, True)
-            Dim sph As GeodeticPoint = CoordinateSystems.ProjectUTM2SPH(New PlanePoint(Zone, Easting, Northing), GeoDatum.WGS_84)
+            Dim sph As GeodeticPoint = CoordinateSystems.ProjectUTM2SPH(New PlanePoint(Zone, Easting, Northing), GeoDatum.WGS84)
             Dim gp As New GMap.NET.PointLatLng(sph.Lat, sph.Lon)
             Dim Punkte() As GMap.NET.PointLatLng
             Punkte = CurrentArea.Points.ToArray
@@ -1557,8 +1557,8 @@ Partial Public Class AreaDigitizer
     Private Function getCardinalDirectionInUTM(ByVal P1 As GMap.NET.PointLatLng, ByVal P2 As GMap.NET.PointLatLng) As Double
         Dim geoPoint1 As New GeodeticPoint(P1.Lng, P1.Lat, 0.0)
         Dim geoPoint2 As New GeodeticPoint(P2.Lng, P2.Lat, 0.0)
-        Dim Pla1 = CoordinateSystems.ProjectSPH2UTM(geoPoint1, GeoDatum.WGS_84, 0)
-        Dim Pla2 = CoordinateSystems.ProjectSPH2UTM(geoPoint2, GeoDatum.WGS_84, 0)
+        Dim Pla1 = CoordinateSystems.ProjectSPH2UTM(geoPoint1, GeoDatum.WGS84, 0)
+        Dim Pla2 = CoordinateSystems.ProjectSPH2UTM(geoPoint2, GeoDatum.WGS84, 0)
 
         Dim dx As Double = Pla2.x - Pla1.x
         Dim dy As Double = Pla2.y - Pla1.y

@@ -579,13 +579,13 @@ Public Class OSMMapSettingsEditor
                     Case 0
                         _Map.NorthArrow = NorthArrowPosition.None
                     Case 1
-                        _Map.NorthArrow = NorthArrowPosition.UpperLeft
+                        _Map.NorthArrow = NorthArrowPosition.UL
                     Case 2
-                        _Map.NorthArrow = NorthArrowPosition.LowerLeft
+                        _Map.NorthArrow = NorthArrowPosition.LL
                     Case 3
-                        _Map.NorthArrow = NorthArrowPosition.UpperRight
+                        _Map.NorthArrow = NorthArrowPosition.UR
                     Case 4
-                        _Map.NorthArrow = NorthArrowPosition.LowerRight
+                        _Map.NorthArrow = NorthArrowPosition.LR
                 End Select
                 My.Settings.NortArrowPosition = i
                 My.Settings.Save()

@@ -4,18 +4,14 @@ Partial Public Class PointListEdit
 
     Private WithEvents Chartdata As C1.Win.C1Chart.ChartData
 
-    ''' <summary>
-    ''' At class level Dim declares Private fields, and WithEvents applies to both text boxes
-    ''' declared in this statement.
-    ''' </summary>
-    Dim WithEvents txtListName As New C1.Win.C1InputPanel.InputTextBox,
-    txtRemark As New C1.Win.C1InputPanel.InputTextBox
+    ' txtListName and txtRemark are declared once, in PointListEdit.4.vb.
 
     ''' <summary>
     ''' All parameters are optional, so a plain New() gives a free-standing top-level form with
     ''' indicator 0 and no user logo.
     ''' </summary>
     Public Sub New(Optional ByVal AsControl As Boolean = False, Optional ByVal HandleOnlyFiletypeIndicator As Integer = 0, Optional ByVal UserLogo As Bitmap = Nothing)
+        InternalCall = True
         ' This runs first, ahead of InitializeComponent and InitializeControl, so neither can see
         ' an unset or earlier WGS84 reference.
         GeoReference.GeoReferenceGEOWGS84 = New Elribex.Foundation.Cartographics.Location(0, 0, 0, 32, Elribex.Foundation.Cartographics.CoordinateTransformation.GeoProjection.GEO, Elribex.Foundation.Cartographics.CoordinateTransformation.GeoDatum.WGS84)

@@ -2,7 +2,7 @@ Imports C1.Win
 
 Namespace Editors
 Partial Class PointListEdit
-    Inherits Controls.Windows.ccBaseRibbonForm
+    Inherits ccBaseRibbonForm
 
     Friend WithEvents ribbutCurrentPointOffsetLR As Ribbon.RibbonButton
     Friend WithEvents ribtxtCurrentPointGruppe As Ribbon.RibbonTextBox

@@ -162,6 +162,7 @@ Namespace Editors
             End If
             ' The parameter hides the field of the same name, so Me is needed to store the logo.
             Me.UserLogo = UserLogo
+            GeoReference.GeoReferenceGEOWGS84 = New Location(0, 0, 0, 32, CoordinateTransformation.GeoProjection.GEO, CoordinateTransformation.GeoDatum.WGS84)
             ' A form that is still top level cannot be added to another control's Controls
             ' collection, so embedding requires TopLevel False.
             Me.TopLevel = Not AsControl
@@ -219,7 +220,7 @@ Namespace Editors
             gmapOSMTileMap.WatermarkLogo = NamedPointList.WatermarkLogo
             gmapOSMTileMap.UTMGridVisisble = NamedPointList.UTMGridVisible
             gmapOSMTileMap.RulerVisible = NamedPointList.RulerVisible
-            gmapOSMTileMap.WatermarkEVVETOR = NamedPointList.WatermarkEVVETOR
+            gmapOSMTileMap.WatermarkVSNFD = NamedPointList.WatermarkVSNFD
             ' Measure and markers are refreshed before the map is redrawn, so the redraw shows the
             ' new list.
             RefreshMeasure()

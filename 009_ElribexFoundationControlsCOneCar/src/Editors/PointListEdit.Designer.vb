@@ -10,7 +10,7 @@ Imports C1.Win.Ribbon
 
 Namespace Editors
 Partial Class PointListEdit
-    Inherits Global.Elribex.Foundation.Controls.COne.Cartographics.Editors.ccBaseRibbonForm
+    Inherits Global.Elribex.Foundation.Controls.COne.ccBaseRibbonForm
 
     'Hinweis: Die folgende Prozedur ist für den Windows Form-Designer erforderlich.
     'Das Bearbeiten ist mit dem Windows Form-Designer möglich.  

@@ -61,7 +61,7 @@ Namespace Editors
 
         Private PresetView As PlotAreaRegion
         Private RegionMeter As PlotAreaRegion
-        Private RegionGrad As PlotAreaRegion
+        Private RegionGrad As New PlotAreaRegion
         Private _OSMBounds As OSMBounds
         Private _OSMMap As OSMMap
 

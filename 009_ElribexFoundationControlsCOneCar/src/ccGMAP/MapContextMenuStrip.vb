@@ -919,7 +919,7 @@ Public Class MapContextMenuStrip
         Dim LatLng As PointLatLng = Me.Strip.Tag
         ' Longitude is passed before latitude.
         Dim TempLabel As MapLabel = Me.SourceMap.Labeling.AddNewLabel("#Temp", "", LatLng.Lng, LatLng.Lat,
-                                                                      CalculationPointType.RegionCentroid)
+                                                                      CalculationPointType.unspecified)
         ' IsTemporary is what later enables "DeleteLabel" and disables "noOverlap" for this label
         ' in RefreshStatus.
         TempLabel.IsTemporary = True

@@ -5,7 +5,7 @@ Imports Elribex.Foundation.Cartographics
 
 Namespace ccGMAP
 Partial Public Class MapLabelEditor
-    Inherits Elribex.Foundation.Controls.COne.TC.ccBaseRibbonForm
+    Inherits Elribex.Foundation.Controls.COne.ccBaseRibbonForm
 
     ''' <summary>
     ''' AsPropertyTab defaults to False, so a plain New() builds the stand-alone editor window.

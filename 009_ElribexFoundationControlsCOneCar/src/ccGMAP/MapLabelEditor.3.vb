@@ -170,7 +170,7 @@ Partial Public Class MapLabelEditor
     ''' Every field is taken from the label's style first, and only then are the controls refreshed;
     ''' RefreshControls has to run after all fields are set.
     ''' </summary>
-    Private Sub NewLabel(ByVal NewLabel As MapLabeling.MapLabel)
+    Private Sub NewLabel(ByVal NewLabel As Elribex.Foundation.Cartographics.MapLabeling.MapLabel)
 
         CurrentLabel = NewLabel
 

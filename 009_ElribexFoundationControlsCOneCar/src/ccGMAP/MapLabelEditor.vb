@@ -76,7 +76,7 @@ Partial Public Class MapLabelEditor
     Private BoxShift As Integer
     Private BoxJoinSymbol As Boolean
 
-    Private SymbolClass As DrawLabel.SymbolType
+    Private SymbolClass As SymbolType
     Private SymbolShape As DrawLabel.VectorShape
     Private SymbolFont As Font
     ''' <summary>

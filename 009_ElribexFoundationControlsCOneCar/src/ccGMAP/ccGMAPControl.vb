@@ -375,7 +375,7 @@ Namespace ccGMAP
         Public Function GetMapLowerLeftInUTM(ByVal Zone As System.Int16) As PlanePoint
             Try
                 Dim myBottomLeft As PointLatLng = FromLocalToLatLng(ClientRectangle.Left, ClientRectangle.Bottom)
-                Dim myBottomLeftPlane As PlanePoint = New PlanePoint(myBottomLeft.Lat, myBottomLeft.Lng, GeoDatum.WGS_84, Zone)
+                Dim myBottomLeftPlane As PlanePoint = New PlanePoint(myBottomLeft.Lat, myBottomLeft.Lng, GeoDatum.WGS84, Zone)
                 Return myBottomLeftPlane
             Catch ex As Exception
                 Return Nothing
@@ -386,7 +386,7 @@ Namespace ccGMAP
         Public Function GetMapUpperRightInUTM(ByVal Zone As System.Int16) As PlanePoint
             Try
                 Dim myBottomLeft As PointLatLng = FromLocalToLatLng(ClientRectangle.Right, ClientRectangle.Top)
-                Dim myBottomLeftPlane As PlanePoint = New PlanePoint(myBottomLeft.Lat, myBottomLeft.Lng, GeoDatum.WGS_84, Zone)
+                Dim myBottomLeftPlane As PlanePoint = New PlanePoint(myBottomLeft.Lat, myBottomLeft.Lng, GeoDatum.WGS84, Zone)
                 Return myBottomLeftPlane
             Catch ex As Exception
                 Return Nothing
@@ -414,7 +414,7 @@ Namespace ccGMAP
         ''' </summary>
         Public Function ShiftLatLngPosition(Position As PointLatLng, DeltaEastingInMeter As Double, DeltaNortingInMeter As Double) As PointLatLng
             Dim zone As Short = CShort(Foundation.Cartographics.Cartographics.GetUTMZone(Position.Lng))
-            Return ShiftLatLngPosition(Position, DeltaEastingInMeter, DeltaNortingInMeter, GeoDatum.WGS_84, zone)
+            Return ShiftLatLngPosition(Position, DeltaEastingInMeter, DeltaNortingInMeter, GeoDatum.WGS84, zone)
         End Function
 
         ''' <summary>
@@ -912,8 +912,8 @@ Namespace ccGMAP
                                     End If
                                 End If
 
-                                Dim hlll = lower_left.GetGeodeticPoint(GeoDatum.WGS_84)
-                                Dim hluu = upper_right.GetGeodeticPoint(GeoDatum.WGS_84)
+                                Dim hlll = lower_left.GetGeodeticPoint(GeoDatum.WGS84)
+                                Dim hluu = upper_right.GetGeodeticPoint(GeoDatum.WGS84)
                                 Dim LineWith As New List(Of PointLatLng)
                                 LineWith.Add(New PointLatLng(hlll.Lat, hlll.Lon))
                                 LineWith.Add(New PointLatLng(hluu.Lat, hluu.Lon))
@@ -986,10 +986,10 @@ nxtk:
                         For Each rr In renderholder_rows
                             Dim p = Line.GetCrossPointOfStraightlines(rc, rr)
                             Dim uf As New PlanePoint(zone, p.x, p.y)
-                            Dim geop = uf.GetGeodeticPoint(GeoDatum.WGS_84)
+                            Dim geop = uf.GetGeodeticPoint(GeoDatum.WGS84)
                             ' This call builds the label text from the UTM crossing point in the
                             ' current zone.
-                            Dim prec_labelpoint = CoordinateSystems.ProjectUTM2UTMREF(uf.x, uf.y, zone, GeoDatum.WGS_84, 3, True)
+                            Dim prec_labelpoint = CoordinateSystems.ProjectUTM2UTMREF(uf.x, uf.y, zone, GeoDatum.WGS84, 3, True)
 
                             Dim lp As New PointLatLng(geop.Lat, geop.Lon)
                             m = New Markers.GMarkerGoogle(lp, New Bitmap(1, 1))

@@ -99,7 +99,7 @@ Public Class MapLabeling
     ''' <summary>
     ''' The group is created on first use.
     ''' </summary>
-    Public Function AddNewLabel(LabelGroup As String, LabelName As String, Longitude As Double, Latitude As Double, Optional PointType As CalculationPointType = CalculationPointType.Unknown) As MapLabel
+    Public Function AddNewLabel(LabelGroup As String, LabelName As String, Longitude As Double, Latitude As Double, Optional PointType As CalculationPointType = CalculationPointType.unspecified) As MapLabel
         Dim ML As MapLabels = Nothing
         If Not _LabelBook.ContainsKey(LabelGroup) Then
             ML = New MapLabels(LabelGroup)
@@ -592,7 +592,7 @@ Public Class MapLabeling
                 BMP = Elribex.Foundation.Media.BitmapConverter.GetScaledPicture(BMP, ScaleFactorWidth, ScaleFactorHeight)
                 Label.Rendering.PicturedBMPScaledSize = CType(BMP.Size, SizeF)
                 If LP.RotationAngle <> 0 Then
-                    BMP = Elribex.Foundation.Media.BitmapConverter.GetRotatedPicture(BMP, LP.RotationAngle, Elribex.Foundation.Media.BitmapConverter.SizingOption.AsOriginal, Color.Transparent)
+                    BMP = Elribex.Foundation.Media.BitmapConverter.GetRotatedPicture(BMP, LP.RotationAngle, Elribex.Foundation.Media.BitmapConverter.SizingOption.PreserveSize, Color.Transparent)
                 End If
                 If LP.MakeTransparent Then
                     BMP.MakeTransparent(LP.TransparencyColor)

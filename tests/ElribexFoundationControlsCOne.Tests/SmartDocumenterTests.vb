@@ -1,0 +1,45 @@
+Imports System.IO
+Imports System.IO.Compression
+Imports System.Windows.Forms
+Imports C1.Win.Ribbon
+Imports Xunit
+
+<Collection("UI")>
+Public Class SmartDocumenterTests
+    Inherits UITest
+
+    <Fact>
+    Public Sub F10WritesTheRibbonDescriptionAsWordFile()
+        Dim desk As String = Path.Combine(Path.GetTempPath(), "desk" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Path.Combine(desk, "ccSmartDocumenter", "Output"))
+        Dim oldDesk As String = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desk)
+        Try
+            Using f As New ProgramForm()
+                Dim ribbon As New C1Ribbon()
+                Dim tab As New RibbonTab With {.Text = "Start", .Name = "ribtabStart"}
+                Dim group As New RibbonGroup With {.Text = "Rechnen", .Name = "ribgrpRechnen"}
+                group.Items.Add(New RibbonButton With {.Text = "Los", .Name = "ribbutLos"})
+                tab.Groups.Add(group)
+                ribbon.Tabs.Add(tab)
+                f.Controls.Add(ribbon)
+                f.Text = "Testfenster"
+                f.Show()
+                UI.Pump()
+                UI.WhenOpen(Function(d) UI.FindControl(Of Button)(d, Function(b) b.Text.StartsWith("WORD-Beschreibung")) IsNot Nothing,
+                            Sub(d) UI.FindControl(Of Button)(d, Function(b) b.Text.StartsWith("WORD-Beschreibung")).PerformClick(), f)
+                Assert.True(f.Key(Keys.F10))
+            End Using
+            Dim docx As String = Directory.GetFiles(Path.Combine(desk, "ccSmartDocumenter", "Output"), "*.docx").Single
+            Assert.Contains("ProgramForm", Path.GetFileName(docx))
+            Using zip = ZipFile.OpenRead(docx), r As New StreamReader(zip.GetEntry("word/document.xml").Open())
+                Dim xml As String = r.ReadToEnd
+                Assert.Contains("Das ist das Ende der Dokumentation", xml)
+                Assert.Contains("Rechnen", xml)
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", oldDesk)
+        End Try
+    End Sub
+
+End Class

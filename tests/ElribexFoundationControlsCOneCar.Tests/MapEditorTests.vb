@@ -1,0 +1,99 @@
+Imports System.Drawing
+Imports System.Windows.Forms
+Imports Elribex.Foundation.Controls.COne.Cartographics
+Imports Elribex.Foundation.Controls.COne.Cartographics.ccGMAP
+Imports Elribex.Foundation.Controls.COne.Cartographics.Editors
+Imports GMap.NET
+Imports GMap.NET.WindowsForms
+Imports Xunit
+
+''' <summary>
+''' The companions of PointListEdit: the area digitizer and the label editor of the map's context menu.
+''' </summary>
+<Collection("Forms")>
+Public Class MapEditorTests
+
+    Public Sub New()
+        ThrowHandlerExceptions()
+    End Sub
+
+    Private Shared Function Local(Map As GMapControl, P As PointLatLng) As Point
+        Dim L As GPoint = Map.FromLatLngToLocal(P)
+        Return New Point(CInt(L.X), CInt(L.Y))
+    End Function
+
+    Private Shared Sub Mouse(Map As Control, Method As String, Button As MouseButtons, At As Point, Optional Clicks As Integer = 1)
+        Raise(Map, Method, New MouseEventArgs(Button, Clicks, At.X, At.Y, 0))
+    End Sub
+
+    <Fact>
+    Public Sub AreaDigitizerAddsACornerOnAnEdgeAndDragsAnother()
+        Dim Corners As New List(Of PointLatLng) From {New PointLatLng(51.249, 6.58), New PointLatLng(51.245, 6.5802), New PointLatLng(51.2481, 6.59)}
+        Using D As New AreaDigitizer("Feld", Corners, DigitizerMode.Area)
+            D.Show()
+            Pump()
+            Dim Before As String = D.ribtxtArea.Text
+            ' A double click in the middle of the first edge adds a corner there.
+            Dim Middle As New PointLatLng((Corners(0).Lat + Corners(1).Lat) / 2, (Corners(0).Lng + Corners(1).Lng) / 2)
+            Mouse(D.gmapMAP, "OnMouseDoubleClick", MouseButtons.Left, Local(D.gmapMAP, Middle), 2)
+            Assert.Equal(4, D.GetArea("Feld").Count)
+            ' Dragging the first corner 40 px to the east.
+            ' A little above the corner: the pin of its marker stands on the point.
+            Dim P0 As Point = Local(D.gmapMAP, Corners(0))
+            P0.Offset(0, -5)
+            Mouse(D.gmapMAP, "OnMouseMove", MouseButtons.None, P0)
+            Mouse(D.gmapMAP, "OnMouseDown", MouseButtons.Left, P0)
+            Mouse(D.gmapMAP, "OnMouseMove", MouseButtons.Left, New Point(P0.X + 40, P0.Y))
+            Mouse(D.gmapMAP, "OnMouseUp", MouseButtons.Left, New Point(P0.X + 40, P0.Y))
+            Click(Show(D, D.C1Ribbon1, D.ribbutAccept))
+            Assert.Equal(DialogResult.OK, D.DialogResult)
+            Dim Area As List(Of PointLatLng) = D.GetArea("Feld")
+            Assert.Equal(4, Area.Count)
+            Assert.True(Area.Any(Function(p) p.Lng > 6.5801 AndAlso Math.Abs(p.Lat - 51.249) < 0.0002), "the dragged corner moved east")
+            Assert.NotEqual(Before, D.ribtxtArea.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheMapsContextMenuAddsALabelAndOpensTheLabelEditor()
+        Using F As New PointListEdit(PointListEditTests.SampleList())
+            F.Show()
+            Pump()
+            Dim Map As ccGMAPControl = F.gmapOSMTileMap
+            ' Right click on the free map, "temporäres Label hinzufügen".
+            Mouse(Map, "OnMouseClick", MouseButtons.Right, New Point(250, 200))
+            Dim Items = AllItems(Map.ContextMenuStrip.Items)
+            Items.Single(Function(i) i.Name = "AddLabel").PerformClick()
+            Map.ContextMenuStrip.Close()
+            Map.Refresh()
+            Pump()
+            Dim Label As Elribex.Foundation.Cartographics.MapLabeling.MapLabel = Map.Labeling.LabelBook("#Temp").Labels.Values.Single
+            Assert.True(Label.IsTemporary)
+            ' Over the label's marker, right click, "Label editieren": the editor changes the text.
+            Dim Marker As GMapMarker = Map.Overlays.Single(Function(o) o.Id = "##Temp").Markers.First
+            Dim At As Point = Local(Map, Marker.Position)
+            Mouse(Map, "OnMouseMove", MouseButtons.None, At)
+            Assert.Same(Label, Map.SelectedLabel)
+            Mouse(Map, "OnMouseClick", MouseButtons.Right, At)
+            Dim Edit As ToolStripItem = AllItems(Map.ContextMenuStrip.Items).Single(Function(i) i.Name = "EditLabel")
+            Assert.True(Edit.Enabled)
+            WhenShown(Of MapLabelEditor)(Sub(E)
+                                             ControlOf(E, E.inptxtTextInBox).Text = "Brunnen"
+                                             E.Close()
+                                         End Sub)
+            Edit.PerformClick()
+            Assert.Equal("Brunnen", Map.Labeling.LabelBook("#Temp").Labels.Values.Single.Text)
+        End Using
+    End Sub
+
+    Private Shared Function AllItems(Items As ToolStripItemCollection) As List(Of ToolStripItem)
+        Dim Result As New List(Of ToolStripItem)
+        For Each I As ToolStripItem In Items
+            Result.Add(I)
+            Dim M As ToolStripMenuItem = TryCast(I, ToolStripMenuItem)
+            If M IsNot Nothing Then Result.AddRange(AllItems(M.DropDownItems))
+        Next
+        Return Result
+    End Function
+
+End Class
