@@ -11,6 +11,11 @@ Imports Xunit
 Public Class RulesTests
     Inherits UITest
 
+    ''' <summary>The file-name generator starts in the desktop folder, which Windows always has; a fresh machine gets it here.</summary>
+    Public Sub New()
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop, Environment.SpecialFolderOption.DoNotVerify))
+    End Sub
+
     <Theory>
     <InlineData(MsgBoxStyle.YesNoCancel, "Cancel", MsgBoxResult.Cancel)>
     <InlineData(MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, "OK", MsgBoxResult.Ok)>
