@@ -140,7 +140,7 @@ Partial Public Class PictureMarker
         ' The existence check is repeated after CreateDirectory, so a folder that could not be
         ' created leads to the error message instead of the export.
         If Directory.Exists(CurrentZenviTiaFolder) = True Then
-            Dim doc As New ZenviTiaToWORD(PictureList, System.IO.Path.Combine(CurrentFolder, "ZenviTia"), PictureScaler, WORDFlags, Me)
+            Dim doc As New ZenviTiaToWORD(PictureList, CurrentZenviTiaFolder, PictureScaler, WORDFlags, Me)
         Else
             MSGBox("Das Verzeichnis zum Speichern der WORD Datei kann nicht erstellt werden.", MsgBoxStyle.Critical)
             Exit Sub

@@ -331,6 +331,7 @@ Partial Public Class PictureMarker
             .Latitude = .EXIFLatitude
             .Longitude = .EXIFLongitude
         End With
+        CurrentPicture.Dirty = True
         RefreshMap()
         RefreshControls()
     End Sub

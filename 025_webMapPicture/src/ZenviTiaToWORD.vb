@@ -105,6 +105,9 @@ Public Class ZenviTiaToWORD
             If GlobalFlags.Piturename Then
                 Word.DOCX.AddParagraph(Pic.PictureName, Word.Header3Font, Nothing, RtfHorizontalAlignment.Center)
             End If
+            If GlobalFlags.Remark AndAlso Pic.Notes <> "" Then
+                Word.DOCX.AddParagraph(Pic.Notes, Word.BodyFont, Nothing, RtfHorizontalAlignment.Center)
+            End If
 
             ' This empty paragraph separates the picture block from the following tables.
             Word.DOCX.AddParagraph("").Content.Add(New RtfLineBreak)

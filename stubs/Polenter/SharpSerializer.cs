@@ -140,9 +140,19 @@ namespace Polenter.Serialization
             return t;
         }
 
+        // A converter may write a generic type by its bare name: its arguments are written beside it and close it on reading.
+        IEnumerable<XElement> Arguments(Type t) =>
+            t.IsGenericType ? t.GetGenericArguments().Select(a => new XElement("Argument", new XAttribute("type", NameOf(a)), Arguments(a))) : Enumerable.Empty<XElement>();
+
+        Type TypeOf(XElement e)
+        {
+            var t = TypeOf((string)e.Attribute("type"));
+            return t.IsGenericTypeDefinition ? t.MakeGenericType(e.Elements("Argument").Select(TypeOf).ToArray()) : t;
+        }
+
         static bool IsSimple(Type t) =>
             t.IsPrimitive || t.IsEnum || t == typeof(string) || t == typeof(decimal) || t == typeof(DateTime) ||
-            t == typeof(DateTimeOffset) || t == typeof(TimeSpan) || t == typeof(Guid) || t == typeof(Type);
+            t == typeof(DateTimeOffset) || t == typeof(TimeSpan) || t == typeof(Guid) || typeof(Type).IsAssignableFrom(t);
 
         static IEnumerable<PropertyInfo> Properties(Type t) =>
             t.GetProperties(BindingFlags.Public | BindingFlags.Instance)
@@ -155,7 +165,7 @@ namespace Polenter.Serialization
             var e = new XElement(value == null ? "Null" : "Value", new XAttribute("name", name));
             if (value == null) return e;
             var type = value.GetType();
-            e.Add(new XAttribute("type", NameOf(type)));
+            e.Add(new XAttribute("type", NameOf(type)), Arguments(type));
             if (IsSimple(type)) { e.Add(new XAttribute("value", ToText(value))); return e; }
             if (!type.IsValueType)
             {
@@ -211,7 +221,7 @@ namespace Polenter.Serialization
             if (t == typeof(TimeSpan)) return TimeSpan.Parse(s, CultureInfo.InvariantCulture);
             if (t == typeof(DateTime)) return DateTime.Parse(s, CultureInfo.InvariantCulture, DateTimeStyles.RoundtripKind);
             if (t == typeof(DateTimeOffset)) return DateTimeOffset.Parse(s, CultureInfo.InvariantCulture, DateTimeStyles.RoundtripKind);
-            if (t == typeof(Type)) return Type.GetType(s);
+            if (typeof(Type).IsAssignableFrom(t)) return Type.GetType(s);
             return Convert.ChangeType(s, t, CultureInfo.InvariantCulture);
         }
 
@@ -219,7 +229,7 @@ namespace Polenter.Serialization
         {
             if (e.Name == "Null") return null;
             if (e.Name == "Reference") return ids[(string)e.Attribute("id")];
-            var type = TypeOf((string)e.Attribute("type"));
+            var type = TypeOf(e);
             if (IsSimple(type)) return FromText(type, (string)e.Attribute("value"));
             var items = e.Elements().Where(x => (string)x.Attribute("name") == "Item").ToList();
             object obj;
@@ -242,7 +252,7 @@ namespace Polenter.Serialization
             obj = Activator.CreateInstance(type, true);
             Remember(e, obj, ids);
             Fill(obj, e, ids);
-            foreach (var child in e.Elements().Where(x => x.Name != "Entry" && (string)x.Attribute("name") != "Item"))
+            foreach (var child in e.Elements().Where(x => x.Name != "Entry" && x.Name != "Argument" && (string)x.Attribute("name") != "Item"))
             {
                 var p = type.GetProperty((string)child.Attribute("name"), BindingFlags.Public | BindingFlags.Instance);
                 if (p == null || p.GetIndexParameters().Length > 0) continue;

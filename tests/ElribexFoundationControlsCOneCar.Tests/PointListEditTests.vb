@@ -128,6 +128,7 @@ Public Class PointListEditTests
         Assert.Equal({"A1", "B1", "B2"}, Names())
         Assert.Equal("Probe", E.ListName)
         Assert.Equal(-30.0, E.PointList(1).x)
+        Assert.Equal("B2", PanelControl("inptxtName2").Text)
     End Sub
 
     <Fact>

@@ -20,6 +20,11 @@ Public Class PointAndVectorTests
         Assert.Equal(25.0, v * v, 12)
         Assert.Equal(1.0, v.GetNormalized().Norm(), 12)
         Assert.Equal(5.0, p.GetPointDistance(New Point(1, 2)), 12)
+        ' Translate shifts along the vector; (1, 0) round the center turns to (0, -1) at π/2.
+        p.Translate(New Vector(1, -1))
+        Assert.True(p = New Point(5, 5))
+        p.RotateAroundPoint(New Point(4, 5), Math.PI / 2)
+        Assert.Equal(4.0, p.x, 12) : Assert.Equal(4.0, p.y, 12)
     End Sub
 
     <Fact>

@@ -31,6 +31,11 @@ public class SessionSettingsTests
             ActiveProgramScene = scene,
             TabNavigationSettings = new C1DockingTabSettings { Width = 300, AutoHiding = true, UnhiddenWidth = 280 }
         };
+        var map = new MapExtendedSettings { Name = "Karte", Id = scene, MapZoom = 12, Directory = "Karten" };
+        map.PolygonLayerSettings.Add(new PolygonLayerSettings { Name = "Flächen", ARGB = -256, Visible = true, TypeOfList = typeof(List<Guid>) });
+        map.PropertyGroupsCollapse["Ansicht"] = true;
+        map.PropertyGroupsCollapse["Ebenen"] = null;
+        saved.OpenProgramSceneSettings = new List<IProgramSceneSettingsBase> { map }.AsReadOnly();
         string file = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName());
         try
         {
@@ -46,6 +51,14 @@ public class SessionSettingsTests
             Assert.Equal(300, read.TabNavigationSettings.Width);
             Assert.True(read.TabNavigationSettings.AutoHiding);
             Assert.Equal(280, read.TabNavigationSettings.UnhiddenWidth);
+            var readMap = Assert.IsType<MapExtendedSettings>(Assert.Single(read.OpenProgramSceneSettings));
+            Assert.Equal("Karten", readMap.Directory);
+            Assert.Equal(12, readMap.MapZoom);
+            var layer = Assert.Single(readMap.PolygonLayerSettings);
+            Assert.Equal("Flächen", layer.Name);
+            Assert.Equal(typeof(List<Guid>), layer.TypeOfList);
+            Assert.True(readMap.PropertyGroupsCollapse["Ansicht"]);
+            Assert.Null(readMap.PropertyGroupsCollapse["Ebenen"]);
         }
         finally
         {

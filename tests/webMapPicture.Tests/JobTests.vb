@@ -495,6 +495,7 @@ Public Class JobTests
             S.Click(S.Form.ribbutLocationAssignLocationFromEXIF)
             Assert.Equal(50.125, S.Pic.TagLocation.Latitude, 0.001)
             Assert.Equal(6.5, S.Pic.TagLocation.Longitude, 0.001)
+            Assert.True(S.Form.ribbutStartSavePicture.Enabled)
         End Using
     End Sub
 
@@ -554,9 +555,12 @@ Public Class JobTests
 
 #Region "Output and search"
     <Fact> Public Sub WordExportHonoursOptions()
-        Using S As New Session
+        Using S As New Session(Prepare:=AddressOf TagB)
             S.Form.ribtogStartWord.Pressed = False
             Session.Commit(S.Form.ribtxtWordHeader, "Bericht Turm")
+            S.SelectPicture("b.png")
+            S.Form.txtNotes.Text = "Notiz am Turm"
+            Session.Fire(S.Form.txtNotes, "Leave")
             Dim Doc = Path.Combine(S.Pics, "ZenviTia", "ZenviTia Bilderdokumentation.docx")
             Dim Text = Function()
                            S.Click(S.Form.ribbutToWord)
@@ -565,11 +569,26 @@ Public Class JobTests
                            End Using
                        End Function
             S.Form.ribchkWordShowFilename.Checked = False
+            S.Form.ribchkWordShowRemark.Checked = False
             Dim Without As String = Text()
             Assert.Contains("Bericht Turm", Without)
             Assert.DoesNotContain("a.jpg", Without)
+            Assert.DoesNotContain("Notiz am Turm", Without)
             S.Form.ribchkWordShowFilename.Checked = True
-            Assert.Contains("a.jpg", Text())
+            S.Form.ribchkWordShowRemark.Checked = True
+            Dim WithAll As String = Text()
+            Assert.Contains("a.jpg", WithAll)
+            Assert.Contains("Notiz am Turm", WithAll)
+            ' With search hits as the working list the document goes to Documents\ZenviTia.
+            S.Tab(S.Form.ribtabSearch)
+            S.Click(S.Form.ribbutResetSearch)
+            S.Form.ribtxtSPicturename.Text = "Turm"
+            S.Click(S.Form.ribbutDoSearch)
+            S.Click(S.Form.ribbutApplySearchList)
+            Doc = Path.Combine(S.GetField("ZenviTiaFolderDocuments"), "ZenviTia Bilderdokumentation.docx")
+            File.Delete(Doc)
+            Assert.Contains("b.png", Text())
+            File.Delete(Doc)
         End Using
     End Sub
 

@@ -695,6 +695,10 @@ Partial Public Class PointListEdit
 
                     ' Kopiere die Liste in den Datencontainer
                     Me._PointList = PointsL
+                    GroupNames = New Dictionary(Of String, Boolean) From {{"", True}}
+                    For Each cp As CalculationPoint In _PointList
+                        If Not GroupNames.ContainsKey(cp.Groupname) Then GroupNames.Add(cp.Groupname, True)
+                    Next
 
                     ' Setze einen neuen GeoReferenzierungspunkt voraus
                     NewGeoReference()

@@ -37,6 +37,7 @@ Public Module Point
     Public Sub RotateAroundPoint(ByRef Point As IPoint, Center As IPoint, RotationAngle As Double)
 
         Dim CenterPositionVector As Elribex.Foundation.Geometry.TwoD.Struct.Vector = New Elribex.Foundation.Geometry.TwoD.Struct.Vector(Center)
+        CenterPositionVector.MirrorAtOrigin()
         Point.Translate(CenterPositionVector)
         Point.Rotate(RotationAngle)
         CenterPositionVector.MirrorAtOrigin()

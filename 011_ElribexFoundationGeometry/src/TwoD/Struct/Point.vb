@@ -161,9 +161,8 @@ Public Structure Point
         Return Point_and_Vector.GetAngleReOrigin(Me)
     End Function
     Public Sub Translate(Translation As IVector) Implements IPoint.Translate
-        Me.x -= Translation.x
-        Me.y -= Translation.y
-        Throw New Exception("hier ist die Schieberichtung verkehrt!")
+        Me.x += Translation.x
+        Me.y += Translation.y
     End Sub
 
     Public Sub Rotate(RotationAngle As Double) Implements IPoint.Rotate
