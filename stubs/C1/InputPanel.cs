@@ -309,9 +309,7 @@ namespace C1.Win.C1InputPanel
             if (Item != null)
             {
                 decimal d;
-                var s = (Text ?? "").Trim();
-                if (!string.IsNullOrEmpty(Item.CurrencySymbol)) s = s.Replace(Item.CurrencySymbol, "").Trim();
-                if (decimal.TryParse(s, out d)) Value = Math.Max(Minimum, Math.Min(Maximum, d));
+                if (Item.TryParse(Text, out d)) Value = Math.Max(Minimum, Math.Min(Maximum, d));
                 UserEdit = false;
                 UpdateEditText();
             }
@@ -352,9 +350,25 @@ namespace C1.Win.C1InputPanel
             set
             {
                 decimal d;
-                var s = (value ?? "").Replace(string.IsNullOrEmpty(CurrencySymbol) ? "\u0001" : CurrencySymbol, "").Trim();
-                if (decimal.TryParse(s, out d)) Value = d; else if (s.Length == 0) ValueIsNull = true;
+                if (TryParse(value, out d)) Value = d; else if (Strip(value).Length == 0) ValueIsNull = true;
             }
+        }
+        /// <summary>Reads a number as the box shows it: without its unit, percent or per-mille sign, and in the
+        /// scale of its format (with the format "p", "25 %" is 0.25).</summary>
+        internal bool TryParse(string text, out decimal d)
+        {
+            decimal one;
+            bool ok = decimal.TryParse(Strip(text), out d);
+            if (ok && decimal.TryParse(Strip(FormatValue(1)), out one) && one != 0) d /= one;
+            return ok;
+        }
+        private string Strip(string s)
+        {
+            var nf = System.Globalization.NumberFormatInfo.CurrentInfo;
+            s = s ?? "";
+            foreach (var symbol in new[] { CurrencySymbol, nf.PercentSymbol, nf.PerMilleSymbol })
+                if (!string.IsNullOrEmpty(symbol)) s = s.Replace(symbol, "");
+            return s.Trim();
         }
         internal string FormatValue(decimal v)
         {

@@ -802,7 +802,7 @@ namespace C1.Win.Ribbon
         private RibbonApplicationMenu _appMenu;
         private RibbonQat _qat;
         private bool _initializing, _rebuildPending;
-        private readonly FlowLayoutPanel _header, _body;
+        private readonly FlowLayoutPanel _header, _body, _config;
         private readonly ToolTip _tips = new ToolTip();
 
         public C1Ribbon()
@@ -816,8 +816,11 @@ namespace C1.Win.Ribbon
             BackColor = Color.FromArgb(245, 246, 247);
             _body = new FlowLayoutPanel { Dock = DockStyle.Fill, WrapContents = false, Padding = new Padding(2) };
             _header = new FlowLayoutPanel { Dock = DockStyle.Top, Height = 26, WrapContents = false, BackColor = Color.FromArgb(230, 232, 235) };
+            _config = new FlowLayoutPanel { AutoSize = true, AutoSizeMode = AutoSizeMode.GrowAndShrink, WrapContents = false, Anchor = AnchorStyles.Top | AnchorStyles.Right, Margin = Padding.Empty, BackColor = _header.BackColor };
             Controls.Add(_body);
             Controls.Add(_header);
+            Controls.Add(_config);
+            _config.BringToFront();
         }
 
         /// <summary>The ribbon keeps its own height (tab strip and one row of groups).</summary>
@@ -909,8 +912,8 @@ namespace C1.Win.Ribbon
             _rebuildPending = false;
             if (IsDisposed) return;
             SuspendLayout();
-            foreach (Control c in _header.Controls.Cast<Control>().Concat(_body.Controls.Cast<Control>()).ToList()) c.Dispose();
-            _header.Controls.Clear(); _body.Controls.Clear();
+            foreach (Control c in _header.Controls.Cast<Control>().Concat(_body.Controls.Cast<Control>()).Concat(_config.Controls.Cast<Control>()).ToList()) c.Dispose();
+            _header.Controls.Clear(); _body.Controls.Clear(); _config.Controls.Clear();
             _tips.Active = ToolTipSettings.Active;
             var font = RibbonStyle.Get(StyleFont.Button) ?? RibbonStyle.Get(StyleFont.Icon);
             if (font != null) _body.Font = font;
@@ -943,6 +946,8 @@ namespace C1.Win.Ribbon
                 if (!string.IsNullOrEmpty(t.ToolTip)) _tips.SetToolTip(head, t.ToolTip);
                 _header.Controls.Add(head);
             }
+            if (ConfigToolBarHolder != null)
+                foreach (var i in ConfigToolBarHolder.Items.Where(i => i.Visible)) _config.Controls.Add(i.BuildControl(false));
             if (selected != null)
                 foreach (var g in selected.Groups.Where(g => g.Visible))
                 {
@@ -955,6 +960,7 @@ namespace C1.Win.Ribbon
             foreach (var i in AllItems().Where(i => i.ItemControl != null && !i.ItemControl.IsDisposed && !string.IsNullOrEmpty(i.ToolTip)))
                 _tips.SetToolTip(i.ItemControl, i.ToolTip);
             ResumeLayout(true);
+            _config.Location = new Point(ClientSize.Width - _config.Width, 0);
         }
 
         protected override void Dispose(bool disposing)
@@ -973,6 +979,17 @@ namespace C1.Win.Ribbon
         private Color _background = Color.Empty;
         /// <summary>The colour the form's content area is drawn in (the form's BackColor unless set).</summary>
         public Color BackgroundColor { get { return _background.IsEmpty ? BackColor : _background; } set { _background = value; Invalidate(); } }
+
+        /// <summary>A modal form that hides itself ends its ShowDialog, as on Windows; Mono gives the forms it
+        /// disabled for the dialog back only when the dialog closes, so they are enabled here.</summary>
+        protected override void OnVisibleChanged(EventArgs e)
+        {
+            base.OnVisibleChanged(e);
+            var disabled = Modal && !Visible ? typeof(Form).GetField("disabled_by_showdialog", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)?.GetValue(this) as System.Collections.ArrayList : null;
+            if (disabled == null) return;
+            foreach (Form f in disabled) f.Enabled = true;
+            disabled.Clear();
+        }
     }
 
     /// <summary>A status bar with items at its left and right ends.</summary>

@@ -33,19 +33,17 @@ Public Class JobTests
                                              Box.chkDontShowAgain.Checked = True
                                              Session.Click(Box.butClose)
                                          End Sub
-        ' The hints are read from HilfeTexte beside the running program, here the test runner.
-        Dim Hints = Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "HilfeTexte")
-        Dim Made = Not Directory.Exists(Hints)
-        Directory.CreateDirectory(Hints)
-        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(PictureMarker).Assembly.Location), "HilfeTexte", "Erste.Benutzung.rtf"), Path.Combine(Hints, "Erste.Benutzung.rtf"), True)
-        Try
-            Using S As New Session(FirstUse:=True, BoxHandler:=Handler)
-                Assert.StartsWith("FirstUseZenviTia", S.Boxes.Single)
-                Assert.True(Session.Settings.RepetitiveStartOfShoMa)
-            End Using
-        Finally
-            If Made Then Directory.Delete(Hints, True)
-        End Try
+        Session.WithHelpTexts(Sub()
+                                  Using S As New Session(FirstUse:=True, BoxHandler:=Handler)
+                                      Assert.StartsWith("FirstUseZenviTia", S.Boxes.Single)
+                                      Assert.True(Session.Settings.RepetitiveStartOfShoMa)
+                                      ' After the hints the window takes clicks: a click on a tab's header opens the tab.
+                                      CType(Session.ControlOf(S.Form.C1Ribbon1, S.Form.ribtabMarker), Button).PerformClick()
+                                      Session.Pump()
+                                      Assert.Same(S.Form.ribtabMarker, S.Form.C1Ribbon1.SelectedTab)
+                                      Assert.True(S.Form.panMarker.Visible)
+                                  End Using
+                              End Sub)
     End Sub
 
     <Fact> Public Sub InfoButtonShowsAboutBox()
@@ -56,19 +54,35 @@ Public Class JobTests
         End Using
     End Sub
 
-    <Fact> Public Sub F1OverAControlTogglesItsHelpPane()
+    <Fact> Public Sub HelpButtonOpensTheManual()
         Using S As New Session
-            ' The whole window on the (virtual) screen, so the mouse can reach the picture.
-            S.Form.Bounds = New Rectangle(0, 0, 1200, 900)
-            Session.Pump()
-            Cursor.Position = S.Form.picPicture.PointToScreen(New Point(3, 3))
-            Assert.True(S.Key(Keys.F1))
-            Assert.True(S.Form.panHelpOfConMain.Visible)
-            Assert.Equal("picPicture", CStr(S.Form.ediHelp.Tag))
-            Cursor.Position = S.Form.picPicture.PointToScreen(New Point(3, 3))
-            S.Key(Keys.F1)
-            Assert.False(S.Form.panHelpOfConMain.Visible)
+            ' The program starts in its own folder, as the README's command and a Windows shortcut do.
+            Directory.SetCurrentDirectory(Path.GetDirectoryName(GetType(PictureMarker).Assembly.Location))
+            Try
+                S.Click(S.Form.ribbutHelp)
+            Catch E As TargetInvocationException When TypeOf E.InnerException Is ComponentModel.Win32Exception
+                ' Without a PDF viewer the hand-off to the desktop fails, but not for want of the file (error 2).
+                Assert.NotEqual(2, CType(E.InnerException, ComponentModel.Win32Exception).NativeErrorCode)
+            End Try
         End Using
+    End Sub
+
+    <Fact> Public Sub F1OverAControlTogglesItsHelpPane()
+        Session.WithHelpTexts(Sub()
+                                  Using S As New Session
+                                      ' The whole window on the (virtual) screen, so the mouse can reach the picture.
+                                      S.Form.Bounds = New Rectangle(0, 0, 1200, 900)
+                                      Session.Pump()
+                                      Cursor.Position = S.Form.picPicture.PointToScreen(New Point(3, 3))
+                                      Assert.True(S.Key(Keys.F1))
+                                      Assert.True(S.Form.panHelpOfConMain.Visible)
+                                      Assert.Equal("picPicture", CStr(S.Form.ediHelp.Tag))
+                                      Assert.Equal("Bildanzeige", S.Form.ediHelp.Text.Trim)
+                                      Cursor.Position = S.Form.picPicture.PointToScreen(New Point(3, 3))
+                                      S.Key(Keys.F1)
+                                      Assert.False(S.Form.panHelpOfConMain.Visible)
+                                  End Using
+                              End Sub)
     End Sub
 
     <Fact> Public Sub BaseFormKeysSwitchTooltipsAndListKeys()
@@ -295,8 +309,11 @@ Public Class JobTests
             S.SelectPicture("a.jpg")
             S.Tab(S.Form.ribtabMarker)
             Dim M = NewMarker(S)
+            ' The position box shows the marker's fraction as its format "p" says and takes a typed percentage.
+            Dim LeftBox = CType(Session.ControlOf(S.Form.inppanMarker, S.Form.inpnumLeft), NumericUpDown)
+            Assert.Equal(0.5D.ToString("p"), LeftBox.Text)
             Session.Commit(S.Form.inptxtMarkerName, "Baum")
-            S.Form.inpnumLeft.Value = 0.3D
+            LeftBox.Text = "30 %"
             S.Member("inpoptCircle").SelectedIndex = 2
             S.Form.inpcmbColor.SelectedIndex = 7
             Session.Fire(S.Form.inpcmbColor, "ChangeCommitted")

@@ -97,6 +97,31 @@ Public Class Session
         Return Nothing
     End Function
 
+    ''' <summary>Runs a job with the program's HilfeTexte beside the running program (here the test runner), where the program reads them.</summary>
+    Public Shared Sub WithHelpTexts(Job As Action)
+        Dim Folder = Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "HilfeTexte")
+        Dim Made = Not Directory.Exists(Folder)
+        Directory.CreateDirectory(Folder)
+        For Each f In Directory.GetFiles(Path.Combine(Path.GetDirectoryName(GetType(PM).Assembly.Location), "HilfeTexte"))
+            IO.File.Copy(f, Path.Combine(Folder, Path.GetFileName(f)), True)
+        Next
+        Try
+            Job()
+        Finally
+            If Made Then Directory.Delete(Folder, True)
+        End Try
+    End Sub
+
+    ''' <summary>The control that shows a ribbon or input panel item (its Tag is the item).</summary>
+    Public Shared Function ControlOf(Root As Control, Item As Object) As Control
+        If Root.Tag Is Item Then Return Root
+        For Each C As Control In Root.Controls
+            Dim Found = ControlOf(C, Item)
+            If Found IsNot Nothing Then Return Found
+        Next
+        Return Nothing
+    End Function
+
     Private Shared Function Texts(c As Control) As String
         Return c.Text & "|" & String.Join("|", c.Controls.Cast(Of Control).Select(Function(x) Texts(x)))
     End Function
