@@ -316,15 +316,7 @@ Namespace Editors
             RibbonTools.FillComboBoxWithEnum(ribcmbTooltipForm, GetType(BoxShape), True, False, False, Nothing, Nothing)
             RibbonTools.FillComboBoxWithEnum(ribcmbSelectMapProvider, GetType(MapProvider), True, False, False, Nothing, Nothing)
 
-            ' The empty group is registered first, so ungrouped points are covered without a
-            ' second entry. ContainsKey keeps Add from throwing on repeated group names. A point
-            ' whose Groupname is Nothing makes ContainsKey throw.
-            GroupNames.Add("", True)
-            For Each cp As CalculationPoint In _PointList
-                If Not GroupNames.ContainsKey(cp.Groupname) Then
-                    GroupNames.Add(cp.Groupname, True)
-                End If
-            Next
+            RegisterGroupNames()
             '########################
             ' Little bit dirty:
             ' Try to find any osm-file on the default folder and test loadability 
@@ -397,6 +389,20 @@ Namespace Editors
             ' last so it sees the finished setup.
             MyBase.AddContextMenuToControl(Me.Controls)
             ReBuildControls()
+        End Sub
+
+        ''' <summary>Registers the groups of the list, each one collapsed.</summary>
+        Private Sub RegisterGroupNames()
+            ' The empty group is registered first, so ungrouped points are covered without a
+            ' second entry. ContainsKey keeps Add from throwing on repeated group names. A point
+            ' whose Groupname is Nothing makes ContainsKey throw.
+            GroupNames.Clear()
+            GroupNames.Add("", True)
+            For Each cp As CalculationPoint In _PointList
+                If Not GroupNames.ContainsKey(cp.Groupname) Then
+                    GroupNames.Add(cp.Groupname, True)
+                End If
+            Next
         End Sub
 
         Public Property Watermark As Boolean

@@ -695,10 +695,7 @@ Partial Public Class PointListEdit
 
                     ' Kopiere die Liste in den Datencontainer
                     Me._PointList = PointsL
-                    GroupNames = New Dictionary(Of String, Boolean) From {{"", True}}
-                    For Each cp As CalculationPoint In _PointList
-                        If Not GroupNames.ContainsKey(cp.Groupname) Then GroupNames.Add(cp.Groupname, True)
-                    Next
+                    RegisterGroupNames()
 
                     ' Setze einen neuen GeoReferenzierungspunkt voraus
                     NewGeoReference()
