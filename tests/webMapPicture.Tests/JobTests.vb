@@ -38,7 +38,7 @@ Public Class JobTests
                                       Assert.StartsWith("FirstUseZenviTia", S.Boxes.Single)
                                       Assert.True(Session.Settings.RepetitiveStartOfShoMa)
                                       ' After the hints the window takes clicks: a click on a tab's header opens the tab.
-                                      CType(Session.ControlOf(S.Form.C1Ribbon1, S.Form.ribtabMarker), Button).PerformClick()
+                                      CType(Session.FindControl(S.Form.C1Ribbon1, Function(c) c.Tag Is S.Form.ribtabMarker), Button).PerformClick()
                                       Session.Pump()
                                       Assert.Same(S.Form.ribtabMarker, S.Form.C1Ribbon1.SelectedTab)
                                       Assert.True(S.Form.panMarker.Visible)
@@ -310,7 +310,7 @@ Public Class JobTests
             S.Tab(S.Form.ribtabMarker)
             Dim M = NewMarker(S)
             ' The position box shows the marker's fraction as its format "p" says and takes a typed percentage.
-            Dim LeftBox = CType(Session.ControlOf(S.Form.inppanMarker, S.Form.inpnumLeft), NumericUpDown)
+            Dim LeftBox = CType(Session.FindControl(S.Form.inppanMarker, Function(c) c.Tag Is S.Form.inpnumLeft), NumericUpDown)
             Assert.Equal(0.5D.ToString("p"), LeftBox.Text)
             Session.Commit(S.Form.inptxtMarkerName, "Baum")
             LeftBox.Text = "30 %"

@@ -75,7 +75,7 @@ Public Class Session
             If f IsNot Form AndAlso f.Modal AndAlso f.Visible Then
                 Boxes.Add(f.GetType.Name & "|" & Texts(f))
                 Dim Names = If(Answer = DialogResult.Yes, {"Ja", "Yes", "OK"}, {Answer.ToString, "OK"})
-                Dim Choice = Names.Select(Function(n) FindButton(f, n)).FirstOrDefault(Function(b) b IsNot Nothing)
+                Dim Choice = CType(Names.Select(Function(n) FindControl(f, Function(x) TypeOf x Is Button AndAlso x.Text.Replace("&", "") = n)).FirstOrDefault(Function(b) b IsNot Nothing), Button)
                 If OnBox IsNot Nothing Then
                     OnBox(f)
                 ElseIf Choice IsNot Nothing Then
@@ -87,15 +87,6 @@ Public Class Session
             End If
         Next
     End Sub
-
-    Private Shared Function FindButton(c As Control, Name As String) As Button
-        For Each x As Control In c.Controls
-            If TypeOf x Is Button AndAlso x.Text.Replace("&", "") = Name Then Return x
-            Dim Inner = FindButton(x, Name)
-            If Inner IsNot Nothing Then Return Inner
-        Next
-        Return Nothing
-    End Function
 
     ''' <summary>Runs a job with the program's HilfeTexte beside the running program (here the test runner), where the program reads them.</summary>
     Public Shared Sub WithHelpTexts(Job As Action)
@@ -112,11 +103,11 @@ Public Class Session
         End Try
     End Sub
 
-    ''' <summary>The control that shows a ribbon or input panel item (its Tag is the item).</summary>
-    Public Shared Function ControlOf(Root As Control, Item As Object) As Control
-        If Root.Tag Is Item Then Return Root
+    ''' <summary>The first control of Root's tree (Root included) that Match accepts; a ribbon or input panel item's control has the item as its Tag.</summary>
+    Public Shared Function FindControl(Root As Control, Match As Func(Of Control, Boolean)) As Control
+        If Match(Root) Then Return Root
         For Each C As Control In Root.Controls
-            Dim Found = ControlOf(C, Item)
+            Dim Found = FindControl(C, Match)
             If Found IsNot Nothing Then Return Found
         Next
         Return Nothing
