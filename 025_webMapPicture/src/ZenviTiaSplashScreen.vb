@@ -41,6 +41,7 @@ Public NotInheritable Class ZenviTiaSplashScreen
     ''' </summary>
     Public Sub ShowOK()
         Button1.Visible = True
+        Button1.BringToFront()
         Button1.Refresh()
 
     End Sub

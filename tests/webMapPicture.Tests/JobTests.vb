@@ -47,10 +47,19 @@ Public Class JobTests
     End Sub
 
     <Fact> Public Sub InfoButtonShowsAboutBox()
-        Using S As New Session
+        ' A click in the middle of "Schließen" lands on the control shown there, which must be the button.
+        Dim Box As Form = Nothing
+        Dim Handler As Action(Of Form) = Sub(f)
+                                             Box = f
+                                             Dim B = CType(f, ZenviTiaSplashScreen).Button1
+                                             Dim Hit = TryCast(f.GetChildAtPoint(New Point(B.Left + B.Width \ 2, B.Top + B.Height \ 2)), Button)
+                                             If Hit IsNot Nothing Then Hit.PerformClick() Else f.DialogResult = DialogResult.Abort
+                                         End Sub
+        Using S As New Session(BoxHandler:=Handler)
             S.Click(S.Form.ribbutInfo)
             Assert.StartsWith("ZenviTiaSplashScreen", S.Boxes.Single)
             Assert.Contains("Version  ", S.Boxes.Single)
+            Assert.Equal(DialogResult.Cancel, Box.DialogResult)
         End Using
     End Sub
 
