@@ -295,7 +295,7 @@ namespace C1.Win.C1Chart
         internal readonly List<object> Values = new List<object>();
         public int Count { get { return Values.Count; } }
         public int Length { get { return Values.Count; } set { while (Values.Count < value) Values.Add(0.0); if (Values.Count > value) Values.RemoveRange(value, Values.Count - value); Changed(); } }
-        public object this[int index] { get { return Values[index]; } set { while (Values.Count <= index) Values.Add(0.0); Values[index] = value; Changed(); } }
+        public object this[int index] { get { return index >= 0 && index < Values.Count ? Values[index] : double.NaN; } set { while (Values.Count <= index) Values.Add(0.0); Values[index] = value; Changed(); } }
         public int Add(object value) { Values.Add(value); Changed(); return Values.Count - 1; }
         public void Clear() { Values.Clear(); Changed(); }
         public void CopyDataIn(object data)

@@ -21,6 +21,12 @@ Public Class WavTests
             Assert.Equal("Z", CStr(Grid(2, 2)))
             ' Peak 1 Pa is 20 log10(1 / 20 µPa) = 94.0 dB.
             Assert.Equal("94.0", CStr(Grid(2, 5)))
+            ' The second row is the transient evaluation: peak 94.0 dB, L_E = 10 log10(0.5 Pa²s / 4e-10 Pa²s) = 91.0 dB.
+            Assert.Equal("94.0", CStr(Grid(3, 5)))
+            Assert.Equal("91.0", CStr(Grid(3, 6)))
+            Click(Viewer, Viewer.inpoptA)
+            ' A-weighted, the peak drops by 19.3 dB to 74.7 dB, and the exposure level by the same to 71.7 dB.
+            Assert.Equal("71.7", CStr(Grid(2, 6)))
         End Using
     End Sub
 

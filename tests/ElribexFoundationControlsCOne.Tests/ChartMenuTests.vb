@@ -102,6 +102,19 @@ Public Class ChartMenuTests
     End Sub
 
     <Fact>
+    Public Sub SeriesCopyPutsTheValuesOnTheClipboard()
+        Dim chart As C1Chart = Nothing
+        Using f = ChartForm(chart)
+            Clipboard.Clear()
+            UI.ClickWhenOpen("OK")
+            UI.ClickMenuItem(chart.ContextMenu, chart, "Datenreihen in die Zwischenablage kopieren", "Datenreihen gegen die linken Y-Achse")
+            ' X and Y of the plain series; its empty Y1, Y2, Y3 give empty cells, as does the row past the end.
+            Dim rows As String() = Clipboard.GetText().Replace(vbTab, "|").Split({vbCrLf}, StringSplitOptions.None)
+            Assert.Equal({"X|Y|Y1|Y2|Y3|", "1|40||||", "2|45||||", "3|43||||", "4|50||||", "|||||", ""}, rows.Skip(2))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OutputDialogWritesTheChartUnderTheGeneratedName()
         Dim chart As C1Chart = Nothing
         Dim desk As String = Path.Combine(Path.GetTempPath(), "desk" & Guid.NewGuid.ToString("N"))

@@ -65,13 +65,14 @@ Public Module UI
         m.Invoke(o, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Clicks an entry of a classic ContextMenu as if it was opened on the control.</summary>
-    Public Sub ClickMenuItem(menu As ContextMenu, source As Control, text As String)
+    ''' <summary>Clicks an entry of a classic ContextMenu (through its submenus) as if it was opened on the control.</summary>
+    Public Sub ClickMenuItem(menu As ContextMenu, source As Control, ParamArray path As String())
         GetType(ContextMenu).GetField("src_control", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(menu, source)
-        For Each mi As MenuItem In menu.MenuItems
-            If mi.Text = text Then mi.PerformClick() : Return
+        Dim item As Menu = menu
+        For Each text As String In path
+            item = item.MenuItems.Cast(Of MenuItem).Single(Function(mi) mi.Text = text)
         Next
-        Throw New ArgumentException(text)
+        CType(item, MenuItem).PerformClick()
     End Sub
 
     ''' <summary>Runs a shared method of this assembly as the Main of a program of its own and returns its output.</summary>

@@ -159,7 +159,7 @@ Partial Public Class WavSignalViewer
         If WAV IsNot Nothing Then
             ' Levels are evaluated when either the level table or the fast/slow graph needs them.
             ' The flag is cleared so later refreshes reuse the results.
-            If ReEvalResults Then WAV.EvalResults(ViewThirdOctave, ViewLevelResults Or ViewFastSlow) : ReEvalResults = False
+            If ReEvalResults Then WAV.EvalResults(ViewThirdOctave, ViewLevelResults Or ViewFastSlow) : EvalResults() : ReEvalResults = False
         End If
 
         ' InternalCall stays True only while the panel and graphs are redrawn, and is cleared
@@ -356,7 +356,7 @@ Partial Public Class WavSignalViewer
                         NewRow(CWSmaxCol) = Format(Value, Fmt)
                         Value = 20 * Log10(WAV.Levels.l.Peak / 20 / 0.000001)
                         NewRow(CWPeakCol) = Format(Value, Fmt)
-                        ' Z-weighted exposure is an energy quantity, so it uses 10·log10 against
+                        ' Exposure, for every weighting, is an energy quantity, so it uses 10·log10 against
                         ' 400e-12, the square of 20 µPa. For example, SEL 4e-6 Pa²s gives 4e-6 /
                         ' 4e-10 = 10000, which is 40.0 dB.
                         Value = 10 * Log10(WAV.Levels.l.SEL / 400 / 0.000000000001)
@@ -372,7 +372,7 @@ Partial Public Class WavSignalViewer
                         NewRow(CWSmaxCol) = Format(Value, Fmt)
                         Value = 20 * Log10(WAV.Levels.a.Peak / 20 / 0.000001)
                         NewRow(CWPeakCol) = Format(Value, Fmt)
-                        Value = 20 * Log10(WAV.Levels.a.SEL / 20 / 0.000001)
+                        Value = 10 * Log10(WAV.Levels.a.SEL / 400 / 0.000000000001)
                         NewRow(CWSELCol) = Format(Value, Fmt)
 
                     End If
@@ -385,7 +385,7 @@ Partial Public Class WavSignalViewer
                         NewRow(CWSmaxCol) = Format(Value, Fmt)
                         Value = 20 * Log10(WAV.Levels.c.Peak / 20 / 0.000001)
                         NewRow(CWPeakCol) = Format(Value, Fmt)
-                        Value = 20 * Log10(WAV.Levels.c.SEL / 20 / 0.000001)
+                        Value = 10 * Log10(WAV.Levels.c.SEL / 400 / 0.000000000001)
                         NewRow(CWSELCol) = Format(Value, Fmt)
 
                     End If
