@@ -406,4 +406,12 @@ Public MustInherit Class ControlTools
 
   End Function ' GetInfoFromSender
 
+  ''' <summary>
+  ''' Opens a document with the program Windows associates with it; elsewhere the desktop's opener xdg-open does.
+  ''' </summary>
+  Public Shared Function OpenDocument(Filename As String) As Process
+    If Environment.OSVersion.Platform = PlatformID.Unix Then Return Process.Start("xdg-open", """" & Filename & """")
+    Return Process.Start(Filename)
+  End Function ' OpenDocument
+
 End Class

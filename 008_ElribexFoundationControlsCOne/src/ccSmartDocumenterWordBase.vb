@@ -235,7 +235,7 @@ Public Class ccSmartDocumenterWordBase
         If Me.WORDApp Is Nothing Then
             ' This opens the file through its associated application, so Save must have
             ' written Filename first.
-            Me.WORDApp = Process.Start(Me.Filename)
+            Me.WORDApp = ControlTools.OpenDocument(Me.Filename)
             Me.WORDApp = Nothing
         End If
     End Sub

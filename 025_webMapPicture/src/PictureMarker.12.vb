@@ -222,12 +222,7 @@ Partial Public Class PictureMarker
 
     Private Sub ribbutShowImageExtern_Click(sender As Object, e As EventArgs) Handles ribbutShowImageExtern.Click
         If CurrentPicture Is Nothing Then Exit Sub
-        ' Windows opens a document with its associated program; elsewhere the desktop's opener does.
-        If Environment.OSVersion.Platform = PlatformID.Unix Then
-            System.Diagnostics.Process.Start("xdg-open", """" & CurrentPicture.Filename & """")
-        Else
-            System.Diagnostics.Process.Start(CurrentPicture.Filename)
-        End If
+        ControlTools.OpenDocument(CurrentPicture.Filename)
     End Sub
 
     ''' <summary>

@@ -393,7 +393,7 @@ ribchkCurrentmarker.CheckedChanged, ribchkPicture.CheckedChanged, ribchkMap.Chec
     End Sub
 
     Private Sub ribbutHelp_Click(sender As Object, e As EventArgs) Handles ribbutHelp.Click
-        System.Diagnostics.Process.Start("ZenviTia Doc.pdf")
+        ControlTools.OpenDocument("ZenviTia Doc.pdf")
     End Sub
 
     Private Sub HandleHelp(Text As String)

@@ -475,7 +475,7 @@ Public Class WordBase
         If WORDApp Is Nothing Then
             ' Starts the program Windows associates with the file's extension. Filename must
             ' already have been written by Save.
-            WORDApp = Process.Start(_Filename) 'Start MS Word (hopefully)
+            WORDApp = Elribex.Foundation.Controls.COne.ControlTools.OpenDocument(_Filename) 'Start MS Word (hopefully)
             WORDApp = Nothing
 
         End If

@@ -14,6 +14,11 @@ Public Class SmartDocumenterTests
         Directory.CreateDirectory(Path.Combine(desk, "ccSmartDocumenter", "Output"))
         Dim oldDesk As String = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
         Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desk)
+        ' A fake xdg-open first on PATH notes the document handed to it.
+        Dim opened As String = Path.Combine(desk, "opened.txt"), oldPath As String = Environment.GetEnvironmentVariable("PATH")
+        File.WriteAllText(Path.Combine(desk, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & opened & """" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(desk, "xdg-open") & """").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", desk & ":" & oldPath)
         Try
             Using f As New ProgramForm()
                 Dim ribbon As New C1Ribbon()
@@ -37,8 +42,14 @@ Public Class SmartDocumenterTests
                 Assert.Contains("Das ist das Ende der Dokumentation", xml)
                 Assert.Contains("Rechnen", xml)
             End Using
+            For i = 1 To 100
+                If File.Exists(opened) AndAlso File.ReadAllText(opened) <> "" Then Exit For
+                UI.Pump()
+            Next
+            Assert.Equal(docx, File.ReadAllText(opened).Trim)
         Finally
             Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", oldDesk)
+            Environment.SetEnvironmentVariable("PATH", oldPath)
         End Try
     End Sub
 

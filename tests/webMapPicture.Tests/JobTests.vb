@@ -67,12 +67,8 @@ Public Class JobTests
         Using S As New Session
             ' The program starts in its own folder, as the README's command and a Windows shortcut do.
             Directory.SetCurrentDirectory(Path.GetDirectoryName(GetType(PictureMarker).Assembly.Location))
-            Try
-                S.Click(S.Form.ribbutHelp)
-            Catch E As TargetInvocationException When TypeOf E.InnerException Is ComponentModel.Win32Exception
-                ' Without a PDF viewer the hand-off to the desktop fails, but not for want of the file (error 2).
-                Assert.NotEqual(2, CType(E.InnerException, ComponentModel.Win32Exception).NativeErrorCode)
-            End Try
+            Assert.Equal("ZenviTia Doc.pdf", HandedToOpener(S, Sub() S.Click(S.Form.ribbutHelp)))
+            Assert.True(S.Form.Visible)
         End Using
     End Sub
 
@@ -181,25 +177,30 @@ Public Class JobTests
         End Using
     End Sub
 
+    ''' <summary>Runs Job with a fake xdg-open first on PATH and returns what it was handed.</summary>
+    Private Shared Function HandedToOpener(S As Session, Job As Action) As String
+        Dim Bin = Path.Combine(S.Root, "bin"), Opened = Path.Combine(S.Root, "opened.txt")
+        Directory.CreateDirectory(Bin)
+        File.WriteAllText(Path.Combine(Bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & Opened & """" & vbLf)
+        Process.Start("chmod", "+x """ & Path.Combine(Bin, "xdg-open") & """").WaitForExit()
+        Dim OldPath = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", Bin & ":" & OldPath)
+        Try
+            Job()
+            For i = 1 To 100
+                If File.Exists(Opened) AndAlso File.ReadAllText(Opened) <> "" Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Return File.ReadAllText(Opened).Trim
+        Finally
+            Environment.SetEnvironmentVariable("PATH", OldPath)
+        End Try
+    End Function
+
     <Fact> Public Sub ShowExternOpensWithTheDesktopOpener()
         Using S As New Session
-            Dim Bin = Path.Combine(S.Root, "bin"), Opened = Path.Combine(S.Root, "opened.txt")
-            Directory.CreateDirectory(Bin)
-            File.WriteAllText(Path.Combine(Bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & Opened & """" & vbLf)
-            Process.Start("chmod", "+x """ & Path.Combine(Bin, "xdg-open") & """").WaitForExit()
-            Dim OldPath = Environment.GetEnvironmentVariable("PATH")
-            Environment.SetEnvironmentVariable("PATH", Bin & ":" & OldPath)
-            Try
-                S.SelectPicture("a.jpg")
-                S.Click(S.Form.ribbutShowImageExtern)
-                For i = 1 To 100
-                    If File.Exists(Opened) AndAlso File.ReadAllText(Opened) <> "" Then Exit For
-                    Threading.Thread.Sleep(100)
-                Next
-                Assert.Equal(S.File("a.jpg"), File.ReadAllText(Opened).Trim)
-            Finally
-                Environment.SetEnvironmentVariable("PATH", OldPath)
-            End Try
+            S.SelectPicture("a.jpg")
+            Assert.Equal(S.File("a.jpg"), HandedToOpener(S, Sub() S.Click(S.Form.ribbutShowImageExtern)))
         End Using
     End Sub
 
@@ -613,7 +614,8 @@ Public Class JobTests
             S.Click(S.Form.ribbutApplySearchList)
             Doc = Path.Combine(S.GetField("ZenviTiaFolderDocuments"), "ZenviTia Bilderdokumentation.docx")
             File.Delete(Doc)
-            Assert.Contains("b.png", Text())
+            S.Form.ribtogStartWord.Pressed = True
+            Assert.Equal(Doc, HandedToOpener(S, Sub() Assert.Contains("b.png", Text())))
             File.Delete(Doc)
         End Using
     End Sub
