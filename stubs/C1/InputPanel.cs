@@ -104,8 +104,8 @@ namespace C1.Win.C1InputPanel
                 return o as C1InputPanel;
             }
         }
-        /// <summary>Where the item is shown in the panel.</summary>
-        public Rectangle Bounds { get { return ItemControl != null && ItemControl.Visible ? ItemControl.Bounds : Rectangle.Empty; } }
+        /// <summary>Where the item is laid out in the panel, also while the panel or a parent is hidden.</summary>
+        public Rectangle Bounds { get { return ItemControl != null ? ItemControl.Bounds : Rectangle.Empty; } }
         public bool Focused { get { return ItemControl != null && ItemControl.ContainsFocus; } }
         public bool Focus() { return ItemControl != null && ItemControl.Focus(); }
 

@@ -28,9 +28,16 @@ Public Class SmartDocumenterTests
                 tab.Groups.Add(group)
                 ribbon.Tabs.Add(tab)
                 f.Controls.Add(ribbon)
+                ' An input panel on a pane that is hidden once shown, as the panes "Ansicht" hides.
+                Dim pane As New Panel()
+                Dim inp As New C1.Win.C1InputPanel.C1InputPanel()
+                inp.Items.Add(New C1.Win.C1InputPanel.InputTextBox With {.Name = "inptxtVersteckt"})
+                pane.Controls.Add(inp)
+                f.Controls.Add(pane)
                 f.Text = "Testfenster"
                 f.Show()
                 UI.Pump()
+                pane.Visible = False
                 UI.WhenOpen(Function(d) UI.FindControl(Of Button)(d, Function(b) b.Text.StartsWith("WORD-Beschreibung")) IsNot Nothing,
                             Sub(d) UI.FindControl(Of Button)(d, Function(b) b.Text.StartsWith("WORD-Beschreibung")).PerformClick(), f)
                 Assert.True(f.Key(Keys.F10))
@@ -41,6 +48,7 @@ Public Class SmartDocumenterTests
                 Dim xml As String = r.ReadToEnd
                 Assert.Contains("Das ist das Ende der Dokumentation", xml)
                 Assert.Contains("Rechnen", xml)
+                Assert.Contains("inptxtVersteckt", xml)
             End Using
             For i = 1 To 100
                 If File.Exists(opened) AndAlso File.ReadAllText(opened) <> "" Then Exit For
