@@ -174,7 +174,8 @@ namespace C1.Win.C1SplitContainer
         protected override void OnHandleCreated(EventArgs e) { base.OnHandleCreated(e); ArrangePanels(); }
 
         /// <summary>Gives every shown panel its place: docked panels take their size (or their share) from
-        /// the space still free, Fill (or the last panel) takes the rest.</summary>
+        /// the space still free, None panels share its height equally, one below the other, Fill (or the last
+        /// panel) takes the rest.</summary>
         internal void ArrangePanels()
         {
             if (_initializing || _arranging) return;
@@ -187,8 +188,9 @@ namespace C1.Win.C1SplitContainer
                 for (int i = 0; i < shown.Count; i++)
                 {
                     var p = shown[i];
-                    bool last = i == shown.Count - 1 || shown.Skip(i + 1).All(q => q.Dock == PanelDockStyle.Fill || q.Dock == PanelDockStyle.None) && (p.Dock == PanelDockStyle.Fill || p.Dock == PanelDockStyle.None);
-                    if (p.Dock == PanelDockStyle.Fill || p.Dock == PanelDockStyle.None || i == shown.Count - 1)
+                    if (p.Dock == PanelDockStyle.None) { p.Bounds = new Rectangle(rect.X, rect.Y, rect.Width, rect.Height / shown.Skip(i).Count(q => q.Dock == PanelDockStyle.None)); rect = Rectangle.FromLTRB(rect.Left, p.Bottom, rect.Right, rect.Bottom); continue; }
+                    bool last = i == shown.Count - 1 || shown.Skip(i + 1).All(q => q.Dock == PanelDockStyle.Fill || q.Dock == PanelDockStyle.None) && p.Dock == PanelDockStyle.Fill;
+                    if (p.Dock == PanelDockStyle.Fill || i == shown.Count - 1)
                     {
                         p.Bounds = rect;
                         if (last) break;

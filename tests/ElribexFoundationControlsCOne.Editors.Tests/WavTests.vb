@@ -14,6 +14,10 @@ Public Class WavTests
             Click(V, V.inpbutAddTestSignal)
             Pump()
             Dim Viewer As WavSignalViewer = All(V).OfType(Of WavSignalViewer).Last
+            ' The test signal's track shows inside the container, clear of "Signal 1", with the current track's header colour.
+            Dim Track As C1.Win.C1SplitContainer.C1SplitterPanel = Viewer.Tag
+            Assert.True(V.conSignals.ClientRectangle.Contains(Track.Bounds) AndAlso Not Track.Bounds.IntersectsWith(V.conSignals.Panels(0).Bounds))
+            Assert.Equal(Drawing.Color.Goldenrod, Track.HeaderBackColor)
             If Not Viewer.inpchkViewLevelResults.Checked Then Click(Viewer, Viewer.inpchkViewLevelResults)
             Dim Grid As C1.Win.C1FlexGrid.C1FlexGrid = Viewer.grdResult
             ' Two header rows, then the signal's row: name, weighting, Fmax, Smax, peak level.

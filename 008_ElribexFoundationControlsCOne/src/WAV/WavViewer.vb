@@ -381,6 +381,7 @@ Public Class WavViewer
 
         Dim Viewer As New WavSignalViewer(SignalTime, Signal, "")
         NewSignal(Viewer)
+        RefreshControls()
     End Sub
 
     Private Sub ribnumSigSet_ValueChanged(sender As Object, e As EventArgs) Handles ribnumQuatazaRadius.ValueChanged, ribnumSignalShift.ValueChanged, ribnumSignalLength.ValueChanged, ribnumSamplingrate.ValueChanged, ribnumFrequency.ValueChanged, ribnumAmplitude.ValueChanged
