@@ -172,11 +172,11 @@ namespace C1.Win.C1Themes
                 icon.Key = Key;
 
             Color backColor;
-            if (!e_.TryGetValue(out backColor))
+            if (e_.TryGetValue(out backColor))
                 icon.BackColor = backColor;
 
             Color color;
-            if (!f_.TryGetValue(out color))
+            if (f_.TryGetValue(out color))
                 icon.Color = color;
 
             int height, width;
@@ -252,15 +252,15 @@ namespace C1.Win.C1Themes
                 vectorIcon.ViewBox = m_.Value;
 
             double Thickness;
-            if (!r.TryGetValue(out Thickness))
+            if (r.TryGetValue(out Thickness))
                 vectorIcon.StrokeThickness = Convert.ToSingle(Thickness);
 
             Color color;
-            if (!s.TryGetValue(out color))
+            if (s.TryGetValue(out color))
                 vectorIcon.Stroke = color;
 
             bool antialiasing;
-            if (!n_.TryGetValue(out antialiasing) && n_.HasValue)
+            if (n_.TryGetValue(out antialiasing) && n_.HasValue)
                 vectorIcon.AllowSmoothing = antialiasing;
         }
 
@@ -276,7 +276,7 @@ namespace C1.Win.C1Themes
                 icon.Points = points;
 
             bool isClosed;
-            if (!t.TryGetValue(out isClosed) && t.HasValue)
+            if (t.TryGetValue(out isClosed) && t.HasValue)
                 icon.IsClosed = isClosed;
 
             return icon;
@@ -310,11 +310,11 @@ namespace C1.Win.C1Themes
                 icon.Key = Key;
 
             Color backColor;
-            if (!e_.TryGetValue(out backColor))
+            if (e_.TryGetValue(out backColor))
                 icon.BackColor = backColor;
 
             Color color;
-            if (!f_.TryGetValue(out color))
+            if (f_.TryGetValue(out color))
                 icon.Color = color;
 
             int height, width;
@@ -381,7 +381,7 @@ namespace C1.Win.C1Themes
         /// <include file='Doc/HelpDoc.xml' path='docs/doc[@for="ThemeItem.SerializeWrite#Protected"]'/>
         protected override void SerializeWrite(Serializer serializer)
         {
-            if (Icons.Count == 0)
+            if (Icons.Count != 0)
             {
                 serializer.WriteObjectProp(IconsName, Icons, false);
             }
@@ -420,6 +420,7 @@ namespace C1.Win.C1Themes
 
         private void h_SetValueBitmapIcon(C1BitmapIcon icon)
         {
+            c_.Value = nameof(C1BitmapIcon);
             i_.Value = icon.Padding;
             d_.Value = icon.Key;
             e_.Value = icon.BackColor;
@@ -441,6 +442,7 @@ namespace C1.Win.C1Themes
 
         private void h_SetValueFontIcon(C1FontIcon icon)
         {
+            c_.Value = nameof(C1FontIcon);
             i_.Value = icon.Padding;
             d_.Value = icon.Key;
             e_.Value = icon.BackColor;
@@ -455,6 +457,7 @@ namespace C1.Win.C1Themes
 
         private void h_SetValuePolygonIcon(C1PolygonIcon icon)
         {
+            c_.Value = nameof(C1PolygonIcon);
             i_.Value = icon.Padding;
             d_.Value = icon.Key;
             e_.Value = icon.BackColor;
@@ -473,6 +476,7 @@ namespace C1.Win.C1Themes
 
         private void h_SetValuePathIcon(C1PathIcon icon)
         {
+            c_.Value = nameof(C1PathIcon);
             i_.Value = icon.Padding;
             d_.Value = icon.Key;
             e_.Value = icon.BackColor;
@@ -489,6 +493,7 @@ namespace C1.Win.C1Themes
 
         private void h_SetValueCompositeIcon(C1CompositeIcon icon)
         {
+            c_.Value = nameof(C1CompositeIcon);
             i_.Value = icon.Padding;
             d_.Value = icon.Key;
             e_.Value = icon.BackColor;
