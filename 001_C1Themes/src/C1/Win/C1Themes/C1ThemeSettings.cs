@@ -67,8 +67,12 @@ namespace C1.Win.C1Themes
 		internal static string ExtractValue(string str, string node)
 		{
 			int i = str.IndexOf(node);
+			if (i < 0)
+				return string.Empty;
 			int j = str.IndexOf("=", i) + 1;
 			int k = str.IndexOf(";", j);
+			if (k < 0)
+				return string.Empty;
 			return str.Substring(j, k - j);
 		}
 	}
