@@ -707,9 +707,9 @@ namespace C1.Win.C1Themes.Design
 			for (int i = 1; i <= count; i++)
 			{
 				ProjectItem projectItem = projectItems[i];
-				// Matches any ".config" file with build action None, by name case-insensitively.
+				// Matches the App.config file with build action None, by name case-insensitively.
 				// The first match wins, searching depth-first in item order.
-				if ((projectItem.BuildAction == ProjectItem.Build.None) && (projectItem.Name.ToLower().EndsWith(".config"))) return projectItem;
+				if ((projectItem.BuildAction == ProjectItem.Build.None) && (String.Compare(projectItem.Name, ConfigFile, true) == 0)) return projectItem;
 
 				// search in subfolders
 				ProjectItems projectItems1 = projectItem.ProjectItems;
@@ -916,7 +916,7 @@ namespace C1.Win.C1Themes.Design
 
 							if (iProject.Object != null)
 							{
-								break;
+								continue;
 							}
 						}
 					}
