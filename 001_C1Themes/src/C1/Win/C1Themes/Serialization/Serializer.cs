@@ -1048,6 +1048,7 @@ namespace C1.Win.C1Themes.Serialization
         public object Read(XmlReader reader)
         {
             // The reader is not closed, so the caller keeps ownership of it.
+            m_obj = null;
             m_reader = reader;
 
             // References and log entries from an earlier Read are dropped.
@@ -1834,13 +1835,18 @@ namespace C1.Win.C1Themes.Serialization
             public ElementScope(Serializer owner)
             {
                 Owner = owner;
-                // Only an element start records a position. On an attribute or any other node,
-                // Depth is -1 and Dispose skips nothing, so for an element with attributes, which
-                // leaves the reader on an attribute, the scope does nothing.
+                // An element start records a position. On an attribute, the captured element name
+                // and depth are used. On any other node, Depth is -1 and Dispose skips nothing.
                 if (Owner.Reader.NodeType == XmlNodeType.Element)
                 {
                     Depth = Owner.Reader.Depth;
                     ElementName = Owner.Reader.Name;
+                    return;
+                }
+                if (Owner.Reader.NodeType == XmlNodeType.Attribute)
+                {
+                    Depth = Owner.m_currNodeDepth;
+                    ElementName = Owner.m_currNodeName;
                     return;
                 }
                 Depth = -1;
