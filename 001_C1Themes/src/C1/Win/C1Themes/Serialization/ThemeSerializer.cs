@@ -554,7 +554,7 @@ namespace C1.Win.C1Themes.Serialization
             });
             s_TypeInfoTable.Register(typeof(C1FilterEditorTextStylePropBag), "C1FilterEditorTextStyle", delegate()
             {
-                return new C1FilterEditorTextBoxStylePropBag();
+                return new C1FilterEditorTextStylePropBag();
             });
             s_TypeInfoTable.Register(typeof(C1FilterEditorTextBoxStylePropBag), "C1FilterEditorTextBoxStyle", delegate()
             {
@@ -1643,7 +1643,7 @@ namespace C1.Win.C1Themes.Serialization
 
                 if (node.Ref.Name == "BackImage" || node.Ref.Name == "BackImageAlignment" || node.Ref.Name == "BackImageScaling")
                 {
-                    ThemePropBase tp = node.Ref.Parent.Children.GetItemByPath(node.Ref.Name) as ThemePropBase;
+                    ThemePropBase tp = node.Ref.Parent.Parent.Children.GetItemByPath(node.Ref.Name) as ThemePropBase;
                     if (tp != null && !tp.Hidden)
                     {
                         node.Ref = tp;
