@@ -106,7 +106,8 @@ namespace C1.Win.C1Themes
 				return null;
 			}
 			PathGradientBrush brush = CreateBrush(brushRect);
-			brush.InterpolationColors = _interpolationColors;
+			if (_interpolationColors != null)
+				brush.InterpolationColors = _interpolationColors;
 			return brush;
 		}
 		#endregion
