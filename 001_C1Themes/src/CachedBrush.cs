@@ -99,6 +99,7 @@ class CachedBrush : IDisposable
 
 		// Reached for a rect-dependent setting with a different rc, or before the first build;
 		// _brush is replaced.
+		ReleaseBrush();
 		if (_brushSetting == null)
 			_brush = null;
 		else
