@@ -171,13 +171,15 @@ static class ImagePainter
 		}
 
 		// disconnected witht the clip
+		Bitmap bmp = null;
 		if (image is System.Drawing.Imaging.Metafile) {
 			// Metafiles are rasterized to a Bitmap before the clipped draw below.
-			image = new Bitmap(image);
+			image = bmp = new Bitmap(image);
 		}
 
 		// g.Clip returns a copy, so assigning it back after IntersectClip restores the caller's
 		// clip.
+		using (bmp)
 		using (Region region = g.Clip) {
 			g.IntersectClip(rect);
 			g.DrawImage(image, irect);
