@@ -805,6 +805,8 @@ internal class ThemeOperationList : List<ThemeOperation>, ISerializable
 	private void ApplyMapping(C1Theme oldTheme, C1Theme newTheme, string oldItem, string newItem)
 	{
 		ThemeItem oldReference = oldTheme.Children.GetItemByPath(oldItem);
+		if (oldReference == null)
+			return;
 		ThemeItem newReference = newTheme.Children.GetItemByPath(newItem);
 
 		List<ThemeItem> linked = new List<ThemeItem>();
