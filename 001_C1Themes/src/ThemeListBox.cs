@@ -58,6 +58,7 @@ internal class ThemeListBox : ListBox
         if ((num3 == itemIndex) && (num2 <= height))
             return;
 
+        num3 = itemIndex;
         num2 = this.GetItemHeight(num3);
         // If that row alone is at least as tall as the client area, the item is put at the top.
         if (num2 >= height)
@@ -73,7 +74,7 @@ internal class ThemeListBox : ListBox
             num3--;
         }
 
-        this.TopIndex = (num2 <= height) ? num3 : (num3 + 1);
+        this.TopIndex = (num2 <= height) ? (num3 + 1) : (num3 + 2);
     }
 
     #endregion
