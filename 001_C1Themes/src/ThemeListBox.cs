@@ -46,35 +46,35 @@ internal class ThemeListBox : ListBox
         }
 
         int height = this.ClientSize.Height;
-        int num2 = 0;
-        int num3 = this.TopIndex;
-        while ((num3 < this.ThemeItems.Count) && ((num3 < itemIndex) && (num2 < height)))
+        int itemsHeight = 0;
+        int index = this.TopIndex;
+        while ((index < this.ThemeItems.Count) && ((index < itemIndex) && (itemsHeight < height)))
         {
-            num2 += this.GetItemHeight(num3);
-            num3++;
+            itemsHeight += this.GetItemHeight(index);
+            index++;
         }
 
         // Nothing to do when the rows before the item fit within the client height.
-        if ((num3 == itemIndex) && (num2 <= height))
+        if ((index == itemIndex) && (itemsHeight <= height))
             return;
 
-        num3 = itemIndex;
-        num2 = this.GetItemHeight(num3);
+        index = itemIndex;
+        itemsHeight = this.GetItemHeight(index);
         // If that row alone is at least as tall as the client area, the item is put at the top.
-        if (num2 >= height)
+        if (itemsHeight >= height)
         {
             this.TopIndex = itemIndex;
             return;
         }
 
-        num3--;
-        while ((num3 >= 0) && (num2 < height))
+        index--;
+        while ((index >= 0) && (itemsHeight < height))
         {
-            num2 += this.GetItemHeight(num3);
-            num3--;
+            itemsHeight += this.GetItemHeight(index);
+            index--;
         }
 
-        this.TopIndex = (num2 <= height) ? (num3 + 1) : (num3 + 2);
+        this.TopIndex = (itemsHeight <= height) ? (index + 1) : (index + 2);
     }
 
     #endregion
