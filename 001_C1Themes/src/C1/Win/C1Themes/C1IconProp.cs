@@ -138,21 +138,21 @@ namespace C1.Win.C1Themes
         {
             // With no IconType there is no icon. An unrecognised type name also gives null.
             string iconType;
-            if (!c_.TryGetValue(out iconType))
+            if (!IconTypeProp.TryGetValue(out iconType))
                 return null;
 
             switch (iconType)
             {
                 case nameof(C1BitmapIcon):
-                    return h_GetValueBitmapIcon();
+                    return GetValueBitmapIcon();
                 case nameof(C1FontIcon):
-                    return h_GetValueFontIcon();
+                    return GetValueFontIcon();
                 case nameof(C1PolygonIcon):
-                    return h_GetValuePolygonIcon();
+                    return GetValuePolygonIcon();
                 case nameof(C1PathIcon):
-                    return h_GetValuePathIcon();
+                    return GetValuePathIcon();
                 case nameof(C1CompositeIcon):
-                    return h_GetValueCompositeIcon();
+                    return GetValueCompositeIcon();
                 default:
                     return null;
             }
@@ -162,27 +162,27 @@ namespace C1.Win.C1Themes
         /// Applies the settings shared by every icon kind except composite. Composite repeats these
         /// steps inline.
         /// </summary>
-        private void h_DefineC1IconProperties(C1Icon icon)
+        private void DefineC1IconProperties(C1Icon icon)
         {
-            if (!i_.IsEmpty)
-                icon.Padding = i_.Value;
+            if (!PaddingProp.IsEmpty)
+                icon.Padding = PaddingProp.Value;
 
             string Key;
-            if (d_.TryGetValue(out Key))
+            if (KeyProp.TryGetValue(out Key))
                 icon.Key = Key;
 
             Color backColor;
-            if (e_.TryGetValue(out backColor))
+            if (BackColorProp.TryGetValue(out backColor))
                 icon.BackColor = backColor;
 
             Color color;
-            if (f_.TryGetValue(out color))
+            if (ColorProp.TryGetValue(out color))
                 icon.Color = color;
 
             int height, width;
             // Size is set only when both Height and Width are stored. For example, Height 16 with
             // no Width leaves the icon's own Size in place.
-            if (g_.TryGetValue(out height) && h_.TryGetValue(out width))
+            if (HeightProp.TryGetValue(out height) && WidthProp.TryGetValue(out width))
                 icon.Size = new Size(width, height);
         }
 
@@ -190,34 +190,34 @@ namespace C1.Win.C1Themes
         /// Builds a bitmap icon. Each setting that was never stored leaves the icon's own default
         /// in place.
         /// </summary>
-        private C1BitmapIcon h_GetValueBitmapIcon()
+        private C1BitmapIcon GetValueBitmapIcon()
         {
             C1BitmapIcon icon = new C1BitmapIcon();
-            h_DefineC1IconProperties(icon);
+            DefineC1IconProperties(icon);
 
             string ImageList;
-            if (m.TryGetValue(out ImageList))
+            if (ImageListProp.TryGetValue(out ImageList))
                 icon.ImageList = ImageList;
 
             string imageKey;
-            if (n.TryGetValue(out imageKey))
+            if (ImageKeyProp.TryGetValue(out imageKey))
                 icon.ImageKey = imageKey;
 
             int imageIndex;
-            if (o.TryGetValue(out imageIndex))
+            if (ImageIndexProp.TryGetValue(out imageIndex))
                 icon.ImageIndex = imageIndex;
 
             ShowAsMonochrome showAsMonochrome;
-            if (p.TryGetValue(out showAsMonochrome) && p.HasValue)
+            if (ShowAsMonochromeProp.TryGetValue(out showAsMonochrome) && ShowAsMonochromeProp.HasValue)
                 icon.ShowAsMonochrome = showAsMonochrome;
 
             Stretch streatch;
-            if (q.TryGetValue(out streatch) && q.HasValue)
+            if (StretchProp.TryGetValue(out streatch) && StretchProp.HasValue)
                 icon.Stretch = streatch;
 
             ThemeImage themeImage;
             // The icon takes the Image held inside the stored ThemeImage wrapper.
-            if (u.TryGetValue(out themeImage))
+            if (SourceProp.TryGetValue(out themeImage))
                 icon.Source = themeImage.Image;
 
             return icon;
@@ -226,17 +226,17 @@ namespace C1.Win.C1Themes
         /// <summary>
         /// Builds a font icon from the shared settings plus Text and Font.
         /// </summary>
-        private C1FontIcon h_GetValueFontIcon()
+        private C1FontIcon GetValueFontIcon()
         {
             C1FontIcon icon = new C1FontIcon();
-            h_DefineC1IconProperties(icon);
+            DefineC1IconProperties(icon);
 
             string Text;
-            if (j_.TryGetValue(out Text))
+            if (TextProp.TryGetValue(out Text))
                 icon.Text = Text;
 
-            if (!k_.IsEmpty)
-                icon.Font = k_.Value;
+            if (!FontProp.IsEmpty)
+                icon.Font = FontProp.Value;
 
             return icon;
         }
@@ -244,51 +244,51 @@ namespace C1.Win.C1Themes
         /// <summary>
         /// Shared vector settings, applied after the common icon settings.
         /// </summary>
-        private void h_DefineVectorIconProperties(C1VectorIcon vectorIcon)
+        private void DefineVectorIconProperties(C1VectorIcon vectorIcon)
         {
-            h_DefineC1IconProperties(vectorIcon);
+            DefineC1IconProperties(vectorIcon);
 
-            if (!m_.IsEmpty)
-                vectorIcon.ViewBox = m_.Value;
+            if (!ViewBoxProp.IsEmpty)
+                vectorIcon.ViewBox = ViewBoxProp.Value;
 
             double Thickness;
-            if (r.TryGetValue(out Thickness))
+            if (StrokeThicknessProp.TryGetValue(out Thickness))
                 vectorIcon.StrokeThickness = Convert.ToSingle(Thickness);
 
             Color color;
-            if (s.TryGetValue(out color))
+            if (StrokeProp.TryGetValue(out color))
                 vectorIcon.Stroke = color;
 
             bool antialiasing;
-            if (n_.TryGetValue(out antialiasing) && n_.HasValue)
+            if (AllowSmoothingProp.TryGetValue(out antialiasing) && AllowSmoothingProp.HasValue)
                 vectorIcon.AllowSmoothing = antialiasing;
         }
 
-        private C1PolygonIcon h_GetValuePolygonIcon()
+        private C1PolygonIcon GetValuePolygonIcon()
         {
             C1PolygonIcon icon = new C1PolygonIcon();
-            h_DefineVectorIconProperties(icon);
+            DefineVectorIconProperties(icon);
 
             string Points;
             PointF[] points;
             // The stored string must both exist and parse, or Points stays unset.
-            if (v.TryGetValue(out Points) && Utils.Utils.TryPointsFromString(Points, out points))
+            if (PointsProp.TryGetValue(out Points) && Utils.Utils.TryPointsFromString(Points, out points))
                 icon.Points = points;
 
             bool isClosed;
-            if (t.TryGetValue(out isClosed) && t.HasValue)
+            if (IsClosedProp.TryGetValue(out isClosed) && IsClosedProp.HasValue)
                 icon.IsClosed = isClosed;
 
             return icon;
         }
 
-        private C1PathIcon h_GetValuePathIcon()
+        private C1PathIcon GetValuePathIcon()
         {
             C1PathIcon icon = new C1PathIcon();
-            h_DefineVectorIconProperties(icon);
+            DefineVectorIconProperties(icon);
 
             string Data;
-            if (l_.TryGetValue(out Data))
+            if (DataProp.TryGetValue(out Data))
                 icon.Data = Data;
 
             return icon;
@@ -298,35 +298,35 @@ namespace C1.Win.C1Themes
         /// A composite has no drawing settings of its own. It only takes the shared ones plus its
         /// children.
         /// </summary>
-        private C1CompositeIcon h_GetValueCompositeIcon()
+        private C1CompositeIcon GetValueCompositeIcon()
         {
             C1CompositeIcon icon = new C1CompositeIcon();
 
-            if (!i_.IsEmpty)
-                icon.Padding = i_.Value;
+            if (!PaddingProp.IsEmpty)
+                icon.Padding = PaddingProp.Value;
 
             string Key;
-            if (d_.TryGetValue(out Key))
+            if (KeyProp.TryGetValue(out Key))
                 icon.Key = Key;
 
             Color backColor;
-            if (e_.TryGetValue(out backColor))
+            if (BackColorProp.TryGetValue(out backColor))
                 icon.BackColor = backColor;
 
             Color color;
-            if (f_.TryGetValue(out color))
+            if (ColorProp.TryGetValue(out color))
                 icon.Color = color;
 
             int height, width;
-            if (g_.TryGetValue(out height) && h_.TryGetValue(out width))
+            if (HeightProp.TryGetValue(out height) && WidthProp.TryGetValue(out width))
                 icon.Size = new Size(width, height);
 
             // Every item in Icons must be a C1IconProp, because the foreach casts each element and
             // throws InvalidCastException otherwise. Children are built recursively, in list
             // order.
-            foreach (C1IconProp childIconType in Icons)
+            foreach (C1IconProp childIconProp in Icons)
             {
-                icon.Icons.Add((C1Icon)childIconType.Value);
+                icon.Icons.Add((C1Icon)childIconProp.Value);
             }
 
             return icon;
@@ -336,43 +336,43 @@ namespace C1.Win.C1Themes
 
         #region props
         // common
-        private StringProp c_ { get { return (StringProp)Children["IconType"]; } }
+        private StringProp IconTypeProp { get { return (StringProp)Children["IconType"]; } }
         /// <summary>
         /// Each accessor casts the child registered under the same name in InitChildren, so the
         /// type registered there must match the cast here.
         /// </summary>
-        private StringProp d_ { get { return (StringProp)Children["Key"]; } }
-        private ColorProp e_ { get { return (ColorProp)Children["BackColor"]; } }
-        private ColorProp f_ { get { return (ColorProp)Children["Color"]; } }
-        private IntProp g_ { get { return (IntProp)Children["Height"]; } }
-        private IntProp h_ { get { return (IntProp)Children["Width"]; } }
-        private ThicknessProp i_ { get { return (ThicknessProp)Children["Padding"]; } }
+        private StringProp KeyProp { get { return (StringProp)Children["Key"]; } }
+        private ColorProp BackColorProp { get { return (ColorProp)Children["BackColor"]; } }
+        private ColorProp ColorProp { get { return (ColorProp)Children["Color"]; } }
+        private IntProp HeightProp { get { return (IntProp)Children["Height"]; } }
+        private IntProp WidthProp { get { return (IntProp)Children["Width"]; } }
+        private ThicknessProp PaddingProp { get { return (ThicknessProp)Children["Padding"]; } }
 
         // FontIcon prop
-        private StringProp j_ { get { return (StringProp)Children["Text"]; } }
-        private FontProp k_ { get { return (FontProp)Children["Font"]; } }
+        private StringProp TextProp { get { return (StringProp)Children["Text"]; } }
+        private FontProp FontProp { get { return (FontProp)Children["Font"]; } }
 
         // PathIcon prop
-        private StringProp l_ { get { return (StringProp)Children["Data"]; } }
+        private StringProp DataProp { get { return (StringProp)Children["Data"]; } }
 
         // VectorIcon prop
-        private RectangleProp m_ { get { return (RectangleProp)Children["ViewBox"]; } }
-        private BoolProp n_ { get { return (BoolProp)Children["AllowSmoothing"]; } }
+        private RectangleProp ViewBoxProp { get { return (RectangleProp)Children["ViewBox"]; } }
+        private BoolProp AllowSmoothingProp { get { return (BoolProp)Children["AllowSmoothing"]; } }
 
         // BitmapIcon
-        private StringProp m { get { return (StringProp)Children["ImageList"]; } }
-        private StringProp n { get { return (StringProp)Children["ImageKey"]; } }
-        private IntProp o { get { return (IntProp)Children["ImageIndex"]; } }
-        private EnumProp<ShowAsMonochrome> p { get { return (EnumProp<ShowAsMonochrome>)Children[nameof(C1BitmapIcon.ShowAsMonochrome)]; } }
-        private EnumProp<Stretch> q { get { return (EnumProp<Stretch>)Children[nameof(C1BitmapIcon.Stretch)]; } }
+        private StringProp ImageListProp { get { return (StringProp)Children["ImageList"]; } }
+        private StringProp ImageKeyProp { get { return (StringProp)Children["ImageKey"]; } }
+        private IntProp ImageIndexProp { get { return (IntProp)Children["ImageIndex"]; } }
+        private EnumProp<ShowAsMonochrome> ShowAsMonochromeProp { get { return (EnumProp<ShowAsMonochrome>)Children[nameof(C1BitmapIcon.ShowAsMonochrome)]; } }
+        private EnumProp<Stretch> StretchProp { get { return (EnumProp<Stretch>)Children[nameof(C1BitmapIcon.Stretch)]; } }
 
         // DrawingIcon props
-        private DoubleProp r { get { return (DoubleProp)Children["StrokeThickness"]; } }
-        private ColorProp s { get { return (ColorProp)Children["Stroke"]; } }
-        private BoolProp t { get { return (BoolProp)Children["IsClosed"]; } }
+        private DoubleProp StrokeThicknessProp { get { return (DoubleProp)Children["StrokeThickness"]; } }
+        private ColorProp StrokeProp { get { return (ColorProp)Children["Stroke"]; } }
+        private BoolProp IsClosedProp { get { return (BoolProp)Children["IsClosed"]; } }
 
-        private ImageProp u { get { return (ImageProp)Children["Source"]; } }
-        private StringProp v { get { return (StringProp)Children["Points"]; } }
+        private ImageProp SourceProp { get { return (ImageProp)Children["Source"]; } }
+        private StringProp PointsProp { get { return (StringProp)Children["Points"]; } }
 
         #endregion
 
@@ -399,107 +399,107 @@ namespace C1.Win.C1Themes
             // changes nothing and raises no error.
             C1BitmapIcon bitmapIcon = value as C1BitmapIcon;
             if (bitmapIcon != null)
-                h_SetValueBitmapIcon(bitmapIcon);
+                SetValueBitmapIcon(bitmapIcon);
 
             C1FontIcon fontIcon = value as C1FontIcon;
             if (fontIcon != null)
-                h_SetValueFontIcon(fontIcon);
+                SetValueFontIcon(fontIcon);
 
             C1PolygonIcon polygonIcon = value as C1PolygonIcon;
             if (polygonIcon != null)
-                h_SetValuePolygonIcon(polygonIcon);
+                SetValuePolygonIcon(polygonIcon);
 
             C1PathIcon pathIicon = value as C1PathIcon;
             if (pathIicon != null)
-                h_SetValuePathIcon(pathIicon);
+                SetValuePathIcon(pathIicon);
 
             C1CompositeIcon compositeIcon = value as C1CompositeIcon;
             if (compositeIcon != null)
-                h_SetValueCompositeIcon(compositeIcon);
+                SetValueCompositeIcon(compositeIcon);
         }
 
-        private void h_SetValueBitmapIcon(C1BitmapIcon icon)
+        private void SetValueBitmapIcon(C1BitmapIcon icon)
         {
-            c_.Value = nameof(C1BitmapIcon);
-            i_.Value = icon.Padding;
-            d_.Value = icon.Key;
-            e_.Value = icon.BackColor;
-            f_.Value = icon.Color;
+            IconTypeProp.Value = nameof(C1BitmapIcon);
+            PaddingProp.Value = icon.Padding;
+            KeyProp.Value = icon.Key;
+            BackColorProp.Value = icon.BackColor;
+            ColorProp.Value = icon.Color;
             // Width goes to the "Width" setting and Height to "Height". GetValue reads them back
             // as the same pair.
-            h_.Value = icon.Size.Width;
-            g_.Value = icon.Size.Height;
+            WidthProp.Value = icon.Size.Width;
+            HeightProp.Value = icon.Size.Height;
 
             // The image list is stored by its text form. A null list stores null.
-            m.Value = icon.ImageList?.ToString();
-            n.Value = icon.ImageKey;
-            o.Value = icon.ImageIndex;
-            p.Value = icon.ShowAsMonochrome;
-            q.Value = icon.Stretch;
+            ImageListProp.Value = icon.ImageList?.ToString();
+            ImageKeyProp.Value = icon.ImageKey;
+            ImageIndexProp.Value = icon.ImageIndex;
+            ShowAsMonochromeProp.Value = icon.ShowAsMonochrome;
+            StretchProp.Value = icon.Stretch;
             // The bitmap is stored wrapped in a new ThemeImage. GetValue unwraps it through Image.
-            u.Value = new ThemeImage(icon.Source);
+            SourceProp.Value = new ThemeImage(icon.Source);
         }
 
-        private void h_SetValueFontIcon(C1FontIcon icon)
+        private void SetValueFontIcon(C1FontIcon icon)
         {
-            c_.Value = nameof(C1FontIcon);
-            i_.Value = icon.Padding;
-            d_.Value = icon.Key;
-            e_.Value = icon.BackColor;
-            f_.Value = icon.Color;
-            h_.Value = icon.Size.Width;
-            g_.Value = icon.Size.Height;
+            IconTypeProp.Value = nameof(C1FontIcon);
+            PaddingProp.Value = icon.Padding;
+            KeyProp.Value = icon.Key;
+            BackColorProp.Value = icon.BackColor;
+            ColorProp.Value = icon.Color;
+            WidthProp.Value = icon.Size.Width;
+            HeightProp.Value = icon.Size.Height;
 
-            j_.Value = icon.Text;
+            TextProp.Value = icon.Text;
             // The font is stored wrapped in a ThemeFont.
-            k_.Value = new ThemeFont(icon.Font);
+            FontProp.Value = new ThemeFont(icon.Font);
         }
 
-        private void h_SetValuePolygonIcon(C1PolygonIcon icon)
+        private void SetValuePolygonIcon(C1PolygonIcon icon)
         {
-            c_.Value = nameof(C1PolygonIcon);
-            i_.Value = icon.Padding;
-            d_.Value = icon.Key;
-            e_.Value = icon.BackColor;
-            f_.Value = icon.Color;
-            h_.Value = icon.Size.Width;
-            g_.Value = icon.Size.Height;
+            IconTypeProp.Value = nameof(C1PolygonIcon);
+            PaddingProp.Value = icon.Padding;
+            KeyProp.Value = icon.Key;
+            BackColorProp.Value = icon.BackColor;
+            ColorProp.Value = icon.Color;
+            WidthProp.Value = icon.Size.Width;
+            HeightProp.Value = icon.Size.Height;
 
-            m_.Value = icon.ViewBox;
-            r.Value = icon.StrokeThickness;
-            s.Value = icon.Stroke;
-            n_.Value = icon.AllowSmoothing;
+            ViewBoxProp.Value = icon.ViewBox;
+            StrokeThicknessProp.Value = icon.StrokeThickness;
+            StrokeProp.Value = icon.Stroke;
+            AllowSmoothingProp.Value = icon.AllowSmoothing;
             // Writes the string form that TryPointsFromString parses in GetValue.
-            v.Value = Utils.Utils.PointsToString(icon.Points);
-            t.Value = icon.IsClosed;
+            PointsProp.Value = Utils.Utils.PointsToString(icon.Points);
+            IsClosedProp.Value = icon.IsClosed;
         }
 
-        private void h_SetValuePathIcon(C1PathIcon icon)
+        private void SetValuePathIcon(C1PathIcon icon)
         {
-            c_.Value = nameof(C1PathIcon);
-            i_.Value = icon.Padding;
-            d_.Value = icon.Key;
-            e_.Value = icon.BackColor;
-            f_.Value = icon.Color;
-            h_.Value = icon.Size.Width;
-            g_.Value = icon.Size.Height;
+            IconTypeProp.Value = nameof(C1PathIcon);
+            PaddingProp.Value = icon.Padding;
+            KeyProp.Value = icon.Key;
+            BackColorProp.Value = icon.BackColor;
+            ColorProp.Value = icon.Color;
+            WidthProp.Value = icon.Size.Width;
+            HeightProp.Value = icon.Size.Height;
 
-            m_.Value = icon.ViewBox;
-            r.Value = icon.StrokeThickness;
-            s.Value = icon.Stroke;
-            n_.Value = icon.AllowSmoothing;
-            l_.Value = icon.Data;
+            ViewBoxProp.Value = icon.ViewBox;
+            StrokeThicknessProp.Value = icon.StrokeThickness;
+            StrokeProp.Value = icon.Stroke;
+            AllowSmoothingProp.Value = icon.AllowSmoothing;
+            DataProp.Value = icon.Data;
         }
 
-        private void h_SetValueCompositeIcon(C1CompositeIcon icon)
+        private void SetValueCompositeIcon(C1CompositeIcon icon)
         {
-            c_.Value = nameof(C1CompositeIcon);
-            i_.Value = icon.Padding;
-            d_.Value = icon.Key;
-            e_.Value = icon.BackColor;
-            f_.Value = icon.Color;
-            h_.Value = icon.Size.Width;
-            g_.Value = icon.Size.Height;
+            IconTypeProp.Value = nameof(C1CompositeIcon);
+            PaddingProp.Value = icon.Padding;
+            KeyProp.Value = icon.Key;
+            BackColorProp.Value = icon.BackColor;
+            ColorProp.Value = icon.Color;
+            WidthProp.Value = icon.Size.Width;
+            HeightProp.Value = icon.Size.Height;
 
             // Each child icon becomes its own nested C1IconProp, in the same order, with its
             // settings stored through that prop's Value.
