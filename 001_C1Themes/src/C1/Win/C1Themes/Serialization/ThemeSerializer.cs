@@ -1157,7 +1157,7 @@ namespace C1.Win.C1Themes.Serialization
             /// There is one entry per BackgroundProp, in iteration order. CollectBackgrounds fills
             /// the list and ApplyBackgrounds consumes it.
             /// </summary>
-            private List<BackgroundState> dg = new List<BackgroundState>();
+            private List<BackgroundState> backgrounds = new List<BackgroundState>();
 
             #endregion
 
@@ -1677,7 +1677,7 @@ namespace C1.Win.C1Themes.Serialization
                 // Children are completed during collection, before base reference resolution, so
                 // links in the file can bind to any of the ten parts.
                 EnsureBackgroundChildren(bp);
-                dg.Add(new BackgroundState() { Source = bp });
+                backgrounds.Add(new BackgroundState() { Source = bp });
                 return true;
             }
 
@@ -1693,12 +1693,12 @@ namespace C1.Win.C1Themes.Serialization
             /// </summary>
             public void ApplyBackgrounds()
             {
-                foreach (BackgroundState cdata in dg)
+                foreach (BackgroundState cdata in backgrounds)
                     convertBackgroundAttrs(cdata);
 
                 rootItem.Children.IterateItems<object>(new ThemeItemIterate<object>(ConvertionFunc), null);
 
-                foreach (BackgroundState cdata in dg)
+                foreach (BackgroundState cdata in backgrounds)
                 {
                     // Emptying comes first so the old children are discarded, then the link, then
                     // the value. A non-null Reference that is not a ThemePropBase makes the cast
