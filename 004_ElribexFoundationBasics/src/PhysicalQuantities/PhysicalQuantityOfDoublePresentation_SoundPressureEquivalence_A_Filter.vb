@@ -93,7 +93,7 @@ Namespace PhysicalQuantities
                         ' DerivedUnit. The readonly class's helpers use TryCast instead and pass
                         ' such values through unchanged, so the two classes react differently to
                         ' the same unit.
-                        Dim du As Units.DerivedUnit = CType(CObj(pu), Units.DerivedUnit)
+                        Dim du As Units.DerivedUnit = CType(pu, Units.DerivedUnit)
                         Return du.ConvertInternalToDisplayed(_minValueInBaseUnit)
                     Else
                         Throw New InvalidCastException
@@ -106,7 +106,7 @@ Namespace PhysicalQuantities
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(PresentationUnit)
                     If pu.PhysicalQuantitiesEnum = PhysicalQuantities.SoundPressureEquivalence_A_Filter Then
-                        Dim du As Units.DerivedUnit = CType(CObj(pu), Units.DerivedUnit)
+                        Dim du As Units.DerivedUnit = CType(pu, Units.DerivedUnit)
                         _minValueInBaseUnit = du.ConvertDisplayedToInternal(value)
                     Else
                         Throw New InvalidCastException
@@ -126,7 +126,7 @@ Namespace PhysicalQuantities
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(PresentationUnit)
                     If pu.PhysicalQuantitiesEnum = PhysicalQuantities.SoundPressureEquivalence_A_Filter Then
-                        Dim du As Units.DerivedUnit = CType(CObj(pu), Units.DerivedUnit)
+                        Dim du As Units.DerivedUnit = CType(pu, Units.DerivedUnit)
                         Return du.ConvertInternalToDisplayed(_maxValueInBaseUnit)
                     Else
                         Throw New InvalidCastException
@@ -139,7 +139,7 @@ Namespace PhysicalQuantities
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(PresentationUnit)
                     If pu.PhysicalQuantitiesEnum = PhysicalQuantities.SoundPressureEquivalence_A_Filter Then
-                        Dim du As Units.DerivedUnit = CType(CObj(pu), Units.DerivedUnit)
+                        Dim du As Units.DerivedUnit = CType(pu, Units.DerivedUnit)
                         _maxValueInBaseUnit = du.ConvertDisplayedToInternal(value)
                     Else
                         Throw New InvalidCastException
@@ -163,7 +163,7 @@ Namespace PhysicalQuantities
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(PresentationUnit)
                     If pu.PhysicalQuantitiesEnum = PhysicalQuantities.SoundPressureEquivalence_A_Filter Then
-                        Dim du As Units.DerivedUnit = CType(CObj(pu), Units.DerivedUnit)
+                        Dim du As Units.DerivedUnit = CType(pu, Units.DerivedUnit)
                         Return du.ConvertInternalToDisplayed(_incrementInBaseUnit)
                     Else
                         Throw New InvalidCastException
@@ -176,7 +176,7 @@ Namespace PhysicalQuantities
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(PresentationUnit)
                     If pu.PhysicalQuantitiesEnum = PhysicalQuantities.SoundPressureEquivalence_A_Filter Then
-                        Dim du As Units.DerivedUnit = CType(CObj(pu), Units.DerivedUnit)
+                        Dim du As Units.DerivedUnit = CType(pu, Units.DerivedUnit)
                         _incrementInBaseUnit = du.ConvertDisplayedToInternal(value)
                     Else
                         Throw New InvalidCastException
@@ -325,7 +325,7 @@ Namespace PhysicalQuantities
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(u)
                     If pu.PhysicalQuantitiesEnum = PhysicalQuantities.SoundPressureEquivalence_A_Filter Then
-                        Dim du As Units.DerivedUnit = CType(CObj(pu), Units.DerivedUnit)
+                        Dim du As Units.DerivedUnit = CType(pu, Units.DerivedUnit)
                         Return du.ConvertInternalToDisplayed(_value)
                     Else
                         ' This throws NotImplementedException, not InvalidCastException, so
@@ -343,7 +343,7 @@ Namespace PhysicalQuantities
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(u)
                     If pu.PhysicalQuantitiesEnum = PhysicalQuantities.SoundPressureEquivalence_A_Filter Then
-                        Dim du As Units.DerivedUnit = CType(CObj(pu), Units.DerivedUnit)
+                        Dim du As Units.DerivedUnit = CType(pu, Units.DerivedUnit)
                         _value = du.ConvertDisplayedToInternal(value)
                     Else
                         Throw New NotImplementedException
@@ -638,7 +638,7 @@ Namespace PhysicalQuantities
         Private Shared Function ConvertPresentationValueToBaseValue(ByVal presentationUnit As Units.UnitsEnum, ByVal presentationValue As Double) As Double
             Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(presentationUnit)
             If pu.PhysicalQuantitiesEnum = PhysicalQuantities.SoundPressureEquivalence_A_Filter Then
-                Dim du As Units.DerivedUnit = TryCast(CObj(pu), Units.DerivedUnit)
+                Dim du As Units.DerivedUnit = TryCast(pu, Units.DerivedUnit)
                 If Not du Is Nothing Then
                     Return du.ConvertDisplayedToInternal(presentationValue)
                 Else
@@ -660,7 +660,7 @@ Namespace PhysicalQuantities
         Private Shared Function ConvertBaseValueToPresentationValue(ByVal presentationUnit As Units.UnitsEnum, ByVal baseValue As Double) As Double
             Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(presentationUnit)
             If pu.PhysicalQuantitiesEnum = PhysicalQuantities.SoundPressureEquivalence_A_Filter Then
-                Dim du As Units.DerivedUnit = TryCast(CObj(pu), Units.DerivedUnit)
+                Dim du As Units.DerivedUnit = TryCast(pu, Units.DerivedUnit)
                 If Not du Is Nothing Then
                     Return du.ConvertInternalToDisplayed(baseValue)
                 Else

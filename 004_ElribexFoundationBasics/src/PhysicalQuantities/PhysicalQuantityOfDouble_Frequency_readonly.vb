@@ -43,7 +43,7 @@ Namespace PhysicalQuantities
         ''' The number is stored as a base-unit value; no unit conversion happens here.
         ''' </summary>
         Public Sub New(invalue As Double)
-            _value = CDbl(invalue)
+            _value = invalue
         End Sub
 
         Public Overloads ReadOnly Property Value As Double

@@ -80,9 +80,8 @@ Namespace PhysicalQuantities
                 If u = _baseunit.UnitsEnum OrElse u = UnitsEnum.DefaultAndBase Then Return _value
                 Dim unittmp As PhysicalUnit = Units.PhysicalUnit.GetInstance(u)
                 If unittmp.PhysicalQuantitiesEnum = PhysicalQuantities.Velocity Then
-                    ' The cast goes through Object, so a velocity unit that is not a DerivedUnit
-                    ' fails at run time with InvalidCastException rather than at compile time.
-                    Dim derivedunit As DerivedUnit = CType(CObj(unittmp), DerivedUnit)
+                    ' A velocity unit that is not a DerivedUnit fails here with InvalidCastException.
+                    Dim derivedunit As DerivedUnit = CType(unittmp, DerivedUnit)
                     Return derivedunit.ConvertInternalToDisplayed(_value)
                 End If
                 ' Any unit whose quantity is not velocity raises NotImplementedException instead

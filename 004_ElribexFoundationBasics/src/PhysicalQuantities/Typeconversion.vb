@@ -36,7 +36,7 @@ Namespace PhysicalQuantities
 
         Public Property PresentationValue As Double
             Get
-                Return CDbl(Me(PresentationUnit))
+                Return Me(PresentationUnit)
             End Get
             Set(value As Double)
                 ' This class is read-only, so setting the value always throws. The limits, format
@@ -322,7 +322,7 @@ Namespace PhysicalQuantities
 
         Public Property PresentationValue As Double
             Get
-                Return CDbl(Me.Value(PresentationUnit))
+                Return Me.Value(PresentationUnit)
             End Get
             Set(value As Double)
                 ' Unlike the mass class, this setter converts from the active unit and writes the
