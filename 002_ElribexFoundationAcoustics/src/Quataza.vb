@@ -462,8 +462,7 @@ Public Class Quataza
         ' 1/(√2·(sigma + iω)).
         Dim Re As Double = sigma / (sigma ^ 2 + w ^ 2) / Math.Sqrt(2)
         Dim Im As Double = w / (sigma ^ 2 + w ^ 2) / Math.Sqrt(2)
-        Dim retVal As CartesianClass = New CartesianClass(Re, Im)
-        Return retVal
+        Return New CartesianClass(Re, Im)
     End Function
 
 #Region "Methoden für Filterung"

@@ -419,8 +419,7 @@ Imports System.Runtime.Serialization
   End Function
   Private Function StripDateToHour(ByVal TheDate As Date) As Date
     ' Also drops seconds and milliseconds: 14:37:12.500 becomes 14:00:00.
-    Dim cache As Date = New DateTime(Year(TheDate), Month(TheDate), Microsoft.VisualBasic.Day(TheDate), Microsoft.VisualBasic.Hour(TheDate), 0, 0)
-    Return cache
+    Return New DateTime(Year(TheDate), Month(TheDate), Microsoft.VisualBasic.Day(TheDate), Microsoft.VisualBasic.Hour(TheDate), 0, 0)
   End Function
   Public Function IsHourInFilter(ByVal HourAsDateTime As Date) As Boolean
     RefreshFilter()

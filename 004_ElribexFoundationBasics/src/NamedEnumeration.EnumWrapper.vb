@@ -266,13 +266,11 @@ Public MustInherit Class EnumWrapper
         For Each item In tabValue
             IndexByName.Add(GetNameOfValue(Enumeration, item), item)
         Next
-        Dim ByNameSortedIndex As Integer() = IndexByName.Values.ToArray
-        Return ByNameSortedIndex
+        Return IndexByName.Values.ToArray
     End Function
 
     Public Shared Function ValueArray(Enumeration As Type) As Array
-        Dim tabValue As Array = [Enum].GetValues(Enumeration)
-        Return tabValue
+        Return [Enum].GetValues(Enumeration)
     End Function
 
     Public Shared Function GetIntegerNumberInName(Enumeration As Type, Value As Integer) As Integer

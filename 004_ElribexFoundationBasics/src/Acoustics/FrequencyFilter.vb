@@ -19,8 +19,7 @@ Namespace Acoustics
                 ' Me.GetType yields the concrete subclass such as A_Filter or Z_Filter, never this
                 ' abstract base, so every instance of one filter reports the same Type.
                 ' FrequencyWeighting starts at 1, so a default value of 0 matches no member.
-                Dim t As Type = Me.GetType
-                Return t
+                Return Me.GetType
             End Get
         End Property
 

@@ -333,8 +333,7 @@ Namespace PhysicalQuantities
             If Not (TypeOf (Me) Is PhysicalQuantityOfDoublePresentation_Temperature) Then
                 Throw New Exception("wrong DeepCopy called")
             End If
-            Dim iDeepCopy = New PhysicalQuantityOfDoublePresentation_Temperature(Me)
-            Return iDeepCopy
+            Return New PhysicalQuantityOfDoublePresentation_Temperature(Me)
         End Function
 
         ''' <summary>
@@ -591,8 +590,7 @@ Namespace PhysicalQuantities
             If Not (TypeOf (Me) Is PhysicalQuantityOfDoublePresentation_Temperature_readonly) Then
                 Throw New Exception("wrong DeepCopy called")
             End If
-            Dim iDeepCopy = New PhysicalQuantityOfDoublePresentation_Temperature(Me)
-            Return iDeepCopy
+            Return New PhysicalQuantityOfDoublePresentation_Temperature(Me)
         End Function
 
         ''' <summary>

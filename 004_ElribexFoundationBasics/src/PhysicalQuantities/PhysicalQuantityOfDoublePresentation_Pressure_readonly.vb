@@ -345,8 +345,7 @@ Namespace PhysicalQuantities
         Public Function DeepCopy() As PhysicalQuantityOfDoublePresentation_Pressure
             If Not (TypeOf Me Is PhysicalQuantityOfDoublePresentation_Pressure_readonly) Then Throw New Exception("wrong DeepCopy called")
             ' The copy is the writable type, built through its copy constructor from this object.
-            Dim r As PhysicalQuantityOfDoublePresentation_Pressure = New PhysicalQuantityOfDoublePresentation_Pressure(Me)
-            Return r
+            Return New PhysicalQuantityOfDoublePresentation_Pressure(Me)
         End Function
 
         Public Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_Pressure)

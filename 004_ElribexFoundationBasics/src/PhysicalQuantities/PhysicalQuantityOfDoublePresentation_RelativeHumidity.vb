@@ -399,8 +399,7 @@ Namespace PhysicalQuantities
             If Not (TypeOf Me Is PhysicalQuantityOfDoublePresentation_RelativeHumidity) Then Throw New Exception("wrong DeepCopy called")
             ' The copy goes through the copy constructor, so it includes the deep-copied settings
             ' and the limits.
-            Dim r As PhysicalQuantityOfDoublePresentation_RelativeHumidity = New PhysicalQuantityOfDoublePresentation_RelativeHumidity(Me)
-            Return r
+            Return New PhysicalQuantityOfDoublePresentation_RelativeHumidity(Me)
         End Function
 
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_RelativeHumidity)

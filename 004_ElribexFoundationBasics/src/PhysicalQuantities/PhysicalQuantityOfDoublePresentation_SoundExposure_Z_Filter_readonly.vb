@@ -234,8 +234,7 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundExposure_Z_Filter
         ' Only an exact instance of this type may use this copy; a subclass calling it throws. The
         ' result is the writable type, built from this instance.
         If Me.GetType IsNot GetType(PhysicalQuantityOfDoublePresentation_SoundExposure_Z_Filter_readonly) Then Throw New Exception("wrong DeepCopy called")
-        Dim result = New PhysicalQuantityOfDoublePresentation_SoundExposure_Z_Filter(Me)
-        Return result
+        Return New PhysicalQuantityOfDoublePresentation_SoundExposure_Z_Filter(Me)
     End Function
 
     Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundExposure_Z_Filter)

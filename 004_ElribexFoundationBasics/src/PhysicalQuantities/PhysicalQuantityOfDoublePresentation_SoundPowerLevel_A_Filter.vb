@@ -292,8 +292,7 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundPowerLevel_A_Filt
     Public Shadows Function DeepCopy() As PhysicalQuantityOfDoublePresentation_SoundPowerLevel_A_Filter
         ' Only an exact instance of this type may use this copy; a subclass calling it throws.
         If Me.GetType IsNot GetType(PhysicalQuantityOfDoublePresentation_SoundPowerLevel_A_Filter) Then Throw New Exception("wrong DeepCopy called")
-        Dim result = New PhysicalQuantityOfDoublePresentation_SoundPowerLevel_A_Filter(Me)
-        Return result
+        Return New PhysicalQuantityOfDoublePresentation_SoundPowerLevel_A_Filter(Me)
     End Function
 
     Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPowerLevel_A_Filter)

@@ -296,8 +296,7 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundPower_A_Filter_re
   ''' </summary>
   Public Shadows Function DeepCopy() As PhysicalQuantityOfDoublePresentation_SoundPower_A_Filter
     If Not TypeOf Me Is PhysicalQuantityOfDoublePresentation_SoundPower_A_Filter_readonly Then Throw New Exception("wrong DeepCopy called")
-    Dim result = New PhysicalQuantityOfDoublePresentation_SoundPower_A_Filter(Me)
-    Return result
+    Return New PhysicalQuantityOfDoublePresentation_SoundPower_A_Filter(Me)
   End Function
 
   ''' <summary>

@@ -319,8 +319,7 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter
     If Not TypeOf Me Is PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter Then Throw New Exception("wrong DeepCopy called")
     ' The cast to the interface selects the copy constructor, so the value, the settings and the
     ' bounds are all copied.
-    Dim result = New PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter(DirectCast(Me, IPhysicalQuantityOfDoublePresentation_SoundPower_C_Filter_readonly))
-    Return result
+    Return New PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter(DirectCast(Me, IPhysicalQuantityOfDoublePresentation_SoundPower_C_Filter_readonly))
   End Function
 
   Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter)

@@ -297,8 +297,7 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter_re
   ''' </summary>
   Public Shadows Function DeepCopy() As PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter
     If Not TypeOf Me Is PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter_readonly Then Throw New Exception("wrong DeepCopy called")
-    Dim result = New PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter(DirectCast(Me, IPhysicalQuantityOfDoublePresentation_SoundPower_C_Filter_readonly))
-    Return result
+    Return New PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter(DirectCast(Me, IPhysicalQuantityOfDoublePresentation_SoundPower_C_Filter_readonly))
   End Function
 
   ''' <summary>

@@ -185,8 +185,7 @@ Namespace PhysicalQuantities
             If Not TypeOf Me Is PhysicalQuantityOfDouble_SoundEnergyLevel_A_Filter_readonly Then
                 Throw New Exception("wrong DeepCopy called")
             Else
-                Dim newobj = New PhysicalQuantityOfDouble_SoundEnergyLevel_A_Filter(DirectCast(Me, PhysicalQuantityOfDouble_SoundEnergyLevel_A_Filter_readonly))
-                Return newobj
+                Return New PhysicalQuantityOfDouble_SoundEnergyLevel_A_Filter(DirectCast(Me, PhysicalQuantityOfDouble_SoundEnergyLevel_A_Filter_readonly))
             End If
 
         End Function
@@ -412,8 +411,7 @@ Namespace PhysicalQuantities
             If Not TypeOf Me Is PhysicalQuantityOfDouble_SoundEnergyLevel_C_Filter_readonly Then
                 Throw New Exception("wrong DeepCopy called")
             Else
-                Dim newobj = New PhysicalQuantityOfDouble_SoundEnergyLevel_C_Filter(DirectCast(Me, PhysicalQuantityOfDouble_SoundEnergyLevel_C_Filter_readonly))
-                Return newobj
+                Return New PhysicalQuantityOfDouble_SoundEnergyLevel_C_Filter(DirectCast(Me, PhysicalQuantityOfDouble_SoundEnergyLevel_C_Filter_readonly))
             End If
 
         End Function

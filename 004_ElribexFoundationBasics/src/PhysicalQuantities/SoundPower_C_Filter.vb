@@ -145,8 +145,7 @@ Public Class PhysicalQuantityOfDouble_SoundPower_C_Filter_readonly
         End If
         ' The copy is always the writable subclass, even when called on a readonly instance, so
         ' changing the copy never changes the source.
-        Dim outobj As PhysicalQuantityOfDouble_SoundPower_C_Filter = New PhysicalQuantityOfDouble_SoundPower_C_Filter(Me)
-        Return outobj
+        Return New PhysicalQuantityOfDouble_SoundPower_C_Filter(Me)
     End Function
     ''' <summary>
     ''' Each DeepCopy interface implementation routes to the single public DeepCopy, so every

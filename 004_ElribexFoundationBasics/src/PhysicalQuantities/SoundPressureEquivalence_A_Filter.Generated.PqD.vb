@@ -197,8 +197,7 @@ Namespace PhysicalQuantities
             If Not TypeOf Me Is PhysicalQuantityOfDouble_SoundPressureEquivalence_A_Filter_readonly Then Throw New Exception("wrong DeepCopy called")
             ' The result is always a new object of the editable class, even when called on a
             ' read-only instance.
-            Dim result As PhysicalQuantityOfDouble_SoundPressureEquivalence_A_Filter = New PhysicalQuantityOfDouble_SoundPressureEquivalence_A_Filter(Me)
-            Return result
+            Return New PhysicalQuantityOfDouble_SoundPressureEquivalence_A_Filter(Me)
         End Function
 
         ''' <summary>

@@ -201,8 +201,7 @@ Namespace PhysicalQuantities
             ' The result is always a new editable object, even when called on a read-only
             ' instance. Me is typed as the read-only class, so the editable constructor taking a
             ' read-only source is the one chosen.
-            Dim result As PhysicalQuantityOfDouble_SoundPressureEquivalence_C_Filter = New PhysicalQuantityOfDouble_SoundPressureEquivalence_C_Filter(Me)
-            Return result
+            Return New PhysicalQuantityOfDouble_SoundPressureEquivalence_C_Filter(Me)
         End Function
 
         ''' <summary>

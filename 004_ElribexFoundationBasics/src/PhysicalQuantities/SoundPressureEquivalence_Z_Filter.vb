@@ -665,8 +665,7 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundPressureEquivalen
   ''' </summary>
   Public Shadows Property Value(u As Units.UnitsEnum) As Double Implements IValueConvertible.Value
     Get
-      Dim returnvalue As Double = MyBase.Value(u)
-      Return returnvalue
+      Return MyBase.Value(u)
     End Get
     Set(ByVal value As Double)
       MyBase.Value(u) = value
