@@ -282,7 +282,7 @@ Public Class Quataza
         For thirdOctaveBand As Integer = 0 To ThirdOctaveBandMax - ThirdOctaveBandMin
             ' BandStart runs from −1 to 43 and is the band number for Terzen index
             ' thirdOctaveBand.
-            Dim BandStart As Integer = -1 + thirdOctaveBand
+            Dim BandStart As Integer = ThirdOctaveBandMin + thirdOctaveBand
 
             Dim absorptioncorrection As Double = 0.0
             ' Absorption acts only over the path beyond the radius. Example: d = 500 m and R = 2 m
