@@ -15,14 +15,14 @@ Public Class MapControlContentFactory
         If MapFoldersExist(pathToMapSetFolder) Then
 
             'Get the mapset first
-            Dim mapScale As MapSet = DeserializeMapSet(pathToMapSetFolder)
+            Dim mapSet As MapSet = DeserializeMapSet(pathToMapSetFolder)
 
 
-            Dim west As Bitmap = GetTile(My.Resources.BW256)
-            Dim southWest As Bitmap = GetTile(My.Resources.BW256SW)
+            Dim idleTile As Bitmap = GetTile(My.Resources.BW256)
+            Dim idleTileSW As Bitmap = GetTile(My.Resources.BW256SW)
 
-            If (mapScale IsNot Nothing) And (west IsNot Nothing) And (southWest IsNot Nothing) Then
-                Return New MapControlContent(_settings, pathToMapSetFolder, tilesFolderName, west, mapScale, True)
+            If (mapSet IsNot Nothing) And (idleTile IsNot Nothing) And (idleTileSW IsNot Nothing) Then
+                Return New MapControlContent(_settings, pathToMapSetFolder, tilesFolderName, idleTile, mapSet, True)
             End If
         End If
 
