@@ -88,8 +88,7 @@ Public Class MapSet
             Dim bitmapSizeMultiplier = 2 ^ (largestNumberOfTiles)
             ' Floor only changes the result for negative zoom levels, where the multiplier is
             ' fractional: 256 * 2^-1 = 128.
-            Dim size = Math.Floor(PixelsPerTileDimension * bitmapSizeMultiplier)
-            Return size
+            Return Math.Floor(PixelsPerTileDimension * bitmapSizeMultiplier)
         End Get
     End Property
 
@@ -150,14 +149,14 @@ Public Class MapSet
         ' The Peano box is the unit square with Y growing downwards: the upper edge is at Y =
         ' 0 and the lower edge at Y = 1.
         PeanoBoundingBox = New BoundingBox(Of SimplePoint)()
-        PeanoBoundingBox.LowerLeft.X = CType(0, Double)
-        PeanoBoundingBox.LowerLeft.Y = CType(1, Double)
-        PeanoBoundingBox.LowerRight.X = CType(1, Double)
-        PeanoBoundingBox.LowerRight.Y = CType(1, Double)
-        PeanoBoundingBox.UpperRight.X = CType(1, Double)
-        PeanoBoundingBox.UpperRight.Y = CType(0, Double)
-        PeanoBoundingBox.UpperLeft.X = CType(0, Double)
-        PeanoBoundingBox.UpperLeft.Y = CType(0, Double)
+        PeanoBoundingBox.LowerLeft.X = 0
+        PeanoBoundingBox.LowerLeft.Y = 1
+        PeanoBoundingBox.LowerRight.X = 1
+        PeanoBoundingBox.LowerRight.Y = 1
+        PeanoBoundingBox.UpperRight.X = 1
+        PeanoBoundingBox.UpperRight.Y = 0
+        PeanoBoundingBox.UpperLeft.X = 0
+        PeanoBoundingBox.UpperLeft.Y = 0
         If geodeticMapSetBB IsNot Nothing Then
             ' Only latitude and longitude are given; the plane coordinates are left Nothing
             ' for the point to fill or leave empty.

@@ -139,9 +139,7 @@ Public Class MapTileFactory
 	''' </summary>
 	Public Function Start(cancellationToken As System.Nullable(Of System.Threading.CancellationToken)) As Boolean Implements IMapTileFactory.Start
 		If (Not cancellationToken.HasValue) OrElse (Not cancellationToken.Value.IsCancellationRequested) Then
-			Dim ok As Boolean
-			ok = Me.CreateOutputFolders()
-			If ok Then Return Me.CreateTiles(cancellationToken)
+			If Me.CreateOutputFolders() Then Return Me.CreateTiles(cancellationToken)
 		End If
 		Return False
 	End Function
@@ -285,7 +283,6 @@ Public Class MapTileFactory
 	''' </summary>
 	Protected Function GetWhiteOverlay() As Bitmap
 
-		Dim retValue As Bitmap
 		Dim tileEditable As New EditableBitmap(Me.pixelsOfTilePerDimension, Me.pixelsOfTilePerDimension)
 		tileEditable.BeginWrite()
 
@@ -300,9 +297,7 @@ Public Class MapTileFactory
 		Next
 
 		tileEditable.EndWrite()
-		retValue = tileEditable.Bitmap
-
-		Return retValue
+		Return tileEditable.Bitmap
 
 	End Function
 

@@ -19,9 +19,7 @@ Public NotInheritable Class PCMapAssistant
         If chart IsNot Nothing And mapSetUTMBB IsNot Nothing Then
             Dim chartAreaBB As BoundingBox(Of PlanePoint) = GetSectionBoundingBox(chart.ChartHeader, mapSetUTMBB, pp)
             Dim mapSectionCandidate As UTMMapSectionCandidate = New UTMMapSectionCandidate(pp, chartAreaBB, chart)
-            Dim returnList As List(Of MapSection) = New List(Of MapSection) From {GetPeanoMapSection(mapSectionCandidate, mapSetUTMBB)}
-
-            Return returnList
+            Return New List(Of MapSection) From {GetPeanoMapSection(mapSectionCandidate, mapSetUTMBB)}
         Else
             Throw New ArgumentException
         End If
