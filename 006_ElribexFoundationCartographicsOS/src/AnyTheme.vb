@@ -116,7 +116,7 @@ Public MustInherit Class AnyTheme
                     ' A member whose way is not loaded in the map is skipped instead of failing on
                     ' the lookup.
                     If Map.MapWays.ContainsKey(Member.ref) Then
-                        Dim Way As OSMWay = _ParentMap.MapWays.Item(CType(Member.ref, Long))
+                        Dim Way As OSMWay = _ParentMap.MapWays.Item(Member.ref)
                         If OSMTools.IsWayClosed(Way) Then
                             If Member.role = "inner" Then
                                 Dim Points As List(Of PointF) = OSMTools.GetPointCoordinates(_ParentMap, Way)

@@ -9,8 +9,7 @@ Public Class PrecisionAssistant
     ''' Uses the enum's numeric value: a value of 3 gives 2^3 * 1000 = 8000.
     ''' </summary>
     Public Shared Function GetMetersPerPixel(pp As PrecisionOfPeano) As Double
-        Dim res = 2 ^ CInt(pp) * 1000
-        Return res
+        Return 2 ^ CInt(pp) * 1000
     End Function
 
 End Class

@@ -164,8 +164,7 @@ Namespace CoordinateTransformation
         End Function
 
         Public Shadows Function GetNormalized() As Struct.Vector
-            Dim Result As Struct.Vector = New Struct.Vector(Datastruct.Normalized(dat))
-            Return Result
+            Return New Struct.Vector(Datastruct.Normalized(dat))
         End Function
 
         Public Sub MirrorAtOrigin() Implements IPoint.MirrorAtOrigin
