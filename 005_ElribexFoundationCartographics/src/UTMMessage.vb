@@ -162,7 +162,7 @@ Public Class UTMMessage
         End Get
     End Property
 
-    ReadOnly Property d() As String
+    ReadOnly Property Message() As String
         Get
             Return _Message
         End Get

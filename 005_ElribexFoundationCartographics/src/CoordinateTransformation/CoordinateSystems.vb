@@ -1117,11 +1117,11 @@ Public Class CoordinateSystems
 
     ''' <summary>
     ''' Result codes are 0 success, 1 bad length or zone, 2 bad zone digits, column letter or band,
-    ''' 3 bad row letter. Code 4 means msg.d does not match the input, ignoring case.
+    ''' 3 bad row letter. Code 4 means msg.Message does not match the input, ignoring case.
     ''' </summary>
     Public Shared Function ProjectUTMREF2UTM(ByVal UTMREF As String, ByRef Easting As Double, ByRef Northing As Double, ByRef Zone As Short, Optional ByVal StandardMGRS As Boolean = True) As Integer
         Dim msg As New UTMMessage(UTMREF)
-        If String.Compare(msg.d, UTMREF, True) = 0 Then
+        If String.Compare(msg.Message, UTMREF, True) = 0 Then
             Zone = msg.Zone
             Return ProjectUTMREF2UTM(CShort(msg.Zone), msg.Band, msg.Square, msg.RelEasting, msg.RelNorthing, Easting, Northing, StandardMGRS)
         Else
