@@ -249,8 +249,7 @@ Public Class CalculationPoint
     If Not Me._GeoReferenceGEOWGS84 Is Nothing Then
       With Me.GeoReferenceUTMWGS84
 
-        Dim g As New Location(Me.x + .Point.x, Me.y + .Point.y, 0, .Zone, .CoordinateSystem.Projection, .CoordinateSystem.Datum)
-        Return g
+        Return New Location(Me.x + .Point.x, Me.y + .Point.y, 0, .Zone, .CoordinateSystem.Projection, .CoordinateSystem.Datum)
 
       End With
     Else

@@ -56,8 +56,8 @@ Public Class MapPicture
     ''' </summary>
     Public Sub ResetToStandardSize()
         Rotation = 0
-        Dim _Temp As Double = StartWidth / OrigBMP.Width
-        BMP = GetScaledPicture(OrigBMP, _Temp, _Temp)
+        Dim _ScaleFactor As Double = StartWidth / OrigBMP.Width
+        BMP = GetScaledPicture(OrigBMP, _ScaleFactor, _ScaleFactor)
         Size = BMP.Size
         Ratio = Size.Height / Size.Width
         IsMap = False
@@ -69,7 +69,6 @@ Public Class MapPicture
             Dim _NewPicture As Bitmap
             Dim _NewHeight As Integer
             Dim _NewWidth As Integer
-            Dim _M As New Matrix
 
             ' Ceiling rounds up, so a partial pixel still counts: 0.25 x 601 = 150.25 gives 151.
             _NewHeight = CInt(Math.Ceiling(HeightFactor * Picture.Height))
