@@ -76,22 +76,22 @@ Public Class MapControlContent
                 MapLat = CDbl(settings.MapLat)
                 MapLng = CDbl(settings.MapLng)
             Else
-                ' These are UTM values despite the names: the midpoint northing and easting of
-                ' the map set's box. Northings 5,300,000 and 5,400,000 give 5,350,000.
-                Dim ctrLat As Double = (MapSet.BoundingBox.UpperRight.UTMNorthing +
+                ' The midpoint northing and easting of the map set's box. Northings 5,300,000
+                ' and 5,400,000 give 5,350,000.
+                Dim ctrNorthing As Double = (MapSet.BoundingBox.UpperRight.UTMNorthing +
                            MapSet.BoundingBox.LowerLeft.UTMNorthing) / 2
-                Dim ctrLng As Double = (MapSet.BoundingBox.UpperRight.UTMEasting +
+                Dim ctrEasting As Double = (MapSet.BoundingBox.UpperRight.UTMEasting +
                            MapSet.BoundingBox.LowerLeft.UTMEasting) / 2
                 ' CByte throws if the zone is outside 0 to 255.
                 Dim zone As Byte = CByte(MapSet.Zone)
-                Dim length As Double
-                Dim width As Double
+                Dim longitude As Double
+                Dim latitude As Double
                 ' Converts the centre from the map set's UTM zone to WGS84 geographic
-                ' coordinates. Below, width goes to latitude and length to longitude.
-                CoordinateTransformation.CoordinateSystems.ProjectUTM2SPH(ctrLng, ctrLat, CShort(zone), length, width, CoordinateTransformation.GeoDatum.wgs84)
+                ' coordinates.
+                CoordinateTransformation.CoordinateSystems.ProjectUTM2SPH(ctrEasting, ctrNorthing, CShort(zone), longitude, latitude, CoordinateTransformation.GeoDatum.wgs84)
 
-                MapLat = width
-                MapLng = length
+                MapLat = latitude
+                MapLng = longitude
                 ' Without a saved view, the map opens at the map set's lowest zoom level.
                 MapZoom = MapSet.LowestZoomLevel
             End If
