@@ -79,13 +79,13 @@ Public Class MapSet
         Get
             ' Enumerable.Max throws when Maps is Nothing or empty, as it is after the
             ' parameterless constructor or when no maps were passed.
-            Dim largestNumberOfTiles =
+            Dim highestZoomLevel =
                 Maps.Max(Function(map)
                              Return map.ZoomLevel
                          End Function)
             ' Each zoom level doubles the edge. For example, at zoom level 3 with 256-pixel
             ' tiles this gives 256 * 2^3 = 2048 pixels.
-            Dim bitmapSizeMultiplier = 2 ^ (largestNumberOfTiles)
+            Dim bitmapSizeMultiplier = 2 ^ (highestZoomLevel)
             ' Floor only changes the result for negative zoom levels, where the multiplier is
             ' fractional: 256 * 2^-1 = 128.
             Return Math.Floor(PixelsPerTileDimension * bitmapSizeMultiplier)

@@ -186,27 +186,27 @@ Public Class MapTileFactory
 
 									ReDim Content(Math.Abs(mapTileLock.Stride) * mapTileLock.Height - 1)
 
-									' Y runs east across a tile and X runs south. Rows are
+									' column runs east across a tile and row runs south. Rows are
 									' Width × 4 bytes, which holds for 32 bpp.
-									For Y As Integer = 0 To Me.pixelsOfTilePerDimension - 1
-										For X As Integer = 0 To Me.pixelsOfTilePerDimension - 1
+									For column As Integer = 0 To Me.pixelsOfTilePerDimension - 1
+										For row As Integer = 0 To Me.pixelsOfTilePerDimension - 1
 											Dim planePoint As New CoordinateTransformation.PlanePoint
 											planePoint.Zone = Me.boundingBox.UpperLeft.Zone
 											' The +1 samples each pixel at its east or south
 											' edge. Example: 20480 m across 2048 pixels is 10 m
-											' per pixel, so tile i = 1 with Y = 0 gives
+											' per pixel, so tile i = 1 with column = 0 gives
 											' UpperLeft easting + 2570.
 											planePoint.Easting = Me.boundingBox.UpperLeft.Easting +
-															Me.lengthOfMapDimensions * (i * Me.pixelsOfTilePerDimension + Y + 1) /
+															Me.lengthOfMapDimensions * (i * Me.pixelsOfTilePerDimension + column + 1) /
 															Me.pixelsOfMapPerDimension
 											planePoint.Northing = Me.boundingBox.UpperLeft.Northing -
-															 Me.lengthOfMapDimensions * (j * Me.pixelsOfTilePerDimension + X + 1) /
+															 Me.lengthOfMapDimensions * (j * Me.pixelsOfTilePerDimension + row + 1) /
 															 Me.pixelsOfMapPerDimension
 
 											' Locked 32 bpp ARGB data stores each pixel as B, G,
 											' R, A, and the reads and writes below follow that
 											' order.
-											Dim tileOffset As Integer = Y * 4 + mapTile.Width * 4 * X
+											Dim tileOffset As Integer = column * 4 + mapTile.Width * 4 * row
 											Dim utmPixelColor = Me.GetPixel(planePoint)
 											Dim fallbackColor As Color
 											' A pixel outside every chart takes the fallback
