@@ -320,12 +320,12 @@ Namespace Global.Elribex.Foundation.Cartographics.GeoOSMMapping
             ' call.
             If UTMStore.ContainsKey(Area.Key) = False Then
                 For i = 0 To Area.Value.Count - 1
-                    Dim X1 As Double = Area.Value(i).X
-                    Dim X2 As Double = Area.Value(i).Y
-                    Dim lon As Double = 0.0
-                    Dim lat As Double = 0.0
-                    CoordinateSystems.TransformCoordinates(MapFromCS, UTMZone, X1, X2, MapToCS, CShort(UTMZone), lon, lat)
-                    myAreaUTM(i) = New PointF(lon, lat)
+                    Dim longitude As Double = Area.Value(i).X
+                    Dim latitude As Double = Area.Value(i).Y
+                    Dim easting As Double = 0.0
+                    Dim northing As Double = 0.0
+                    CoordinateSystems.TransformCoordinates(MapFromCS, UTMZone, longitude, latitude, MapToCS, CShort(UTMZone), easting, northing)
+                    myAreaUTM(i) = New PointF(easting, northing)
                 Next
                 UTMStore.Add(Area.Key, myAreaUTM)
             Else
