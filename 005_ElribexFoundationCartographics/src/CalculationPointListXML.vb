@@ -426,10 +426,10 @@ Public Class CalculationPointListXML
                             myPoint.Groupname = Reader.ReadContentAsString
 
                         Case "PointType"
-                            myPoint.PointType = CInt(Reader.ReadContentAsInt)
+                            myPoint.PointType = Reader.ReadContentAsInt
 
                         Case "GroupType"
-                            myPoint.GroupType = CInt(Reader.ReadContentAsInt)
+                            myPoint.GroupType = Reader.ReadContentAsInt
 
                         Case "LocalGroundHeight"
                             myPoint.LocalGroundHeight = Reader.ReadContentAsDouble
@@ -447,10 +447,10 @@ Public Class CalculationPointListXML
                             myMarker = New CalculationpointMarker(myPoint)
 
                         Case "Adjustment"
-                            myPoint.Marker.BoxAdjustment = CInt(Reader.ReadContentAsInt)
+                            myPoint.Marker.BoxAdjustment = Reader.ReadContentAsInt
 
                         Case "GoogleMarker"
-                            myInt32 = CInt(Reader.ReadContentAsInt)
+                            myInt32 = Reader.ReadContentAsInt
                             myPoint.Marker.GoogleMarker = CType(myInt32, MarkerGoogleType)
 
                         Case "ElribexMarker"

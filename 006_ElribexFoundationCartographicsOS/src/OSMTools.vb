@@ -508,8 +508,8 @@ Public MustInherit Class OSMTools
         ' Node ids missing from the map are skipped, so the list can be shorter than Way.nodes and
         ' its indices need not line up with the node list.
         If Map.MapNodes.ContainsKey(CLng(node_id)) Then
-          Dim lon As Double = CDbl(Map.MapNodes(CLng(node_id)).lon)
-          Dim lat As Double = CDbl(Map.MapNodes(CLng(node_id)).lat)
+          Dim lon As Double = Map.MapNodes(CLng(node_id)).lon
+          Dim lat As Double = Map.MapNodes(CLng(node_id)).lat
           ' X is the longitude and Y the latitude, in single precision. Near 13° the float step is
           ' 2^-20, about 9.5e-7 degrees.
           Dim Coordinate As New PointF(CSng(lon), CSng(lat))
