@@ -81,7 +81,7 @@ Namespace Editors
         ''' <summary>
         ''' Needed for shown decimal in annulus grid line
         ''' </summary>
-        ' Private Property LabelGridAsDifference As Boolean -- declared in RoseEditor.3.vb
+        ' Private Property LabelGridAsDifference As Boolean -- declared in RoseEditor.ItemsAndDisplay.vb
 
         Private _mainRibbon As C1Ribbon
         Private _mainForm As ccBaseRibbonForm

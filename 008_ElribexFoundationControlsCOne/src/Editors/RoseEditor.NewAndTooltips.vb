@@ -19,7 +19,7 @@ Partial Public Class RoseEditor
     ''' </summary>
     Private WithEvents _selectedItem As Rose = Nothing
 
-    ' Public Property LabelGridAsDifference As Boolean = True -- declared in RoseEditor.3.vb
+    ' Public Property LabelGridAsDifference As Boolean = True -- declared in RoseEditor.ItemsAndDisplay.vb
 
     ''' <summary>
     ''' When asControl is True the form is set up to be hosted inside another control. Only this
