@@ -100,8 +100,7 @@ Public Class DesignEdit
                 Return Nothing
             End If
             'Ermittle den Namen des ausgewählten Eintrags
-            Dim tmp As C1.Win.C1Themes.C1Theme = C1.Win.C1Themes.C1ThemeController.GetThemeByName(inpcmbDesign.SelectedOption.Text, False)
-            Return tmp
+            Return C1.Win.C1Themes.C1ThemeController.GetThemeByName(inpcmbDesign.SelectedOption.Text, False)
 
         End Get
     End Property

@@ -1116,8 +1116,7 @@ Public MustInherit Class FlexGridTools
                                         Optional ByVal ConvertDotToComma As Boolean = False,
                                         Optional ByVal ConvertToDot As Boolean = False) As String
 
-        Dim Result As String = EnumWrapper.GetNameOfValue(EnumType, Value, ConvertUnderscoreToSpace, ConvertDotToComma, ConvertToDot)
-        Return Result
+        Return EnumWrapper.GetNameOfValue(EnumType, Value, ConvertUnderscoreToSpace, ConvertDotToComma, ConvertToDot)
 
     End Function
 
