@@ -230,10 +230,10 @@ Public MustInherit Class RibbonTools
          If TagList IsNot Nothing Then TagArray = TagList.ToArray
          Dim N As Integer
          Dim TagVal As Object
-         For N = 0 To CInt(ItemList.Count) - 1
+         For N = 0 To ItemList.Count - 1
             ' When TagList is shorter than List, the remaining items are tagged with their
             ' index, e.g. three items and one tag "a" give tags "a", 1, 2.
-            If TagArray IsNot Nothing AndAlso N < CInt(TagArray.Count) Then
+            If TagArray IsNot Nothing AndAlso N < TagArray.Count Then
                TagVal = TagArray(N)
             Else
                TagVal = N
