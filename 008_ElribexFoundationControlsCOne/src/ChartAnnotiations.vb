@@ -593,7 +593,7 @@ Public Class ChartAnnotiations
         End With
     End Sub
 
-    Private Sub RibbonButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ribbutLabelImageRemove.Click, ribbutLabelImageRemove1.Click
+    Private Sub ribbutLabelImageRemove_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ribbutLabelImageRemove.Click, ribbutLabelImageRemove1.Click
         Me.NewImageToCurrentLabel(Nothing)
     End Sub
 

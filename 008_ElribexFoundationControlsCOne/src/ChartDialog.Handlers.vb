@@ -538,7 +538,7 @@ Partial Public Class ChartDialog
     ''' Each check overwrites the previous one. If no format button is pressed, PaperFormat stays
     ''' unchanged.
     ''' </summary>
-    Private Sub ribtogOutputSize_PressedButtonChanged(sender As Object, e As EventArgs) Handles ribtogOutputFormatPortrait.PressedButtonChanged
+    Private Sub ribtogOutputFormatPortrait_PressedButtonChanged(sender As Object, e As EventArgs) Handles ribtogOutputFormatPortrait.PressedButtonChanged
         If InternalCall Then Exit Sub
         If CurrentSettings Is Nothing Then Exit Sub
 
@@ -928,7 +928,7 @@ Partial Public Class ChartDialog
         End Select
     End Sub
 
-    Private Sub ribtogViewCurrentSeries_Enter(sender As Object, e As EventArgs) Handles chtChart.MouseEnter
+    Private Sub chtChart_MouseEnter(sender As Object, e As EventArgs) Handles chtChart.MouseEnter
         StartCurrentSeriesAnimation()
     End Sub
     Private Sub StartCurrentSeriesAnimation()

@@ -7,14 +7,14 @@ Partial Public Class ChartDialog
 #Region "Unterfomularbeiten"
 
     ''' <summary>
-    ''' Despite its name, this handles MouseLeave of chtChart, so leaving the chart stops the
+    ''' This handles MouseLeave of chtChart, so leaving the chart stops the
     ''' pulse.
     ''' </summary>
-    Private Sub ribtogViewCurrentSeries_Leave(sender As Object, e As EventArgs) Handles chtChart.MouseLeave
+    Private Sub chtChart_MouseLeave(sender As Object, e As EventArgs) Handles chtChart.MouseLeave
         Me.StopCurrentSeriesAnimation()
     End Sub
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles timSeriesShow.Tick
+    Private Sub timSeriesShow_Tick(sender As Object, e As EventArgs) Handles timSeriesShow.Tick
 
         ' The width cycles 3, 4, 5, 2, 3, ... on each tick and is used for both the line
         ' thickness and the symbol size of the selected series.
@@ -513,7 +513,7 @@ Partial Public Class ChartDialog
 
 #End Region
 
-    Private Sub RibbonButton1_Click(sender As Object, e As EventArgs) Handles ribbutAnnotations.Click
+    Private Sub ribbutAnnotations_Click(sender As Object, e As EventArgs) Handles ribbutAnnotations.Click
         ' This dialog is opened modeless, and this handler does not refresh the controls
         ' afterwards.
         Dim CA As New ChartAnnotiations(Me.chtChart)

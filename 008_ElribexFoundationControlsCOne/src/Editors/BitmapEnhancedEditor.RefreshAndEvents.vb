@@ -448,7 +448,7 @@ Partial Public Class BitmapEnhancedEditor
 #Region "Ereignisbehandlung"
 
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles inpcmbForm.ChangeCommitted
+    Private Sub inpcmbForm_ChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs) Handles inpcmbForm.ChangeCommitted
 
         ' RefreshControls writes values into the controls and sets InternalCall while doing so.
         ' This guard stops those writes from re-entering the handlers.
@@ -522,7 +522,7 @@ Partial Public Class BitmapEnhancedEditor
         Me.Hide()
     End Sub
 
-    Private Sub impnumRotation_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles inpnumFRotation.ValueChanged
+    Private Sub inpnumFRotation_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles inpnumFRotation.ValueChanged
 
         If InternalCall Then Exit Sub
 
