@@ -661,7 +661,7 @@ Public Class ChartAnnotiations
         RefreshControls()
     End Sub
 
-    Private Sub ribbutLabelDeleteAll1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ribbutSpapeDeleteAll.Click
+    Private Sub ribbutSpapeDeleteAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ribbutSpapeDeleteAll.Click
         Me.Alarms.Clear()
     End Sub
 

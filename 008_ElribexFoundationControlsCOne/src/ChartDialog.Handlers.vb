@@ -667,7 +667,7 @@ Partial Public Class ChartDialog
     ''' Every legend control is read on each change. If several position buttons report pressed, the
     ''' last check wins.
     ''' </summary>
-    Private Sub ribtogLegendLeft_Click(sender As Object, e As EventArgs) Handles ribfonLegend.ChangeCommitted, ribcolLegend.SelectedColorChanged, ribnumLegendFontSize.ValueChanged,
+    Private Sub ribLegendChanged(sender As Object, e As EventArgs) Handles ribfonLegend.ChangeCommitted, ribcolLegend.SelectedColorChanged, ribnumLegendFontSize.ValueChanged,
                                                 ribtogLegendVisible.PressedChanged, ribtogLegendLeft.PressedButtonChanged, ribtogLegendReversed.PressedChanged
         If InternalCall Then Exit Sub
         If CurrentSettings Is Nothing Then Exit Sub

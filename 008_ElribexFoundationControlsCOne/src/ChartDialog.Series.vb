@@ -56,7 +56,7 @@ Partial Public Class ChartDialog
     ''' This is bound to TextChanged, so every keystroke updates the legend label and applies
     ''' the settings to the chart.
     ''' </summary>
-    Private Sub ribtxtDataSeriesLegendLabel_ChangeCommitted(sender As Object, e As EventArgs) Handles ribtxtDataSeriesLegendLabel.TextChanged
+    Private Sub ribtxtDataSeriesLegendLabel_TextChanged(sender As Object, e As EventArgs) Handles ribtxtDataSeriesLegendLabel.TextChanged
         ' Events raised while InternalCall is set change no settings.
         If Me.InternalCall Then Exit Sub
 
@@ -112,7 +112,7 @@ Partial Public Class ChartDialog
     ''' This is bound to CheckedChanged, so it runs on every change of the check state, not only
     ''' on clicks.
     ''' </summary>
-    Private Sub ribchkDataSeriesLegendVisible_Click(sender As Object, e As EventArgs) Handles ribchkDataSeriesLegendVisible.CheckedChanged
+    Private Sub ribchkDataSeriesLegendVisible_CheckedChanged(sender As Object, e As EventArgs) Handles ribchkDataSeriesLegendVisible.CheckedChanged
         If Me.InternalCall Then Exit Sub
         With Me.CurrentSettings.Series(CurrentSeriesSettingsIndex)
             .LegendVisible = Me.ribchkDataSeriesLegendVisible.Checked
@@ -132,7 +132,7 @@ Partial Public Class ChartDialog
         End With
     End Sub
 
-    Private Sub ribbutDataSeriesLinePattterEditor_Click(sender As Object, e As EventArgs) Handles ribbutDataSeriesLinePatternEditor.Click
+    Private Sub ribbutDataSeriesLinePatternEditor_Click(sender As Object, e As EventArgs) Handles ribbutDataSeriesLinePatternEditor.Click
         If Me.InternalCall Then Exit Sub
         With Me.CurrentSettings.Series(CurrentSeriesSettingsIndex)
             Dim lde As New Editors.LineDashEditor(.LineStyle)

@@ -185,7 +185,7 @@ Partial Public Class BitmapEnhancedEditor
     End If
   End Sub
 
-  Private Sub inptxtCharCode_Changed(sender As Object, e As EventArgs) Handles inpnumCharacterCode.ValueChanged
+  Private Sub inpnumCharacterCode_ValueChanged(sender As Object, e As EventArgs) Handles inpnumCharacterCode.ValueChanged
     If InternalCall Then Exit Sub
     If inpnumCharacterCode.ValueIsNull Then Exit Sub
     Dim MyCharCode As Integer = Val(inpnumCharacterCode.Value)

@@ -250,7 +250,7 @@ Public Class FontSymbolSelector
         Application.DoEvents()
     End Sub
 
-    Private Sub C1Ribbon1_SelectedTabChanged(sender As Object, e As EventArgs) Handles doctabMain.SelectedTabChanged
+    Private Sub doctabMain_SelectedTabChanged(sender As Object, e As EventArgs) Handles doctabMain.SelectedTabChanged
         If Not InternalCall Then
             CurrentTabEX = TabDic(doctabMain.SelectedTab)
             RefreshList(CurrentTabEX)

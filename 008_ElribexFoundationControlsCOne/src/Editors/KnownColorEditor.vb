@@ -547,7 +547,7 @@ Public Class KnownColorEditor
 
 #Region "EventHandling"
 
-    Private Sub HatchEditor_BackColorChanged(sender As Object, e As EventArgs) Handles Me.BackColorChanged
+    Private Sub KnownColorEditor_BackColorChanged(sender As Object, e As EventArgs) Handles Me.BackColorChanged
         RefreshKnownColorList()
     End Sub
 
@@ -639,7 +639,7 @@ Public Class KnownColorEditor
     End Sub
 
 
-    Private Sub inpbutRestore_Click(sender As Object, e As EventArgs) Handles inpimgColorO.Click
+    Private Sub inpimgColorO_Click(sender As Object, e As EventArgs) Handles inpimgColorO.Click
         _ColorN = _ColorO
         RefreshControls()
     End Sub
