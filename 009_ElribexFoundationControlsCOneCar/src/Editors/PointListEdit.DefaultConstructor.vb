@@ -4,7 +4,7 @@ Partial Public Class PointListEdit
 
     Private WithEvents Chartdata As C1.Win.C1Chart.ChartData
 
-    ' txtListName and txtRemark are declared once, in PointListEdit.4.vb.
+    ' txtListName and txtRemark are declared once, in PointListEdit.Setup.vb.
 
     ''' <summary>
     ''' All parameters are optional, so a plain New() gives a free-standing top-level form with
