@@ -11,7 +11,7 @@ Imports GMap.NET.WindowsForms
 Imports Xunit
 
 ''' <summary>
-''' PointListEdit driven through its own ribbon, input panel, table and map (jobs J1-J24).
+''' PointListEdit driven through its own ribbon, input panel, table and map.
 ''' </summary>
 <Collection("Forms")>
 Public Class PointListEditTests
@@ -86,7 +86,7 @@ Public Class PointListEditTests
         "</trkseg></trk></gpx>"
 
     <Fact>
-    Public Sub J01_OpensAndDrawsPanelTableChartAndMap()
+    Public Sub OpensAndDrawsPanelTableChartAndMap()
         Open()
         Assert.Equal("Liste von Immissionsorten", E.Text)
         Assert.Equal("A1", PanelControl("inptxtName0").Text)
@@ -98,7 +98,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J02_ConfirmReturnsOkAndCancelOrCloseReturnCancel()
+    Public Sub ConfirmReturnsOkAndCancelOrCloseReturnCancel()
         Dim Buttons As New Dictionary(Of Func(Of PointListEdit, Object), DialogResult) From {
             {Function(F) F.ribbutConfirm, DialogResult.OK},
             {Function(F) F.ribbutCancel, DialogResult.Cancel},
@@ -112,7 +112,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J03_SavesAndLoadsAPointListFile()
+    Public Sub SavesAndLoadsAPointListFile()
         Open()
         Dim File As String = Path.Combine(Folder, "Liste.PointList")
         AnswerFileDialog(File)
@@ -132,7 +132,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J04_NameAndRemarkBoxesSetTheList()
+    Public Sub NameAndRemarkBoxesSetTheList()
         Open()
         PanelControl("inptxtListName").Text = "Neu"
         PanelControl("inptxtRemark").Text = "Bemerkung"
@@ -143,7 +143,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J05_GeoreferenceBoxesMoveTheOrigin()
+    Public Sub GeoreferenceBoxesMoveTheOrigin()
         Open()
         Dim Before As String = CStr(E.grdPoints(2, 3))
         CType(PanelControl("numLongitudeName"), NumericUpDown).Value = 7.5D
@@ -157,7 +157,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J06_AddsEditsReordersAndDeletesPoints()
+    Public Sub AddsEditsReordersAndDeletesPoints()
         Open()
         ClickItem(E.ribbutNewPoint)
         Assert.Equal({"A1", "B1", "B2", "P4"}, Names())
@@ -175,7 +175,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J07_ShiftsAllPointsByTheDialogsDistances()
+    Public Sub ShiftsAllPointsByTheDialogsDistances()
         Open()
         WhenShown(Of ShiftPointsDialog)(Sub(F)
                                             F.numDeltaX.Value = 5D
@@ -188,7 +188,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J08_TableRowSelectsTheCurrentPoint()
+    Public Sub TableRowSelectsTheCurrentPoint()
         Open()
         E.grdPoints.Row = 3
         Pump()
@@ -197,7 +197,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J09_ChartViewZoomShiftAndReset()
+    Public Sub ChartViewZoomShiftAndReset()
         Open()
         Dim Axis = E.chtLocation.ChartArea.AxisX
         Dim Width As Double = Axis.Max - Axis.Min
@@ -214,7 +214,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J10_LoadsTheLastOSMMapAsChartBackground()
+    Public Sub LoadsTheLastOSMMapAsChartBackground()
         Dim Osm As String = Path.Combine(Folder, "map.osm")
         File.WriteAllText(Osm, "<?xml version=""1.0""?><osm version=""0.6""><bounds minlat=""50.77"" minlon=""6.07"" maxlat=""50.79"" maxlon=""6.09""/>" &
                           "<node id=""1"" lat=""50.779"" lon=""6.079""/><node id=""2"" lat=""50.781"" lon=""6.079""/><node id=""3"" lat=""50.781"" lon=""6.081""/>" &
@@ -230,7 +230,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J10_MapButtonOpensTheSettingsDialog()
+    Public Sub MapButtonOpensTheSettingsDialog()
         Open()
         Dim Shown As Boolean = False
         WhenOtherShown(E, Sub(F)
@@ -244,7 +244,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J11_ToggleButtonsShowAndHidePanels()
+    Public Sub ToggleButtonsShowAndHidePanels()
         Open()
         Assert.True(E.panTable.Collapsed)
         ' Table and graph are one toggle group: one replaces the other.
@@ -259,7 +259,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J12_ProviderScaleAndRefreshOfTheTileMap()
+    Public Sub ProviderScaleAndRefreshOfTheTileMap()
         Open()
         E.ribcmbSelectMapProvider.SelectedIndex = MapProvider.BingMap
         Assert.Same(GMap.NET.MapProviders.BingMapProvider.Instance, E.gmapOSMTileMap.MapProvider)
@@ -273,7 +273,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J13_MarkerNamesGroupLinesAndMarkerSwitch()
+    Public Sub MarkerNamesGroupLinesAndMarkerSwitch()
         Open()
         ClickItem(E.ribtogMarkerTags)
         Assert.Equal({"A1", "B1", "B2"}, Overlay("Markers").Markers.Select(Function(m) m.ToolTipText).ToArray)
@@ -287,7 +287,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J14_MouseOverTheMapShowsItsCoordinates()
+    Public Sub MouseOverTheMapShowsItsCoordinates()
         Open()
         Dim At As Point = MapPoint(50.781, 6.082)
         Raise(E.gmapOSMTileMap, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, At.X, At.Y, 0))
@@ -298,7 +298,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J15_MarkerButtonShowsAPointAndDeleteRemovesTheMarker()
+    Public Sub MarkerButtonShowsAPointAndDeleteRemovesTheMarker()
         Open()
         Click(PanelControl("butHitter0"))
         Dim Expected As Location = E.PointList(0).GetGeorefrencedPointInGEOWGS84
@@ -313,7 +313,7 @@ Public Class PointListEditTests
     <InlineData(0.0, 0.002, "O")>
     <InlineData(0.002, 0.0, "N")>
     <InlineData(-0.002, -0.002, "SW")>
-    Public Sub J16_DoubleClicksMeasureDistanceAndDirection(dLat As Double, dLng As Double, Cardinal As String)
+    Public Sub DoubleClicksMeasureDistanceAndDirection(dLat As Double, dLng As Double, Cardinal As String)
         Open()
         ClickItem(E.ribtogMeasureShow)
         DoubleClickMap(MouseButtons.Left, MapPoint(50.78, 6.08))
@@ -326,7 +326,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J17_MapToClipboardToFileAndBackAsPicture()
+    Public Sub MapToClipboardToFileAndBackAsPicture()
         Open()
         Clipboard.Clear()
         ClickItem(E.ribbutTileToClipboard)
@@ -343,7 +343,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J18_TitleShowsTheListNameAtTheTopOrBottom()
+    Public Sub TitleShowsTheListNameAtTheTopOrBottom()
         Open()
         Dim Title As GMapMarker = Overlay("Title").Markers.Single
         Assert.Equal("Probe", Title.ToolTipText)
@@ -356,7 +356,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J19_ShadingAndGreyScale()
+    Public Sub ShadingAndGreyScale()
         Open()
         E.ribchkOverlaysShader.Checked = True
         Assert.Equal(127, CType(Overlay("Shader").Polygons.Single.Fill, SolidBrush).Color.A)
@@ -367,7 +367,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J20_OverlaysSizesAndDeletesAPicture()
+    Public Sub OverlaysSizesAndDeletesAPicture()
         Dim File As String = Path.Combine(Folder, "bild.png")
         Using B As New Bitmap(400, 200)
             B.Save(File, Imaging.ImageFormat.Png)
@@ -388,7 +388,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J21_MarkerStyleOfTheCurrentPointAndApplyToAll()
+    Public Sub MarkerStyleOfTheCurrentPointAndApplyToAll()
         Open()
         E.grdPoints.Row = 2
         Pump()
@@ -402,7 +402,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J22_ImportsGPXFromClipboardAndFile()
+    Public Sub ImportsGPXFromClipboardAndFile()
         Open()
         Dim Routes As New List(Of CalculationRoute)
         AddHandler E.NewGPXRoute, Sub(R) Routes.Add(R)
@@ -422,7 +422,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J23_ExportsRoutesAndPointsAsHPGL()
+    Public Sub ExportsRoutesAndPointsAsHPGL()
         Open()
         Clipboard.SetText(GPX)
         ClickItem(E.ribbutImportGPX)
@@ -437,7 +437,7 @@ Public Class PointListEditTests
     End Sub
 
     <Fact>
-    Public Sub J24_CtrlDoubleClickMovesTheCurrentPoint()
+    Public Sub CtrlDoubleClickMovesTheCurrentPoint()
         Open()
         E.grdPoints.Row = 2
         Pump()

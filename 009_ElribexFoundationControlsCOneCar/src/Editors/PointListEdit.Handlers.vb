@@ -532,7 +532,7 @@ Partial Public Class PointListEdit
 
 #End Region
 
-#Region "Open, close, resize (J1, J2)"
+#Region "Open, close, resize"
 
     Private Sub PointListEdit_Load(sender As Object, e As EventArgs) Handles Me.Load
         GMapProvider = CType(My.Settings.GMapProvider, MapProvider)
@@ -577,7 +577,7 @@ Partial Public Class PointListEdit
 
 #End Region
 
-#Region "Input panel (J4, J5, J6, J15)"
+#Region "Input panel"
 
     Private Sub txtListName_TextChanged(sender As Object, e As EventArgs) Handles txtListName.TextChanged
         If InternalCall Then Exit Sub
@@ -724,7 +724,7 @@ Partial Public Class PointListEdit
 
 #End Region
 
-#Region "Ribbon: points, chart, background map, panels (J7-J11)"
+#Region "Ribbon: points, chart, background map, panels"
 
     ''' <summary>
     ''' Moves every point by the distances entered in the shift dialog.
@@ -848,7 +848,7 @@ Partial Public Class PointListEdit
 
 #End Region
 
-#Region "Ribbon: tile map (J12-J19, J24)"
+#Region "Ribbon: tile map"
 
     Private Sub ributLocateGeoreferenceInOpenStreetmap_Click(sender As Object, e As EventArgs) Handles ributLocateGeoreferenceInOpenStreetmap.Click, ributLocateGeoreferenceInOpenStreetmap1.Click
         gmapOSMTileMap.Position = GetGeoReferenceLatLng()
@@ -1045,7 +1045,7 @@ Partial Public Class PointListEdit
 
 #End Region
 
-#Region "Ribbon: overlay pictures (J20)"
+#Region "Ribbon: overlay pictures"
 
     Private Sub AddOverlayPicture(ByVal Filename As String, ByVal Position As PointLatLng)
         Dim P As New GMAPOverLayPicture(Filename)
@@ -1188,7 +1188,7 @@ Partial Public Class PointListEdit
 
 #End Region
 
-#Region "Ribbon: marker of the current point (J21)"
+#Region "Ribbon: marker of the current point"
 
     Private Sub ribfntMarkerFont_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ribfntMarkerFont.SelectedIndexChanged, ribnumMarkerFontSize.ValueChanged
         If InternalCall OrElse CurrentPoint Is Nothing Then Exit Sub
@@ -1275,7 +1275,7 @@ Partial Public Class PointListEdit
 
 #End Region
 
-#Region "Ribbon: GPX import, HPGL export (J22, J23)"
+#Region "Ribbon: GPX import, HPGL export"
 
     Private Sub ribbutImportGPX_Click(sender As Object, e As EventArgs) Handles ribbutImportGPX.Click
         If Not Clipboard.ContainsText Then
