@@ -37,19 +37,19 @@ Partial Public Class PointListEdit
             .Cols(3).Width = 70
             .Cols(4).Width = 70
 
-            CType(.Cols(0), Column).TextAlignFixed = TextAlignEnum.CenterCenter
-            CType(.Cols(1), Column).TextAlignFixed = TextAlignEnum.CenterCenter
-            CType(.Cols(2), Column).TextAlignFixed = TextAlignEnum.CenterCenter
-            CType(.Cols(3), Column).TextAlignFixed = TextAlignEnum.CenterCenter
-            CType(.Cols(4), Column).TextAlignFixed = TextAlignEnum.CenterCenter
-            CType(.Cols(5), Column).TextAlignFixed = TextAlignEnum.CenterCenter
+            .Cols(0).TextAlignFixed = TextAlignEnum.CenterCenter
+            .Cols(1).TextAlignFixed = TextAlignEnum.CenterCenter
+            .Cols(2).TextAlignFixed = TextAlignEnum.CenterCenter
+            .Cols(3).TextAlignFixed = TextAlignEnum.CenterCenter
+            .Cols(4).TextAlignFixed = TextAlignEnum.CenterCenter
+            .Cols(5).TextAlignFixed = TextAlignEnum.CenterCenter
 
-            CType(.Cols(0), Column).TextAlign = TextAlignEnum.RightTop
-            CType(.Cols(1), Column).TextAlign = TextAlignEnum.RightTop
-            CType(.Cols(2), Column).TextAlign = TextAlignEnum.RightTop
-            CType(.Cols(3), Column).TextAlign = TextAlignEnum.RightTop
-            CType(.Cols(4), Column).TextAlign = TextAlignEnum.RightTop
-            CType(.Cols(5), Column).TextAlign = TextAlignEnum.LeftTop
+            .Cols(0).TextAlign = TextAlignEnum.RightTop
+            .Cols(1).TextAlign = TextAlignEnum.RightTop
+            .Cols(2).TextAlign = TextAlignEnum.RightTop
+            .Cols(3).TextAlign = TextAlignEnum.RightTop
+            .Cols(4).TextAlign = TextAlignEnum.RightTop
+            .Cols(5).TextAlign = TextAlignEnum.LeftTop
 
             ' Beschriftung
             Dim GridLine As Integer = 0
