@@ -86,8 +86,7 @@ Public Class UHD4KTools
     Public Function TextSize(ByVal Text As String) As Size
         Dim x = G.MeasureString(Text, Font)
         ' Both sides are rounded up. A measured 12.2 x 15.1 becomes 13 x 16.
-        Dim s = New Size(CInt(Math.Ceiling(x.Width)), CInt(Math.Ceiling(x.Height)))
-        Return s
+        Return New Size(CInt(Math.Ceiling(x.Width)), CInt(Math.Ceiling(x.Height)))
     End Function
 
     ''' <summary>
@@ -105,8 +104,7 @@ Public Class UHD4KTools
     ''' <remarks></remarks>
     Public Function QuadSize(ByVal Text As String) As SizeF
         ' Text is not used. The result is always one quad.
-        Dim s = New SizeF(QuadWidth, QuadHeight)
-        Return s
+        Return New SizeF(QuadWidth, QuadHeight)
     End Function
 
     ''' <summary>

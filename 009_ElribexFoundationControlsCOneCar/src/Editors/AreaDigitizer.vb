@@ -1566,9 +1566,7 @@ Partial Public Class AreaDigitizer
         ' Atan2 returns radians measured from the x axis. Example: dx = dy = 1 gives π/4, which is
         ' 45 degrees before GetCardinalDirectionInDegree converts it.
         Dim rad As Double = Math.Atan2(dy, dx)
-        Dim deg = Elribex.Foundation.Cartographics.Cartographics.GetCardinalDirectionInDegree(rad * 180 / Math.PI)
-
-        Return deg
+        Return Elribex.Foundation.Cartographics.Cartographics.GetCardinalDirectionInDegree(rad * 180 / Math.PI)
     End Function
 
 #End Region

@@ -360,13 +360,10 @@ Namespace ccGMAP
         End Function
 
         Public Function GetMapRectLatLng() As RectLatLng
-            Dim center As PointLatLng = Position
-            Dim rc = Me.ClientRectangle
             Dim myBottomLeft As PointLatLng = FromLocalToLatLng(ClientRectangle.Left, ClientRectangle.Bottom)
             Dim myUpperRight As PointLatLng = FromLocalToLatLng(ClientRectangle.Right, ClientRectangle.Top)
             Dim s As SizeLatLng = New SizeLatLng(myUpperRight.Lat - myBottomLeft.Lat, myUpperRight.Lng - myBottomLeft.Lng)
-            Dim rct As RectLatLng = New RectLatLng(myBottomLeft, s)
-            Return rct
+            Return New RectLatLng(myBottomLeft, s)
         End Function
 
         ''' <summary>
@@ -375,8 +372,7 @@ Namespace ccGMAP
         Public Function GetMapLowerLeftInUTM(ByVal Zone As System.Int16) As PlanePoint
             Try
                 Dim myBottomLeft As PointLatLng = FromLocalToLatLng(ClientRectangle.Left, ClientRectangle.Bottom)
-                Dim myBottomLeftPlane As PlanePoint = New PlanePoint(myBottomLeft.Lat, myBottomLeft.Lng, GeoDatum.WGS84, Zone)
-                Return myBottomLeftPlane
+                Return New PlanePoint(myBottomLeft.Lat, myBottomLeft.Lng, GeoDatum.WGS84, Zone)
             Catch ex As Exception
                 Return Nothing
             End Try
@@ -385,9 +381,8 @@ Namespace ccGMAP
 
         Public Function GetMapUpperRightInUTM(ByVal Zone As System.Int16) As PlanePoint
             Try
-                Dim myBottomLeft As PointLatLng = FromLocalToLatLng(ClientRectangle.Right, ClientRectangle.Top)
-                Dim myBottomLeftPlane As PlanePoint = New PlanePoint(myBottomLeft.Lat, myBottomLeft.Lng, GeoDatum.WGS84, Zone)
-                Return myBottomLeftPlane
+                Dim myUpperRight As PointLatLng = FromLocalToLatLng(ClientRectangle.Right, ClientRectangle.Top)
+                Return New PlanePoint(myUpperRight.Lat, myUpperRight.Lng, GeoDatum.WGS84, Zone)
             Catch ex As Exception
                 Return Nothing
             End Try
