@@ -134,9 +134,7 @@ public class FontFactory
         }
         catch (Exception ex)
         {
-            ProjectData.SetProjectError((System.Exception)ex);
-            Exception ex1 = ex;
-            int i = 0;
+            ProjectData.SetProjectError(ex);
 
             if (Fontfamily.IsStyleAvailable(System.Drawing.FontStyle.Regular))
             {
@@ -224,8 +222,7 @@ public class FontFactory
         {
             DictionaryEntry Entry = ParameterEnum.Current == null ? default(DictionaryEntry) : (DictionaryEntry)ParameterEnum.Current;
             string FontTypeName = Entry.Key.ToString();
-            object FontTypeObject = My.Resources.SpecialFonts.ResourceManager.GetObject(FontTypeName, System.Globalization.CultureInfo.CurrentCulture);
-            byte[] FontFile = (byte[])FontTypeObject;
+            byte[] FontFile = (byte[])My.Resources.SpecialFonts.ResourceManager.GetObject(FontTypeName, System.Globalization.CultureInfo.CurrentCulture);
 
             string FontFilePath = Path.Combine(TempFontFolder, FontTypeName + ".ttf");
 
