@@ -74,8 +74,7 @@ Public Class UHD4KTools
     ''' <remarks></remarks>
     Public ReadOnly Property Quad As SizeF
         Get
-            Dim s As New SizeF(QuadWidth, QuadHeight)
-            Return s
+            Return New SizeF(QuadWidth, QuadHeight)
         End Get
     End Property
 

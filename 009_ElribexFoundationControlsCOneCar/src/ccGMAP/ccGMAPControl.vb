@@ -421,8 +421,7 @@ Namespace ccGMAP
             ptpo.x += DeltaEastingInMeter
             ptpo.y += DeltaNortingInMeter
             Dim gp = ptpo.GetGeodeticPoint(Datum)
-            Dim Res As New PointLatLng(gp.Lat, gp.Lon)
-            Return Res
+            Return New PointLatLng(gp.Lat, gp.Lon)
         End Function
 
 #Region "UTM Grid"

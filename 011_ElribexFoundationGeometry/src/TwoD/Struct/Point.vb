@@ -85,12 +85,10 @@ Public Structure Point
 
 #Region "Operatoren"
     Public Shared Operator +(a As Point, b As Vector) As Point
-        Dim c As New Point(a.x + b.x, a.y + b.y)
-        Return c
+        Return New Point(a.x + b.x, a.y + b.y)
     End Operator
     Public Shared Operator -(a As Point, b As Point) As Vector
-        Dim c As New Vector(a.x - b.x, a.y - b.y)
-        Return c
+        Return New Vector(a.x - b.x, a.y - b.y)
     End Operator
     ''' <summary>
     ''' Dot product of the two position vectors. (1,2)*(3,4) = 11.

@@ -202,8 +202,7 @@ Public Structure Vector
     End Function
 
     Public Shared Function GetScale(v As Vector, f As Double) As Vector
-        Dim VectorAsScaled As New Vector(v.x * f, v.y * f)
-        Return VectorAsScaled
+        Return New Vector(v.x * f, v.y * f)
     End Function
 
 
