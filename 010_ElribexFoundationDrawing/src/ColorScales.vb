@@ -221,12 +221,11 @@ Public MustInherit Class ColorScales
     ''' <param name="maxLimit">The end value of the scale (if any)</param>
     ''' <param name="farbMode">The predefined color scale type</param>
     Private Shared Function GetWinValue(valueColor As Color, Optional minLimit As Single = 60.0, Optional maxLimit As Single = 150.0, Optional farbMode As ColorScale = ColorScale.WLTr) As Double
-        Dim dummy As Single
-        Dim dummy2 As Integer
-        ' In reverse mode Farbe writes the decoded level into dummy, and its Integer result is
+        Dim level As Single
+        ' In reverse mode Farbe writes the decoded level into wert, and its Integer result is
         ' not used.
-        dummy2 = Farbe(dummy, minLimit, maxLimit, farbMode, valueColor.R, valueColor.G, valueColor.B)
-        Return (dummy)
+        Farbe(level, minLimit, maxLimit, farbMode, valueColor.R, valueColor.G, valueColor.B)
+        Return (level)
     End Function
 
     Private Shared Function Farbe(ByRef wert As Single,
