@@ -377,8 +377,7 @@ Namespace Struct
 
 
         Public Shared Function GetNormalized(p As Point) As Vector
-            Dim dummy = Datastruct.Normalized(p.dat)
-            Return New Vector(dummy)
+            Return New Vector(Datastruct.Normalized(p.dat))
         End Function
 
 

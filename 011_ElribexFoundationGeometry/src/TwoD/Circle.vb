@@ -145,7 +145,6 @@ Namespace TwoD
             ''' </summary>
             Public Overloads Shared Function GetCircleSector(Circle As Circle, Optional StartAngle As Double = 0, Optional EndAngle As Double = 2 * Math.PI, Optional CordAngle As Double = Math.PI / 100) As Point()
                 Dim finished As Boolean = False
-                Dim Dummy As Point
                 Dim AcutalAngle As Double
                 Dim iPoint As Integer
                 Dim MaxPoint As Integer
@@ -167,9 +166,8 @@ Namespace TwoD
                         finished = True
                     End If
                     iPoint += 1
-                    Dummy = New Point(Circle.Centre.x + Circle.Radius * Math.Cos(AcutalAngle),
+                    Ret(iPoint) = New Point(Circle.Centre.x + Circle.Radius * Math.Cos(AcutalAngle),
                                       Circle.Centre.y + Circle.Radius * Math.Sin(AcutalAngle))
-                    Ret(iPoint) = Dummy
                 Loop Until finished
                 ReDim Preserve Ret(iPoint)
                 Return Ret

@@ -156,10 +156,10 @@ Namespace TwoD
             ''' </summary>
             Public Shared Function GetMirrorPointReLine(Point As Point, Line As Line) As Point
                 Dim vLine As Vector
-                Dim Dummy As Double
+                Dim Projection As Double
                 vLine = Line.GetNormalizedLineVector
-                Dummy = TwoD.Vector.GetSkalarProduct(Point - Line.P0, vLine)
-                Return New Point(CType(Line.P0 * 2 - Point + vLine * (2 * Dummy), IPoint_and_Vector))
+                Projection = TwoD.Vector.GetSkalarProduct(Point - Line.P0, vLine)
+                Return New Point(CType(Line.P0 * 2 - Point + vLine * (2 * Projection), IPoint_and_Vector))
             End Function
             ''' <summary>
             ''' Padding by Delta gives axis-parallel segments a box of non-zero width. The arguments
