@@ -12,7 +12,6 @@ public class Matrix_of_Double_Data
         this.n = in_n;
         // Multiplication is checked, so an m*n too large for int throws OverflowException; a
         // negative dimension makes the array allocation throw.
-        int num = checked(this.n * this.m);
-        this.data = new double[checked(num - 1 + 1)];
+        this.data = new double[checked(this.n * this.m)];
     }
 }

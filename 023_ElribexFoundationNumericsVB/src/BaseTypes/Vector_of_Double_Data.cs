@@ -7,7 +7,7 @@ public class Vector_of_Double_Data
 {
     public double[] data;
 
-    public Vector_of_Double_Data(int in_l) => this.data = new double[checked(in_l - 1 + 1)];
+    public Vector_of_Double_Data(int in_l) => this.data = new double[in_l];
 
     /// <summary>
     /// With makecopy false both objects share one array, so writes through either are seen by the
@@ -19,8 +19,8 @@ public class Vector_of_Double_Data
         {
             // Length equals the source's count, e.g. 5 elements gives new double[5], so CopyTo
             // fits exactly.
-            this.data = new double[checked(in_vec.data.Cast<double>().Count<double>() - 1 + 1)];
-            in_vec.data.CopyTo((Array)this.data, 0);
+            this.data = new double[in_vec.data.Count<double>()];
+            in_vec.data.CopyTo(this.data, 0);
         }
         else
             this.data = in_vec.data;
@@ -30,8 +30,8 @@ public class Vector_of_Double_Data
     {
         if (makecopy)
         {
-            this.data = new double[checked(in_data.Cast<double>().Count<double>() - 1 + 1)];
-            in_data.CopyTo((Array)this.data, 0);
+            this.data = new double[in_data.Count<double>()];
+            in_data.CopyTo(this.data, 0);
         }
         else
             this.data = in_data;
