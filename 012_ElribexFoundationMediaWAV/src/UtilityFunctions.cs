@@ -24,9 +24,9 @@ namespace Elribex.Foundation.Media.WAV
                 {
                     // Delete all files within the directory first.
                     string[] _myFiles = Directory.GetFiles(pPath);
-                    foreach (string _fileIndex in _myFiles)
+                    foreach (string _filePath in _myFiles)
                     {
-                        File.Delete(_fileIndex);
+                        File.Delete(_filePath);
                     }
 
                     // Now delete all directories
