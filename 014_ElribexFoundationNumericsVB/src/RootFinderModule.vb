@@ -289,8 +289,7 @@ Public Module RootFinderModule
 #End Region
 
         Public Function Text() As String
-            Dim s As String
-            s = "[" & _
+            Return "[" & _
             min_x & " ; " & _
             leftbound.value.ToString & " ; " & _
             leftbound.extremum.ToString & " - " & _
@@ -298,8 +297,6 @@ Public Module RootFinderModule
             rightbound.value.ToString & " ; " & _
             rightbound.extremum.ToString & "]" & _
             aufgabentyp.ToString
-
-            Return s
         End Function
 
 #Region "Methoden"

@@ -51,8 +51,7 @@ Public Class VectorOfComplex
     End Property
     Public Property Complex(i As Integer) As System.Numerics.Complex
         Get
-            Dim c As New System.Numerics.Complex(_data(i).real, _data(i).imag)
-            Return c
+            Return New System.Numerics.Complex(_data(i).real, _data(i).imag)
         End Get
         Set(value As System.Numerics.Complex)
             _data(i).real = value.Real

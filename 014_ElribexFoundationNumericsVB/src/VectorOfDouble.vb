@@ -111,8 +111,7 @@ Public Class VectorOfDouble
         Return Me.DeepCopy
     End Function
     Public Overridable Function DeepCopy() As VectorOfDouble Implements Foundation.Basics.IDeepCloneAndDeepCopy(Of VectorOfDouble).DeepCopy
-        Dim target As New VectorOfDouble(Me, True)
-        Return target
+        Return New VectorOfDouble(Me, True)
     End Function
 #End Region
 
