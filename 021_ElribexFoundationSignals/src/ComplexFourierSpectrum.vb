@@ -15,7 +15,7 @@ Public Class ComplexFourierSpectrum
     ''' instance.
     ''' </summary>
     Public Sub New(spectrum As ComplexFourierSpectrum)
-        MyBase.New(CType(spectrum, ComplexFourierSpectrum_base))
+        MyBase.New(spectrum)
     End Sub
 
     Public Sub New(iNumberOfLines As Integer, iDeltaF As Double)
@@ -53,8 +53,7 @@ Public Class ComplexFourierSpectrum
     ''' </summary>
     Public ReadOnly Property Timeseries() As PeriodicTimeSeries
         Get
-            Dim erg As New PeriodicTimeSeries(Me)
-            Return erg
+            Return New PeriodicTimeSeries(Me)
         End Get
     End Property
 #End Region

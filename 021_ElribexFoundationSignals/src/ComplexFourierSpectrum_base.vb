@@ -13,7 +13,7 @@ Public MustInherit Class ComplexFourierSpectrum_base
     Protected delta_f As Double
 
     Public Sub New(spectrum As ComplexFourierSpectrum_base)
-        MyBase.New(CType(spectrum, ComplexSpectrum_base))
+        MyBase.New(spectrum)
         ' A null source has already thrown in Spectrum before delta_f is read here.
         delta_f = spectrum.delta_f
     End Sub
@@ -112,13 +112,13 @@ Public MustInherit Class ComplexFourierSpectrum_base
     Public Sub TimeShift(shift As Double)
         If shift <> 0.0 Then
             Dim f0 = FrequencyStart
-            Dim b = FrequencyDelta
-            Dim c = 2 * Math.PI * shift
+            Dim df = FrequencyDelta
+            Dim phasePerHertz = 2 * Math.PI * shift
             For i = 0 To Number_of_Lines - 1
-                Dim f = f0 + i * b
+                Dim f = f0 + i * df
                 Dim polarValue As Polar
                 polarValue.value = Magnitude(i)
-                polarValue.phase = Phase(i) + c * f
+                polarValue.phase = Phase(i) + phasePerHertz * f
                 Polar(i) = polarValue
             Next
         End If

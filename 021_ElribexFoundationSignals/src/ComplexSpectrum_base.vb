@@ -16,7 +16,7 @@ Public MustInherit Class ComplexSpectrum_base
     ''' Copies into a new array, so the source and the copy never share line values.
     ''' </summary>
     Protected Sub New(spectrum As ComplexSpectrum_base)
-        MyBase.New(CType(spectrum, Spectrum))
+        MyBase.New(spectrum)
         If spectrum IsNot Nothing Then
             If spectrum.Data IsNot Nothing Then
                 If spectrum.Data.Length > 0 Then

@@ -14,7 +14,7 @@ Public MustInherit Class LogarithmicSpectrum
 
 
     Public Sub New(inspec As LogarithmicSpectrum)
-        MyBase.New(CType(inspec, RealSpectrum))
+        MyBase.New(inspec)
     End Sub
 
     Public Sub New(in_min_index As Integer, number_of_lines As Integer)

@@ -43,8 +43,7 @@ Public Class PeriodicTimeSeries
         Get
             ' Every read builds a new spectrum, so keep the result instead of reading the
             ' property repeatedly.
-            Dim result As New ComplexFourierSpectrum(Me)
-            Return result
+            Return New ComplexFourierSpectrum(Me)
         End Get
     End Property
 

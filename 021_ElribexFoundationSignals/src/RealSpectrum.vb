@@ -18,7 +18,7 @@ Public MustInherit Class RealSpectrum
     ''' leaves this copy's data as Nothing.
     ''' </summary>
     Protected Sub New(spectrum As RealSpectrum)
-        MyBase.New(CType(spectrum, Spectrum))
+        MyBase.New(spectrum)
         If spectrum IsNot Nothing Then
             If spectrum.data IsNot Nothing Then
                 If spectrum.data.Length > 0 Then
