@@ -471,13 +471,13 @@ Public MustInherit Class BitmapConverter
          Dim PixelCount As Integer = Math.Abs(BitmapInfo.Stride) * Math.Abs(BitmapInfo.Height)
          ' GDI+ strides are a multiple of four bytes, so PixelCount \ 4 elements cover the
          ' whole buffer.
-         Dim BitmapByte(((PixelCount - 1) \ 4)) As Integer
+         Dim PixelValues(((PixelCount - 1) \ 4)) As Integer
 
-         Marshal.Copy(BitmapInfo.Scan0, BitmapByte, 0, (PixelCount \ 4))
+         Marshal.Copy(BitmapInfo.Scan0, PixelValues, 0, (PixelCount \ 4))
          Picture.UnlockBits(BitmapInfo)
          BitmapInfo = Nothing
 
-         Return BitmapByte
+         Return PixelValues
       Else
          Return Nothing
       End If
@@ -496,13 +496,13 @@ Public MustInherit Class BitmapConverter
          Dim sourceRectangle As New System.Drawing.Rectangle(0, 0, Picture.Width, Picture.Height)
          Dim BitmapInfo As BitmapData = Picture.LockBits(sourceRectangle, ImageLockMode.ReadOnly, PixelFormat)
          Dim PixelCount As Integer = Math.Abs(BitmapInfo.Stride) * Math.Abs(BitmapInfo.Height)
-         Dim BitmapByte(((PixelCount - 1) \ 2)) As Short
+         Dim PixelValues(((PixelCount - 1) \ 2)) As Short
 
-         Marshal.Copy(BitmapInfo.Scan0, BitmapByte, 0, (PixelCount \ 2))
+         Marshal.Copy(BitmapInfo.Scan0, PixelValues, 0, (PixelCount \ 2))
          Picture.UnlockBits(BitmapInfo)
          BitmapInfo = Nothing
 
-         Return BitmapByte
+         Return PixelValues
       Else
          Return Nothing
       End If
@@ -948,7 +948,7 @@ Public MustInherit Class BitmapConverter
       Dim MidX As Double = (Width - 1) / 2
       ' This holds the square of half the smaller extent minus one, i.e. the squared radius of
       ' the inscribed circle. For 101 by 101 it is 100^2 / 4 = 2500, a radius of 50.
-      Dim DiameterSquare As Double = ((Math.Min(Height - 1, Width - 1) ^ 2) / 4)
+      Dim RadiusSquare As Double = ((Math.Min(Height - 1, Width - 1) ^ 2) / 4)
 
       For RowTrg = 0 To Height - 1
          For ColTrg = 0 To Width - 1
@@ -967,13 +967,13 @@ Public MustInherit Class BitmapConverter
                   ' the mask, gets 255.
                   If MaskType = MaskType.Circle Then
                      'Kreisgleichung prüfen
-                     If ((xRelTrg ^ 2 + yRelTrg ^ 2) < DiameterSquare) Then
+                     If ((xRelTrg ^ 2 + yRelTrg ^ 2) < RadiusSquare) Then
                         TrgMaskBuffer(RowTrg, ColTrg) = Mask(RowSrc, ColSrc)
                      Else
                         TrgMaskBuffer(RowTrg, ColTrg) = 255
                      End If
                   ElseIf MaskType = MaskType.Whole Then
-                     If (xRelTrg ^ 2 + yRelTrg ^ 2) >= DiameterSquare Then
+                     If (xRelTrg ^ 2 + yRelTrg ^ 2) >= RadiusSquare Then
                         TrgMaskBuffer(RowTrg, ColTrg) = Mask(RowSrc, ColSrc)
                      Else
                         TrgMaskBuffer(RowTrg, ColTrg) = 255
@@ -1067,9 +1067,9 @@ Public MustInherit Class BitmapConverter
          ' Part is recomputed here on every step. Using it as the ray counter further down
          ' therefore does not affect APV, which is fixed before the ray is drawn.
          If Options.HasFlag(MaskingOption.progressiv) Then
-            Part = (CDbl(ActRadarAngle) / CDbl(360)) ^ CInt(Transition)
+            Part = (ActRadarAngle / 360) ^ CInt(Transition)
          Else
-            Part = (CDbl(ActRadarAngle) / CDbl(360))
+            Part = (ActRadarAngle / 360)
          End If
 
          Transparency = Part * MaskRange

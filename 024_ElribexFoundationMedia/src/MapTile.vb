@@ -260,9 +260,7 @@ Public Class MapTile
     Public Function GetImageAsBitmap() As Bitmap
 
 
-        Dim _bm As Bitmap = BitmapConverter.GetPictureFromPixelValueArray(_image, Width, Height, PixelFormat)
-
-        Return _bm
+        Return BitmapConverter.GetPictureFromPixelValueArray(_image, Width, Height, PixelFormat)
 
     End Function
 

@@ -137,9 +137,9 @@ Public Class ScreenVideo
                     ' little-endian ARGB. For example, FF102030 after 80102030 counts as
                     ' unchanged. Changed pixels keep their full value, not a delta.
                     For i = 0 To Frame.BitmapData.Length - 1
-                        Dim temp = BitConverter.GetBytes(Frame.BitmapData(i))
-                        Dim temp2 = BitConverter.GetBytes(PreviuosAbsoluteFrameData(i))
-                        If temp2(0) = temp(0) AndAlso temp2(1) = temp(1) AndAlso temp2(2) = temp(2) Then
+                        Dim NewPixel = BitConverter.GetBytes(Frame.BitmapData(i))
+                        Dim PreviousPixel = BitConverter.GetBytes(PreviuosAbsoluteFrameData(i))
+                        If PreviousPixel(0) = NewPixel(0) AndAlso PreviousPixel(1) = NewPixel(1) AndAlso PreviousPixel(2) = NewPixel(2) Then
                             'we dont need the alpha compounent because it will be the same anyway and would need more cpu power to extract it
                             Frame.BitmapData(i) = PixelNotChanged
                         Else
@@ -170,21 +170,20 @@ Public Class ScreenVideo
                     Return Frames(FrameNumber).BitMap
                 Case VideoStoreMode.compressed
                     Dim CurFrame = Frames(FrameNumber)
-                    Dim bmp = BitmapConverter.GetPictureFromPixelValueArray(MemoryZipper.UnZipToINT32Array(CurFrame.CompressedData, MemoryZipper.ZipMode.Standard, "", MemoryZipper.UnZipErrorTreatment.ReturnNothing), CurFrame.Size.Width, CurFrame.Size.Height, CurFrame.PixelFormat)
-                    Return bmp
+                    Return BitmapConverter.GetPictureFromPixelValueArray(MemoryZipper.UnZipToINT32Array(CurFrame.CompressedData, MemoryZipper.ZipMode.Standard, "", MemoryZipper.UnZipErrorTreatment.ReturnNothing), CurFrame.Size.Width, CurFrame.Size.Height, CurFrame.PixelFormat)
                 Case VideoStoreMode.difference, VideoStoreMode.compresseddifference
                     Dim CurFrame = Frames(FrameNumber)
                     ' Differences can only be applied forward, so going back, or asking for frame
                     ' 0, restarts from the full first frame.
                     If PreviuosAbsoluteFrameDataFrameNumber > FrameNumber OrElse FrameNumber = 0 Then
-                        Dim temp = Frames(0)
+                        Dim FirstFrame = Frames(0)
                         ' The first frame is unpacked only for the copy and released again
                         ' afterwards, so only the compressed form stays in memory.
-                        If VideoMode = VideoStoreMode.compresseddifference Then temp.BitmapData = MemoryZipper.UnZipToINT32Array(temp.CompressedData, MemoryZipper.ZipMode.Standard, "", MemoryZipper.UnZipErrorTreatment.ReturnNothing) 'hier gibts vorerst kuein Unzipping Fehlersuchprozess 
-                        ReDim PreviuosAbsoluteFrameData(temp.BitmapData.Length - 1)
-                        temp.BitmapData.CopyTo(PreviuosAbsoluteFrameData, 0)
+                        If VideoMode = VideoStoreMode.compresseddifference Then FirstFrame.BitmapData = MemoryZipper.UnZipToINT32Array(FirstFrame.CompressedData, MemoryZipper.ZipMode.Standard, "", MemoryZipper.UnZipErrorTreatment.ReturnNothing) 'hier gibts vorerst kuein Unzipping Fehlersuchprozess 
+                        ReDim PreviuosAbsoluteFrameData(FirstFrame.BitmapData.Length - 1)
+                        FirstFrame.BitmapData.CopyTo(PreviuosAbsoluteFrameData, 0)
                         PreviuosAbsoluteFrameDataFrameNumber = 0
-                        If VideoMode = VideoStoreMode.compresseddifference Then temp.BitmapData = Nothing
+                        If VideoMode = VideoStoreMode.compresseddifference Then FirstFrame.BitmapData = Nothing
                     End If
                     ' Frames between the rebuilt state and the requested one are applied first.
                     ' For example, with the state at 2 and frame 5 requested, frames 2, 3 and 4
@@ -202,17 +201,16 @@ Public Class ScreenVideo
                     ' Every value that is not the marker overwrites the rebuilt picture, and
                     ' marker pixels keep the earlier value.
                     For i = 0 To CurFrame.BitmapData.Length - 1
-                        Dim temp = BitConverter.GetBytes(CurFrame.BitmapData(i))
-                        Dim temp2 = BitConverter.GetBytes(PreviuosAbsoluteFrameData(i))
-                        Dim x = BitConverter.ToInt32(temp, 0)
+                        Dim NewPixel = BitConverter.GetBytes(CurFrame.BitmapData(i))
+                        Dim PreviousPixel = BitConverter.GetBytes(PreviuosAbsoluteFrameData(i))
+                        Dim x = BitConverter.ToInt32(NewPixel, 0)
                         If PixelNotChanged <> x Then
                             PreviuosAbsoluteFrameData(i) = x
                         End If
                     Next
                     If VideoMode = VideoStoreMode.compresseddifference Then CurFrame.BitmapData = Nothing
 
-                    Dim bmp = BitmapConverter.GetPictureFromPixelValueArray(PreviuosAbsoluteFrameData, CurFrame.Size.Width, CurFrame.Size.Height, CurFrame.PixelFormat)
-                    Return bmp
+                    Return BitmapConverter.GetPictureFromPixelValueArray(PreviuosAbsoluteFrameData, CurFrame.Size.Width, CurFrame.Size.Height, CurFrame.PixelFormat)
             End Select
             Return Nothing
         Else
@@ -544,15 +542,15 @@ Public Class ScreenVideo
     ''' throws. Returns False only for an unknown save format.
     ''' </summary>
     Public Function SaveToImageFile(ByVal Filename As String) As Boolean
-        Dim JgpEncoder As ImageCodecInfo
+        Dim ImageEncoder As ImageCodecInfo
         Dim myEncoderParameters As EncoderParameters
         Dim myEncoder As System.Drawing.Imaging.Encoder
         Dim myEncoderParameter As EncoderParameter
 
         Select Case _FileFormat
-            Case VideoSaveFormat.TIFF : JgpEncoder = GetEncoderInfo("image/tiff")
+            Case VideoSaveFormat.TIFF : ImageEncoder = GetEncoderInfo("image/tiff")
             Case VideoSaveFormat.APNG
-                JgpEncoder = GetEncoderInfo(ImageFormat.Png)
+                ImageEncoder = GetEncoderInfo(ImageFormat.Png)
             Case Else : Return False
         End Select
         ' Create an Encoder object based on the GUID  
@@ -567,7 +565,7 @@ Public Class ScreenVideo
         myEncoderParameter = New EncoderParameter(myEncoder, Fix(EncoderValue.MultiFrame))
         myEncoderParameters.Param(0) = myEncoderParameter
         Dim imgSaveTarget = Frames(0).BitMap
-        imgSaveTarget.Save(Filename, JgpEncoder, myEncoderParameters)
+        imgSaveTarget.Save(Filename, ImageEncoder, myEncoderParameters)
 
         For i = 1 To Frames.Count - 1
             ' Save the following pages (frames).  
