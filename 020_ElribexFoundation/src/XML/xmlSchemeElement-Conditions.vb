@@ -18,9 +18,9 @@ Namespace XML
             Greater = 1
         End Enum
 
-        Public Sub New(ByVal a As T, ByVal b As T, Rule As BoundsRule)
-            Min = a
-            Max = b
+        Public Sub New(ByVal MinValue As T, ByVal MaxValue As T, Rule As BoundsRule)
+            Min = MinValue
+            Max = MaxValue
             IncludeMin = Rule.IncludeMin
             IncludeMax = Rule.IncludeMax
         End Sub
@@ -327,7 +327,7 @@ Namespace XML
                     Dim Red As Byte = CByte((NodeValue >> 16) And 255)
                     Dim Green As Byte = CByte((NodeValue >> 8) And 255)
                     Dim Blue As Byte = CByte((NodeValue) And 255)
-                    cResult = Drawing.Color.FromArgb(CInt(Alpha), CInt(Red), CInt(Green), CInt(Blue))
+                    cResult = Drawing.Color.FromArgb(Alpha, Red, Green, Blue)
                 Else
                     cResult = Drawing.Color.Black
                 End If
