@@ -143,8 +143,7 @@ namespace C1.Win.Ribbon
         /// <summary>Builds the control that shows this item in a ribbon group (large: full group height).</summary>
         internal virtual Control CreateControl(bool large)
         {
-            var l = new Label { AutoSize = true, Text = Text, Image = SmallShown, ImageAlign = ContentAlignment.MiddleLeft, Padding = new Padding(SmallShown != null ? 18 : 0, 3, 0, 3) };
-            return l;
+            return new Label { AutoSize = true, Text = Text, Image = SmallShown, ImageAlign = ContentAlignment.MiddleLeft, Padding = new Padding(SmallShown != null ? 18 : 0, 3, 0, 3) };
         }
         /// <summary>Copies the item's state into its control.</summary>
         internal virtual void SyncControl(Control c) { c.Text = Text; c.Enabled = Enabled; }
