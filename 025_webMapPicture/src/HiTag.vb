@@ -1020,16 +1020,16 @@ Public Class HiTag
     ''' Replace with start 1 covers the whole string and replaces every occurrence.
     ''' </summary>
     Private Function UmlauteToASCII(s As String) As String
-        Dim ua As String = "&Auml;" : Dim ue As String = "&auml;"
-        Dim oa As String = "&Ouml;" : Dim oe As String = "&ouml;"
-        Dim ua2 As String = "&Uuml;" : Dim ue2 As String = "&uuml;"
+        Dim UpperAe As String = "&Auml;" : Dim LowerAe As String = "&auml;"
+        Dim UpperOe As String = "&Ouml;" : Dim LowerOe As String = "&ouml;"
+        Dim UpperUe As String = "&Uuml;" : Dim LowerUe As String = "&uuml;"
         Dim ss As String = "&szlig;"
-        s = Replace(s, "Ü", ua2, 1)
-        s = Replace(s, "ü", ue2, 1)
-        s = Replace(s, "Ä", ua, 1)
-        s = Replace(s, "ä", ue, 1)
-        s = Replace(s, "Ö", oa, 1)
-        s = Replace(s, "ö", oe, 1)
+        s = Replace(s, "Ü", UpperUe, 1)
+        s = Replace(s, "ü", LowerUe, 1)
+        s = Replace(s, "Ä", UpperAe, 1)
+        s = Replace(s, "ä", LowerAe, 1)
+        s = Replace(s, "Ö", UpperOe, 1)
+        s = Replace(s, "ö", LowerOe, 1)
         s = Replace(s, "ß", ss, 1)
         Return s
     End Function
@@ -1039,16 +1039,16 @@ Public Class HiTag
     ''' entity names do not overlap, so the order of the replacements does not matter.
     ''' </summary>
     Private Function UmlauteToANSI(s As String) As String
-        Dim ua As String = "&Auml;" : Dim ue As String = "&auml;"
-        Dim oa As String = "&Ouml;" : Dim oe As String = "&ouml;"
-        Dim ua2 As String = "&Uuml;" : Dim ue2 As String = "&uuml;"
+        Dim UpperAe As String = "&Auml;" : Dim LowerAe As String = "&auml;"
+        Dim UpperOe As String = "&Ouml;" : Dim LowerOe As String = "&ouml;"
+        Dim UpperUe As String = "&Uuml;" : Dim LowerUe As String = "&uuml;"
         Dim ss As String = "&szlig;"
-        s = Replace(s, ua2, "Ü", 1)
-        s = Replace(s, ue2, "ü", 1)
-        s = Replace(s, ua, "Ä", 1)
-        s = Replace(s, ue, "ä", 1)
-        s = Replace(s, oa, "Ö", 1)
-        s = Replace(s, oe, "ö", 1)
+        s = Replace(s, UpperUe, "Ü", 1)
+        s = Replace(s, LowerUe, "ü", 1)
+        s = Replace(s, UpperAe, "Ä", 1)
+        s = Replace(s, LowerAe, "ä", 1)
+        s = Replace(s, UpperOe, "Ö", 1)
+        s = Replace(s, LowerOe, "ö", 1)
         s = Replace(s, ss, "ß", 1)
         Return If(s, "")
     End Function
