@@ -18,7 +18,7 @@ Public Class Exporter
     ''' <summary>
     ''' Wraps the compiled file names so they land in the HTML as quoted attribute values.
     ''' </summary>
-    Private Shared a As String = "'"
+    Private Shared Quote As String = "'"
     Private Shared br As String = "<br />"
     Private Shared c As String = "'"
     Private Shared f As String = ""
@@ -82,12 +82,12 @@ Public Class Exporter
             ' SafeIndex is the suffix of both #pinN and #popN. The pin finds its pop-up only
             ' because both exports use the same number.
             Dim Bildnr As Integer = pic.SafeIndex ' Falls die Bildnr vergeben ist, soll sie dem Pho-Namen hinzugefügt werden
-            Dim zz = Trim(Bildnr.ToString)
+            Dim PinNr = Trim(Bildnr.ToString)
 
 
             If pic.CanBeExported AndAlso PictureBook.IsInFilter(pic) Then
                 s = "#pin"
-                s &= zz
+                s &= PinNr
                 s &= "{("
                 ' Under a culture with a decimal comma, ToString gives "52,1"; the output needs
                 ' "52.1".
@@ -105,7 +105,7 @@ Public Class Exporter
                 End Select
 
                 ' Example result: #pin12{(52.1,13.4),#imgK,{#pop12,click}};
-                s &= ",{#pop" & zz
+                s &= ",{#pop" & PinNr
                 s &= ",click}};" ' das Verhalten
 
                 sb.AppendLine(s)
@@ -307,9 +307,9 @@ Public Class Exporter
     ''' </summary>
     Private Shared Sub CompileFilenames(p As WebPicture)
         f = p.FilenameInAll
-        f1920HttP = a & "http://www.photo-site.example/" & FolderOnWeb1920 & Path.GetFileNameWithoutExtension(f) & "_1920.jpg" & a
-        f1920 = a & FolderOnWeb1920 & Path.GetFileNameWithoutExtension(f) & "_1920.jpg" & a
-        f1024 = a & FolderOnWeb0512 & Path.GetFileNameWithoutExtension(f) & "_1024.jpg" & a
-        f0512 = a & FolderOnWeb0512 & Path.GetFileNameWithoutExtension(f) & "_0512.jpg" & a
+        f1920HttP = Quote & "http://www.photo-site.example/" & FolderOnWeb1920 & Path.GetFileNameWithoutExtension(f) & "_1920.jpg" & Quote
+        f1920 = Quote & FolderOnWeb1920 & Path.GetFileNameWithoutExtension(f) & "_1920.jpg" & Quote
+        f1024 = Quote & FolderOnWeb0512 & Path.GetFileNameWithoutExtension(f) & "_1024.jpg" & Quote
+        f0512 = Quote & FolderOnWeb0512 & Path.GetFileNameWithoutExtension(f) & "_0512.jpg" & Quote
     End Sub
 End Class
