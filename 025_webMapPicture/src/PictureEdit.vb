@@ -19,7 +19,7 @@ Public Class PictureEdit
     Private Folder1024 As String = "1024"
     Private Folder1920 As String = "1920"
 
-    Private File0521 As String = "_0512"
+    Private File0512 As String = "_0512"
     Private File1024 As String = "_1024"
     Private File1920 As String = "_1920"
 
