@@ -180,7 +180,7 @@ Partial Public Class PictureMarker
     Private Sub C1Ribbon1_RibbonEvent(sender As Object, e As RibbonEventArgs) Handles C1Ribbon1.RibbonEvent
         ' Only this one ribbon event type updates the panels. All other ribbon events return
         ' immediately.
-        If e.EventType <> CType(17, RibbonEventType) Then
+        If e.EventType <> RibbonEventType.SelectedTabChanged Then
             Exit Sub
         End If
 
