@@ -29,8 +29,8 @@ Public Class ZenviTiaFactory
                 brhigh = New SolidBrush(Color.FromArgb(200, hiMarker.Color))
                 ' The marker is centred on this point. For example, a LeftFraction of 0.25 on an
                 ' 800 px wide bitmap gives x = 200, and a Width of 0.1 gives w = 80.
-                Dim LeftFraction As Integer = CInt(hiMarker.LeftFraction * Piktogram.Width)
-                Dim TopFraction As Integer = CInt(hiMarker.TopFraction * Piktogram.Height)
+                Dim CenterX As Integer = CInt(hiMarker.LeftFraction * Piktogram.Width)
+                Dim CenterY As Integer = CInt(hiMarker.TopFraction * Piktogram.Height)
                 Dim MWidth As Integer = CInt(hiMarker.Width * Piktogram.Width)
                 ' These defaults are written back to the marker, so they stay after this call.
                 If hiMarker.FontSizePoints < 1 Then hiMarker.FontSizePoints = 10
@@ -46,18 +46,18 @@ Public Class ZenviTiaFactory
                     ' The fill is drawn after the outline and uses the 48-alpha brush, so the
                     ' outline still shows through it.
                     Case "Circle"
-                        g.DrawEllipse(pen, LeftFraction - w \ 2, TopFraction - h \ 2, w, h)
+                        g.DrawEllipse(pen, CenterX - w \ 2, CenterY - h \ 2, w, h)
                         If hiMarker.FillMode = "1" Then
-                            g.FillEllipse(br, LeftFraction - w \ 2, TopFraction - h \ 2, w, h)
+                            g.FillEllipse(br, CenterX - w \ 2, CenterY - h \ 2, w, h)
                         End If
                     Case "Diamond"
                         Dim p(4) As Point
-                        p(0) = New Point(LeftFraction - w / 2, TopFraction)
-                        p(1) = New Point(LeftFraction, TopFraction - h / 2)
-                        p(2) = New Point(LeftFraction + w / 2, TopFraction)
-                        p(3) = New Point(LeftFraction, TopFraction + h / 2)
+                        p(0) = New Point(CenterX - w / 2, CenterY)
+                        p(1) = New Point(CenterX, CenterY - h / 2)
+                        p(2) = New Point(CenterX + w / 2, CenterY)
+                        p(3) = New Point(CenterX, CenterY + h / 2)
                         ' The first point is repeated so that DrawLines closes the outline.
-                        p(4) = New Point(LeftFraction - w / 2, TopFraction)
+                        p(4) = New Point(CenterX - w / 2, CenterY)
                         g.DrawLines(pen, p)
                         If hiMarker.FillMode = "1" Then
                             g.FillPolygon(br, p)
@@ -65,20 +65,20 @@ Public Class ZenviTiaFactory
                     ' The tip points up, while Triangle1 has its tip pointing down.
                     Case "Triangle2"
                         Dim p(3) As Point
-                        p(0) = New Point(LeftFraction - w / 2, TopFraction + h \ 2)
-                        p(1) = New Point(LeftFraction + w / 2, TopFraction + h \ 2)
-                        p(2) = New Point(LeftFraction, TopFraction - h \ 2)
-                        p(3) = New Point(LeftFraction - w / 2, TopFraction + h \ 2)
+                        p(0) = New Point(CenterX - w / 2, CenterY + h \ 2)
+                        p(1) = New Point(CenterX + w / 2, CenterY + h \ 2)
+                        p(2) = New Point(CenterX, CenterY - h \ 2)
+                        p(3) = New Point(CenterX - w / 2, CenterY + h \ 2)
                         g.DrawLines(pen, p)
                         If hiMarker.FillMode = "1" Then
                             g.FillPolygon(br, p)
                         End If
                     Case "Triangle1"
                         Dim p(3) As Point
-                        p(0) = New Point(LeftFraction - w / 2, TopFraction - h \ 2)
-                        p(1) = New Point(LeftFraction + w / 2, TopFraction - h \ 2)
-                        p(2) = New Point(LeftFraction, TopFraction + h \ 2)
-                        p(3) = New Point(LeftFraction - w / 2, TopFraction - h \ 2)
+                        p(0) = New Point(CenterX - w / 2, CenterY - h \ 2)
+                        p(1) = New Point(CenterX + w / 2, CenterY - h \ 2)
+                        p(2) = New Point(CenterX, CenterY + h \ 2)
+                        p(3) = New Point(CenterX - w / 2, CenterY - h \ 2)
                         g.DrawLines(pen, p)
                         If hiMarker.FillMode = "1" Then
                             g.FillPolygon(br, p)
@@ -91,20 +91,20 @@ Public Class ZenviTiaFactory
                         Dim wh As Integer = w \ 2
                         Dim hh As Integer = h \ 2
                         Dim p(13) As Point
-                        p(0) = New Point(LeftFraction - wh, TopFraction - hv)
-                        p(1) = New Point(LeftFraction - wh, TopFraction + hv)
-                        p(2) = New Point(LeftFraction - wv, TopFraction + hv)
-                        p(3) = New Point(LeftFraction - wv, TopFraction + hh)
-                        p(4) = New Point(LeftFraction + wv, TopFraction + hh)
-                        p(5) = New Point(LeftFraction + wv, TopFraction + hv)
-                        p(6) = New Point(LeftFraction + wh, TopFraction + hv)
-                        p(7) = New Point(LeftFraction + wh, TopFraction - hv)
-                        p(8) = New Point(LeftFraction + wv, TopFraction - hv)
-                        p(9) = New Point(LeftFraction + wv, TopFraction - hh)
-                        p(10) = New Point(LeftFraction - wv, TopFraction - hh)
-                        p(11) = New Point(LeftFraction - wv, TopFraction - hv)
-                        p(12) = New Point(LeftFraction - wh, TopFraction - hv)
-                        p(13) = New Point(LeftFraction - wh, TopFraction - hv)
+                        p(0) = New Point(CenterX - wh, CenterY - hv)
+                        p(1) = New Point(CenterX - wh, CenterY + hv)
+                        p(2) = New Point(CenterX - wv, CenterY + hv)
+                        p(3) = New Point(CenterX - wv, CenterY + hh)
+                        p(4) = New Point(CenterX + wv, CenterY + hh)
+                        p(5) = New Point(CenterX + wv, CenterY + hv)
+                        p(6) = New Point(CenterX + wh, CenterY + hv)
+                        p(7) = New Point(CenterX + wh, CenterY - hv)
+                        p(8) = New Point(CenterX + wv, CenterY - hv)
+                        p(9) = New Point(CenterX + wv, CenterY - hh)
+                        p(10) = New Point(CenterX - wv, CenterY - hh)
+                        p(11) = New Point(CenterX - wv, CenterY - hv)
+                        p(12) = New Point(CenterX - wh, CenterY - hv)
+                        p(13) = New Point(CenterX - wh, CenterY - hv)
                         g.DrawLines(pen, p)
                         If hiMarker.FillMode = "1" Then
                             g.FillPolygon(br, p)
@@ -113,14 +113,14 @@ Public Class ZenviTiaFactory
                     ' edge. The other arrows reuse this layout by flipping the sign of w or h.
                     Case "Arrow right"
                         Dim p(7) As Point
-                        p(0) = New Point(LeftFraction - w / 2, TopFraction - h \ 8)
-                        p(1) = New Point(LeftFraction - w / 4, TopFraction - h \ 8)
-                        p(2) = New Point(LeftFraction - w / 4, TopFraction - h * 2 \ 8)
-                        p(3) = New Point(LeftFraction, TopFraction)
-                        p(4) = New Point(LeftFraction - w / 4, TopFraction + h * 2 \ 8)
-                        p(5) = New Point(LeftFraction - w / 4, TopFraction + h \ 8)
-                        p(6) = New Point(LeftFraction - w / 2, TopFraction + h \ 8)
-                        p(7) = New Point(LeftFraction - w / 2, TopFraction - h \ 8)
+                        p(0) = New Point(CenterX - w / 2, CenterY - h \ 8)
+                        p(1) = New Point(CenterX - w / 4, CenterY - h \ 8)
+                        p(2) = New Point(CenterX - w / 4, CenterY - h * 2 \ 8)
+                        p(3) = New Point(CenterX, CenterY)
+                        p(4) = New Point(CenterX - w / 4, CenterY + h * 2 \ 8)
+                        p(5) = New Point(CenterX - w / 4, CenterY + h \ 8)
+                        p(6) = New Point(CenterX - w / 2, CenterY + h \ 8)
+                        p(7) = New Point(CenterX - w / 2, CenterY - h \ 8)
                         g.DrawLines(pen, p)
                         If hiMarker.FillMode = "1" Then
                             g.FillPolygon(br, p)
@@ -130,14 +130,14 @@ Public Class ZenviTiaFactory
                         ' w is mirrored to flip the arrow and is restored after the points are
                         ' built. The label placement below depends on the unflipped w.
                         w = -w
-                        p(0) = New Point(LeftFraction - w / 2, TopFraction - h \ 8)
-                        p(1) = New Point(LeftFraction - w / 4, TopFraction - h \ 8)
-                        p(2) = New Point(LeftFraction - w / 4, TopFraction - h \ 4)
-                        p(3) = New Point(LeftFraction, TopFraction)
-                        p(4) = New Point(LeftFraction - w / 4, TopFraction + h \ 4)
-                        p(5) = New Point(LeftFraction - w / 4, TopFraction + h \ 8)
-                        p(6) = New Point(LeftFraction - w / 2, TopFraction + h \ 8)
-                        p(7) = New Point(LeftFraction - w / 2, TopFraction - h \ 8)
+                        p(0) = New Point(CenterX - w / 2, CenterY - h \ 8)
+                        p(1) = New Point(CenterX - w / 4, CenterY - h \ 8)
+                        p(2) = New Point(CenterX - w / 4, CenterY - h \ 4)
+                        p(3) = New Point(CenterX, CenterY)
+                        p(4) = New Point(CenterX - w / 4, CenterY + h \ 4)
+                        p(5) = New Point(CenterX - w / 4, CenterY + h \ 8)
+                        p(6) = New Point(CenterX - w / 2, CenterY + h \ 8)
+                        p(7) = New Point(CenterX - w / 2, CenterY - h \ 8)
                         g.DrawLines(pen, p)
                         w = -w
                         If hiMarker.FillMode = "1" Then
@@ -148,14 +148,14 @@ Public Class ZenviTiaFactory
                         ' h is mirrored to flip the arrow and is restored after the points are
                         ' built, because the label placement below uses h.
                         h = -h
-                        p(0) = New Point(LeftFraction - w / 8, TopFraction - h \ 2)
-                        p(1) = New Point(LeftFraction + w / 8, TopFraction - h \ 2)
-                        p(2) = New Point(LeftFraction + w / 8, TopFraction - h \ 4)
-                        p(3) = New Point(LeftFraction + w / 4, TopFraction - h \ 4)
-                        p(4) = New Point(LeftFraction, TopFraction)
-                        p(5) = New Point(LeftFraction - w / 4, TopFraction - h \ 4)
-                        p(6) = New Point(LeftFraction - w / 8, TopFraction - h \ 4)
-                        p(7) = New Point(LeftFraction - w / 8, TopFraction - h \ 2)
+                        p(0) = New Point(CenterX - w / 8, CenterY - h \ 2)
+                        p(1) = New Point(CenterX + w / 8, CenterY - h \ 2)
+                        p(2) = New Point(CenterX + w / 8, CenterY - h \ 4)
+                        p(3) = New Point(CenterX + w / 4, CenterY - h \ 4)
+                        p(4) = New Point(CenterX, CenterY)
+                        p(5) = New Point(CenterX - w / 4, CenterY - h \ 4)
+                        p(6) = New Point(CenterX - w / 8, CenterY - h \ 4)
+                        p(7) = New Point(CenterX - w / 8, CenterY - h \ 2)
                         g.DrawLines(pen, p)
                         h = -h
                         If hiMarker.FillMode = "1" Then
@@ -165,22 +165,22 @@ Public Class ZenviTiaFactory
                     ' down.
                     Case "Arrow down"
                         Dim p(7) As Point
-                        p(0) = New Point(LeftFraction - w / 8, TopFraction - h \ 2)
-                        p(1) = New Point(LeftFraction + w / 8, TopFraction - h \ 2)
-                        p(2) = New Point(LeftFraction + w / 8, TopFraction - h \ 4)
-                        p(3) = New Point(LeftFraction + w / 4, TopFraction - h \ 4)
-                        p(4) = New Point(LeftFraction, TopFraction)
-                        p(5) = New Point(LeftFraction - w / 4, TopFraction - h \ 4)
-                        p(6) = New Point(LeftFraction - w / 8, TopFraction - h \ 4)
-                        p(7) = New Point(LeftFraction - w / 8, TopFraction - h \ 2)
+                        p(0) = New Point(CenterX - w / 8, CenterY - h \ 2)
+                        p(1) = New Point(CenterX + w / 8, CenterY - h \ 2)
+                        p(2) = New Point(CenterX + w / 8, CenterY - h \ 4)
+                        p(3) = New Point(CenterX + w / 4, CenterY - h \ 4)
+                        p(4) = New Point(CenterX, CenterY)
+                        p(5) = New Point(CenterX - w / 4, CenterY - h \ 4)
+                        p(6) = New Point(CenterX - w / 8, CenterY - h \ 4)
+                        p(7) = New Point(CenterX - w / 8, CenterY - h \ 2)
                         g.DrawLines(pen, p)
                         If hiMarker.FillMode = "1" Then
                             g.FillPolygon(br, p)
                         End If
                     Case "Rectangle"
-                        g.DrawRectangle(pen, LeftFraction - w \ 2, TopFraction - h \ 2, w, h)
+                        g.DrawRectangle(pen, CenterX - w \ 2, CenterY - h \ 2, w, h)
                         If hiMarker.FillMode = "1" Then
-                            g.FillRectangle(br, LeftFraction - w \ 2, TopFraction - h \ 2, w, h)
+                            g.FillRectangle(br, CenterX - w \ 2, CenterY - h \ 2, w, h)
                         End If
                 End Select
                 If Not SuppressMarkernames Then
@@ -192,20 +192,20 @@ Public Class ZenviTiaFactory
                     ' through to the centred label.
                     Select Case hiMarker.MarkerPosition
                         Case "center"
-                            pText = New PointF(LeftFraction - pSize.X / 2, TopFraction - pSize.Y \ 2)
+                            pText = New PointF(CenterX - pSize.X / 2, CenterY - pSize.Y \ 2)
                         Case "bottom"
-                            pText = New PointF(LeftFraction - pSize.X / 2, TopFraction + h / 2 + pSize.Y / 2)
+                            pText = New PointF(CenterX - pSize.X / 2, CenterY + h / 2 + pSize.Y / 2)
                         Case "top"
                             ' The text block ends half a text height above the top edge of the
                             ' shape.
-                            pText = New PointF(LeftFraction - pSize.X / 2, TopFraction - h / 2 - 3 * pSize.Y / 2)
+                            pText = New PointF(CenterX - pSize.X / 2, CenterY - h / 2 - 3 * pSize.Y / 2)
                         Case "left"
                             ' The text ends half a text height to the left of the shape.
-                            pText = New PointF(LeftFraction - w / 2 - pSize.X - pSize.Y \ 2, TopFraction - pSize.Y \ 2)
+                            pText = New PointF(CenterX - w / 2 - pSize.X - pSize.Y \ 2, CenterY - pSize.Y \ 2)
                         Case "right"
-                            pText = New PointF(LeftFraction + w / 2 + pSize.Y \ 2, TopFraction - pSize.Y \ 2)
+                            pText = New PointF(CenterX + w / 2 + pSize.Y \ 2, CenterY - pSize.Y \ 2)
                         Case Else
-                            pText = New PointF(LeftFraction - pSize.X / 2, TopFraction - pSize.Y \ 2)
+                            pText = New PointF(CenterX - pSize.X / 2, CenterY - pSize.Y \ 2)
                     End Select
                     ' A backing box at 200 alpha in the marker colour keeps the text readable over
                     ' the photo.
