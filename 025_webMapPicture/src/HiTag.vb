@@ -514,7 +514,7 @@ Public Class HiTag
             ' FileStream.
             fsi.Close()
 
-            UC = GetProperties()
+            UC = GetUserComment()
             If UC Is Nothing Then 'Dann soll in der Datei geschaut werden!
 
                 'EXIFProperty à EIFFile à EXIFProperty Value is getting useless
@@ -523,7 +523,7 @@ Public Class HiTag
                 ' The comment is looked up again after adding it, so EXIFProperty is the instance
                 ' held in EXIFFile.Properties. Save writes the tag through that instance. The
                 ' added empty comment reaches the file only when Save runs.
-                EXIFProperty = GetProperties()
+                EXIFProperty = GetUserComment()
             Else
 
                 EXIFProperty = UC
@@ -588,11 +588,11 @@ Public Class HiTag
     ''' Returns the last property named UserComment. Returns Nothing when there is none or when no
     ''' EXIF file is loaded.
     ''' </summary>
-    Private Function GetProperties() As ExifLibrary.ExifProperty
+    Private Function GetUserComment() As ExifLibrary.ExifProperty
         Dim UC As ExifLibrary.ExifProperty = Nothing
         If EXIFFile IsNot Nothing Then
-            For Each Ekho As ExifLibrary.ExifProperty In EXIFFile.Properties
-                If Ekho.Name = "UserComment" Then UC = Ekho
+            For Each Prop As ExifLibrary.ExifProperty In EXIFFile.Properties
+                If Prop.Name = "UserComment" Then UC = Prop
             Next
         End If
         Return UC
