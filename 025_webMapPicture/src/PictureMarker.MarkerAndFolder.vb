@@ -233,43 +233,43 @@ Partial Public Class PictureMarker
   ''' <summary>
   ''' Places eight handles around a rectangle given in picture pixels. Going round, they are: 0
   ''' bottom-left, 1 bottom-middle, 2 bottom-right, 3 right-middle, 4 top-right, 5 top-middle, 6
-  ''' top-left, 7 left-middle. Screen y grows downward, so CenterY + b is the bottom edge.
+  ''' top-left, 7 left-middle. Screen y grows downward, so CenterY + HalfHeight is the bottom edge.
   ''' </summary>
   Private Sub MoveQsTo(CenterX As integer, CenterY As integer,
                        SizeX As Integer, sizeY As integer)
-    Dim a As Integer = SizeX \ 2
-    Dim b As Integer = sizeY \ 2
+    Dim HalfWidth As Integer = SizeX \ 2
+    Dim HalfHeight As Integer = sizeY \ 2
     Dim xShift As Integer = Q(0).Width \ 2
     Dim yShift As Integer = Q(0).Height \ 2
     panQRect.Width = Q(0).Width
     panQRect.Height = Q(0).Height
     panQRect.BorderStyle = BorderStyle.None
     SetQControlsVisibility()
-      ' Picture pixels are scaled by PictureScaler, offset by MouseShift, and moved back by half a
+      ' Picture pixels are scaled by PictureScaler, offset by MouseShift, and moved back by half HalfWidth
       ' handle so the handle centres on the point. For example, CenterX 100, SizeX 40, scaler 0.5,
       ' shift 10 and handle width 8 give 0.5 * 80 + 10 - 4 = 46.
-      Q(0).Left = PictureScaler * (CenterX - a) + MouseShift.X - xShift
-      Q(0).Top = PictureScaler * (CenterY + b) + MouseShift.Y - yShift
+      Q(0).Left = PictureScaler * (CenterX - HalfWidth) + MouseShift.X - xShift
+      Q(0).Top = PictureScaler * (CenterY + HalfHeight) + MouseShift.Y - yShift
 
       Q(1).Left = PictureScaler * CenterX + MouseShift.X - xShift
-      Q(1).Top = PictureScaler * (CenterY + b) + MouseShift.Y - yShift
+      Q(1).Top = PictureScaler * (CenterY + HalfHeight) + MouseShift.Y - yShift
 
-      Q(2).Left = PictureScaler * (CenterX + a) + MouseShift.X - xShift
-      Q(2).Top = PictureScaler * (CenterY + b) + MouseShift.Y - yShift
+      Q(2).Left = PictureScaler * (CenterX + HalfWidth) + MouseShift.X - xShift
+      Q(2).Top = PictureScaler * (CenterY + HalfHeight) + MouseShift.Y - yShift
 
-      Q(3).Left = PictureScaler * (CenterX + a) + MouseShift.X - xShift
+      Q(3).Left = PictureScaler * (CenterX + HalfWidth) + MouseShift.X - xShift
       Q(3).Top = PictureScaler * CenterY + MouseShift.Y - yShift
 
-      Q(4).Left = PictureScaler * (CenterX + a) + MouseShift.X - xShift
-      Q(4).Top = PictureScaler * (CenterY - b) + MouseShift.Y - yShift
+      Q(4).Left = PictureScaler * (CenterX + HalfWidth) + MouseShift.X - xShift
+      Q(4).Top = PictureScaler * (CenterY - HalfHeight) + MouseShift.Y - yShift
 
       Q(5).Left = PictureScaler * CenterX + MouseShift.X - xShift
-      Q(5).Top = PictureScaler * (CenterY - b) + MouseShift.Y - yShift
+      Q(5).Top = PictureScaler * (CenterY - HalfHeight) + MouseShift.Y - yShift
 
-      Q(6).Left = PictureScaler * (CenterX - a) + MouseShift.X - xShift
-      Q(6).Top = PictureScaler * (CenterY - b) + MouseShift.Y - yShift
+      Q(6).Left = PictureScaler * (CenterX - HalfWidth) + MouseShift.X - xShift
+      Q(6).Top = PictureScaler * (CenterY - HalfHeight) + MouseShift.Y - yShift
 
-      Q(7).Left = PictureScaler * (CenterX - a) + MouseShift.X - xShift
+      Q(7).Left = PictureScaler * (CenterX - HalfWidth) + MouseShift.X - xShift
       Q(7).Top = PictureScaler * CenterY + MouseShift.Y - yShift
 
     panQRect.BackColor = Color.Red
