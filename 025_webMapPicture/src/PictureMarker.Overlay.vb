@@ -78,10 +78,10 @@ Partial Public Class PictureMarker
                             Dim TextFont As New Font("Arial", W / 3 + W / 8, FontStyle.Bold, GraphicsUnit.Pixel)
                             TextFont = mFont
 
-                            Dim dim1 As PointF = g.MeasureString(Trim(Marker.Index.ToString), TextFont)
+                            Dim NumberSize As PointF = g.MeasureString(Trim(Marker.Index.ToString), TextFont)
                             ' The ring diameter is 1.5 times the text height, so a 20 px high
                             ' number gets a 30 px ring.
-                            H = 1.5 * dim1.Y
+                            H = 1.5 * NumberSize.Y
                             W = H
 
                             ' PointDest is the top-left corner of the text. Off-centre positions
@@ -92,23 +92,23 @@ Partial Public Class PictureMarker
                                 Case "center"
                                     ' The Single \ 2 rounds to a whole number before halving, so
                                     ' 19.6 \ 2 gives 10.
-                                    PointDest = New PointF(L - dim1.X / 2.0F, T - dim1.Y \ 2)
+                                    PointDest = New PointF(L - NumberSize.X / 2.0F, T - NumberSize.Y \ 2)
                                 Case "bottom"
-                                    PointDest = New PointF(L - dim1.X / 2.0F, T + H / 2 + dim1.Y / 2)
+                                    PointDest = New PointF(L - NumberSize.X / 2.0F, T + H / 2 + NumberSize.Y / 2)
                                 Case "top"
-                                    PointDest = New PointF(L - dim1.X / 2.0F, T - H / 2 - 3 * dim1.Y / 2)
+                                    PointDest = New PointF(L - NumberSize.X / 2.0F, T - H / 2 - 3 * NumberSize.Y / 2)
                                 Case "left"
-                                    PointDest = New PointF(L - W / 2 - dim1.X - dim1.Y \ 2, T - dim1.Y \ 2)
+                                    PointDest = New PointF(L - W / 2 - NumberSize.X - NumberSize.Y \ 2, T - NumberSize.Y \ 2)
                                 Case "right"
-                                    PointDest = New PointF(L + W / 2 + dim1.Y \ 2, T - dim1.Y \ 2)
+                                    PointDest = New PointF(L + W / 2 + NumberSize.Y \ 2, T - NumberSize.Y \ 2)
                                 Case "topright"
-                                    PointDest = New PointF(L + W / 2 + dim1.Y \ 2, T - H / 2 - 3 * dim1.Y / 2)
+                                    PointDest = New PointF(L + W / 2 + NumberSize.Y \ 2, T - H / 2 - 3 * NumberSize.Y / 2)
                                 Case "topleft"
-                                    PointDest = New PointF(L - W / 2 - dim1.X - dim1.Y \ 2, T - H / 2 - 3 * dim1.Y / 2)
+                                    PointDest = New PointF(L - W / 2 - NumberSize.X - NumberSize.Y \ 2, T - H / 2 - 3 * NumberSize.Y / 2)
                                 Case "bottomright"
-                                    PointDest = New PointF(L + W / 2 + dim1.Y \ 2, T + H / 2 + dim1.Y / 2)
+                                    PointDest = New PointF(L + W / 2 + NumberSize.Y \ 2, T + H / 2 + NumberSize.Y / 2)
                                 Case "bottomleft"
-                                    PointDest = New PointF(L - W / 2 - dim1.X - dim1.Y \ 2, T + H / 2 + dim1.Y / 2)
+                                    PointDest = New PointF(L - W / 2 - NumberSize.X - NumberSize.Y \ 2, T + H / 2 + NumberSize.Y / 2)
 
                             End Select
 
@@ -116,10 +116,10 @@ Partial Public Class PictureMarker
                                 ' The ring is centred on the middle of the number, not on L and T.
                                 ' It therefore moves with the number when MarkerPosition is not
                                 ' "center".
-                                g.DrawEllipse(MarkerPen, PointDest.X - W \ 2 + dim1.X / 2, PointDest.Y - H \ 2 + dim1.Y \ 2, W, W)
+                                g.DrawEllipse(MarkerPen, PointDest.X - W \ 2 + NumberSize.X / 2, PointDest.Y - H \ 2 + NumberSize.Y \ 2, W, W)
                                 If Marker.FillMode = "1" Then g.FillEllipse(BrushBackground,
-                                                                        PointDest.X - W \ 2 + dim1.X / 2,
-                                                                        PointDest.Y - H \ 2 + dim1.Y \ 2, W, W)
+                                                                        PointDest.X - W \ 2 + NumberSize.X / 2,
+                                                                        PointDest.Y - H \ 2 + NumberSize.Y \ 2, W, W)
                             End If
 
                             If HiTagLabelsShow Then g.DrawString(Trim(Marker.Index.ToString), TextFont,
@@ -262,38 +262,38 @@ Partial Public Class PictureMarker
                             ' When symbols are hidden, the label is centred on L and T whatever
                             ' MarkerPosition says.
                             If HiTagLabelsShow Then
-                                Dim Mdim As PointF = g.MeasureString(Marker.MarkerName, mFont)
+                                Dim NameSize As PointF = g.MeasureString(Marker.MarkerName, mFont)
                                 If HiTagSymbolsShow Then
                                     Select Case Marker.MarkerPosition
                                         Case "center"
-                                            PointDest = New PointF(L - Mdim.X / 2.0F, T - Mdim.Y \ 2)
+                                            PointDest = New PointF(L - NameSize.X / 2.0F, T - NameSize.Y \ 2)
                                         Case "bottom"
-                                            PointDest = New PointF(L - Mdim.X / 2.0F, T + H / 2 + Mdim.Y / 2)
+                                            PointDest = New PointF(L - NameSize.X / 2.0F, T + H / 2 + NameSize.Y / 2)
                                         Case "top"
-                                            PointDest = New PointF(L - Mdim.X / 2.0F, T - H / 2 - 3 * Mdim.Y / 2)
+                                            PointDest = New PointF(L - NameSize.X / 2.0F, T - H / 2 - 3 * NameSize.Y / 2)
                                         Case "left"
-                                            PointDest = New PointF(L - W / 2 - Mdim.X - Mdim.Y \ 2, T - Mdim.Y \ 2)
+                                            PointDest = New PointF(L - W / 2 - NameSize.X - NameSize.Y \ 2, T - NameSize.Y \ 2)
                                         Case "right"
-                                            PointDest = New PointF(L + W / 2 + Mdim.Y \ 2, T - Mdim.Y \ 2)
+                                            PointDest = New PointF(L + W / 2 + NameSize.Y \ 2, T - NameSize.Y \ 2)
                                         Case "topright"
-                                            PointDest = New PointF(L + W / 2 + Mdim.Y \ 2, T - H / 2 - 3 * Mdim.Y / 2)
+                                            PointDest = New PointF(L + W / 2 + NameSize.Y \ 2, T - H / 2 - 3 * NameSize.Y / 2)
                                         Case "topleft"
-                                            PointDest = New PointF(L - W / 2 - Mdim.X - Mdim.Y \ 2, T - H / 2 - 3 * Mdim.Y / 2)
+                                            PointDest = New PointF(L - W / 2 - NameSize.X - NameSize.Y \ 2, T - H / 2 - 3 * NameSize.Y / 2)
                                         Case "bottomright"
-                                            PointDest = New PointF(L + W / 2 + Mdim.Y \ 2, T + H / 2 + Mdim.Y / 2)
+                                            PointDest = New PointF(L + W / 2 + NameSize.Y \ 2, T + H / 2 + NameSize.Y / 2)
                                         Case "bottomleft"
-                                            PointDest = New PointF(L - W / 2 - Mdim.X - Mdim.Y \ 2, T + H / 2 + Mdim.Y / 2)
+                                            PointDest = New PointF(L - W / 2 - NameSize.X - NameSize.Y \ 2, T + H / 2 + NameSize.Y / 2)
                                     End Select
                                 Else
-                                    PointDest = New PointF(L - Mdim.X / 2.0F, T - Mdim.Y \ 2)
+                                    PointDest = New PointF(L - NameSize.X / 2.0F, T - NameSize.Y \ 2)
                                 End If
 
                                 ' The backing box starts a quarter of the width of "a" to the left
                                 ' of the text and has the text's measured size.
                                 g.FillRectangle(BrushLabel, PointDest.X - g.MeasureString("a", mFont).Width / 4,
                                             PointDest.Y,
-                                            Mdim.X,
-                                            Mdim.Y)
+                                            NameSize.X,
+                                            NameSize.Y)
 
                                 Dim BrushText As Brush = Nothing
                                 ' A name containing "Dark" is checked first, so a name containing
