@@ -1011,8 +1011,7 @@ Public Class HiTag
     End Function
 
     Public Function CompileXML() As String
-        Dim XMLTag As String = CompileXMLNew()
-        Return XMLTag
+        Return CompileXMLNew()
     End Function
 
     ''' <summary>
