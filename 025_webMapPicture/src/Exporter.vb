@@ -291,7 +291,7 @@ Public Class Exporter
         ' Ein String mit Hochkommata? Dann tausche die gegen doppelte Anführungszeichen
         Dim st As String = Replace(sb.ToString, "'", """")
         Clipboard.Clear()
-        Clipboard.SetText(st.ToString)
+        Clipboard.SetText(st)
         Dim fs As FileStream = File.Create(f)
         ' Add text to the file.
         Dim sw As StreamWriter = New StreamWriter(fs)
