@@ -193,11 +193,11 @@ Partial Public Class PictureMarker
         Dim haupt As C1SplitterPanel
         Dim currpanel As C1SplitterPanel()
         Dim SelTab As RibbonTab
-        Dim DoCalled As Boolean
+        Dim SavedInternalCall As Boolean
         SuspendPainting()
         ' The caller's InternalCall is saved and restored rather than reset to False. A nested
         ' call therefore leaves the outer call still suppressing handlers.
-        DoCalled = InternalCall
+        SavedInternalCall = InternalCall
         InternalCall = True
         ' A tab that is not listed keeps this empty set, so every visible panel gets unchecked.
         currpanel = {}
@@ -233,7 +233,7 @@ Partial Public Class PictureMarker
         Next
         HandlePanelVisibleChanged()
         ResumePainting()
-        InternalCall = DoCalled
+        InternalCall = SavedInternalCall
     End Sub
 
     ''' <summary>
@@ -241,8 +241,8 @@ Partial Public Class PictureMarker
     ''' its checkbox.
     ''' </summary>
     Private Sub HandlePanelVisibleChanged()
-        Dim DoCalled As Boolean
-        DoCalled = InternalCall
+        Dim SavedInternalCall As Boolean
+        SavedInternalCall = InternalCall
         InternalCall = True
         panMarker.Visible = ribchkCurrentmarker.Checked
         panLocation.Visible = ribchkLocation.Checked
@@ -254,7 +254,7 @@ Partial Public Class PictureMarker
         panNotes.Visible = ribchkNotes.Checked
         panEvent.Visible = ribchkEvent.Checked
         RefreshControls()
-        InternalCall = DoCalled
+        InternalCall = SavedInternalCall
     End Sub
 #End Region
 
@@ -432,12 +432,12 @@ Partial Public Class PictureMarker
         ' Clearing ProcessCanceled here means a cancel request lasts only until the next ready
         ' state.
         ProcessCanceled = False
-        Dim DoCalled As Boolean
+        Dim SavedInternalCall As Boolean
         ' Event handlers that run during DoEvents may change InternalCall, so its value is saved
         ' before DoEvents and restored after it.
-        DoCalled = InternalCall
+        SavedInternalCall = InternalCall
         Application.DoEvents()
-        InternalCall = DoCalled
+        InternalCall = SavedInternalCall
     End Sub
     Private Sub ribbutStatusLeft_Click(sender As Object, e As EventArgs) Handles ribbutStatusLeft.Click
         ' This only sets the flag. The running work has to check ProcessCanceled itself.
@@ -445,10 +445,10 @@ Partial Public Class PictureMarker
     End Sub
 
     Private Sub RefreshControls()
-        Dim DoCalled As Boolean
+        Dim SavedInternalCall As Boolean
         Dim PictureLoaded As Boolean
 
-        DoCalled = InternalCall
+        SavedInternalCall = InternalCall
         ' InternalCall stays True while controls are filled, so their change handlers do not write
         ' the displayed values back into the picture.
         InternalCall = True
@@ -585,7 +585,7 @@ Partial Public Class PictureMarker
             End If
         End If
         RefreshStatus()
-        InternalCall = DoCalled
+        InternalCall = SavedInternalCall
     End Sub
 
     ''' <summary>

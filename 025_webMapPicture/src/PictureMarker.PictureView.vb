@@ -14,7 +14,7 @@ Partial Public Class PictureMarker
     ''' left and above the zoomed photo) map mouse and handle positions to picture fractions.
     ''' </summary>
     Private Sub NewPicture()
-        Dim DoCalled As Boolean = InternalCall
+        Dim SavedInternalCall As Boolean = InternalCall
         InternalCall = True
         If CurrentPicture Is Nothing Then
             picPicture.Image = Nothing
@@ -43,7 +43,7 @@ Partial Public Class PictureMarker
         SetQControlsVisibility()
         RefreshControls()
         RefreshMap()
-        InternalCall = DoCalled
+        InternalCall = SavedInternalCall
     End Sub
 
     ''' <summary>
