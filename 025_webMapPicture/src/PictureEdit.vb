@@ -15,7 +15,7 @@ Public Class PictureEdit
     Inherits ccBaseRibbonForm
 
     Private _Picture As WebPicture = Nothing
-    Private Folder0521 As String = "0512"
+    Private Folder0512 As String = "0512"
     Private Folder1024 As String = "1024"
     Private Folder1920 As String = "1920"
 
