@@ -15,8 +15,8 @@ Public Class FirstUseZenviTia
 
         Me.StartPosition = FormStartPosition.CenterParent
 
-        Dim bb As System.Drawing.Bitmap = My.Resources.fomaicoans_24
-        Me.Icon = Drawing.Icon.FromHandle(bb.GetHicon)
+        Dim Ico As System.Drawing.Bitmap = My.Resources.fomaicoans_24
+        Me.Icon = Drawing.Icon.FromHandle(Ico.GetHicon)
         ' The RTF file is expected in the HilfeTexte folder next to the executable.
         C1Editor1.LoadRtf(Path.Combine(Path.GetDirectoryName(System.Windows.Forms.Application.ExecutablePath), "HilfeTexte", "Erste.Benutzung.rtf"))
         chkDontShowAgain.Checked = DontShowAgain
