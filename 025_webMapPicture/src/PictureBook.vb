@@ -62,53 +62,53 @@ Public Class PictureBook
     End Function
     Public Function IsInFilter(p As WebPicture) As Boolean
 
-        Dim b1 As Boolean = True
-        Dim b2 As Boolean = True
+        Dim OrtsteilOK As Boolean = True
+        Dim ThemaOK As Boolean = True
         ' With DoFilter off, every picture passes whatever OrteIndex and ThemaIndex hold.
         If DoFilter Then
             ' Ortsteil
             Select Case OrteIndex
                 Case 0
-                    b1 = True
+                    OrtsteilOK = True
                 Case 1
                     ' Every group also takes Ortsteil.alle, so pictures marked for all districts
                     ' pass any district filter.
-                    b1 = {Ortsteil.alle, Ortsteil.Linden, Ortsteil.Merzbrück, Ortsteil.Euchen, Ortsteil.Neusen}.Contains(p.Ortsteil)
+                    OrtsteilOK = {Ortsteil.alle, Ortsteil.Linden, Ortsteil.Merzbrück, Ortsteil.Euchen, Ortsteil.Neusen}.Contains(p.Ortsteil)
                 Case 2
-                    b1 = {Ortsteil.alle, Ortsteil.Weiden, Ortsteil.Vorweiden, Ortsteil.Dobach}.Contains(p.Ortsteil)
+                    OrtsteilOK = {Ortsteil.alle, Ortsteil.Weiden, Ortsteil.Vorweiden, Ortsteil.Dobach}.Contains(p.Ortsteil)
                 Case 3
-                    b1 = {Ortsteil.alle, Ortsteil.Bardenberg}.Contains(p.Ortsteil)
+                    OrtsteilOK = {Ortsteil.alle, Ortsteil.Bardenberg}.Contains(p.Ortsteil)
                 Case 4
-                    b1 = {Ortsteil.alle, Ortsteil.Elchenrath, Ortsteil.Morsbach, Ortsteil.Neuhaus, Ortsteil.Preck, Ortsteil.Scherberg, Ortsteil.Schweilbach, Ortsteil.Würselen_Zentrum}.Contains(p.Ortsteil)
+                    OrtsteilOK = {Ortsteil.alle, Ortsteil.Elchenrath, Ortsteil.Morsbach, Ortsteil.Neuhaus, Ortsteil.Preck, Ortsteil.Scherberg, Ortsteil.Schweilbach, Ortsteil.Würselen_Zentrum}.Contains(p.Ortsteil)
                 Case Else
-                    b1 = True
+                    OrtsteilOK = True
             End Select
             ' Theme indices work the same way: 0 or above 8 puts no limit, and each other index
             ' allows exactly one theme.
             Select Case ThemaIndex
                 Case 0
-                    b2 = True
+                    ThemaOK = True
                 Case 1
-                    b2 = {Thema.Historisch}.Contains(p.PictureTheme)
+                    ThemaOK = {Thema.Historisch}.Contains(p.PictureTheme)
                 Case 2
-                    b2 = {Thema.Denkmal}.Contains(p.PictureTheme)
+                    ThemaOK = {Thema.Denkmal}.Contains(p.PictureTheme)
                 Case 3
-                    b2 = {Thema.Landschaft}.Contains(p.PictureTheme)
+                    ThemaOK = {Thema.Landschaft}.Contains(p.PictureTheme)
                 Case 4
-                    b2 = {Thema.Geschäft}.Contains(p.PictureTheme)
+                    ThemaOK = {Thema.Geschäft}.Contains(p.PictureTheme)
                 Case 5
-                    b2 = {Thema.Kirche}.Contains(p.PictureTheme)
+                    ThemaOK = {Thema.Kirche}.Contains(p.PictureTheme)
                 Case 6
-                    b2 = {Thema.Straße}.Contains(p.PictureTheme)
+                    ThemaOK = {Thema.Straße}.Contains(p.PictureTheme)
                 Case 7
-                    b2 = {Thema.Eingang_Ausgang}.Contains(p.PictureTheme)
+                    ThemaOK = {Thema.Eingang_Ausgang}.Contains(p.PictureTheme)
                 Case 8
-                    b2 = {Thema.Luftaufnahme}.Contains(p.PictureTheme)
+                    ThemaOK = {Thema.Luftaufnahme}.Contains(p.PictureTheme)
                 Case Else
-                    b2 = True
+                    ThemaOK = True
             End Select
             ' A picture must pass both the district and the theme test.
-            Return b1 And b2
+            Return OrtsteilOK And ThemaOK
         Else
             Return True
         End If
