@@ -272,8 +272,8 @@ Public Class Quataza
         End If
 
         ' Terzenwerte addieren:
-        Dim TerzEnergieSumme As Double = 0.0
-        Dim TerzEnergieSummeAbsorption As Double = 0.0
+        Dim TerzEnergieSumme As Double = Double.NegativeInfinity
+        Dim TerzEnergieSummeAbsorption As Double = Double.NegativeInfinity
         Dim TerzEnergieSummeMax As Double = Double.NegativeInfinity
         Dim TerzEnergieSummeAbsorptionMax As Double = 0.0
 
