@@ -158,7 +158,7 @@ Public Partial Class Atmosphere_Stratified_Harmonoise
     ''' <summary>
     ''' Throws for a null target and for a target of any other type.
     ''' </summary>
-    Public Overridable Overloads Sub DeepCopyInPlace(target As Object)
+    Public Overloads Overrides Sub DeepCopyInPlace(target As Object)
         If target IsNot Nothing AndAlso TypeOf target Is Atmosphere_Stratified_Harmonoise Then
             DeepCopyInPlace(DirectCast(target, Atmosphere_Stratified_Harmonoise))
         Else

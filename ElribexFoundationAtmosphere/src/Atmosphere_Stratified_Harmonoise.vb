@@ -223,7 +223,7 @@ Public Class Atmosphere_Stratified_Harmonoise
     ''' <summary>
     ''' Throws for Nothing and for any target that is not an Atmosphere_Stratified_Harmonoise.
     ''' </summary>
-    Public Overridable Overloads Sub DeepCopyInPlace(target As Object)
+    Public Overloads Overrides Sub DeepCopyInPlace(target As Object)
         If target IsNot Nothing AndAlso TypeOf target Is Atmosphere_Stratified_Harmonoise Then
             DeepCopyInPlace(DirectCast(target, Atmosphere_Stratified_Harmonoise))
         Else
