@@ -99,7 +99,7 @@ Partial Public Class Atmosphere_Stratified_ICAO
 
     Public Shared Function AccelerationOfGravity(Optional geographicalLatitude As Double = 45) As Double
         ' The latitude is in degrees and is converted to radians before Sin.
-        Return 9.78049 * (1 + 0.0052884 * Pow(Sin(geographicalLatitude * PI / 180), 2) - 0.0000059 * Pow(Sin(geographicalLatitude * PI / 180), 2))
+        Return 9.78049 * (1 + 0.0052884 * Pow(Sin(geographicalLatitude * PI / 180), 2) - 0.0000059 * Pow(Sin(2 * geographicalLatitude * PI / 180), 2))
     End Function
 
     Public Shadows Function DeepCopy() As Atmosphere_Stratified_ICAO
