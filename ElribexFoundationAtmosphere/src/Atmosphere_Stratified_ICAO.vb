@@ -129,7 +129,7 @@ Public Class Atmosphere_Stratified_ICAO
     ''' Latitude is in degrees. The default of 45 degrees gives about 9.8063 m/s².
     ''' </summary>
     Public Shared Function AccelerationOfGravity(Optional GeographicalLatitude As Double = 45) As Double
-        Return 9.78049 * (1 + 5.2884 * Pow(10, -3) * Pow(Sin(GeographicalLatitude * PI / 180), 2) - 5.9 * Pow(10, -6) * Pow(Sin(GeographicalLatitude * PI / 180), 2))
+        Return 9.78049 * (1 + 5.2884 * Pow(10, -3) * Pow(Sin(GeographicalLatitude * PI / 180), 2) - 5.9 * Pow(10, -6) * Pow(Sin(2 * GeographicalLatitude * PI / 180), 2))
     End Function
 
 
