@@ -73,7 +73,7 @@ Public MustInherit Class Atmosphere_Stratified_Inferred_base
     Implements IStratified_Profile_T_readonly, IStratified_Profile_v_readonly, Foundation.Basics.IDeepCloneAndDeepCopy(Of Atmosphere_Stratified_Inferred_base)
 
 #Region "Constants"
-    Protected Const R_trockene_Luft As Double = 0.0289644
+    Protected Const R_trockene_Luft As Double = 0.289644
     Protected Const c_p_trockene_Luft As Double = 1.005 ' specific heat capacity at const pressure [kJ/kgK]
 
     Protected Const p0_dry_adiabatic As Double = 1000 'hPa
@@ -291,7 +291,7 @@ Public MustInherit Class Stratum_Temperature_base
     Implements IStratified_Profile_T_readonly
 
 #Region "Constants"
-    Protected Const R_trockene_Luft As Double = 0.0289644
+    Protected Const R_trockene_Luft As Double = 0.289644
     Protected Const c_p_trockene_Luft As Double = 1.005 ' specific heat capacity at const pressure [kJ/kgK]
 
     Protected Const p0_dry_adiabatic As Double = 1000 'hPa

@@ -136,7 +136,7 @@ Public Class Atmosphere_Stratified_Inferred_z0_set
                 End If
             Case 1
                 If startindex = 0 Then
-                    Dim stratum As New Stratum_Temperature_lin(0, Double.PositiveInfinity, pressure_profile, temperatures(0).T, -0.00979)
+                    Dim stratum As New Stratum_Temperature_const(0, Double.PositiveInfinity, pressure_profile, temperatures(0).theta)
                     strata_temperature.Add(stratum)
                     Return -1
                 Else
@@ -280,7 +280,7 @@ Public Class Atmosphere_Stratified_Inferred_z0_set
             ' theta must be set before the strata are built, because all classification reads
             ' theta.
             point.p = Me.pressure_vs_h(point.h)
-            point.theta = point.T * (p0_dry_adiabatic / point.p) ^ 0.02882029850746269
+            point.theta = point.T * (p0_dry_adiabatic / point.p) ^ 0.2882029850746269
         Next
 
         strata_temperature = New List(Of Stratum_Temperature_base)
