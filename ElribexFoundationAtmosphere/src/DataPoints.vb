@@ -39,7 +39,7 @@ Public Class WinddirectionPoint
 
     Public Sub New(in_h As Double, in_dir As Double)
         MyBase.New(in_h)
-        If dir < 0 Or dir > 2 * Math.PI Then Throw ExceptionThrower.ForcedException("Direction must be between 0 and 2 Pi")
+        If in_dir < 0 Or in_dir > 2 * Math.PI Then Throw ExceptionThrower.ForcedException("Direction must be between 0 and 2 Pi")
         dir = in_dir
     End Sub
 
