@@ -12,10 +12,10 @@ Public Class DiscreteStratifiedProfile(Of TOfOrdinate As PhysicalQuantity) 'Sing
     Private Const MinHeight As Double = 0.0
     Private Const MaxHeight As Double = 200.0
     ''' <summary>
-    ''' VB array bounds are inclusive, so this holds DataCount + 1 elements. Only indices 0 to
-    ''' DataCount - 1 are filled.
+    ''' VB array bounds are inclusive, so this holds DataCount elements, indices 0 to
+    ''' DataCount - 1, all of them filled.
     ''' </summary>
-    Private ReadOnly _data(0 To DataCount) As Double
+    Private ReadOnly _data(0 To DataCount - 1) As Double
 
     Private ReadOnly _typeOfAbscissa As Type = GetType(Length)
     Private ReadOnly _typeOfOrdinate As Type = GetType(TOfOrdinate)
