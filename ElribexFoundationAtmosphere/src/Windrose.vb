@@ -161,7 +161,7 @@ Public Class WindstrengthDistribution
         For i As Integer = 1 To 12
             Summe += Distribution(i)
         Next i
-        Return Summe * 100
+        Return Summe
     End Function
 
     Private PartitionIndex As Integer = 0
@@ -201,7 +201,7 @@ Public Class WindStrengthRose
 
         RoseOfDirectionIndex = New Dictionary(Of Integer, WindstrengthDistribution)
         RoseOfWindstrengthDistribution = New Dictionary(Of WindstrengthDistribution, Integer)
-        For i As Integer = 0 To PartitionCount
+        For i As Integer = 0 To New Integer() {4, 8, 12, 16}(PartitionCount)
             Dim f0 As New WindstrengthDistribution(Me, i)
             RoseOfDirectionIndex.Add(i, f0)
             RoseOfWindstrengthDistribution.Add(f0, i)
@@ -274,7 +274,7 @@ Public Class WindStrengthRose
                 ValuesOnMasterGrid(DirectionIndex) = RoseOfDirectionIndex(DirectionIndex).GetValue(i)
             Next
             Dim ValuesResampled As Double() = CosinusSinusTransformation.GetMeasuredValuesResampled(ValuesOnMasterGrid, Partitioning)
-            For j As Integer = 1 To 12              'Sektoren durchlaufen
+            For j As Integer = 1 To New Integer() {4, 8, 12, 16}(Partitioning)              'Sektoren durchlaufen
                 RoseResampled.SetValue(j, CType(i, Beaufort), ValuesResampled(j))
             Next
         Next
