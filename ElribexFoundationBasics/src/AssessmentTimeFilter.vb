@@ -549,10 +549,9 @@ Imports System.Runtime.Serialization
       HoursInFilter = New Dictionary(Of Integer, Date)
 
       Try
-        ' Starts one hour early so the first increment inside the loop lands exactly on StartDate.
-        datum = DateAdd(DateInterval.Hour, -1, _StartDate)
+        ' Starts exactly on StartDate; the increment at the end of the loop moves to the next hour.
+        datum = _StartDate
         Do
-          datum = DateAdd(DateInterval.Hour, 1, datum)
           hour = Microsoft.VisualBasic.Hour(datum)
           month = Microsoft.VisualBasic.Month(datum)
           ' With Monday as the first day, Weekday gives 1 for Monday to 7 for Sunday, hence the -1
@@ -566,7 +565,9 @@ Imports System.Runtime.Serialization
               End If
             End If
           End If
-        Loop Until datum >= _EndDate
+          If datum >= _EndDate Then Exit Do
+          datum = DateAdd(DateInterval.Hour, 1, datum)
+        Loop
         ' Reached only when the loop completes. The EndDate hour itself is tested, and since
         ' StartDate is never after EndDate the loop ends. If an exception leaves the loop, Dirty
         ' stays True, the cursor is not reset, and the next access starts a fresh list.
