@@ -143,17 +143,18 @@ Public MustInherit Class Decorator_Base(Of T)
     Dim mi As MethodInfo() = iface.GetMethods
     For Each m As MethodInfo In mi
 
-      ' The key holds no parameter types, so methods of one interface that share a name give the
-      ' same key; only the first of them is emitted.
-      Dim mname As String = iface.Name + "." + m.Name
+      ' The key holds the closed interface name and the full signature, so overloads and closed
+      ' versions of one generic interface each give their own key.
+      Dim mname As String = iface.ToString + "." + m.Name
+      Dim mkey As String = iface.ToString + "." + m.ToString
 
       Debug.Print("    method: " + mname)
 
-      If methodlist.Contains(mname) Then
+      If methodlist.Contains(mkey) Then
         Debug.Print("      method already implemented")
         Continue For
       Else
-        methodlist.Add(mname)
+        methodlist.Add(mkey)
       End If
 
       'find methodinfo on membertype
@@ -188,7 +189,7 @@ Public MustInherit Class Decorator_Base(Of T)
       For ilconti As Int16 = 1 To paramtype.Length
         il.Emit(OpCodes.Ldarg, ilconti)
       Next
-      il.Emit(OpCodes.Call, imethod)
+      il.Emit(OpCodes.Callvirt, m)
       il.Emit(OpCodes.Ret)
 
 
