@@ -17,7 +17,7 @@ Public MustInherit Class Decorator_Basic(Of T)
     Debug.Print("shared new Decorator_Basic " + GetType(T).Name)
 
     'eigenes Interface hinzufügen und implementieren
-    Dim decoratedname As String = GetType(Decorator_Basic(Of T)).Name + "_" + GetType(T).Name
+    Dim decoratedname As String = GetType(Decorator_Basic(Of T)).Name + "_" + GetType(T).Name + "_" + Guid.NewGuid().ToString("N")
     Dim baseclass As Type = GetType(T)
 
     Dim tbm As TypeBuilder = mb.DefineType(decoratedname, TypeAttributes.Public)

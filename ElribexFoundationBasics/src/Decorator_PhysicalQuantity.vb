@@ -19,7 +19,7 @@ Public MustInherit Class Decorator_PhysicalQuantity(Of T, QuantityType As Physic
     Debug.Print("shared new Decorator_PhysicalQuantity " + GetType(T).Name + " , " + GetType(QuantityType).Name)
 
     'eigenes Interface hinzufügen und implementieren
-    Dim decoratedname As String = GetType(Decorator_PhysicalQuantity(Of T, QuantityType)).Name + "_" + GetType(T).Name + "_" + GetType(QuantityType).Name
+    Dim decoratedname As String = GetType(Decorator_PhysicalQuantity(Of T, QuantityType)).Name + "_" + GetType(T).Name + "_" + GetType(QuantityType).Name + "_" + Guid.NewGuid().ToString("N")
     Dim baseclass As Type = GetType(T)
 
     Dim tbm As TypeBuilder = mb.DefineType(decoratedname, TypeAttributes.Public)

@@ -21,7 +21,7 @@ Public MustInherit Class Decorator_with_Interface(Of Tiface, Tcore As Class)
     ' cannot be added as an implementation, so it is rejected before anything is emitted.
     If Not GetType(Tiface).IsInterface Then Throw New InvalidOperationException
 
-    Dim decoratedname As String = GetType(Decorator_with_Interface(Of Tiface, Tcore)).Name + "_" + GetType(Tiface).Name + "_" + GetType(Tcore).Name
+    Dim decoratedname As String = GetType(Decorator_with_Interface(Of Tiface, Tcore)).Name + "_" + GetType(Tiface).Name + "_" + GetType(Tcore).Name + "_" + Guid.NewGuid().ToString("N")
 
     Dim tbm As TypeBuilder = Decorator_Base.mb.DefineType(decoratedname, TypeAttributes.Public)
 
