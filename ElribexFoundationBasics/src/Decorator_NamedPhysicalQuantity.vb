@@ -23,7 +23,7 @@ Public MustInherit Class Decorator_NamedPhysicalQuantity(Of T, QuantityType As P
 
     Dim tbm As TypeBuilder = mb.DefineType(decoratedname, TypeAttributes.Public)
     Dim fb As FieldBuilder = tbm.DefineField("_CoreObject", GetType(T), FieldAttributes.Public)
-    Dim qfb As FieldBuilder = tbm.DefineField("_quantitytypeObject", GetType(QuantityType), FieldAttributes.PrivateScope)
+    Dim qfb As FieldBuilder = tbm.DefineField("_quantitytypeObject", GetType(QuantityType), FieldAttributes.Public)
     Dim inobj As FieldBuilder = tbm.DefineField("_NamingObject", GetType(Bare_NamingObject), FieldAttributes.Public)
 
     ' IDecorator_Named(Of T) needs fields "_CoreObject" and "_NamingObject" for its properties. A
@@ -65,7 +65,8 @@ Public MustInherit Class Decorator_NamedPhysicalQuantity(Of T, QuantityType As P
   End Sub
 
   ''' <summary>
-  ''' Both objects are assigned after construction, through the interface properties.
+  ''' Core and naming objects are assigned after construction, through the interface properties.
+  ''' The quantity object is created here and assigned to its field.
   ''' </summary>
   Public Shared Function CreateInstance(sourceObject As T, inobj2 As Bare_NamingObject) As IDecorator_Named(Of T)
 
@@ -75,6 +76,7 @@ Public MustInherit Class Decorator_NamedPhysicalQuantity(Of T, QuantityType As P
     Dim dec As IDecorator_Named(Of T) = i
     dec.CoreObject = sourceObject
     dec.NamingObject = inobj2
+    decoratedtype.GetField("_quantitytypeObject").SetValue(i, Activator.CreateInstance(GetType(QuantityType)))
 
     Return dec
 
