@@ -24,7 +24,7 @@ Public MustInherit Class Decorator_PhysicalQuantity(Of T, QuantityType As Physic
 
     Dim tbm As TypeBuilder = mb.DefineType(decoratedname, TypeAttributes.Public)
     Dim fb As FieldBuilder = tbm.DefineField("_CoreObject", GetType(T), FieldAttributes.Public)
-    Dim qfb As FieldBuilder = tbm.DefineField("_quantitytypeObject", GetType(T), FieldAttributes.PrivateScope)
+    Dim qfb As FieldBuilder = tbm.DefineField("_quantitytypeObject", GetType(QuantityType), FieldAttributes.Public)
 
     'define interfaces
     AddDecoratorInterface(tbm, GetType(IDecorator(Of T)), fb, interfacelist)
@@ -53,7 +53,8 @@ Public MustInherit Class Decorator_PhysicalQuantity(Of T, QuantityType As Physic
   End Sub
 
   ''' <summary>
-  ''' Only the core object is assigned here.
+  ''' The core object is assigned through the interface property. The quantity object is
+  ''' created here and assigned to its field.
   ''' </summary>
   Public Shared Function CreateInstance(sourceObject As T) As IDecorator(Of T)
 
@@ -62,6 +63,7 @@ Public MustInherit Class Decorator_PhysicalQuantity(Of T, QuantityType As Physic
     i = Activator.CreateInstance(decoratedtype)
     Dim dec As IDecorator(Of T) = i
     dec.CoreObject = sourceObject
+    decoratedtype.GetField("_quantitytypeObject").SetValue(i, Activator.CreateInstance(GetType(QuantityType)))
     Return dec
 
 
