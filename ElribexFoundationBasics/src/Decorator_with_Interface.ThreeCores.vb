@@ -32,7 +32,7 @@ Public MustInherit Class Decorator_with_Interface(Of Tiface, Tcore As Class, Tco
         '#######################################
         ' create TypeBuilder
         '#######################################
-        Dim newname As String = GetType(Decorator_with_Interface(Of Tiface, Tcore)).Name + "_" + GetType(Tiface).Name + "_" + GetType(Tcore).Name + "_" + GetType(Tcore2).Name
+        Dim newname As String = GetType(Decorator_with_Interface(Of Tiface, Tcore, Tcore2, Tcore3)).Name + "_" + GetType(Tiface).Name + "_" + GetType(Tcore).Name + "_" + GetType(Tcore2).Name + "_" + GetType(Tcore3).Name + "_" + Guid.NewGuid().ToString("N")
         Dim tbd As System.Reflection.Emit.TypeBuilder = mb.DefineType(newname, Reflection.TypeAttributes.Public)
 
         ' define elements
