@@ -252,7 +252,7 @@ Namespace Drawing
             d.Add(ColorMeaning.Accent_6, Color.FromArgb(112, 173, 71))
             d.Add(ColorMeaning.Hyperlink, Color.FromArgb(5, 99, 193))
             d.Add(ColorMeaning.Visited_Hyperlink, Color.FromArgb(149, 79, 114))
-            Return New ColorTheme(d, "Preset", PredefinedColorThemeNames.Preset)
+            Return New ColorTheme(d, "Office Standard", PredefinedColorThemeNames.Office_Standard)
         End Function
         Public Shared Function ClearColors() As ColorTheme
             Dim d As New Dictionary(Of ColorMeaning, Color)
