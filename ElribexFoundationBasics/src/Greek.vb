@@ -44,9 +44,9 @@ Public Enum Greek
     minus = 8211
 
     sup0 = 8304
-    sup1 = 8305
-    sup2 = 8306
-    sup3 = 8307
+    sup1 = 185
+    sup2 = 178
+    sup3 = 179
     sup4 = 8308
     sup5 = 8309
     sup6 = 8310
