@@ -187,6 +187,11 @@ Public MustInherit Class Holiday
     'Reformationstag
     If Month = 10 And Date_Day = 31 Then
       Select Case Bundesland
+        Case Bundeslaender.Bremen,
+             Bundeslaender.Hamburg,
+             Bundeslaender.Niedersachsen,
+             Bundeslaender.SchleswigHolstein
+          If Year >= 2018 Then Return True
         Case Bundeslaender.Brandenburg,
              Bundeslaender.MecklenburgVorpommern,
              Bundeslaender.Sachsen,
@@ -295,7 +300,9 @@ Public MustInherit Class Holiday
     Static CheckYear As Integer = 0
     Static Day As Integer = 0
     Static Month As Integer = 0
+    Static CheckLock As New Object
 
+    SyncLock CheckLock
     If CheckYear <> Year Then
 
       Dim A As Integer = Year Mod 19
@@ -322,6 +329,7 @@ Public MustInherit Class Holiday
     End If
 
     Return DateSerial(Year, Month, Day)
+    End SyncLock
 
   End Function
 
