@@ -23,7 +23,7 @@ Public MustInherit Class LazyLoadingList(Of T As Class, S As Class)
     Protected MustOverride Function Convert(item As S) As T
     Protected MustOverride Function Convert(interactive As T) As S
     Protected Sub New(source As IList(Of S), Optional isReadOnly As Boolean = False)
-        If (IsNothing(source)) AndAlso (GetType(ICollection).IsAssignableFrom(source.GetType)) Then Throw New ArgumentException
+        If IsNothing(source) Then Throw New ArgumentNullException("source")
         Me.source = source
         _isReadOnly = isReadOnly
     End Sub
@@ -135,8 +135,10 @@ Public MustInherit Class LazyLoadingList(Of T As Class, S As Class)
                     Return True
                 Else : Throw New AccessViolationException
                 End If
-            Else : Throw New ArgumentNullException
+            ElseIf item Is Nothing Then
+                Throw New ArgumentNullException
             End If
+            Return False
         End SyncLock
     End Function
 
