@@ -152,6 +152,8 @@ Public Class LevelSeries
                     Result.Median = GetLevelFromValue(Result.Median, dBReference)
                     For i = 0 To MeasuresOfADataSeries.StandardPercentileCount - 1
                         Result.Percentile(i) = GetLevelFromValue(Result.Percentile(i), dBReference)
+                        Result.PercentileGT(i) = GetLevelFromValue(Result.PercentileGT(i), dBReference)
+                        Result.PercentileLT(i) = GetLevelFromValue(Result.PercentileLT(i), dBReference)
                     Next
                 Else
                     ' Confidence bounds are set only on the arithmetic path. They are taken from
@@ -250,7 +252,7 @@ Public Class LevelSeries
                 UsingConst = 10.0#
         End Select
 
-        Dim Result As Double
+        Dim Result As Double = Double.NaN
 
         If Not Double.IsNaN(Value) Then
             ' Values at or below zero give NaN, as in the array overload.
