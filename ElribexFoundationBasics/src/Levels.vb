@@ -41,7 +41,7 @@ Public MustInherit Class Levels
 
     Public Shared Function LminusLEnergie(ByVal a As Double, ByVal b As Double) As Double ': rechnet zwei gleiche Pegel energetisch zusammen
         If Double.IsNaN(a) Or Double.IsNaN(b) Then Throw ExceptionThrower.ForcedException("ungültige Werte")
-        If Double.IsNegativeInfinity(a) Then Return b
+        If Double.IsNegativeInfinity(a) Then Return If(Double.IsNegativeInfinity(b), a, Double.NaN)
         If Double.IsNegativeInfinity(b) Then Return a
         Return 10 * Math.Log10(10 ^ (a / 10) - 10 ^ (b / 10))
     End Function
