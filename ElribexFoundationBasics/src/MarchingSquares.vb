@@ -79,8 +79,8 @@ Public MustInherit Class MarchingSquares
         'analyze  further rectangle fitting into squareF
         '
         Dim squareI As Rectangle = Rectangle.Intersect(squareF, RegionInField)
-        ' A region narrower or lower than 2 returns Nothing rather than an empty dictionary.
-        If squareI.IsEmpty OrElse squareI.Width <= 1 OrElse squareI.Height <= 1 Then Return Nothing 'case2: no contourline
+        ' A region with a width or height of 0 holds no square and returns Nothing rather than an empty dictionary.
+        If squareI.IsEmpty OrElse squareI.Width < 1 OrElse squareI.Height < 1 Then Return Nothing 'case2: no contourline
         ' X of the rectangle maps to the first index i, and Y to the second index j. Right and
         ' Bottom are inclusive last indexes here, so region (1, 1, 3, 2) gives i 1..4 and j 1..3.
         jMin = squareI.Top
