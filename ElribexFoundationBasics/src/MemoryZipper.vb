@@ -108,8 +108,8 @@ Public MustInherit Class MemoryZipper
                         BytesRead = MemoryStreamCache.Read(Buffer, 0, Buffersize)
                         If BytesRead > 0 Then
                             Unziptmp.Write(Buffer, 0, BytesRead)
-                            CorrectOutput = True
                         End If
+                        CorrectOutput = True
                     Catch
                         CorrectInput = True
                         Exit Do
