@@ -70,10 +70,11 @@ Public MustInherit Class EnumWrapper
     Public Shared Function GetNameAndValues(Enumeration As Type, Optional ConvertUnderscoreToSpace As Boolean = False) _
     As KeyValuePair(Of Integer, String)()
         Dim items As New List(Of KeyValuePair(Of Integer, String))
-        ' An enumeration that lists one value under two names yields that value twice here. Both
-        ' entries carry the name GetName picks, not the two different names.
-        For Each value As Integer In System.Enum.GetValues(Enumeration)
-            Dim Name As String = System.Enum.GetName(Enumeration, value)
+        ' An enumeration that lists one value under two names yields that value twice here, once
+        ' with each name.
+        For Each EnumName As String In System.Enum.GetNames(Enumeration)
+            Dim value As Integer = CInt(System.Enum.Parse(Enumeration, EnumName))
+            Dim Name As String = EnumName
             If ConvertUnderscoreToSpace Then Name = UnderscoreToSpace(Name)
             items.Add(New KeyValuePair(Of Integer, String)(value, Name))
         Next
@@ -104,8 +105,9 @@ Public MustInherit Class EnumWrapper
                                                   Optional ConvertUnderscoreToSpace As Boolean = False) _
                                                   As IReadOnlyDictionary(Of String, Integer)
         Dim items As New Dictionary(Of String, Integer)
-        For Each value As Integer In System.Enum.GetValues(Enumeration)
-            Dim Name As String = System.Enum.GetName(Enumeration, value)
+        For Each EnumName As String In System.Enum.GetNames(Enumeration)
+            Dim value As Integer = CInt(System.Enum.Parse(Enumeration, EnumName))
+            Dim Name As String = EnumName
             If ConvertUnderscoreToSpace Then Name = UnderscoreToSpace(Name)
             ' After conversion two names can become equal: "_A" and "A" both give "A". The first
             ' one found is kept.
