@@ -29,6 +29,9 @@ Public Class ObservableCollection(Of T As INotifyPropertyChanged)
     ' The cast selects the IEnumerable(Of T) base constructor for any IList.
     MyBase.New(DirectCast(list, IEnumerable(Of T)))
     AddHandler Me.CollectionChanged, AddressOf Me.Collection_Changed
+    For Each itm In Me
+      If itm IsNot Nothing Then AddHandler itm.PropertyChanged, AddressOf OnItem_PropertyChanged
+    Next
   End Sub
 
   ''' <summary>
@@ -38,6 +41,9 @@ Public Class ObservableCollection(Of T As INotifyPropertyChanged)
   Public Sub New(collection As IEnumerable(Of T))
     MyBase.New(collection)
     AddHandler Me.CollectionChanged, AddressOf Me.Collection_Changed
+    For Each itm In Me
+      If itm IsNot Nothing Then AddHandler itm.PropertyChanged, AddressOf OnItem_PropertyChanged
+    Next
   End Sub
 
   ''' <summary>
@@ -70,6 +76,16 @@ Public Class ObservableCollection(Of T As INotifyPropertyChanged)
         Next
       End If
     End If
+  End Sub
+
+  ''' <summary>
+  ''' Meldet vor dem Leeren die PropertyChanged-Events aller Elemente ab.
+  ''' </summary>
+  Protected Overrides Sub ClearItems()
+    For Each itm In Me
+      If itm IsNot Nothing Then RemoveHandler itm.PropertyChanged, AddressOf OnItem_PropertyChanged
+    Next
+    MyBase.ClearItems()
   End Sub
 
   ''' <summary>
