@@ -269,6 +269,9 @@ Namespace PhysicalQuantities
             If target IsNot Nothing Then
                 target._value = _value
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target.MaxValueInBaseUnit = _maxValueInBaseUnit
+                target.MinValueInBaseUnit = _minValueInBaseUnit
+                target.IncrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 
@@ -613,6 +616,9 @@ Namespace PhysicalQuantities
             If target IsNot Nothing Then
                 MyBase.DeepCopyInPlace(target)
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

@@ -549,10 +549,13 @@ Namespace PhysicalQuantities
         Public Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_Area)
             If target Is Nothing Then Exit Sub
             ' The value is copied by the base class, then the settings are copied into the
-            ' target's existing settings object. Min, max and increment are not copied.
+            ' target's existing settings object. Min, max and increment are copied as well.
             MyBase.DeepCopyInPlace(target)
 #If Not NoPresentation Then
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
 #End If
         End Sub
 #End If

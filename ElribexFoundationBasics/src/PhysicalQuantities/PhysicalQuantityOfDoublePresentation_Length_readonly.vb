@@ -238,13 +238,16 @@ Namespace PhysicalQuantities
             Return result
         End Function
         ''' <summary>
-        ''' A null target is ignored. Only the value and the presentation settings are copied, so
-        ''' the target keeps its own minimum, maximum and increment.
+        ''' A null target is ignored. The value, the presentation settings, the minimum, maximum
+        ''' and increment are copied.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_Length)
             If target IsNot Nothing Then
                 target._value = _value
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
         ''' <summary>
