@@ -330,6 +330,9 @@ Namespace PhysicalQuantities
             If target IsNot Nothing Then
                 MyBase.DeepCopyInPlace(target)
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 
@@ -575,13 +578,16 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' This copies only _value and the presentation settings from this instance into target. A
-        ''' Nothing target is ignored.
+        ''' This copies _value, the presentation settings and the limits from this instance into
+        ''' target. A Nothing target is ignored.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPressureEquivalenceLevel_C_Filter)
             If target IsNot Nothing Then
                 target._value = _value
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

@@ -389,13 +389,16 @@ Namespace PhysicalQuantities
 
         ''' <summary>
         ''' A Nothing target is ignored. The base class copies the value part, then the settings are
-        ''' copied into the target's existing settings object. The target's min, max and increment
-        ''' are left as they are.
+        ''' copied into the target's existing settings object. The min, max and increment are
+        ''' copied as well.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_SoundPressureEquivalenceLevel_Z_Filter) Implements IDeepCopy(Of PhysicalQuantityOfDoublePresentation_SoundPressureEquivalenceLevel_Z_Filter).DeepCopyInPlace
             If target IsNot Nothing Then
                 MyBase.DeepCopyInPlace(target)
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

@@ -299,13 +299,15 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' Only the value and the settings are copied, and the target's limits remain. A Nothing
-        ''' target is ignored.
+        ''' The value, the settings and the limits are copied. A Nothing target is ignored.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_SoundPressureEquivalenceLevel_Z_Filter) Implements IDeepCopy(Of PhysicalQuantityOfDoublePresentation_SoundPressureEquivalenceLevel_Z_Filter).DeepCopyInPlace
             If target IsNot Nothing Then
                 target._value = _value
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

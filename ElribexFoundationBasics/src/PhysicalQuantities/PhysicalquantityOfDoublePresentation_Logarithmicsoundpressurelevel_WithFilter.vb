@@ -401,10 +401,13 @@ Namespace PhysicalQuantities
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPressureEquivalenceLevel_A_Filter)
             ' A missing target is ignored without an error.
             If target Is Nothing Then Return
-            ' The base part is copied first and the presentation settings second. The limits are
-            ' not copied.
+            ' The base part is copied first, the presentation settings second and the limits
+            ' last.
             MyBase.DeepCopyInPlace(target)
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
         End Sub
 
 #End Region
@@ -744,10 +747,12 @@ Namespace PhysicalQuantities
         Public Shadows Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPressureEquivalenceLevel_A_Filter)
 
             If target Is Nothing Then Return
-            ' The limits are not part of this in-place copy. The target keeps its own minimum,
-            ' maximum and increment.
+            ' The minimum, maximum and increment are part of this in-place copy as well.
             target._value = Me._value   'kann allerdings nicht Basisklasse aufrufen, da die sich selbst schon neu erstellt hätte. Wenn ich etwas neues an eine Klasse dranhänge, darf ich den Kopiervorgang nicht an die Basisklasse delegieren.
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
 
         End Sub
 
