@@ -179,7 +179,6 @@ Namespace PhysicalQuantities
                 ' cast to the enum. A new PhysicalQuantities member therefore needs both a shared
                 ' field and a case here.
                 Case Else
-                    Stop
                     Throw New NotImplementedException
             End Select
         End Function
