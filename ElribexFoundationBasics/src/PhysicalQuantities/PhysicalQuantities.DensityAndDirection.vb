@@ -701,13 +701,16 @@ Namespace PhysicalQuantities
 
         ''' <summary>
         ''' MyBase.DeepCopyInPlace copies the base-level state first, then the presentation settings
-        ''' are copied. The limits of target are not touched. Because this member Shadows, a call
-        ''' through a base-type reference runs only the base version and copies no settings.
+        ''' and the limits are copied. Because this member Shadows, a call through a base-type
+        ''' reference runs only the base version and copies no settings or limits.
         ''' </summary>
         Public Shadows Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_Direction)
             If target IsNot Nothing Then
                 MyBase.DeepCopyInPlace(target)
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

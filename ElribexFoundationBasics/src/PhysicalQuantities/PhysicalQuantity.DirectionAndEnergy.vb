@@ -290,8 +290,7 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' Only the value and the presentation settings are copied. The target's limits and
-        ''' increment keep their old values.
+        ''' The value, the presentation settings, the limits and the increment are copied.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_Direction)
             If target IsNot Nothing Then
@@ -299,6 +298,9 @@ Namespace PhysicalQuantities
                 ' The target keeps its own settings object; it is handed to DeepCopyInPlace rather
                 ' than replaced.
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

@@ -313,13 +313,16 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' Copies the value and presentation settings into target. The limits and increment of
-        ''' target stay unchanged. A Nothing target is ignored.
+        ''' Copies the value, presentation settings, limits and increment into target. A Nothing
+        ''' target is ignored.
         ''' </summary>
         Public Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_Angle)
             If target IsNot Nothing Then
                 target._value = _value
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

@@ -334,6 +334,9 @@ Namespace PhysicalQuantities
             If target IsNot Nothing Then
                 MyBase.DeepCopyInPlace(target)
                 Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+                target._minValueInBaseUnit = Me._minValueInBaseUnit
+                target._incrementInBaseUnit = Me._incrementInBaseUnit
             End If
         End Sub
 #End Region

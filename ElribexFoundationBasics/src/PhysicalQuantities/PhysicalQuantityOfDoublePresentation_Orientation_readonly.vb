@@ -311,11 +311,14 @@ Namespace PhysicalQuantities
         End Function
 
         Public Shadows Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_Orientation) Implements IPhysicalQuantityOfDoublePresentation_Orientation_readonly.DeepCopyInPlace
-            ' A Nothing target is ignored. Only the value and the presentation settings are
-            ' copied; the target keeps its own min, max and increment.
+            ' A Nothing target is ignored. The value, the presentation settings, min, max and
+            ' increment are copied.
             If Not (target Is Nothing) Then
                 target._value = _value
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target.MaxValueInBaseUnit = _maxValueInBaseUnit
+                target.MinValueInBaseUnit = _minValueInBaseUnit
+                target.IncrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

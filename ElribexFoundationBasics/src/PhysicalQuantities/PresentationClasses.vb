@@ -744,10 +744,13 @@ Namespace PhysicalQuantities
         Public Shadows Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_Orientation)
             If target IsNot Nothing Then
                 MyBase.DeepCopyInPlace(target)
-                ' The base part is copied first, then the presentation settings. The minimum,
-                ' maximum and increment of the target are left as they were, and a target of
+                ' The base part is copied first, then the presentation settings, then the minimum,
+                ' maximum and increment. A target of
                 ' Nothing is ignored.
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 
