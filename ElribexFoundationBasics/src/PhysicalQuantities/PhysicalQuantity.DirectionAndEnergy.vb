@@ -659,6 +659,9 @@ Namespace PhysicalQuantities
                 ' and that object is handed to DeepCopyInPlace.
                 MyBase.DeepCopyInPlace(target)
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

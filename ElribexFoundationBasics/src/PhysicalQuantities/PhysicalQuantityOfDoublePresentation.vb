@@ -672,13 +672,16 @@ Namespace PhysicalQuantities
 
         ''' <summary>
         ''' The base class copies its own state first, then the presentation settings are copied
-        ''' into target. The limits and increment of target stay unchanged. A Nothing target is
+        ''' into target, then the limits and increment. A Nothing target is
         ''' ignored.
         ''' </summary>
         Public Shadows Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_Density)
             If target Is Nothing Then Exit Sub
             MyBase.DeepCopyInPlace(target)
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
         End Sub
 
     End Class

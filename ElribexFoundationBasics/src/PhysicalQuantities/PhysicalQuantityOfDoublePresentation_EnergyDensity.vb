@@ -350,6 +350,9 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_EnergyDensity
         ' Copies into the target's existing settings object instead of replacing it, so references
         ' the target already handed out stay valid.
         Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+        target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+        target._minValueInBaseUnit = Me._minValueInBaseUnit
+        target._incrementInBaseUnit = Me._incrementInBaseUnit
 
     End Sub
 
