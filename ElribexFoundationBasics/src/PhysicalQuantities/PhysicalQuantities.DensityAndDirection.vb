@@ -339,13 +339,16 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' Copies only the value and the presentation settings into target. Its minimum, maximum
-        ''' and increment keep their own values. A Nothing target is ignored.
+        ''' Copies the value, the presentation settings, the minimum, maximum and increment into
+        ''' target. A Nothing target is ignored.
         ''' </summary>
         Public Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_Density)
             If target IsNot Nothing Then
                 target._value = Me._value
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

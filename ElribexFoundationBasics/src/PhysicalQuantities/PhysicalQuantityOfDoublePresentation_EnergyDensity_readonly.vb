@@ -273,10 +273,13 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_EnergyDensity_readonly
     End Function
 
     Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_EnergyDensity)
-        ' A null target is ignored silently. Only the value and the settings are copied, and the
-        ' settings go into the target's existing object.
+        ' A null target is ignored silently. The value, the limits, the increment and the settings
+        ' are copied, and the settings go into the target's existing object.
         If target IsNot Nothing Then
             target._value = Me._value
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
         End If
     End Sub

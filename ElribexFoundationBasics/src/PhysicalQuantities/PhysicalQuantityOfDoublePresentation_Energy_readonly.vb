@@ -173,13 +173,16 @@ Namespace PhysicalQuantities
       Return res
     End Function
     ''' <summary>
-    ''' Copies only the value and the presentation settings into target. The limit fields of target
-    ''' keep their own values. A Nothing target is ignored.
+    ''' Copies the value, the presentation settings and the limit fields into target. A Nothing
+    ''' target is ignored.
     ''' </summary>
     Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_Energy)
       If target Is Nothing Then Return
       target._value = _value
       _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+      target._maxValueInBaseUnit = _maxValueInBaseUnit
+      target._minValueInBaseUnit = _minValueInBaseUnit
+      target._incrementInBaseUnit = _incrementInBaseUnit
     End Sub
     ''' <summary>
     ''' A target of any other type fails in DirectCast with InvalidCastException. Nothing passes
