@@ -310,12 +310,15 @@ Namespace PhysicalQuantities
         End Function
         ''' <summary>
         ''' A null target is ignored. The base part is copied first, then the presentation settings.
-        ''' The target's minimum, maximum and increment are not copied.
+        ''' The minimum, maximum and increment are copied as well.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_LogLevel)
             If target IsNot Nothing Then
                 MyBase.DeepCopyInPlace(target)
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
     End Class

@@ -353,6 +353,9 @@ Namespace PhysicalQuantities
             If target Is Nothing Then Exit Sub
             MyBase.DeepCopyInPlace(target)
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
         End Sub
     End Class
 

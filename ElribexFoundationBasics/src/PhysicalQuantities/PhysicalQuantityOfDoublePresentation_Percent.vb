@@ -363,10 +363,13 @@ Namespace PhysicalQuantities
 
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_Percent) Implements IPhysicalQuantityOfDoublePresentation_Percent_readonly.DeepCopyInPlace
             If Not (target Is Nothing) Then
-                ' A Nothing target is ignored. The base part is copied first, then the settings;
-                ' this method does not set min, max or increment on the target.
+                ' A Nothing target is ignored. The base part is copied first, then the settings,
+                ' then min, max and increment.
                 MyBase.DeepCopyInPlace(target)
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 
