@@ -266,13 +266,15 @@ Namespace PhysicalQuantities
             Return result
         End Function
         ''' <summary>
-        ''' Only the value and the settings are copied. The target keeps its own min, max and
-        ''' increment. A Nothing target is ignored.
+        ''' The value, the settings, min, max and increment are copied. A Nothing target is ignored.
         ''' </summary>
         Public Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_LogLevel)
             If target IsNot Nothing Then
                 target._value = _value
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
         Protected Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace

@@ -309,6 +309,9 @@ Namespace PhysicalQuantities
             If target Is Nothing Then Exit Sub
             target._value = _value
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
         End Sub
         ''' <summary>
         ''' DirectCast throws InvalidCastException for a target of any other type. A Nothing target

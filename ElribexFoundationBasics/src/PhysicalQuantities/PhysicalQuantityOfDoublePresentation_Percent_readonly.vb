@@ -275,6 +275,9 @@ Public Class PhysicalQuantityOfDoublePresentation_Percent_readonly
             ' replacing it, so references to target.PresentationSettings stay valid.
             target._value = _value
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target.MaxValueInBaseUnit = _maxValueInBaseUnit
+            target.MinValueInBaseUnit = _minValueInBaseUnit
+            target.IncrementInBaseUnit = _incrementInBaseUnit
         End If
     End Sub
     Protected Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace

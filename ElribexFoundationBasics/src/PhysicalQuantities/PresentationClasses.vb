@@ -352,10 +352,13 @@ Namespace PhysicalQuantities
         Public Shadows Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_Number)
             If target IsNot Nothing Then
                 target._value = Me._value
-                ' Only the value and the presentation settings are copied. The target keeps its
-                ' own minimum, maximum and increment. A target of Nothing makes the call do
+                ' The value, the presentation settings, the minimum, maximum and increment are
+                ' copied. A target of Nothing makes the call do
                 ' nothing.
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 
