@@ -346,12 +346,15 @@ Namespace PhysicalQuantities
         End Function
         ''' <summary>
         ''' The base class copies its own state first, then the settings are deep-copied. The limit
-        ''' fields of target keep their values. A Nothing target is ignored.
+        ''' fields are copied as well. A Nothing target is ignored.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_Frequency)
             If target Is Nothing Then Return
             MyBase.DeepCopyInPlace(target)
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
         End Sub
 
     End Class

@@ -326,6 +326,9 @@ Public Class PhysicalQuantityOfDoublePresentation_Power
             ' settings object, so references to target.PresentationSettings stay valid.
             MyBase.DeepCopyInPlace(target)
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
         End If
     End Sub
 

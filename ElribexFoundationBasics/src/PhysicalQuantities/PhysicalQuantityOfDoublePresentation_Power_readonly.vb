@@ -298,13 +298,16 @@ b As PhysicalQuantityOfDouble_Power_readonly) _
         End Function
 
         ''' <summary>
-        ''' Copies only the value and the presentation settings, so the target's limits and step
-        ''' stay as they were. A target of Nothing does nothing.
+        ''' Copies the value, the presentation settings, the limits and the step. A target of
+        ''' Nothing does nothing.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_Power)
             If target Is Nothing Then Exit Sub
             target._value = _value
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
         End Sub
 
         Protected Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(ByVal target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
