@@ -337,13 +337,16 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' A target of Nothing is ignored. Only the base part and the presentation settings are
-        ''' copied; the range and increment fields set in this class are not copied here.
+        ''' A target of Nothing is ignored. The base part, the presentation settings and the range
+        ''' and increment fields set in this class are copied.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_Temperature)
             If target IsNot Nothing Then
                 MyBase.DeepCopyInPlace(target)
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

@@ -383,9 +383,12 @@ b As PhysicalQuantityOfDouble_Pressure_readonly) _
             ' A target of Nothing does nothing.
             If target Is Nothing Then Exit Sub
             ' The base class copies its own state first, and then the settings are copied. The
-            ' target's limits and step are not copied and keep their values.
+            ' limits and step are copied as well.
             MyBase.DeepCopyInPlace(target)
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
         End Sub
 #End Region
 

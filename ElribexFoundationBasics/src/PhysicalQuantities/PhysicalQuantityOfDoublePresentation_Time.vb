@@ -441,13 +441,16 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' A null target is ignored. Only the base state and the presentation settings are written
-        ''' into target. Its bounds and step keep their own values.
+        ''' A null target is ignored. The base state, the presentation settings, the bounds and the
+        ''' step are written into target.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_Time)
             If Not target Is Nothing Then
                 MyBase.DeepCopyInPlace(target)
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

@@ -80,6 +80,9 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_RainfallRate
     Else
       MyBase.DeepCopyInPlace(target)
       _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+      target._maxValueInBaseUnit = _maxValueInBaseUnit
+      target._minValueInBaseUnit = _minValueInBaseUnit
+      target._incrementInBaseUnit = _incrementInBaseUnit
     End If
   End Sub
 End Class
@@ -155,6 +158,9 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_Velocity
     Else
       MyBase.DeepCopyInPlace(target)
       _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+      target._maxValueInBaseUnit = _maxValueInBaseUnit
+      target._minValueInBaseUnit = _minValueInBaseUnit
+      target._incrementInBaseUnit = _incrementInBaseUnit
     End If
   End Sub
 End Class
