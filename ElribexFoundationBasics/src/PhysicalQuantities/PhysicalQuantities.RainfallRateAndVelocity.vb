@@ -323,13 +323,15 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' Only the value and the settings are copied, and the target keeps its own min, max and
-        ''' increment. A Nothing target is ignored.
+        ''' The value, the settings, min, max and increment are copied. A Nothing target is ignored.
         ''' </summary>
         Public Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_RainfallRate)
             If target IsNot Nothing Then
                 target._value = _value
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 
@@ -642,13 +644,16 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' Only the value and the settings are copied, and the target keeps its own limits and
-        ''' step. A Nothing target is ignored.
+        ''' The value, the settings, the limits and the step are copied. A Nothing target is
+        ''' ignored.
         ''' </summary>
         Public Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_Velocity)
             If target IsNot Nothing Then
                 target._value = _value
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

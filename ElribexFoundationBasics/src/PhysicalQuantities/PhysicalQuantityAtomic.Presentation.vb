@@ -242,14 +242,16 @@ Namespace PhysicalQuantities
 
         Public Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_Frequency)
             If target Is Nothing Then Exit Sub
-            ' Only the value and the presentation settings are copied. The target keeps its own
-            ' min, max and increment.
+            ' The value, the presentation settings, min, max and increment are copied.
             target._value = _value
 #If Not NoPresentation Then
             ' Copies into the target's existing settings object instead of replacing it.
             ' References already held to target.PresentationSettings therefore see the new
             ' settings.
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
 #End If
         End Sub
 

@@ -597,13 +597,16 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' The value and the presentation settings are written into target; target's range and
-        ''' increment are left as they were. A target of Nothing does nothing.
+        ''' The value, the presentation settings, the range and the increment are written into
+        ''' target. A target of Nothing does nothing.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_Temperature)
             If target IsNot Nothing Then
                 target._value = Me._value
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

@@ -355,6 +355,9 @@ Namespace PhysicalQuantities
             ' The settings are copied into the target's existing settings object, so references to
             ' that object stay valid.
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target.MinValueInBaseUnit = _minValueInBaseUnit
+            target.MaxValueInBaseUnit = _maxValueInBaseUnit
+            target.IncrementInBaseUnit = _incrementInBaseUnit
         End Sub
 
         Protected Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace

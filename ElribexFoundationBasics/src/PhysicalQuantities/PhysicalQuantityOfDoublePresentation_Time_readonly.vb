@@ -365,13 +365,15 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' A null target is ignored. Only the value and the settings are copied, and target keeps
-        ''' its own bounds and step.
+        ''' A null target is ignored. The value, the settings, the bounds and the step are copied.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_Time)
             If Not target Is Nothing Then
                 target._value = _value
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target.MaxValueInBaseUnit = _maxValueInBaseUnit
+                target.MinValueInBaseUnit = _minValueInBaseUnit
+                target.IncrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 
