@@ -409,6 +409,9 @@ Namespace PhysicalQuantities
             ' existing settings object instead of replacing it.
             MyBase.DeepCopyInPlace(target)
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
         End Sub
 
 #End Region

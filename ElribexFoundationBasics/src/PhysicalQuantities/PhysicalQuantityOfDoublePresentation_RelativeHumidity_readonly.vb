@@ -248,11 +248,14 @@ Namespace PhysicalQuantities
             Return _a
         End Function
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_RelativeHumidity)
-            ' A Nothing target is ignored. Only the value and presentation settings are copied;
-            ' the target keeps its own min, max and increment.
+            ' A Nothing target is ignored. The value, presentation settings, min, max and
+            ' increment are copied.
             If target IsNot Nothing Then
                 target._value = _value
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
         Protected Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
