@@ -300,10 +300,13 @@ Namespace PhysicalQuantities
         End Function
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundEnergyLevel_A_Filter)
             ' A Nothing target is ignored. The base part is copied first, then the presentation
-            ' settings. Min, max and increment on the target are left as they were.
+            ' settings, then min, max and increment.
             If target IsNot Nothing Then
                 MyBase.DeepCopyInPlace(target)
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

@@ -470,13 +470,16 @@ Namespace PhysicalQuantities
         ''' <param name="target">Zielobjekt</param>
         ''' <remarks></remarks>
         Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_SoundEnergyLevel_A_Filter)
-            ' A Nothing target is ignored without error. Only the value and the presentation
-            ' settings are copied; the target keeps its previous min, max and increment.
+            ' A Nothing target is ignored without error. The value, the presentation settings,
+            ' min, max and increment are copied.
             If Not target Is Nothing Then
                 target._value = _value
                 ' The settings are copied into the target's existing settings object instead of
                 ' replacing its reference.
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

@@ -495,10 +495,13 @@ Namespace PhysicalQuantities
         Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_SoundEnergyLevel_C_Filter)
             If Not target Is Nothing Then
                 ' The base class copies its part first, and then the settings are copied into the
-                ' target's existing settings object. Min, max and increment are not copied by this
-                ' method, and a Nothing target is ignored.
+                ' target's existing settings object. Min, max and increment are copied as well, and
+                ' a Nothing target is ignored.
                 MyBase.DeepCopyInPlace(target)
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

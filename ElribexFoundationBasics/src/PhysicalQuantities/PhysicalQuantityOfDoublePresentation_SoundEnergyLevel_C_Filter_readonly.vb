@@ -482,14 +482,19 @@ Namespace PhysicalQuantities
       ''' <param name="target">Das Objekt, dessen Informationen überschrieben werden sollen.</param>
       ''' <remarks></remarks>
       Public Shadows Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_SoundEnergyLevel_C_Filter)
-         ' A Nothing target is ignored. Only the value and the presentation settings are
-         ' transferred; the target's limits and increment keep their values.
+         ' A Nothing target is ignored. The value, the presentation settings, the limits and the
+         ' increment are transferred.
          If Not target Is Nothing Then
             ' Wert kopieren
             target._value = _value
 
             ' Einstellungen zur Präsentation kopieren
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+
+            ' Grenzen und Incrementalwert kopieren
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
          End If
       End Sub 'DeepCopyInPlace
 

@@ -520,7 +520,7 @@ Namespace PhysicalQuantities
          End If
 
          ' Built through the constructor that takes the readonly interface, so limits and
-         ' increment are copied too, unlike in DeepCopyInPlace.
+         ' increment are copied too.
          Return New PhysicalQuantityOfDoublePresentation_SoundEnergyLevel_Z_Filter(Me)
       End Function
 
@@ -530,14 +530,17 @@ Namespace PhysicalQuantities
       ''' <param name="target">Das Objekt, dessen Informationen überschrieben werden sollen.</param>
       ''' <remarks></remarks>
       Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_SoundEnergyLevel_Z_Filter)
-         ' A Nothing target is ignored. The base part is copied first, then the settings; the
-         ' target's limits and increment are not touched.
+         ' A Nothing target is ignored. The base part is copied first, then the settings, the
+         ' limits and the increment.
          If Not target Is Nothing Then
             ' Wert kopieren
             MyBase.DeepCopyInPlace(target)
 
             ' Einstellungen zur Präsentation kopieren
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
          End If
       End Sub 'DeepCopyInPlace
 

@@ -415,14 +415,16 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' Copies only the value and the presentation settings. The target's min, max and increment
-        ''' keep their own values.
+        ''' Copies the value, the presentation settings, min, max and increment.
         ''' </summary>
         Public Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundEnergyLevel_Z_Filter)
             ' A Nothing target is ignored without an error.
             If target Is Nothing Then Return
             target._value = Me._value
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
         End Sub
 
         Protected Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(ByVal target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
