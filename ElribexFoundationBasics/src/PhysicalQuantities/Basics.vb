@@ -615,10 +615,12 @@ Public Class PhysicalQuantityOfDoublePresentation_SoundEnergy_Z_Filter
 
     Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundEnergy_Z_Filter)
         If Not target Is Nothing Then
-            ' The base class copies its own state first, then the settings follow. Limits and step
-            ' are not transferred.
+            ' The base class copies its own state first, then the settings, limits and step follow.
             MyBase.DeepCopyInPlace(target)
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
         End If
     End Sub
 

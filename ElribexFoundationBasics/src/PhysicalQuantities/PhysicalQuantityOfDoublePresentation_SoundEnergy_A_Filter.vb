@@ -401,10 +401,13 @@ Namespace PhysicalQuantities
             ' A Nothing target is ignored without an error.
             If target Is Nothing Then Exit Sub
             ' The base part is copied first. The settings are then copied into the target's
-            ' existing settings object rather than replacing the reference, so the target's min,
-            ' max and increment stay unchanged.
+            ' existing settings object rather than replacing the reference, and the target's min,
+            ' max and increment are overwritten with this instance's values.
             MyBase.DeepCopyInPlace(target)
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target.MaxValueInBaseUnit = Me.MaxValueInBaseUnit
+            target.MinValueInBaseUnit = Me.MinValueInBaseUnit
+            target.IncrementInBaseUnit = Me.IncrementInBaseUnit
         End Sub
 
 #End Region

@@ -335,9 +335,12 @@ Namespace PhysicalQuantities
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundEnergy_C_Filter)
             If target IsNot Nothing Then
                 ' The base class copies the value. The settings are then copied into the target's
-                ' existing settings object. The target's min, max and increment are not changed.
+                ' existing settings object, followed by min, max and increment.
                 MyBase.DeepCopyInPlace(target)
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 
