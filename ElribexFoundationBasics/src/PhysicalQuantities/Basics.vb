@@ -276,13 +276,16 @@ Public Class PhysicalQuantityOfDoublePresentation_SoundEnergy_C_Filter_readonly
     End Function
 
     ''' <summary>
-    ''' Only the value and the presentation settings reach the target; its min, max and increment
-    ''' stay as they were. A target of Nothing makes this a no-op.
+    ''' The value, the presentation settings, min, max and increment reach the target. A target
+    ''' of Nothing makes this a no-op.
     ''' </summary>
     Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundEnergy_C_Filter)
         If Not target Is Nothing Then
             target._value = _value
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
         End If
     End Sub
 

@@ -298,9 +298,12 @@ Namespace PhysicalQuantities
 
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundEnergy_A_Filter)
             If target IsNot Nothing Then
-                ' Only the value and the presentation settings are copied. The target's min, max
-                ' and increment keep their previous values. A Nothing target is ignored.
+                ' The value, the presentation settings, min, max and increment are copied. A
+                ' Nothing target is ignored.
                 target._value = _value
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
             End If
         End Sub

@@ -274,13 +274,16 @@ Public Class PhysicalQuantityOfDoublePresentation_SoundEnergy_Z_Filter_readonly
     End Function
 
     ''' <summary>
-    ''' Only the value and the presentation settings are copied; the target keeps its own limits and
-    ''' increment. A Nothing target is ignored.
+    ''' The value, the presentation settings, the limits and the increment are copied. A Nothing
+    ''' target is ignored.
     ''' </summary>
     Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_SoundEnergy_Z_Filter)
         If target Is Nothing Then Exit Sub
         target._value = _value
         _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+        target.MaxValueInBaseUnit = _maxValueInBaseUnit
+        target.MinValueInBaseUnit = _minValueInBaseUnit
+        target.IncrementInBaseUnit = _incrementInBaseUnit
     End Sub
 
 
