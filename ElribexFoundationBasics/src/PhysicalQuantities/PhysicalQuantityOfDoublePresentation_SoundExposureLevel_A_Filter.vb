@@ -354,13 +354,16 @@ Public Class PhysicalQuantityOfDoublePresentation_SoundExposureLevel_A_Filter
     End Function
 
     ''' <summary>
-    ''' The base part is copied first, then the settings. The limit fields are not assigned here. A
+    ''' The base part is copied first, then the settings and the limit fields. A
     ''' Nothing target is ignored.
     ''' </summary>
     Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_SoundExposureLevel_A_Filter)
         If target Is Nothing Then Exit Sub
         MyBase.DeepCopyInPlace(target)
         _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+        target._maxValueInBaseUnit = _maxValueInBaseUnit
+        target._minValueInBaseUnit = _minValueInBaseUnit
+        target._incrementInBaseUnit = _incrementInBaseUnit
 
     End Sub
 
