@@ -308,11 +308,14 @@ Namespace PhysicalQuantities
     End Function
 
     Public Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundExposureLevel_A_Filter) Implements IDeepCloneAndDeepCopy(Of PhysicalQuantityOfDoublePresentation_SoundExposureLevel_A_Filter).DeepCopyInPlace
-      ' A Nothing target is ignored. Only the value and the settings are copied; the target's
-      ' limits and increment are left as they are.
+      ' A Nothing target is ignored. The value, the settings, the limits and the increment are
+      ' copied.
       If target IsNot Nothing Then
         target._value = _value
         _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+        target.MinValueInBaseUnit = _minValueInBaseUnit
+        target.MaxValueInBaseUnit = _maxValueInBaseUnit
+        target.IncrementInBaseUnit = _incrementInBaseUnit
       End If
     End Sub
 
