@@ -362,10 +362,13 @@ Namespace PhysicalQuantities
 
     Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundExposureLevel_C_Filter) Implements IDeepCloneAndDeepCopy(Of PhysicalQuantityOfDoublePresentation_SoundExposureLevel_C_Filter).DeepCopyInPlace
       If target IsNot Nothing Then
-        ' The base class copies its part first, then the settings are copied. The target's limits
-        ' and increment are not changed.
+        ' The base class copies its part first, then the settings are copied. The limits
+        ' and increment are copied in the base unit as well.
         MyBase.DeepCopyInPlace(target)
         _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+        target.MinValueInBaseUnit = _minValueInBaseUnit
+        target.MaxValueInBaseUnit = _maxValueInBaseUnit
+        target.IncrementInBaseUnit = _incrementInBaseUnit
       End If
     End Sub
 
