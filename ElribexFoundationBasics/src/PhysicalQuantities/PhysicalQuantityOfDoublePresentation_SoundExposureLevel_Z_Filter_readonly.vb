@@ -284,6 +284,9 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundExposureLevel_Z_F
         If Not target Is Nothing Then
             target._value = _value
             _presentationSettings.DeepCopyInPlace(target._PresentationSettings)
+            target.MaxValueInBaseUnit = _maxValueInBaseUnit
+            target.MinValueInBaseUnit = _minValueInBaseUnit
+            target.IncrementInBaseUnit = _incrementInBaseUnit
         End If
     End Sub
 
