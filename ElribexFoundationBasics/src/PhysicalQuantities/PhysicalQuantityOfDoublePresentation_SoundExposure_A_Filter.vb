@@ -331,6 +331,9 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundExposure_A_Filter
         If Not target Is Nothing Then
             MyBase.DeepCopyInPlace(target)
             _presentationSettings.DeepCopyInPlace(target._PresentationSettings)
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
         End If
     End Sub
 

@@ -339,10 +339,12 @@ Namespace PhysicalQuantities
         Public Shadows Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundExposure_A_Filter)
             ' A Nothing target is ignored and no exception is thrown.
             If target Is Nothing Then Exit Sub
-            ' Only the value and the presentation settings are copied. The target's limits and
-            ' increment keep their own values.
+            ' The value, the presentation settings, the limits and the increment are copied.
             target._value = Me._value
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
         End Sub
 
         Protected Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
