@@ -373,10 +373,13 @@ Namespace PhysicalQuantities
         Public Shadows Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundExposure_C_Filter)
             ' A Nothing target is ignored and no exception is thrown.
             If target Is Nothing Then Exit Sub
-            ' The base part is copied first, then the settings. This method does not copy the
-            ' target's limits and increment.
+            ' The base part is copied first, then the settings. The limits and increment are
+            ' copied as well.
             MyBase.DeepCopyInPlace(target)
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
         End Sub
 
     End Class

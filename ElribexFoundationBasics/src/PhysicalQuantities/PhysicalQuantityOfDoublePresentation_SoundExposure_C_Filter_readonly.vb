@@ -373,8 +373,8 @@ Public Class PhysicalQuantityOfDoublePresentation_SoundExposure_C_Filter_readonl
     End Function
 
     ''' <summary>
-    ''' A target of Nothing does nothing. Only the value and the presentation settings are copied;
-    ''' min, max and increment of the target stay as they are.
+    ''' A target of Nothing does nothing. The value, the presentation settings, min, max and
+    ''' increment are copied.
     ''' </summary>
     Public Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_SoundExposure_C_Filter) _
         Implements IPhysicalQuantityOfDoublePresentation_SoundExposure_C_Filter_readonly.DeepCopyInPlace
@@ -383,6 +383,9 @@ Public Class PhysicalQuantityOfDoublePresentation_SoundExposure_C_Filter_readonl
             ' Copies into the target's existing settings object rather than replacing it, so
             ' references to that object stay valid.
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
         End If
     End Sub
 
