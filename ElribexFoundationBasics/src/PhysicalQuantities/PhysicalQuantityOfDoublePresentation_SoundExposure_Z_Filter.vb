@@ -409,8 +409,8 @@ Public Class PhysicalQuantityOfDoublePresentation_SoundExposure_Z_Filter
     End Function
 
     ''' <summary>
-    ''' A target of Nothing does nothing. Min, max and increment of the target are not copied by
-    ''' this method.
+    ''' A target of Nothing does nothing. Min, max and increment are copied into the target in
+    ''' base units.
     ''' </summary>
     Public Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_SoundExposure_Z_Filter) _
         Implements IPhysicalQuantityOfDoublePresentation_SoundExposure_Z_Filter_readonly.DeepCopyInPlace
@@ -418,6 +418,9 @@ Public Class PhysicalQuantityOfDoublePresentation_SoundExposure_Z_Filter
             MyBase.DeepCopyInPlace(target)
             ' Copies into the target's existing settings object rather than replacing it.
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
         End If
     End Sub
 
