@@ -241,6 +241,9 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundExposure_Z_Filter
         If target Is Nothing Then Return
         target._value = Me._value
         Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+        target.MaxValueInBaseUnit = Me._maxValueInBaseUnit
+        target.MinValueInBaseUnit = Me._minValueInBaseUnit
+        target.IncrementInBaseUnit = Me._incrementInBaseUnit
     End Sub
 
     Protected Overloads Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(target As Object)
