@@ -301,6 +301,9 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundPowerLevel_A_Filt
         ' target's own settings object.
         MyBase.DeepCopyInPlace(target)
         Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+        target._minValueInBaseUnit = Me._minValueInBaseUnit
+        target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+        target._incrementInBaseUnit = Me._incrementInBaseUnit
     End Sub
 End Class
 End Namespace

@@ -525,8 +525,8 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' Copies only the value and the presentation settings, so the target keeps its own
-        ''' minimum, maximum and increment. A null target is ignored.
+        ''' Copies the value, the presentation settings, the minimum, maximum and increment. A null
+        ''' target is ignored.
         ''' </summary>
         Public Shadows Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPowerLevel_A_Filter)
             If target Is Nothing Then
@@ -536,6 +536,9 @@ Namespace PhysicalQuantities
             target._value = Me._value
             '-- Presentation
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
         End Sub
 
         ''' <summary>
