@@ -606,8 +606,8 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' The base part is copied first, then the settings. The minimum, maximum and increment are
-        ''' not copied here. A null target is ignored.
+        ''' The base part is copied first, then the settings, then the minimum, maximum and
+        ''' increment. A null target is ignored.
         ''' </summary>
         Public Shadows Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPowerLevel_C_Filter)
             If target Is Nothing Then
@@ -617,6 +617,10 @@ Namespace PhysicalQuantities
             MyBase.DeepCopyInPlace(target)
             '-- Presentation
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            '-- Limits
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
         End Sub
 
 #End Region
