@@ -319,10 +319,13 @@ Namespace PhysicalQuantities
 		Public Shadows Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPowerLevel_C_Filter)
 			' A Nothing target is ignored without error.
 			If target Is Nothing Then Return
-			' Only the value and the presentation settings are written here. The target's min, max
-			' and increment are not touched by this method.
+			' The value, the presentation settings and the target's min, max and increment are
+			' written here.
 			target._value = _value
 			_presentationSettings.DeepCopyInPlace(target._presentationSettings)
+			target.MaxValueInBaseUnit = _maxValueInBaseUnit
+			target.MinValueInBaseUnit = _minValueInBaseUnit
+			target.IncrementInBaseUnit = _incrementInBaseUnit
 		End Sub
 
 #End Region
