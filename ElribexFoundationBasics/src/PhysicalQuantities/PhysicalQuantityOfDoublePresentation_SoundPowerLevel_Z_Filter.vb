@@ -357,6 +357,9 @@ Namespace PhysicalQuantities
 			' the target's existing settings object.
 			MyBase.DeepCopyInPlace(target)
 			_presentationSettings.DeepCopyInPlace(target._presentationSettings)
+			target._maxValueInBaseUnit = _maxValueInBaseUnit
+			target._minValueInBaseUnit = _minValueInBaseUnit
+			target._incrementInBaseUnit = _incrementInBaseUnit
 		End Sub
 
 #End Region

@@ -356,8 +356,8 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' Only the value and the presentation settings are copied. The target's min, max and
-        ''' increment stay as they were. A Nothing target is ignored.
+        ''' The value, the presentation settings, min, max and increment are copied. A Nothing
+        ''' target is ignored.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPowerLevel_Z_Filter)
             If Not target Is Nothing Then
@@ -365,6 +365,9 @@ Namespace PhysicalQuantities
                 ' This writes into the target's existing settings object instead of replacing the
                 ' reference.
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 
