@@ -402,9 +402,12 @@ Namespace PhysicalQuantities
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPower_A_Filter)
             If Not target Is Nothing Then
                 ' The base part is copied first, then the settings. The min, max and increment
-                ' fields belong to this class and are not copied to the target.
+                ' fields belong to this class and are copied to the target in the base unit.
                 MyBase.DeepCopyInPlace(target)
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
             End If
         End Sub
 

@@ -300,13 +300,15 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundPower_A_Filter_re
   End Function
 
   ''' <summary>
-  ''' A Nothing target is ignored. Only the value and the settings are written, and the target keeps
-  ''' its own min, max and step.
+  ''' A Nothing target is ignored. The value, the settings, min, max and step are written.
   ''' </summary>
   Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPower_A_Filter)
     If target IsNot Nothing Then
       target._value = _value
       _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+      target.MaxValueInBaseUnit = _maxValueInBaseUnit
+      target.MinValueInBaseUnit = _minValueInBaseUnit
+      target.IncrementInBaseUnit = _incrementInBaseUnit
     End If
   End Sub
 

@@ -324,10 +324,13 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter
 
   Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter)
     If target IsNot Nothing Then
-      ' A Nothing target is ignored. The base state and the settings are copied, and the target
-      ' keeps its own min, max and step.
+      ' A Nothing target is ignored. The base state, the settings, min, max and step are
+      ' copied.
       MyBase.DeepCopyInPlace(target)
       _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+      target._maxValueInBaseUnit = _maxValueInBaseUnit
+      target._minValueInBaseUnit = _minValueInBaseUnit
+      target._incrementInBaseUnit = _incrementInBaseUnit
     End If
   End Sub
 

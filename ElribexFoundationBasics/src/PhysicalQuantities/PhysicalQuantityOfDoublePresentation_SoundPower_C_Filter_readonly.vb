@@ -301,13 +301,15 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter_re
   End Function
 
   ''' <summary>
-  ''' A Nothing target is ignored. Only the value and the settings are written, and the target keeps
-  ''' its own min, max and step.
+  ''' A Nothing target is ignored. The value, the settings, min, max and step are written.
   ''' </summary>
   Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPower_C_Filter)
     If target IsNot Nothing Then
       target._value = _value
       _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+      target._maxValueInBaseUnit = _maxValueInBaseUnit
+      target._minValueInBaseUnit = _minValueInBaseUnit
+      target._incrementInBaseUnit = _incrementInBaseUnit
     End If
   End Sub
 

@@ -186,8 +186,11 @@ Namespace PhysicalQuantities
             Call MyBase.DeepCopyInPlace(target)
             ' The settings are copied into the target's existing settings object, so references to
             ' that object held elsewhere see the new values. Min, max and increment of the target
-            ' are not assigned in this method.
+            ' are copied as well.
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
         End Sub
 #End Region
 
@@ -602,10 +605,13 @@ Namespace PhysicalQuantities
         Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_SoundPower_Z_Filter) Implements IPhysicalQuantityOfDoublePresentation_SoundPower_Z_Filter_readonly.DeepCopyInPlace
             If target Is Nothing Then Exit Sub
             ' The value is written straight into the target's field in the base unit, bypassing
-            ' conversion and the min/max bounds. Only the value and the settings are copied; the
-            ' target keeps its own min, max and increment.
+            ' conversion and the min/max bounds. The value, the settings, min, max and increment
+            ' are copied.
             target._value = _value
             Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = Me._maxValueInBaseUnit
+            target._minValueInBaseUnit = Me._minValueInBaseUnit
+            target._incrementInBaseUnit = Me._incrementInBaseUnit
         End Sub
 
         ''' <summary>
