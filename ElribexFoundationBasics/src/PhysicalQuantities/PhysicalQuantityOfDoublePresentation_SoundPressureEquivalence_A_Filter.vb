@@ -381,9 +381,12 @@ Namespace PhysicalQuantities
                 MyBase.DeepCopyInPlace(target)
 
                 ' This writes into the target's existing settings object, so
-                ' target._presentationSettings must not be Nothing. The target keeps its own min,
-                ' max and increment, because only base state and settings are copied.
+                ' target._presentationSettings must not be Nothing. Min, max and increment are
+                ' copied in the base unit.
                 Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+                target.MinValueInBaseUnit = Me._minValueInBaseUnit
+                target.MaxValueInBaseUnit = Me._maxValueInBaseUnit
+                target.IncrementInBaseUnit = Me._incrementInBaseUnit
 
             End If
         End Sub
@@ -714,9 +717,11 @@ Namespace PhysicalQuantities
         ''' If target is nothing, then no copy will be generated.</remarks>
         Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDoublePresentation_SoundPressureEquivalence_A_Filter)
             If Not target Is Nothing Then
-                ' Only the value and the settings are copied. The target's min, max and increment
-                ' stay as they were.
+                ' The value, the settings, and min, max and increment in the base unit are copied.
                 target._value = Me._value
+                target.MinValueInBaseUnit = Me._minValueInBaseUnit
+                target.MaxValueInBaseUnit = Me._maxValueInBaseUnit
+                target.IncrementInBaseUnit = Me._incrementInBaseUnit
                 Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
             End If
         End Sub
