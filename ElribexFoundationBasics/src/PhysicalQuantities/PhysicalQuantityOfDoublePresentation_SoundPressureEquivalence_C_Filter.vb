@@ -368,8 +368,8 @@ Namespace PhysicalQuantities
 
         ''' <summary>
         ''' Copies the base value part, then the presentation settings into the target's existing
-        ''' settings object, so the target keeps that instance. Limits and step are not copied. A
-        ''' target of Nothing is ignored.
+        ''' settings object, so the target keeps that instance. Limits and step are copied in the
+        ''' base unit. A target of Nothing is ignored.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPressureEquivalence_C_Filter)
 
@@ -377,6 +377,9 @@ Namespace PhysicalQuantities
 
             MyBase.DeepCopyInPlace(target)
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
 
         End Sub
 #End Region

@@ -295,8 +295,8 @@ Namespace PhysicalQuantities
         End Function
 
         ''' <summary>
-        ''' Copies only the base value and the settings into the target's existing settings object.
-        ''' The target's limits and step are left as they are. A target of Nothing is ignored.
+        ''' Copies the base value and the settings into the target's existing settings object.
+        ''' The limits and step are copied as well. A target of Nothing is ignored.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_SoundPressureEquivalence_C_Filter)
 
@@ -304,6 +304,9 @@ Namespace PhysicalQuantities
 
             target._value = _value
             _presentationSettings.DeepCopyInPlace(target._presentationSettings)
+            target._maxValueInBaseUnit = _maxValueInBaseUnit
+            target._minValueInBaseUnit = _minValueInBaseUnit
+            target._incrementInBaseUnit = _incrementInBaseUnit
 
         End Sub
 
