@@ -351,6 +351,9 @@ Public Class PhysicalQuantityOfDoublePresentation_SoundPressureEquivalence_Z_Fil
     If target IsNot Nothing Then
       target._value = Me._value
       Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+      target.MinValueInBaseUnit = Me._minValueInBaseUnit
+      target.MaxValueInBaseUnit = Me._maxValueInBaseUnit
+      target.IncrementInBaseUnit = Me._incrementInBaseUnit
     Else
       'Do nothing
     End If
@@ -697,6 +700,9 @@ Partial Public Class PhysicalQuantityOfDoublePresentation_SoundPressureEquivalen
     If target IsNot Nothing Then
       Call MyBase.DeepCopyInPlace(target)
       Me._presentationSettings.DeepCopyInPlace(target._presentationSettings)
+      target.MinValueInBaseUnit = Me._minValueInBaseUnit
+      target.MaxValueInBaseUnit = Me._maxValueInBaseUnit
+      target.IncrementInBaseUnit = Me._incrementInBaseUnit
     Else
       'Do nothing.
     End If
