@@ -583,12 +583,15 @@ Namespace PhysicalQuantities
             Return tt
         End Function
         ''' <summary>
-        ''' The base part is copied by MyBase.DeepCopyInPlace, then the settings are copied. Min,
-        ''' max and increment are not copied. A Nothing target is ignored.
+        ''' The base part is copied by MyBase.DeepCopyInPlace, then min, max, increment and the
+        ''' settings are copied. A Nothing target is ignored.
         ''' </summary>
         Public Overloads Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_Mass)
             If target IsNot Nothing Then
                 MyBase.DeepCopyInPlace(target)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
             End If
         End Sub

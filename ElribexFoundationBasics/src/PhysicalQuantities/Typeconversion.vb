@@ -275,6 +275,9 @@ Namespace PhysicalQuantities
                 ' The value is copied in the base unit, so no conversion is needed. The settings
                 ' are copied into the target's own settings object rather than shared.
                 target._value = _value
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
             End If
         End Sub
@@ -594,9 +597,12 @@ Namespace PhysicalQuantities
 
         Public Shadows Sub DeepCopyInPlace(target As PhysicalQuantityOfDoublePresentation_Number) Implements IDeepCloneAndDeepCopy(Of PhysicalQuantityOfDoublePresentation_Number).DeepCopyInPlace
             If target IsNot Nothing Then
-                ' The base part is copied first, and then the settings are copied into the
-                ' target's own settings object.
+                ' The base part is copied first, then min, max and increment, and then the
+                ' settings are copied into the target's own settings object.
                 MyBase.DeepCopyInPlace(target)
+                target._maxValueInBaseUnit = _maxValueInBaseUnit
+                target._minValueInBaseUnit = _minValueInBaseUnit
+                target._incrementInBaseUnit = _incrementInBaseUnit
                 _presentationSettings.DeepCopyInPlace(target._presentationSettings)
             End If
         End Sub
