@@ -107,7 +107,7 @@ Namespace Global.Elribex.Foundation.Basics _
             System.Reflection.MethodBase.GetCurrentMethod().DeclaringType
         Private Shared ReadOnly _pqtype As Type = GetType(RelativeHumidity)
         Private Shared ReadOnly _none As None = CType(Prefix.GetInstance(Prefixes.None), None)
-        Private Shared ReadOnly _baseunittype As Type = GetType(Relativehumidity_Percent)
+        Private Shared ReadOnly _baseunittype As Type = GetType(Relativehumidity_)
 
 #End Region
 
