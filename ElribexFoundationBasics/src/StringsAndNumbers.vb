@@ -189,7 +189,6 @@ Public MustInherit Class StringsAndNumbers
 				End If
 			Next
 			result.Add(newline)
-			result.Add(vbCrLf)
 		Next
 		Return Join(result.ToArray, vbCrLf)
 	End Function
