@@ -276,8 +276,9 @@ Public Class Help
             _HaveValidPyramideFile = False
         Else
             If _HaveElribexServer Then
-                ' Any IO or access error ends both copies silently. Flags already set before
-                ' the error keep their values.
+                ' An error while copying the program chm does not stop the Pyramide copy.
+                ' Any other IO or access error ends the copies and is traced. Flags already set
+                ' before the error keep their values.
                 Try
                     Dim IsCopy As Boolean = False
                     '############################# Pfad erzeugen
@@ -290,13 +291,24 @@ Public Class Help
                     '############### Programm-chm kopieren
                     ServerFileName = _ElribexServerHelpFileFolder + Separator + EXEName + Separator + CHMSubfolder + Separator + EXEName + CHMExtension
                     LocalFileName = SuperPath + Separator + EXEName + Separator + EXEName + CHMExtension
-                    If CopyFromServerToLocal(ServerFileName, LocalFileName) Then
-                        _ProgramCHMFilename = LocalFileName
-                        _HaveValidProgramCHMFile = True
-                    Else
-                        _ProgramCHMFilename = ""
-                        _HaveValidProgramCHMFile = False
-                    End If
+                    Try
+                        If CopyFromServerToLocal(ServerFileName, LocalFileName) Then
+                            _ProgramCHMFilename = LocalFileName
+                            _HaveValidProgramCHMFile = True
+                        Else
+                            _ProgramCHMFilename = ""
+                            _HaveValidProgramCHMFile = False
+                        End If
+                    Catch ex As Exception
+                        System.Diagnostics.Trace.WriteLine(ex.ToString())
+                        If File.Exists(LocalFileName) Then
+                            _ProgramCHMFilename = LocalFileName
+                            _HaveValidProgramCHMFile = True
+                        Else
+                            _ProgramCHMFilename = ""
+                            _HaveValidProgramCHMFile = False
+                        End If
+                    End Try
 
                     '############### Pyramidehilfe kopieren
                     ServerFileName = _ElribexServerHelpFileFolder & Separator + PyramideSubFolder + Separator + CHMSubfolder + Separator + ElribexCHM
@@ -312,6 +324,7 @@ Public Class Help
                     End If
 
                 Catch ex As Exception
+                    System.Diagnostics.Trace.WriteLine(ex.ToString())
                 End Try
             Else  'Pyramideserver ist nicht erreichbar
             End If
@@ -423,7 +436,7 @@ Public Class Help
                 ' extension .htm.
                 proc.StartInfo.Arguments = Protocol + CHMFileName + "::/" + ElribexWasStripped + Topic + HTMLExtension
             Else
-                proc.StartInfo.Arguments = ""
+                proc.StartInfo.Arguments = """" + CHMFileName + """"
             End If
 
             proc.Start()
@@ -537,7 +550,7 @@ Public Class Help
                 GenerateHelpForTopic(StrippedTopicName)
                 Success = False
             Else
-                GenerateHelpForTopic(StrippedTopicName)
+                Success = False
             End If
         End If
 
@@ -604,7 +617,7 @@ Public Class Help
 
                     ' Size comes from screen coordinates; for example, left 100 and right 900
                     ' give 800 pixels. A zero size throws, and the Catch returns False.
-                    Dim bmpCapture As New System.Drawing.Bitmap(myRECT.x2 - myRECT.x1, myRECT.y2 - myRECT.y1)
+                    Using bmpCapture As New System.Drawing.Bitmap(myRECT.x2 - myRECT.x1, myRECT.y2 - myRECT.y1)
 
                     Dim gr As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmpCapture)
 
@@ -618,6 +631,7 @@ Public Class Help
                     ' Save the captured image
                     bmpCapture.Save(Filename, ImageFormat.Png)
                     Return True
+                    End Using
                 Else
                     Return False
                 End If
@@ -782,9 +796,8 @@ Public Class Help
             len = myFile.Length
 
             Do While True
-                ' Only whole 4096-byte windows are read, so a file shorter than 4096 bytes
-                ' returns 0.
-                If loop1 + BufferLen > len Then Exit Do
+                ' Windows are up to 4096 bytes; the last one may be shorter.
+                If loop1 >= len Then Exit Do
                 Dim bytesToRead(BufferLen) As Byte
 
                 myFile.Position = loop1
