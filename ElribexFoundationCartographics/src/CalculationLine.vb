@@ -102,9 +102,11 @@ Public Class CalculationLine
 
     End Select
 
-    ' Every type passes through here. DashPattern values scale with pen width, so width 2 gives
+    ' Dashed types get their pattern here. DashPattern values scale with pen width, so width 2 gives
     ' segments of 8.
-    Stroke.DashPattern = New Single() {strokeDashOption, strokeDashOption, strokeDashOption}
+    If Stroke.DashStyle = Drawing2D.DashStyle.Dash Then
+      Stroke.DashPattern = New Single() {strokeDashOption, strokeDashOption, strokeDashOption}
+    End If
 
   End Sub
 
