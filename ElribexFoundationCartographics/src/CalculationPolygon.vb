@@ -111,10 +111,13 @@ Public Class CalculationPolygon
 
     End Select
 
-    ' This runs for every type after the Select and dereferences Stroke. A Stroke of Nothing
-    ' throws here. DashPattern entries are multiples of the pen width: width 3 gives dashes and
+    ' This check runs for every type after the Select and dereferences Stroke. A Stroke of Nothing
+    ' throws here. Only a dashed pen gets the pattern.
+    ' DashPattern entries are multiples of the pen width: width 3 gives dashes and
     ' gaps of 12.
-    Stroke.DashPattern = New Single() {strokeDashOption, strokeDashOption, strokeDashOption}
+    If Stroke.DashStyle = Drawing2D.DashStyle.Dash Then
+      Stroke.DashPattern = New Single() {strokeDashOption, strokeDashOption, strokeDashOption}
+    End If
 
   End Sub
 
