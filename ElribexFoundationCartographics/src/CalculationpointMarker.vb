@@ -239,7 +239,7 @@ Public Class CalculationpointMarker
 				ToolTipShape = Elribex.Foundation.Cartographics.ToolTipShape.Schild
 			Case CalculationPointType.SamplePointArea
 				ElribexMarker = Elribex.Foundation.Cartographics.MarkerBMP.Immissionsort_klein
-				UseElribexMarker = False
+				UseElribexMarker = True
 				ToolTipFill = New SolidBrush(Color.LightCyan)
 				ToolTipForeground = New SolidBrush(Color.DarkBlue)
 				ToolTipStroke = New Pen(Color.DarkBlue)
