@@ -18,6 +18,7 @@ Namespace CoordinateTransformation
         ''' store the corresponding geodetic point for repeated call
         ''' </summary>
         Private geodetic As GeodeticPoint = Nothing
+        Private geodeticDatum As GeoDatum
 
         '------------------------
         ' Constructors
@@ -188,12 +189,13 @@ Namespace CoordinateTransformation
         End Function
 
         ''' <summary>
-        ''' The result is cached on the first call. Later calls return the cached point whatever
-        ''' Datum they pass, because only the setters clear it.
+        ''' The result is cached on the first call. Later calls return the cached point when they
+        ''' pass the same Datum; a different Datum recomputes it, and the setters clear it.
         ''' </summary>
         Public Function GetGeodeticPoint(Optional ByVal Datum As GeoDatum = GeoDatum.WGS84) As GeodeticPoint
-            If geodetic Is Nothing Then
+            If geodetic Is Nothing OrElse geodeticDatum <> Datum Then
                 geodetic = CoordinateSystems.ProjectUTM2SPH(Me, Datum)
+                geodeticDatum = Datum
                 ' Height is copied unchanged; it is not converted between datums.
                 geodetic.Height = Height
             End If
