@@ -316,12 +316,17 @@ Namespace MapLabeling
         ''' <summary>
         ''' Point must not be Nothing. In Visual Basic, a LabelName of Nothing compares equal to
         ''' "" and is replaced like an empty name. The fallback uses the current count, so with
-        ''' 3 labels stored it yields "Label 3".
+        ''' 3 labels stored it yields "Label 3" unless that name is taken, in which case the
+        ''' number is raised until the name is free.
         ''' </summary>
         Public Function AddNewLabel(LabelName As String, Point As MapLabelGeoPoint) As MapLabel
             If LabelName = "" Then
                 If Point.CalculationPoint.Name = "" Then
-                    LabelName = "Label " + _Labels.Count.ToString
+                    Dim LabelIndex As Integer = _Labels.Count
+                    Do While _Labels.ContainsKey("Label " + LabelIndex.ToString)
+                        LabelIndex += 1
+                    Loop
+                    LabelName = "Label " + LabelIndex.ToString
                 Else
                     LabelName = Point.CalculationPoint.Name
                 End If
