@@ -76,8 +76,9 @@ Public Class MapPicture
 
             Try
                 _NewPicture = New Bitmap(_NewWidth, _NewHeight)
-                Dim _G As Graphics = Graphics.FromImage(_NewPicture)
-                _G.DrawImage(Picture, 0, 0, _NewWidth, _NewHeight)
+                Using _G As Graphics = Graphics.FromImage(_NewPicture)
+                    _G.DrawImage(Picture, 0, 0, _NewWidth, _NewHeight)
+                End Using
                 GetScaledPicture = _NewPicture
             Catch
                 GetScaledPicture = Nothing
