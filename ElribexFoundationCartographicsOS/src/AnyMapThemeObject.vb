@@ -22,6 +22,7 @@ Public Class AnyMapThemeObject
 
         _ParentMap = Map
         _Theme = Theme
+        _ObjectMeaning = ObjectMeaning
         ' The sign of the ID selects the source. A negative value is a relation whose key in
         ' MapRelations is the absolute value, so -42 reads relation 42. Zero and positive
         ' values are way keys. A missing key throws from the dictionary.
@@ -71,7 +72,7 @@ Public Class AnyMapThemeObject
 
             Dim ainame_alle As String = ainame & aialt_name & aiofficial_name
 
-            ainame = ainame.Replace("<>", "")
+            ainame = ainame_alle.Replace("<>", "")
             ainame = ainame.Replace("><", ", ")
 
             Return ainame
