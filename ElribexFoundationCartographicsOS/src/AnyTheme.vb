@@ -103,7 +103,7 @@ Public MustInherit Class AnyTheme
     Public Function HoleDrawCollection(Optional ByVal ReRead As Boolean = False) As Dictionary(Of Long, PointF())
         Dim ThemeObject As AnyMapThemeObject = Nothing
 
-        If Not _HaveObjectList Then GetList(False)
+        If Not _HaveObjectList OrElse ReRead Then GetList(ReRead)
         Dim DrawStructure As New Dictionary(Of Long, PointF())
         For Each id As Long In _ObjectListOfTagDefinition
             If id > 0 Then
@@ -156,7 +156,7 @@ Public MustInherit Class AnyTheme
     Public Function WayDrawCollection(Optional ByVal ReRead As Boolean = False) As Dictionary(Of Long, PointF())
         Dim ThemeObject As AnyMapThemeObject = Nothing
 
-        If Not _HaveObjectList Then GetList(False)
+        If Not _HaveObjectList OrElse ReRead Then GetList(ReRead)
         Dim DrawStructure As New Dictionary(Of Long, PointF())
         For Each id As Long In _ObjectListOfTagDefinition
             If id > 0 Then
@@ -217,7 +217,7 @@ Public MustInherit Class AnyTheme
     Public Function OutlineDrawCollection(Optional ByVal ReRead As Boolean = False) As Dictionary(Of Long, PointF())
         Dim ThemeObject As AnyMapThemeObject = Nothing
 
-        If Not _HaveObjectList Then GetList(False)
+        If Not _HaveObjectList OrElse ReRead Then GetList(ReRead)
         Dim DrawStructure As New Dictionary(Of Long, PointF())
         For Each id As Long In _ObjectListOfTagDefinition
             If id > 0 Then
