@@ -94,6 +94,14 @@ Namespace Global.Elribex.Foundation.Cartographics.GeoOSMMapping
                             _DrawBrush = New SolidBrush(_Theme.DrawStyle.AreaAttribute.ForeColor)
                         Case Else
                     End Select
+                    If _DrawBrush IsNot Nothing Then
+                        _DrawBrush.Dispose()
+                        _DrawBrush = Nothing
+                    End If
+                    If _DrawPen IsNot Nothing Then
+                        _DrawPen.Dispose()
+                        _DrawPen = Nothing
+                    End If
                 End If
             Next
 
@@ -103,6 +111,7 @@ Namespace Global.Elribex.Foundation.Cartographics.GeoOSMMapping
                 DrawNorthArrow(G, GraphicsRect.size.width, GraphicsRect.size.height, RotationAngle)
             End If
 
+            G.Dispose()
             G = Nothing
             ' Spiegeln
             Bmp.RotateFlip(RotateFlipType.RotateNoneFlipY)
@@ -175,6 +184,14 @@ Namespace Global.Elribex.Foundation.Cartographics.GeoOSMMapping
                             _DrawBrush = New SolidBrush(_Theme.DrawStyle.AreaAttribute.ForeColor)
                         Case Else
                     End Select
+                    If _DrawBrush IsNot Nothing Then
+                        _DrawBrush.Dispose()
+                        _DrawBrush = Nothing
+                    End If
+                    If _DrawPen IsNot Nothing Then
+                        _DrawPen.Dispose()
+                        _DrawPen = Nothing
+                    End If
                 End If
             Next
 
@@ -183,6 +200,7 @@ Namespace Global.Elribex.Foundation.Cartographics.GeoOSMMapping
                 DrawNorthArrow(G, GraphicsRect.size.width, GraphicsRect.size.height, 0)
             End If
 
+            G.Dispose()
             G = Nothing
             ' Spiegeln
             Bmp.RotateFlip(RotateFlipType.RotateNoneFlipY)
@@ -269,9 +287,12 @@ Namespace Global.Elribex.Foundation.Cartographics.GeoOSMMapping
 
             ' Anlegen der Zeichenobjekte
             Dim bsh As Brush = New SolidBrush(Color.Black)
+            Dim pn As New Pen(Color.AntiqueWhite)
 
             G.FillPolygon(bsh, ptArrow)
-            G.DrawPolygon(New Pen(Color.AntiqueWhite), ptArrow)
+            G.DrawPolygon(pn, ptArrow)
+            bsh.Dispose()
+            pn.Dispose()
 
         End Sub
 
