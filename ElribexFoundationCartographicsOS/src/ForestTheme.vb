@@ -22,7 +22,7 @@ Public Class ForestTheme
     End Sub
     Public Overrides ReadOnly Property ElementOfTheme() As String
         Get
-            Return "Commercial Area"
+            Return "Forest"
         End Get
     End Property
     Public Overrides ReadOnly Property ShapeTypeOfTheme() As ThemeShapeType
