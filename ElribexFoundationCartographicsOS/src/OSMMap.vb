@@ -81,6 +81,7 @@ Public Class OSMMap
 
 
         Dim XmlReaders As New List(Of Xml.XmlTextReader)
+        Dim ZipArchives As New List(Of ZipArchive)
 
         Dim Filenames(),
             Filename As String
@@ -121,6 +122,7 @@ Public Class OSMMap
 
                         Archive = ZipFile.OpenRead(
                                 Filename)
+                        ZipArchives.Add(Archive)
 
                         For Each Zipentry In Archive.Entries
 
@@ -145,6 +147,7 @@ Public Class OSMMap
                 Next
             End If
         End If
+        Try
         If Not XmlReaders Is Nothing Then
             If XmlReaders.Count > 0 Then
                 ' All readers are created before any file is parsed. Each one then becomes a
@@ -161,6 +164,14 @@ Public Class OSMMap
 
             End If
         End If
+        Finally
+            For Each openReader In XmlReaders
+                openReader.Close()
+            Next
+            For Each openArchive In ZipArchives
+                openArchive.Dispose()
+            Next
+        End Try
         ' Data presence is judged by nodes only, so a file with ways but no loaded nodes
         ' reports no data.
         _HaveData = _MapNodes.Count > 0
@@ -288,7 +299,6 @@ Public Class OSMMap
                 _addeddataset.ID = _addeddatasetID
                 MapDatasets.Add(_addeddatasetID,
                                  _addeddataset)
-            End If
             ' The map extent grows to the union of all dataset bounds; this code never shrinks
             ' it.
             With _MapBounds
@@ -301,6 +311,7 @@ Public Class OSMMap
                 .minlon = Math.Min(.minlon,
                                    _addeddataset.Bounds.minlon)
             End With
+            End If
 
             Return _addeddatasetID
         Else
