@@ -128,7 +128,7 @@ Public Class OSMMap
 
                             DStream = Zipentry.Open
 
-                            DReader = New XmlTextReader(DStream)
+                            DReader = New XmlTextReader(Filename, DStream)
 
                             XmlReaders.Add(DReader)
 
@@ -139,7 +139,7 @@ Public Class OSMMap
                             XMLReader As Xml.XmlTextReader
 
                         FReader = New StreamReader(Filename)
-                        XMLReader = New XmlTextReader(
+                        XMLReader = New XmlTextReader(Filename,
                                     FReader)
                         XmlReaders.Add(XMLReader)
 

@@ -40,14 +40,16 @@ Public MustInherit Class OSMTools
                     Optional ByRef NodeCount As Integer = 0, Optional ByRef WayCount As Integer = 0) As OSMBounds
     Dim PathXMLTextReader As XmlTextReader = Nothing
     Dim Map As OSMBounds = Nothing
+    Dim Archive As ZipArchive = Nothing
 
     ' The counters are reset first, so callers get 0 when counting is off or the file has no
     ' matching elements.
     NodeCount = 0
     WayCount = 0
 
+    Try
     If FilesIO.IsFileCompressed(Filename) Then
-      Dim Archive As ZipArchive = ZipFile.OpenRead(Filename)
+      Archive = ZipFile.OpenRead(Filename)
       ' Only the first entry of a compressed file is read, so the OSM XML must be that entry.
       Dim ZipEntryStream As Stream = Archive.Entries(0).Open
       PathXMLTextReader = New XmlTextReader(ZipEntryStream)
@@ -89,7 +91,10 @@ Public MustInherit Class OSMTools
           End Select
       End Select
     Loop
-    PathXMLTextReader.Close()
+    Finally
+      If PathXMLTextReader IsNot Nothing Then PathXMLTextReader.Close()
+      If Archive IsNot Nothing Then Archive.Dispose()
+    End Try
     Return Map
   End Function
 
@@ -113,13 +118,14 @@ Public MustInherit Class OSMTools
     Dim Messagestring As String = ""
     Dim ReadWatch As New Stopwatch
 
+    Dim ReaderName As String = Reader.BaseURI
     ReadWatch.Start()
     '++++++++++++++++++++++++++++
     AddOSMReaderDataToMapDataSet = AddOSMReaderDataToMap(Map, Reader, BoundingBox, SkipRelations, SkipObjectAdministrationAttributes)
     '++++++++++++++++++++++++++++
     ReadWatch.Stop()
     Messagestring = "OSM-XML-Datei "
-    Messagestring &= Reader.Name & " gelesen in " & ReadWatch.ElapsedMilliseconds.ToString & " ms "
+    Messagestring &= ReaderName & " gelesen in " & ReadWatch.ElapsedMilliseconds.ToString & " ms "
     ' The counts are totals of the whole map, including objects already in it before this call,
     ' not just those from this reader.
     Messagestring &= "(Nodes: " & MapNodes.Count.ToString & ", Ways: " & MapWays.Count.ToString & ", Relations: " & MapRelations.Count.ToString & ")"
@@ -339,6 +345,7 @@ Public MustInherit Class OSMTools
               If SkipRelations Then
                 ' Continue Do skips only the relation element itself. Its member and tag children
                 ' are still reached by later Read calls and handled by their own cases.
+                LastObject = ""
                 Continue Do
               End If
               LastObject = "Relation"
@@ -596,9 +603,9 @@ Public MustInherit Class OSMTools
     Dim Offset_in_BiggerArrayIndexOf_BiggerArray_0 As Integer = BiggerWay.nodes.IndexOf(SmallerWay.nodes(0))
     Way1ContenRangeOfWay2 = True
 
-    For i As Integer = Offset_in_BiggerArrayIndexOf_BiggerArray_0 To SmallerWay.nodes.Count - 1
+    For i As Integer = Offset_in_BiggerArrayIndexOf_BiggerArray_0 To Offset_in_BiggerArrayIndexOf_BiggerArray_0 + SmallerWay.nodes.Count - 1
 
-      If Not BiggerWay.nodes.Contains(SmallerWay.nodes(i - Offset_in_BiggerArrayIndexOf_BiggerArray_0)) OrElse
+      If i >= BiggerWay.nodes.Count OrElse Not BiggerWay.nodes.Contains(SmallerWay.nodes(i - Offset_in_BiggerArrayIndexOf_BiggerArray_0)) OrElse
          BiggerWay.nodes(i) <> SmallerWay.nodes(i - Offset_in_BiggerArrayIndexOf_BiggerArray_0) Then
         Way1ContenRangeOfWay2 = False
         Exit For
@@ -617,9 +624,9 @@ Public MustInherit Class OSMTools
         Offset_in_BiggerArrayIndexOf_BiggerArray_0 = BiggerWay.nodes.IndexOf(SmallerWay.nodes(0))
         Way1ContenRangeOfWay2 = True
 
-        For i As Integer = Offset_in_BiggerArrayIndexOf_BiggerArray_0 To SmallerWay.nodes.Count - 1
+        For i As Integer = Offset_in_BiggerArrayIndexOf_BiggerArray_0 To Offset_in_BiggerArrayIndexOf_BiggerArray_0 + SmallerWay.nodes.Count - 1
 
-          If Not BiggerWay.nodes.Contains(SmallerWay.nodes(i - Offset_in_BiggerArrayIndexOf_BiggerArray_0)) OrElse
+          If i >= BiggerWay.nodes.Count OrElse Not BiggerWay.nodes.Contains(SmallerWay.nodes(i - Offset_in_BiggerArrayIndexOf_BiggerArray_0)) OrElse
              BiggerWay.nodes(i) <> SmallerWay.nodes(i - Offset_in_BiggerArrayIndexOf_BiggerArray_0) Then
             Way1ContenRangeOfWay2 = False
             Exit For
