@@ -19,7 +19,7 @@ Public Class ThroughRoadTheme
         ThemeDefinitionOSMTags.Add(New OSMTag(HighwayTag, "tertiary"))
 
         Text = "Regionales Straßennetz"
-        _DrawStyle = StreetTheme.DefaultDrawstyle()
+        _DrawStyle = ThroughRoadTheme.DefaultDrawstyle()
         Visible = True
     End Sub
 
