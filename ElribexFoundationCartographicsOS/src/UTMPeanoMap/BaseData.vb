@@ -330,7 +330,7 @@ Namespace UTMPeanoMap
 
 		Protected Overrides Function AllValuesValid() As Boolean
 			Return MyBase.AllValuesValid _
-			   And Me.MTOS.Any
+			   And (Me.MTOS IsNot Nothing AndAlso Me.MTOS.Any)
 		End Function
 
 		Protected Function GetKMLData() As KMLData
