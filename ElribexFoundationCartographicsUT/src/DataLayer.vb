@@ -14,7 +14,7 @@ Partial Public Class DataLayer :
 		End Get
 		Set(value As Integer)
 			' Zoom 1 stores precision High1.
-			PeanoPrecision = CInt(High1) - (value - 1)
+			PeanoPrecision = CInt(High1) + (value - 1)
 		End Set
 	End Property
 
