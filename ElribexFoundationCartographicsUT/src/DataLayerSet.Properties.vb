@@ -37,7 +37,7 @@ Partial Public Class DataLayerSet :
 		End Get
 		Set(value As Integer)
 			' Zoom 1 stores precision High1.
-			Me.LowestPeanoPrecision = CInt(High1) - (value - 1)
+			Me.LowestPeanoPrecision = CInt(High1) + (value - 1)
 		End Set
 	End Property
 
