@@ -88,6 +88,7 @@ Public Class DataLayer
         Me.ZoomLevel = zl
     End Sub
     Sub New()
+        Me.PeanoPrecision = PrecisionOfPeano.P0_9765625m
     End Sub
 End Class
 
