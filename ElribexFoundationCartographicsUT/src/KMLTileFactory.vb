@@ -8,7 +8,7 @@ Imports Elribex.Foundation.Drawing
 ''' <summary>
 ''' Draws all line and polygon geometries of one zoom level into a single zero-filled memory-mapped
 ''' image of four bytes per pixel, then cuts it into square PNG tiles. Dispose releases the mapped
-''' image.
+''' image, pens and brushes.
 ''' </summary>
 Public Class KMLTileFactory
     Implements IMapTileFactory, IDisposable
@@ -114,7 +114,7 @@ Public Class KMLTileFactory
     Protected Function DrawGeometries(cancellationToken As Threading.CancellationToken?) As Boolean
 
 
-        If ((_kmlData?.Lines?.Length > 0) OrElse (_kmlData?.Polygons?.Length > 0)) AndAlso (Not cancellationToken.HasValue) OrElse (Not cancellationToken.Value.IsCancellationRequested) Then
+        If ((_kmlData?.Lines?.Length > 0) OrElse (_kmlData?.Polygons?.Length > 0)) AndAlso ((Not cancellationToken.HasValue) OrElse (Not cancellationToken.Value.IsCancellationRequested)) Then
 
             Dim success As Boolean = True
 
@@ -224,8 +224,8 @@ Public Class KMLTileFactory
             ' nearest. With 2048 pixels over 20,480 m, a point 1,000 m below the top lands on row
             ' 100.
             Dim startRow As Int64 = _pixelsOfMapPerDimension * (_boundingBox.UpperLeft.UTMNorthing - kmlLineGeometry.BoundingBox.UpperLeft.UTMNorthing) / _lengthOfMapDimensions
-            Dim endColumn As Int64 = _pixelsOfMapPerDimension * (kmlLineGeometry.BoundingBox.LowerRight.UTMEasting - _boundingBox.UpperLeft.UTMEasting) / _lengthOfMapDimensions
-            Dim endRow As Int64 = _pixelsOfMapPerDimension * (_boundingBox.UpperLeft.UTMNorthing - kmlLineGeometry.BoundingBox.LowerRight.UTMNorthing) / _lengthOfMapDimensions
+            Dim endColumn As Int64 = Math.Min(_pixelsOfMapPerDimension - 1, CLng(_pixelsOfMapPerDimension * (kmlLineGeometry.BoundingBox.LowerRight.UTMEasting - _boundingBox.UpperLeft.UTMEasting) / _lengthOfMapDimensions))
+            Dim endRow As Int64 = Math.Min(_pixelsOfMapPerDimension - 1, CLng(_pixelsOfMapPerDimension * (_boundingBox.UpperLeft.UTMNorthing - kmlLineGeometry.BoundingBox.LowerRight.UTMNorthing) / _lengthOfMapDimensions))
 
             'calculate veiw accessor settings, need to access the whole row
             Dim startInViewAccessor As Int64 = startRow * _pixelsOfMapPerDimension * 4
@@ -496,6 +496,15 @@ Public Class KMLTileFactory
         If Not disposedValue Then
             If disposing Then
                 If _tmpFile IsNot Nothing Then _tmpFile.Dispose()
+                For Each p As Pen In _linePens.Values
+                    p.Dispose()
+                Next
+                For Each p As Pen In _outerLinePens.Values
+                    p.Dispose()
+                Next
+                For Each b As Brush In _fillBrushes.Values
+                    b.Dispose()
+                Next
             End If
         End If
         disposedValue = True
