@@ -3,6 +3,6 @@ Imports Elribex.Foundation.Geometry.TwoD.Class
 ''' <summary>
 ''' Declares no members here. IMapControlContent and IMapSetFactory return this type.
 ''' </summary>
-Public Class MapSet
+Partial Public Class MapSet
 
 End Class
