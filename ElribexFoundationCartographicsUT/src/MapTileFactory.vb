@@ -312,7 +312,7 @@ Public Class MapTileFactory
 				  utmPoint.Easting <= s.BoundingBox.LowerRight.UTMEasting And utmPoint.Northing >= s.BoundingBox.LowerLeft.UTMNorthing And
 				  utmPoint.Northing <= s.BoundingBox.UpperRight.UTMNorthing).FirstOrDefault
 		If sec IsNot Nothing Then
-			useChart = Me.charts(sec)
+			If Not Me.charts.TryGetValue(sec, useChart) Then Return Nothing
 			Try
 				Return useChart.GetColorOfPixelFromUTM(utmPoint)
 			Catch ex As Exception
