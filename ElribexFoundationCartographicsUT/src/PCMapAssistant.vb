@@ -61,13 +61,13 @@ Public NotInheritable Class PCMapAssistant
             ' example, with w = 1024 on a 10000 wide chart, an offset of 2500 gives column
             ' 256.
             tileBB.LowerLeft.x = w * (candidate.CommonSectionArea.LowerLeft.Easting - sourceMap.UTMBoundingBox.LowerLeft.Easting) / (sourceMap.UTMBoundingBox.LowerRight.Easting - sourceMap.UTMBoundingBox.LowerLeft.Easting)
-            tileBB.LowerLeft.y = h * candidate.CommonSectionArea.LowerLeft.Northing / (sourceMap.UTMBoundingBox.UpperLeft.Northing - sourceMap.UTMBoundingBox.LowerLeft.Northing)
+            tileBB.LowerLeft.y = h * (candidate.CommonSectionArea.LowerLeft.Northing - sourceMap.UTMBoundingBox.LowerLeft.Northing) / (sourceMap.UTMBoundingBox.UpperLeft.Northing - sourceMap.UTMBoundingBox.LowerLeft.Northing)
             tileBB.LowerRight.x = w * (candidate.CommonSectionArea.LowerRight.Easting - sourceMap.UTMBoundingBox.LowerLeft.Easting) / (sourceMap.UTMBoundingBox.LowerRight.Easting - sourceMap.UTMBoundingBox.LowerLeft.Easting)
-            tileBB.LowerRight.y = h * candidate.CommonSectionArea.LowerRight.Northing / (sourceMap.UTMBoundingBox.UpperRight.Northing - sourceMap.UTMBoundingBox.LowerRight.Northing)
+            tileBB.LowerRight.y = h * (candidate.CommonSectionArea.LowerRight.Northing - sourceMap.UTMBoundingBox.LowerRight.Northing) / (sourceMap.UTMBoundingBox.UpperRight.Northing - sourceMap.UTMBoundingBox.LowerRight.Northing)
             tileBB.UpperRight.x = w * (candidate.CommonSectionArea.UpperRight.Easting - sourceMap.UTMBoundingBox.UpperLeft.Easting) / (sourceMap.UTMBoundingBox.UpperRight.Easting - sourceMap.UTMBoundingBox.UpperLeft.Easting)
-            tileBB.UpperRight.y = h * candidate.CommonSectionArea.UpperRight.Northing / (sourceMap.UTMBoundingBox.UpperRight.Northing - sourceMap.UTMBoundingBox.LowerRight.Northing)
+            tileBB.UpperRight.y = h * (candidate.CommonSectionArea.UpperRight.Northing - sourceMap.UTMBoundingBox.LowerRight.Northing) / (sourceMap.UTMBoundingBox.UpperRight.Northing - sourceMap.UTMBoundingBox.LowerRight.Northing)
             tileBB.UpperLeft.x = w * (candidate.CommonSectionArea.UpperLeft.Easting - sourceMap.UTMBoundingBox.UpperLeft.Easting) / (sourceMap.UTMBoundingBox.UpperRight.Easting - sourceMap.UTMBoundingBox.UpperLeft.Easting)
-            tileBB.UpperLeft.y = h * candidate.CommonSectionArea.UpperLeft.Northing / (sourceMap.UTMBoundingBox.UpperLeft.Northing - sourceMap.UTMBoundingBox.LowerLeft.Northing)
+            tileBB.UpperLeft.y = h * (candidate.CommonSectionArea.UpperLeft.Northing - sourceMap.UTMBoundingBox.LowerLeft.Northing) / (sourceMap.UTMBoundingBox.UpperLeft.Northing - sourceMap.UTMBoundingBox.LowerLeft.Northing)
 
             ' Carries only zone, easting and northing. The two Nothing arguments are left
             ' unset.
