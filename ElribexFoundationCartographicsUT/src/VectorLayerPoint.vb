@@ -117,6 +117,8 @@ Public Class VectorLayerPoint
 			Me._utmNorthing = northing
 			Me._utmZone = zone
 		ElseIf utmEasting.HasValue And utmNorthing.HasValue And utmZone.HasValue Then
+			Me.Name = name
+			If id.HasValue Then Me._id = id.Value Else NewSequentialGUID(Me._id)
 			Me._utmNorthing = utmNorthing.Value
 			Me._utmEasting = utmEasting.Value
 			Me._utmZone = utmZone.Value
