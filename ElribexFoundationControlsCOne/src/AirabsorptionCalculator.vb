@@ -19,8 +19,12 @@ Public Class AirabsorptionCalculator
         Dim ReferenceKey As String = ""
         Dim ResourceType As Supplies.ResourceType = Nothing
         Dim ImageAsPNG = Supplies.Iconing.GetImageAsPNG(ImgData, IconSetting, ReferenceKey, ResourceType, False)
-        Dim Bmp As New System.Drawing.Bitmap(ImageAsPNG)
-        Me.Icon = System.Drawing.Icon.FromHandle(Bmp.GetHicon)
+        Using Bmp As New System.Drawing.Bitmap(ImageAsPNG)
+            Dim HIcon As IntPtr = Bmp.GetHicon
+            Using TempIcon As System.Drawing.Icon = System.Drawing.Icon.FromHandle(HIcon)
+                Me.Icon = CType(TempIcon.Clone(), System.Drawing.Icon)
+            End Using
+        End Using
 
     End Sub
 
