@@ -381,6 +381,7 @@ Public Class AppDeepInfo
             ' Textbreite feststellen
             Dim _g As Graphics = Me.CreateGraphics
             Dim _size As Single = _g.MeasureString("Z", grdInfo.Font).Width
+            _g.Dispose()
             Dim _w As Integer = Me.Width - .Cols(0).Width - .Cols(1).Width - .Cols(2).Width
             Dim _nc As Integer = CInt(_w / _size)
             '
