@@ -108,7 +108,7 @@ Public Class AppInfo
     End Sub
 
     Private Sub PrintInfo()
-        Dim SaveFileDlg As New Windows.Forms.SaveFileDialog
+        Using SaveFileDlg As New Windows.Forms.SaveFileDialog
         With SaveFileDlg
             .InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
             .Filter = "Portable Network Graphic|*.png"
@@ -125,7 +125,7 @@ Public Class AppInfo
                 ' are shown again before the save, so a failed save still leaves them visible.
                 InputButton1.Visibility = C1.Win.C1InputPanel.Visibility.Hidden
                 InputButton2.Visibility = C1.Win.C1InputPanel.Visibility.Hidden
-                Dim ImgBMP As System.Drawing.Bitmap =
+                Using ImgBMP As System.Drawing.Bitmap =
                     New System.Drawing.Bitmap(inpPanInfo.Width, inpPanInfo.Height)
                 inpPanInfo.DrawToBitmap(ImgBMP,
                                         New System.Drawing.Rectangle(0, 0,
@@ -133,8 +133,10 @@ Public Class AppInfo
                 InputButton1.Visibility = C1.Win.C1InputPanel.Visibility.Visible
                 InputButton2.Visibility = C1.Win.C1InputPanel.Visibility.Visible
                 ImgBMP.Save(.FileName)
+                End Using
             End If
         End With
+        End Using
     End Sub
 
     Private Sub InputButton1_Click(sender As Object, e As EventArgs) Handles InputButton1.Click
