@@ -40,8 +40,10 @@ Public Class ApplicationForm
         InitializeComponent()
 
         ' Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
-        StartForm = New StartForm(Program, Me)
-        StartForm.Show()
+        If ShowStartUpFormOnLoad Then
+            StartForm = New StartForm(Program, Me)
+            StartForm.Show()
+        End If
         InitializeControl()
 
     End Sub
@@ -100,7 +102,7 @@ Public Class ApplicationForm
     Protected Sub ShowAboutForm(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim frm As New AboutForm("Example Software Ltd",
-                                 _Program.IntroBMP,
+                                 If(_Program Is Nothing, Nothing, _Program.IntroBMP),
                                  "",
                                  0,
                                  0,
@@ -166,7 +168,7 @@ Public Class ApplicationForm
         Me.conMain.CollapsingAreaColor = System.Drawing.Color.FromArgb(CType(CType(221, Byte), Integer), CType(CType(231, Byte), Integer), CType(CType(238, Byte), Integer))
         Me.conMain.FixedLineColor = System.Drawing.Color.FromArgb(CType(CType(119, Byte), Integer), CType(CType(147, Byte), Integer), CType(CType(185, Byte), Integer))
         Me.conMain.ForeColor = System.Drawing.Color.FromArgb(CType(CType(21, Byte), Integer), CType(CType(66, Byte), Integer), CType(CType(139, Byte), Integer))
-        Me.conMain.Location = New System.Drawing.Point(0, 800)
+        Me.conMain.Location = New System.Drawing.Point(0, 146)
         Me.conMain.Name = "conMain"
         ' Panels are added as Navigation, Content, Properties, matching their x positions 0,
         ' 110 and 166.
