@@ -34,6 +34,11 @@ Public Class ChartAnnotiations
     ''' </summary>
     Dim GroupIndex = 0
     Dim MouseMoveOffset As PointF = New PointF(0, 0)
+    ''' <summary>
+    ''' The last bitmap ResizeImage made. Only that one is disposed on the next resize, because a
+    ''' label's image from the chart passed in is shared with that chart.
+    ''' </summary>
+    Dim ResizedImage As Image = Nothing
 
     ''' <summary>
     ''' InitializeComponent must run first because it creates chtChart, the target of the copy.
@@ -170,7 +175,7 @@ Public Class ChartAnnotiations
             frm = Application.OpenForms.Item(0) 'the main form
             Me.ribbutLabelPRGLogo.SmallImage = System.Drawing.Bitmap.FromHicon(frm.Icon.Handle) 'set window logo on icon	
         Else
-            Me.ribbutLabelCCLogo.Visible = False
+            Me.ribbutLabelPRGLogo.Visible = False
         End If
         ' Position limits are taken from the axes once at load. Later axis changes do not widen
         ' them.
@@ -480,6 +485,7 @@ Public Class ChartAnnotiations
         'Linkage to the Tools
         Me.ribbutIconEditor.Enabled = LabelSelected
         Me.ribbutLabelCCLogo.Enabled = LabelSelected
+        Me.ribbutLabelPRGLogo.Enabled = LabelSelected
     End Sub
 
     Private Sub ribcmbLabelSelectLabel_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ribcmbLabelSelectLabel.SelectedIndexChanged
@@ -549,6 +555,7 @@ Public Class ChartAnnotiations
     ''' bold or italic style on the label is replaced.
     ''' </summary>
     Private Sub ribfonLegend_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ribfonLegend.SelectedIndexChanged, ribnumLegendFontSize.ValueChanged
+        If Me.InternalCall Then Return
         With Me.CurrentLabel.Style
             .Font = New System.Drawing.Font(Me.ribfonLegend.Text, Me.ribnumLegendFontSize.Value, FontStyle.Regular)
             RefreshControls()
@@ -646,8 +653,12 @@ Public Class ChartAnnotiations
         Dim G As Graphics = Graphics.FromImage(B)
         Dim BO As Bitmap = CType(Me.CurrentLabel.Image.Tag, Bitmap)
         G.DrawImage(BO, 0, 0, Width, Height)
+        G.Dispose()
+        Dim Previous As Image = Me.CurrentLabel.Image
         Me.CurrentLabel.Image = B
         Me.CurrentLabel.Image.Tag = BO
+        If Previous Is ResizedImage Then Previous.Dispose()
+        ResizedImage = B
 
     End Sub
 
@@ -663,6 +674,8 @@ Public Class ChartAnnotiations
 
     Private Sub ribbutSpapeDeleteAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ribbutSpapeDeleteAll.Click
         Me.Alarms.Clear()
+        Me.CurrentShape = Nothing
+        RefreshControls()
     End Sub
 
     Private Sub ribbutNewShape_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ribbutNewShape.Click
@@ -701,6 +714,7 @@ Public Class ChartAnnotiations
     ''' </summary>
     Private Sub ribnumShapePosX_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ribnumShapePosX.ValueChanged, ribnumShapePosY.ValueChanged, ribnumShapeSizeX.ValueChanged, ribnumShapeSizeY.ValueChanged
         If Me.InternalCall Then Return
+        If Me.CurrentShape Is Nothing Then Return
         With Me.CurrentShape
             .NearExtent = Me.ribnumShapePosX.Value
             .LowerExtent = Me.ribnumShapePosY.Value
@@ -764,6 +778,7 @@ Public Class ChartAnnotiations
     ''' CopyAlarmZone survive the move.
     ''' </summary>
     Private Sub ribbutShapeMoveToBack_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ribbutShapeMoveToBack.Click, ribbutShapeMoveToFront.Click
+        If Me.CurrentShape Is Nothing Then Return
         Dim Index = 0
         If CType(sender, C1.Win.Ribbon.RibbonButton) Is Me.ribbutShapeMoveToBack Then Index = Me.Alarms.Count - 1
         Dim tmpShape = New AlarmZone
