@@ -191,7 +191,7 @@ Partial Public Class ChartDialog
             Me.ribnumDataseriesSymbolsize.Value = CDec(_currSeriesSetting.SymbolSize)
             Me.ribnumDataseriesLineWidth.Value = CDec(_currSeriesSetting.LineWidth)
             Me.ribcmbDataSeriesSymbol.SelectedIndex = RibbonTools.GetIndexWithGivenTag(ribcmbDataSeriesSymbol, _currSeriesSetting.SymbolShape)
-            Me.riblblDataseriesLinePattern.Text = ChartTools.GetNameOfLinePattern(_currSeriesSetting.LineStyle) & ChartTools.GetNameOfLinePattern(_currSeriesSetting.LineStyle)
+            Me.riblblDataseriesLinePattern.Text = ChartTools.GetNameOfLinePattern(_currSeriesSetting.LineStyle)
             _currSeriesSetting = Nothing
         End If
         MakeBMP()
@@ -284,6 +284,9 @@ Partial Public Class ChartDialog
             If CInt(_plotArea.HatchStyle) = -1 Then
                 .HatchStyle = CType(4, HatchStyleEnum)
                 .ApplyHatching = False
+            Else
+                .HatchStyle = _plotArea.HatchStyle
+                .ApplyHatching = True
             End If
             .Forecolor = _plotArea.ForeColor
             .Backcolor = _plotArea.BackColor
@@ -463,7 +466,7 @@ Partial Public Class ChartDialog
             Me.chtChart.Footer.Visible = .FooterVisible
             Me.chtChart.Footer.Style.ForeColor = .FooterStyle.Fontcolor
             Me.chtChart.Footer.Style.Font = New Font(.FooterStyle.Fontname, .FooterStyle.Fontsize)
-            Me.chtChart.ChartArea.Style.Border.BorderStyle = CType(1, C1.Win.C1Chart.BorderStyleEnum)
+            If Not .BorderVisible Then Me.chtChart.ChartArea.Style.Border.BorderStyle = CType(1, C1.Win.C1Chart.BorderStyleEnum)
             Me.chtChart.BackColor = .BackColor
         End With
     End Sub
