@@ -144,13 +144,18 @@ Partial Public Class ChartDialog
 
         g.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.HighQuality
 
-        g.FillRectangle(New SolidBrush(System.Drawing.Color.AntiqueWhite), rect)
+        Using sb As New SolidBrush(System.Drawing.Color.AntiqueWhite)
+            g.FillRectangle(sb, rect)
+        End Using
         ' The dash pattern is applied only when ApplyPattern is set, otherwise the line is solid.
         If ApplyPattern Then p.DashStyle = Pattern
 
         ' The line runs across the full width at mid-height. A height of 16 puts it at y = 7.5.
         g.DrawLine(p, 0, CSng((ImageHeight - 1) / 2), ImageWidth - 1, CSng((ImageHeight - 1) / 2))
 
+
+        g.Dispose()
+        p.Dispose()
 
         Return newI
     End Function
@@ -247,7 +252,7 @@ Partial Public Class ChartDialog
         ApplySettingsToChart(CurrentSettings)
     End Sub
 
-    Private Sub ribcolAxis1_Click(sender As Object, e As EventArgs) Handles ribcolAxis.Click
+    Private Sub ribcolAxis1_Click(sender As Object, e As EventArgs) Handles ribcolAxis1.Click
         Dim x As ChartAxesSettings
         Dim xa As ChartAxisSettings
         Dim editor As Editors.KnownColorEditor
@@ -268,7 +273,7 @@ Partial Public Class ChartDialog
         ApplySettingsToChart(CurrentSettings)
     End Sub
 
-    Private Sub ribcolAxis2_Click(sender As Object, e As EventArgs) Handles ribcolAxis.Click
+    Private Sub ribcolAxis2_Click(sender As Object, e As EventArgs) Handles ribcolAxis2.Click
         Dim x As ChartAxesSettings
         Dim xa As ChartAxisSettings
         Dim editor As Editors.KnownColorEditor
@@ -471,8 +476,8 @@ Partial Public Class ChartDialog
 
         aChart.SaveImage(filename, format, BitmapSize)
 
-        ' Image.FromFile keeps the file open while the image lives. Deleting temporary files on
-        ' close can therefore fail, which is why those errors are ignored there.
+        ' Image.FromFile keeps the file open while the image lives, so the loaded image is
+        ' disposed once it has been drawn.
         OutputImage = Image.FromFile(filename)
         ' One pixel smaller in each direction and drawn at -1,-1, so the top row and left column
         ' of the rendered image are cut off. A 1001 x 601 render becomes 1000 x 600.
@@ -480,6 +485,8 @@ Partial Public Class ChartDialog
         Dim g = Graphics.FromImage(OutputBitmap)
 
         g.DrawImageUnscaled(OutputImage, -1, -1)
+        g.Dispose()
+        OutputImage.Dispose()
         ' Set after drawing, so only the stored DPI changes and not the pixels. The PNG written
         ' later carries the chosen resolution.
         OutputBitmap.SetResolution(Resolution, Resolution)
@@ -599,7 +606,7 @@ Partial Public Class ChartDialog
         Dim answer As Microsoft.VisualBasic.MsgBoxResult
 
         ' Cancel aborts without writing. Yes overwrites the file. No lets a new name be chosen and
-        ' then saves to whatever name the settings hold afterwards.
+        ' saves only if a different name was chosen.
         If System.IO.File.Exists(filename) Then
             answer = MSGBox("Die Datei existiert bereits." & vbNewLine & vbNewLine & "Möchten Sie die Datei ersetzen?",
                             MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel,
@@ -614,7 +621,7 @@ Partial Public Class ChartDialog
 
                 Case MsgBoxResult.No
                     SelectFileName()
-                    OutputBitmap.Save(CurrentSettings.Output.Filename, System.Drawing.Imaging.ImageFormat.Png)
+                    If CurrentSettings.Output.Filename <> filename Then OutputBitmap.Save(CurrentSettings.Output.Filename, System.Drawing.Imaging.ImageFormat.Png)
             End Select
 
 
@@ -636,13 +643,12 @@ Partial Public Class ChartDialog
 
     Private Sub SelectFileName()
 
-        Dim fd As New System.Windows.Forms.OpenFileDialog
+        Dim fd As New System.Windows.Forms.SaveFileDialog
         Dim extension As String = ".png"
 
         With fd
-            ' With CheckFileExists set, only an existing file can be picked, and the PNG then
-            ' replaces it.
-            .CheckFileExists = True
+            ' A new or an existing file can be picked. An existing file is replaced by the PNG.
+            .CheckFileExists = False
             .CheckPathExists = True
             .DefaultExt = extension
             .Filter = "Graphik Datei" & " (*" & extension & ")|*" & extension
@@ -759,7 +765,6 @@ Partial Public Class ChartDialog
                     Exit Sub
                 Case DialogResult.OK
 
-                    CurrentSettings.Output.Filename = .FileName
                     OutputChanged = True
                     CurrentSettings.Output.LastLayoutFile = .FileName
                     ' The template is written from the on-screen chart, so it holds the settings
@@ -791,16 +796,17 @@ Partial Public Class ChartDialog
                     Exit Sub
                 Case DialogResult.OK
 
-                    CurrentSettings.Output.Filename = .FileName
                     OutputChanged = True
                     CurrentSettings.Output.LastLayoutFile = .FileName
                     Dim NewChart = New C1.Win.C1Chart.C1Chart
 
-                    ' If the template cannot be read, the error is ignored and the settings are
-                    ' read from the chart as it is after construction.
+                    ' If the template cannot be read, a message is shown and the current settings
+                    ' are kept.
                     Try
                         NewChart.LoadChartTemplateFromFile(.FileName)
                     Catch
+                        MSGBox("Die Layout-Datei konnte nicht gelesen werden.", MsgBoxStyle.Exclamation, "Hinweis", "", "")
+                        Exit Sub
                     End Try
 
                     ' Replaces the whole settings object, and ChartChanged marks every section for
