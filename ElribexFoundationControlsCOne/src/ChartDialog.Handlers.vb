@@ -171,6 +171,7 @@ Partial Public Class ChartDialog
         editor.ShowDialog()
 
         x.Forecolor = editor.Color
+        editor.Dispose()
 
         x = Nothing
 
@@ -190,6 +191,7 @@ Partial Public Class ChartDialog
         editor.ShowDialog()
 
         x.Backcolor = editor.Color
+        editor.Dispose()
 
         x = Nothing
 
@@ -209,6 +211,7 @@ Partial Public Class ChartDialog
         editor.ShowDialog()
 
         x.Backcolor2 = editor.Color
+        editor.Dispose()
 
         x = Nothing
 
@@ -244,6 +247,7 @@ Partial Public Class ChartDialog
         editor.ShowDialog()
 
         x.AxesSetting("X").TitelFontcolor = editor.Color
+        editor.Dispose()
 
         x = Nothing
 
@@ -265,6 +269,7 @@ Partial Public Class ChartDialog
         editor.ShowDialog()
 
         x.AxesSetting("Y").TitelFontcolor = editor.Color
+        editor.Dispose()
 
         x = Nothing
 
@@ -286,6 +291,7 @@ Partial Public Class ChartDialog
         editor.ShowDialog()
 
         x.AxesSetting(Y2).TitelFontcolor = editor.Color
+        editor.Dispose()
 
         x = Nothing
 
@@ -739,6 +745,7 @@ Partial Public Class ChartDialog
         editor.ShowDialog()
 
         x.BackColor = editor.Color
+        editor.Dispose()
 
         x = Nothing
 

@@ -74,6 +74,7 @@ Partial Public Class ChartDialog
             kce.Color = .LineColor
             kce.ShowDialog()
             .LineColor = kce.Color
+            kce.Dispose()
 
             Me.SeriesChanged = True
             Me.ApplySettingsToChart(Me.CurrentSettings)
@@ -88,6 +89,7 @@ Partial Public Class ChartDialog
             kce.Color = .SymbolColor
             kce.ShowDialog()
             .SymbolColor = kce.Color
+            kce.Dispose()
 
             Me.SeriesChanged = True
             Me.ApplySettingsToChart(Me.CurrentSettings)
@@ -102,6 +104,7 @@ Partial Public Class ChartDialog
             kce.Color = .AreaColor
             kce.ShowDialog()
             .AreaColor = kce.Color
+            kce.Dispose()
 
             Me.SeriesChanged = True
             Me.ApplySettingsToChart(Me.CurrentSettings)
