@@ -133,6 +133,7 @@ Public Class ChartEditContextMenu
                             Dim myDialog As New Eigenschaften(TheChart)
                             ' Modal: returns only after the dialog closes.
                             myDialog.ShowDialog()
+                            myDialog.Dispose()
                         Case "miDialog"
                             ' Modeless: Show returns at once, and the form lives on after this
                             ' handler ends.
@@ -322,8 +323,8 @@ Public Class ChartEditContextMenu
     End Function
 
     ''' <summary>
-    ''' The Tag layout matches the classic menu: {dpi, width in cm, ratio}. Landscape and
-    ''' portrait entries go onto TheStrip; the square entries and the separators go onto
+    ''' The Tag layout matches the classic menu: {dpi, width in cm, ratio}. Landscape,
+    ''' portrait and square entries go onto TheStrip; the separators go onto
     ''' OfficeExportStrip instead.
     ''' </summary>
     Private Sub CreateOfficeExportStrip(TheStrip As ContextMenuStrip)
@@ -346,7 +347,7 @@ Public Class ChartEditContextMenu
         EinMenu = New ToolStripMenuItem
         EinMenu.Text = "16 cm breit, Quadrat, 300 dpi"
         EinMenu.Tag = New Double() {300, 16, CDbl(ChartOutputRatio.Square)}
-        OfficeExportStrip.Items.Add(EinMenu)
+        TheStrip.Items.Add(EinMenu)
         AddHandler EinMenu.Click, AddressOf CopyGraphToClipboardOffice
 
         OfficeExportStrip.Items.Add(New ToolStripSeparator)
@@ -367,7 +368,7 @@ Public Class ChartEditContextMenu
         EinMenu = New ToolStripMenuItem
         EinMenu.Text = "16 cm breit, Quadrat, 96 dpi"
         EinMenu.Tag = New Double() {96, 16, CDbl(ChartOutputRatio.Square)}
-        OfficeExportStrip.Items.Add(EinMenu)
+        TheStrip.Items.Add(EinMenu)
         AddHandler EinMenu.Click, AddressOf CopyGraphToClipboardOffice
 
         OfficeExportStrip.Items.Add(New ToolStripSeparator)
@@ -389,7 +390,7 @@ Public Class ChartEditContextMenu
         EinMenu = New ToolStripMenuItem
         EinMenu.Text = "8 cm breit, Quadrat, 300 dpi"
         EinMenu.Tag = New Double() {300, 8, CDbl(ChartOutputRatio.Square)}
-        OfficeExportStrip.Items.Add(EinMenu)
+        TheStrip.Items.Add(EinMenu)
         AddHandler EinMenu.Click, AddressOf CopyGraphToClipboardOffice
 
         OfficeExportStrip.Items.Add(New ToolStripSeparator)
@@ -410,7 +411,7 @@ Public Class ChartEditContextMenu
         EinMenu = New ToolStripMenuItem
         EinMenu.Text = "8 cm breit, Quadrat, 96 dpi"
         EinMenu.Tag = New Double() {96, 8, CDbl(ChartOutputRatio.Square)}
-        OfficeExportStrip.Items.Add(EinMenu)
+        TheStrip.Items.Add(EinMenu)
         AddHandler EinMenu.Click, AddressOf CopyGraphToClipboardOffice
 
         OfficeExportStrip.Items.Add(New ToolStripSeparator)
@@ -540,6 +541,7 @@ Public Class ChartEditContextMenu
                 Dim Dialog As New Eigenschaften(CType(TheControl, C1Chart))
                 ' Modal: returns after the property sheet closes.
                 Dialog.ShowDialog()
+                Dialog.Dispose()
             End If
         End If
     End Sub
