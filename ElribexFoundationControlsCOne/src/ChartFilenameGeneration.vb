@@ -32,7 +32,7 @@ Public Class ChartFilenameGeneration
         ' An empty token counts as invalid, so the dialog never builds a name without a token.
         HasInvalidChars = inptxtToken.Text = ""
 
-        For Each InvalidChar As Char In Path.GetInvalidPathChars
+        For Each InvalidChar As Char In Path.GetInvalidFileNameChars
             If InStr(inptxtToken.Text, InvalidChar) > 0 Then HasInvalidChars = True
         Next
 
@@ -66,7 +66,7 @@ Public Class ChartFilenameGeneration
             End If
         End If
 
-        Dim DateTimeString As String = Format(Now, "yyyyMMddhhmmss")
+        Dim DateTimeString As String = Format(Now, "yyyyMMddHHmmss")
         Dim FileTitle As String = inptxtToken.Text
 
         If inpoptDateBack.Checked Then
@@ -111,7 +111,7 @@ Public Class ChartFilenameGeneration
 
     Private Sub inpbutSelectFolder_Click(sender As Object, e As EventArgs) Handles inpbutSelectFolder.Click
 
-        Dim DialogSelectFolder = New FolderBrowserDialog
+        Using DialogSelectFolder = New FolderBrowserDialog
 
         With DialogSelectFolder
             If Directory.Exists(inptxtFolder.Text) Then
@@ -129,6 +129,7 @@ Public Class ChartFilenameGeneration
             inptxtFolder.Text = .SelectedPath
 
         End With
+        End Using
 
     End Sub
 
