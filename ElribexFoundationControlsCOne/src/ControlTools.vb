@@ -31,6 +31,8 @@ Public MustInherit Class ControlTools
 
     Dim gradientBrush As Brush = New LinearGradientBrush(rc, Backcolor, Color, GradientAngle)
     g.FillRectangle(gradientBrush, rc)
+    gradientBrush.Dispose()
+    g.Dispose()
 
     Return bmpSample
 
@@ -57,6 +59,8 @@ Public MustInherit Class ControlTools
     If ApplyDash = True Then
       g.DrawLine(penLine, New Point(rc.Left + xOffset, yMedium), New Point(rc.Right - xOffset, yMedium))
     End If
+    penLine.Dispose()
+    g.Dispose()
 
     Return bmpSample
 
@@ -87,6 +91,10 @@ Public MustInherit Class ControlTools
 
     ' Draw the rectangle outline.
     g.DrawRectangle(pen1, rc)
+    hatch_br.Dispose()
+    solid_br.Dispose()
+    pen1.Dispose()
+    g.Dispose()
 
     Return bmpSample
 
@@ -126,6 +134,10 @@ Public MustInherit Class ControlTools
 
     ' Draw the rectangle outline.
     g.DrawRectangle(pen1, rc)
+    hatch_br.Dispose()
+    solid_br.Dispose()
+    pen1.Dispose()
+    g.Dispose()
 
     Return bmpSample
 
@@ -180,6 +192,7 @@ Public MustInherit Class ControlTools
             maxWidth = Math.Max(CInt(gr.MeasureString(sEntry, ComboBox.Font).Width), maxWidth)
           End If
         Next
+        gr.Dispose()
 
         ' The list is bound once after the loop, replacing any earlier items.
         .DataSource = entries.ToArray
