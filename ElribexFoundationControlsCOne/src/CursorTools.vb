@@ -31,8 +31,7 @@ Public MustInherit Class CursorTools
     ''' <returns>Control, welches den Focus hat oder Nothing</returns>
     Public Shared Function GetControlwithFocus(Control As System.Windows.Forms.Control)
         ' ContainsFocus is also true when any descendant has the focus, so a match here only
-        ' narrows the branch. The returned value may be a Control, an InputComponent or a
-        ' RibbonItem.
+        ' narrows the branch. The returned value may be a Control or an InputComponent.
         For Each cCon As System.Windows.Forms.Control In Control.Controls
             If cCon.ContainsFocus Then
                 ' Input panel items are not child controls, so the focus is checked on the items.
@@ -49,9 +48,8 @@ Public MustInherit Class CursorTools
                         Dim ele As C1.Framework.Element = cRibbon.FocusedElement
 
                     End If
-                    For Each cRibbonCommand As C1.Win.Ribbon.RibbonItem In cRibbon.Controls
-                        If TypeOf (cRibbonCommand) Is C1.Win.Ribbon.RibbonButton Then
-                            Dim cButton = CType(cRibbonCommand, C1.Win.Ribbon.RibbonButton)
+                    For Each cRibbonCommand As System.Windows.Forms.Control In cRibbon.Controls
+                        If cRibbonCommand.ContainsFocus Then
                             Return cRibbonCommand
                         End If
                     Next
