@@ -12,6 +12,7 @@ Public MustInherit Class DesignList
 
   Public Shared ReadOnly Property DesignCount As Integer
     Get
+      If _Designs Is Nothing Then CompileDesignList()
       Return _Designs.Count
     End Get
   End Property
@@ -35,6 +36,9 @@ Public MustInherit Class DesignList
 
 
   Private Shared Sub CompileDesignList()
+
+    If _Designs Is Nothing Then _Designs = New Dictionary(Of Integer, Design)
+    If _DesignsList Is Nothing Then _DesignsList = New List(Of Design)
 
   End Sub
 
