@@ -502,6 +502,7 @@ Partial Public Class BitmapEnhancedEditor
         End If
       Else
         Definition = Z
+        CurrentChild = 0
         ShowComposit = False
 
       End If
@@ -574,6 +575,7 @@ Partial Public Class BitmapEnhancedEditor
             Dim M As BitmapDefinition = BitmapDefinition.FromXML(MyXML)
             If Not M Is Nothing Then
               Definition = M
+              CurrentChild = 0
               SelectionGroupDirty = True
               ShowComposit = True
               RefreshControls()
@@ -581,13 +583,14 @@ Partial Public Class BitmapEnhancedEditor
               MSGBox("Keine gültige Datei für ein Vektor Icon", MsgBoxStyle.Critical, Nothing, "", "")
             End If
 
-            ' Released in reverse order of opening: entry stream, archive, then file stream.
-            If Not myZipStream Is Nothing Then myZipStream.Dispose()
-            If Not archive Is Nothing Then archive.Dispose()
-            If Not fs Is Nothing Then
-              fs.Close()
-              fs.Dispose()
-            End If
+          End If
+
+          ' Released in reverse order of opening: entry stream, archive, then file stream.
+          If Not myZipStream Is Nothing Then myZipStream.Dispose()
+          If Not archive Is Nothing Then archive.Dispose()
+          If Not fs Is Nothing Then
+            fs.Close()
+            fs.Dispose()
           End If
 
         Catch ex As Exception
@@ -625,6 +628,7 @@ Partial Public Class BitmapEnhancedEditor
         Dim M As BitmapDefinition = BitmapDefinition.FromXML(MyXML)
         If Not M Is Nothing Then
           Definition = M
+          CurrentChild = 0
           SelectionGroupDirty = True
           ShowComposit = True
           RefreshControls()
