@@ -103,21 +103,23 @@ Public Class BitmapResourceEditor
     End Sub
     Private Sub RefreshList()
         ' Set before adding images, because changing ImageSize clears an ImageList.
-        imglstItem.ImageSize = New Size(ImageWidth, ImageWidth)
+        imglstItem.ImageSize = New Size(ImageSize, ImageSize)
+        imglstItem.Images.Clear()
 
         For Each Key In Items.Keys
-            BMP = Items.Item(Key).ToBMP(ImageWidth, ImageWidth)
+            BMP = Items.Item(Key).ToBMP(ImageSize, ImageSize)
             imglstItem.Images.Add(Key, BMP)
 
         Next
         With lstViewItem
 
-            .TileSize = New Size(ImageWidth, ImageWidth)
+            .TileSize = New Size(ImageSize, ImageSize)
             .GridLines = True
             .View = View.LargeIcon
 
 
             .LargeImageList = imglstItem
+            .Items.Clear()
             For Each Key In Items.Keys
                 Dim item As ListViewItem = .Items.Add(Key, ItemIndex.Item(Key))
                 item.Tag = Key
