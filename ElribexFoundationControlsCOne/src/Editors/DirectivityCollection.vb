@@ -142,7 +142,7 @@ Public Class DirectivityCollection
   ''' <remarks></remarks>
   Public Function GetIndex(Item As Directivity) As Integer
 
-    If _Items.ContainsValue(Item) Then
+    If Item IsNot Nothing AndAlso _Items.ContainsValue(Item) Then
       Return _Keys(Item)
     End If
 
@@ -183,13 +183,14 @@ Public Class DirectivityCollection
   ''' </summary>
   ''' <param name="Index">Position index of the Directivity in array</param>
   ''' <param name="Item">Directivity to be placed</param>
-  ''' <returns>True on success, False on failure. Failure if index is out of range of the existing array.</returns>
+  ''' <returns>True on success, False on failure. Failure if index is out of range of the existing array, or if the Directivity is held at another index.</returns>
   ''' <remarks></remarks>
   Public Function SetItem(Index As Integer, Item As Directivity) As Boolean
 
     ' SetItem only replaces an existing index and never grows the collection. Passing Nothing
     ' drops the reverse entry for that slot.
     If _Items.ContainsKey(Index) Then
+      If Item IsNot Nothing AndAlso _Keys.ContainsKey(Item) AndAlso _Keys(Item) <> Index Then Return False
       If _Items(Index) IsNot Nothing Then _Keys.Remove(_Items(Index))
       _Items(Index) = Item
       If Item IsNot Nothing Then _Keys(Item) = Index
@@ -210,9 +211,9 @@ Public Class DirectivityCollection
 
   Private Sub AddToCollection(Index As Integer, Item As Directivity)
 
-    ' _Items is written before _Keys.
-    _Items.Add(Index, Item)
+    ' _Keys is written before _Items.
     _Keys.Add(Item, Index)
+    _Items.Add(Index, Item)
 
   End Sub
 

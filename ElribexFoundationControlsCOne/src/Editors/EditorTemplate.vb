@@ -95,7 +95,7 @@ Namespace Editors
         ''' Returns -1 when the template is not in the collection.
         ''' </summary>
         Function GetIndex(Item As EditorTemplate) As Integer
-            If _Items.ContainsValue(Item) Then
+            If Item IsNot Nothing AndAlso _Items.ContainsValue(Item) Then
                 Return _Keys(Item)
             Else
                 Return -1
@@ -109,10 +109,12 @@ Namespace Editors
 
         ''' <summary>
         ''' Replaces only an existing index and never grows the collection; an unknown index returns
-        ''' False. Storing Nothing leaves that index with no reverse entry.
+        ''' False, as does a template held at another index. Storing Nothing leaves that index with no
+        ''' reverse entry.
         ''' </summary>
         Overloads Function SetItem(Index As Integer, Item As EditorTemplate) As Boolean
             If _Items.ContainsKey(Index) Then
+                If Item IsNot Nothing AndAlso _Keys.ContainsKey(Item) AndAlso _Keys(Item) <> Index Then Return False
                 If _Items(Index) IsNot Nothing Then _Keys.Remove(_Items(Index))
                 _Items(Index) = Item
                 If Item IsNot Nothing Then _Keys(Item) = Index
@@ -129,10 +131,10 @@ Namespace Editors
         End Property
 
         Private Sub AddToCollection(Index As Integer, Item As EditorTemplate)
-            _Items.Add(Index, Item)
             ' The template is a dictionary key in _Keys, so adding an instance already in the
-            ' collection, or Nothing, makes this Add throw.
+            ' collection, or Nothing, makes this Add throw before _Items is changed.
             _Keys.Add(Item, Index)
+            _Items.Add(Index, Item)
         End Sub
 
     End Class
