@@ -156,8 +156,8 @@ Public Class FontEditor
         _Font = FontFactory.GetFontOrDefault(CurrentFontName, 10, FontStyle.Regular, GraphicsUnit.Point)
         lblChar.Font = FontFactory.GetFontOrDefault(CurrentFontName, 48, Italic, Bold, Underline, StrikeOut, GraphicsUnit.Point)
         lblChar.Text = CurrentCharacter
-        lblRow.Text = CurrentCol.ToString
-        lblCol.Text = CurrentRow.ToString
+        lblRow.Text = CurrentRow.ToString
+        lblCol.Text = CurrentCol.ToString
         lblCode.Text = CurrentCode.ToString
         lblHex.Text = Hex(CurrentCode)
         inpchkRegular.Checked = Regular
@@ -381,7 +381,11 @@ Public Class FontEditor
 
     Public ReadOnly Property SelectedCharacter() As String
         Get
-            Return CurrentCharacter
+            If Valid Then
+                Return CurrentCharacter
+            Else
+                Return ChrW(OrigCharacterCode)
+            End If
         End Get
     End Property
 
@@ -488,7 +492,7 @@ Public Class FontEditor
     ''' <summary>
     ''' The selected page is filled again before the labels and selection are refreshed.
     ''' </summary>
-    Private Sub C1DockingTabPage1_TabIndexChanged(sender As Object, e As EventArgs) Handles tabSymbols.TabIndexChanged, tabSymbols.TabClick
+    Private Sub C1DockingTabPage1_TabIndexChanged(sender As Object, e As EventArgs) Handles tabSymbols.SelectedTabChanged, tabSymbols.TabClick
         If InternalCall Then
             Exit Sub
         End If
