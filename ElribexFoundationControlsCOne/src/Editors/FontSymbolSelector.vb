@@ -198,6 +198,7 @@ Public Class FontSymbolSelector
                 'im inputpanel...
             End Try
         End With
+        Br.Dispose()
         Return Bmp
     End Function
 
@@ -384,9 +385,14 @@ Public Class FontSymbolSelector
         If FO.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim Code As Integer = FO.SelectedCharacterCode
             Dim FontName = FO.SelectedFontName
-            Symbols.Add(New Symbol(Code.ToString, FontName, Code, Category.Benutzer))
+            Dim NewSym As New Symbol(Code.ToString, FontName, Code, Category.Benutzer)
+            Symbols.Add(NewSym)
+            SymDic.Add(NewSym.ID, NewSym)
             RefreshUserSymbolsSetting()
-            ' Resetting Ready makes the selected tab rebuild from Symbols.
+            ' Resetting Ready makes the user tab and the selected tab rebuild from Symbols.
+            For Each T As TabEX In TabDic.Values
+                If T.Category = Category.Benutzer Then T.Ready = False
+            Next
             TabDic(doctabMain.SelectedTab).Ready = False
             RefreshList(TabDic(doctabMain.SelectedTab))
         End If
