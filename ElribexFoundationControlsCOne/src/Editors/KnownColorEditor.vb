@@ -60,9 +60,9 @@ Public Class KnownColorEditor
         ' RefreshControls later sets it back to False.
         InternalCall = True
         InitializeComponent()
-        ' The argument is shifted down by one before it is stored. The new known color starts
-        ' equal to the original.
-        _KnownColorO = KnownColor - 1 : _KnownColorN = _KnownColorO
+        ' The argument is stored as given; a zero argument keeps the field default. The new known
+        ' color starts equal to the original.
+        If KnownColor <> 0 Then _KnownColorO = KnownColor : _KnownColorN = _KnownColorO
 
         Frame = New Rectangle(0, 0, ImageWidth - 1, ImageWidth - 1)                ' Image size of the items outline
         OutlinePen = New System.Drawing.Pen(_OutlineColor)
@@ -265,10 +265,10 @@ Public Class KnownColorEditor
             Return _KnownColorN
         End Get
         Set(value As KnownColor)
-            ' Only the original known color changes. _ColorO and the returned KnownColor
-            ' (_KnownColorN) stay as they were.
-            _KnownColorO = value
-            RefreshControls()
+            ' The original and the new known color both change, and the Color property sets
+            ' both colors from it and refreshes.
+            _KnownColorO = value : _KnownColorN = value
+            Color = System.Drawing.Color.FromKnownColor(value)
         End Set
     End Property
     Public Property Transparency As Integer
@@ -313,9 +313,7 @@ Public Class KnownColorEditor
         End Select
         For Each Item As ListViewItem In lstViewItem.Items
             Dim K As KnownColor = CType(Item.Tag, KnownColor)                      ' Retrieve known color associated with the item.
-            If K > -1 AndAlso K < lstViewItem.Items.Count Then
-                If K > -1 AndAlso K = _KnownColorN Then lstViewItem.Items.Item(K - 1).Selected = True Else lstViewItem.Items.Item(K - 1).Selected = False
-            End If
+            Item.Selected = (K = _KnownColorN)
         Next
         RefreshColorControlsO() : RefreshColorControlsN()
         colPicker.Color = Color : colPicker.Update()
@@ -373,10 +371,10 @@ Public Class KnownColorEditor
         For Each ColorIndex As Integer In GetValueNameDictionary(GetType(System.Drawing.KnownColor), False).Keys
             Dim C As Color = Color.FromKnownColor(ColorIndex)
             If Not C.IsSystemColor Then
-                If C.R = _ColorN.R AndAlso C.G = _ColorN.G AndAlso C.B = _ColorN.B Then
+                If C.A = _ColorN.A AndAlso C.R = _ColorN.R AndAlso C.G = _ColorN.G AndAlso C.B = _ColorN.B Then
                     _ColorN = C
+                    Exit For
                 End If
-                Exit For
             End If
         Next
         ' New Color Values
@@ -541,6 +539,7 @@ Public Class KnownColorEditor
         FillBrush = New System.Drawing.SolidBrush(C)                ' Get the original color and put the original color in the brush
         G.FillRectangle(FillBrush, Frame)                           ' Fill the item rectangle with the brush specified       
         G.DrawRectangle(OutlinePen, Frame)                          ' Draw the outline of the item rectangle
+        G.Dispose() : FillBrush.Dispose()
         Return BMP
     End Function
 #End Region
@@ -564,6 +563,7 @@ Public Class KnownColorEditor
                 End If
             Next
             _ColorN = Color.FromKnownColor(_KnownColorN)
+            _TransparencyN = (255 - _ColorN.A) / 255 * 100
             ElribexName = ""
             RefreshControls()
         End If
