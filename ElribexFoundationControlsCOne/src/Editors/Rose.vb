@@ -236,10 +236,9 @@ Namespace Editors
             For annulus = 0 To x.AnnulusCount - 1
                 For sector = 0 To x.SectorCount - 1
                     ' The magnitude is a number in [0, 10) plus annulus/3, so ring 9 gives
-                    ' magnitudes from 3 to under 13, with a random sign. Rnd(0) repeats the last
-                    ' number Rnd produced, so each magnitude reuses the number that set the
-                    ' previous cell's sign.
-                    x.RoseData(annulus, sector) = (Rnd(0) * 10 + annulus / 3) *
+                    ' magnitudes from 3 to under 13, with a random sign. Magnitude and sign each
+                    ' draw a fresh random number.
+                    x.RoseData(annulus, sector) = (Rnd() * 10 + annulus / 3) *
                                                 Math.Sign(Rnd() - 0.5)
                 Next
             Next
