@@ -54,7 +54,7 @@ Public Class RoseCollection
         End Get
     End Property
     Public Function GetIndex(Item As Rose) As Integer
-        If (_Items.ContainsValue(Item)) Then
+        If (Item IsNot Nothing AndAlso _Keys.ContainsKey(Item)) Then
             Return _Keys(Item)
         Else
             ' -1 means the rose is not held.
@@ -86,8 +86,8 @@ Public Class RoseCollection
     ''' each rose may be stored only once.
     ''' </summary>
     Private Sub AddToCollection(Index As Integer, Item As Rose)
-        _Items.Add(Index, Item)
         _Keys.Add(Item, Index)
+        _Items.Add(Index, Item)
     End Sub
 End Class
 End Namespace
