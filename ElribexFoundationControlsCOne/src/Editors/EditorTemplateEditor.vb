@@ -39,6 +39,11 @@ Partial Public Class EditorTemplateEditor
         InitializeControl()
         Updatable = True
 
+        If Item IsNot Nothing Then
+            _ItemList.Add(Item)
+            SelectedItem = Item
+        End If
+
     End Sub
 
     Sub SelectItem(Index As Integer)

@@ -45,6 +45,10 @@ Partial Public Class RoseEditor
 
         InitializeControl()
 
+        If Item IsNot Nothing Then
+            AddRose(Item)
+            SelectedItem = Item
+        End If
 
         '         Fügen Sie Initialisierungen nach dem InitializeComponent()-Aufruf hinzu.
         Updatable = True
@@ -53,8 +57,8 @@ Partial Public Class RoseEditor
     End Sub
     Public Sub Clear()
         _itemList = New RoseCollection
-        SelectedItem = Nothing
-        SelectedIndex = -1
+        _selectedItem = Nothing
+        _selectedIndex = -1
         RefreshControls()
     End Sub
 
@@ -63,11 +67,12 @@ Partial Public Class RoseEditor
     End Function
 
     ''' <summary>
-    ''' Only _selectedItem changes here. _selectedIndex and the tags keep their earlier values.
+    ''' Only _selectedItem and the tags change here. _selectedIndex keeps its earlier value.
     ''' </summary>
     Public Sub SelectItem(Index As Integer)
         If _itemList.Items(Index) IsNot Nothing Then
             _selectedItem = _itemList.Item(Index)
+            HandleTags()
             RefreshControls()
         End If
     End Sub
@@ -169,8 +174,10 @@ Partial Public Class RoseEditor
 
         ribcmbColorSystem.SelectedIndex = _selectedColorScale
 
-        ribnumAdditionalRotation.Value = CDec(_selectedItem.Rotation)
-        ribchkReverseRevolution.Checked = _selectedItem.ReversedRevolution
+        If _selectedItem IsNot Nothing Then
+            ribnumAdditionalRotation.Value = CDec(_selectedItem.Rotation)
+            ribchkReverseRevolution.Checked = _selectedItem.ReversedRevolution
+        End If
 
         inpchkQuality.Checked = _qualityOutput
         inpchkReversGroups.Checked = _reversChartGroups
@@ -228,7 +235,7 @@ Partial Public Class RoseEditor
         ribchkQualityOutput.Checked = _qualityOutput
         ribchkDiagramTitle.Checked = _showDiagramTitle
 
-        _selectedItem.Tag = _tags
+        If _selectedItem IsNot Nothing Then _selectedItem.Tag = _tags
 
 
         If chtRose.ContextMenuStrip IsNot Nothing Then
@@ -775,8 +782,8 @@ Partial Public Class RoseEditor
                     .Compass = C1.Win.C1Chart.LabelCompassEnum.West
                     .AttachMethod = C1.Win.C1Chart.AttachMethodEnum.DataIndex
                     .AttachMethodData.GroupIndex = 1
-                    .AttachMethodData.SeriesIndex = 3
-                    .AttachMethodData.PointIndex = 3
+                    .AttachMethodData.SeriesIndex = 0
+                    .AttachMethodData.PointIndex = 6
                     .Visible = True
                 End With
                 With .LabelsCollection.AddNewLabel
@@ -793,8 +800,8 @@ Partial Public Class RoseEditor
                     .Compass = C1.Win.C1Chart.LabelCompassEnum.South
                     .AttachMethod = C1.Win.C1Chart.AttachMethodEnum.DataIndex
                     .AttachMethodData.GroupIndex = 1
-                    .AttachMethodData.SeriesIndex = 2
-                    .AttachMethodData.PointIndex = 2
+                    .AttachMethodData.SeriesIndex = 0
+                    .AttachMethodData.PointIndex = 4
                     .Visible = True
                 End With
                 With .LabelsCollection.AddNewLabel
@@ -803,8 +810,8 @@ Partial Public Class RoseEditor
                     .AttachMethod = C1.Win.C1Chart.AttachMethodEnum.DataIndex
                     .AttachMethodData.X = 1
                     .AttachMethodData.GroupIndex = 1
-                    .AttachMethodData.SeriesIndex = 3
-                    .AttachMethodData.PointIndex = 3
+                    .AttachMethodData.SeriesIndex = 0
+                    .AttachMethodData.PointIndex = 2
                     .Visible = True
                 End With
                 With .LabelsCollection.AddNewLabel
