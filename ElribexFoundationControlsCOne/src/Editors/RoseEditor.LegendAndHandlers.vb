@@ -160,7 +160,7 @@ Partial Public Class RoseEditor
             chtRose.Header.Text = _tags(0)
             chtRose.Header.Visible = _showDiagramTitle
             chtRose.Header.Style.HorizontalAlignment = AlignHorzEnum.Center
-            chtRose.Header.Style.Font = New Font("Arial", 14)
+            If chtRose.Header.Style.Font Is Nothing OrElse chtRose.Header.Style.Font.Name <> "Arial" OrElse chtRose.Header.Style.Font.Size <> 14 Then chtRose.Header.Style.Font = New Font("Arial", 14)
 
             ' Axes are set before the groups are refreshed. The legend is added after them, and
             ' ChartTools.ApplyCTag runs last on the finished chart.
@@ -228,9 +228,10 @@ Partial Public Class RoseEditor
                         _showDiagramTitle = .bValue
                     Case "inpcmdEditNaming"
                         ' Opens modally on the selected item's labeling and needs a selected Rose.
-                        Dim e2 As New NamingEditor(_selectedItem.Labeling)
-                        e2.Updatable = False
-                        e2.ShowDialog()
+                        Using e2 As New NamingEditor(_selectedItem.Labeling)
+                            e2.Updatable = False
+                            e2.ShowDialog()
+                        End Using
 
 
                     ' This box toggles the data table, not the chart grid.
@@ -293,9 +294,8 @@ Partial Public Class RoseEditor
             ReBuildContextMenu()
         Else
             ' Item anpassen wenn das falsche Menü genutzt wird
-            With CType(chtRose.ContextMenuStrip.Items(_indexOfContextProperties), ToolStripMenuItem)
-                If Not .Tag.ToString = "Rose" Then ReBuildContextMenu()
-            End With
+            Dim propertiesItem = TryCast(chtRose.ContextMenuStrip.Items(_indexOfContextProperties), ToolStripMenuItem)
+            If propertiesItem Is Nothing OrElse propertiesItem.Tag Is Nothing OrElse Not propertiesItem.Tag.ToString = "Rose" Then ReBuildContextMenu()
         End If
     End Sub
 
