@@ -104,6 +104,7 @@ Public Class Eigenschaften
             ActivePanel = cTag.LastPanel
             KeepAxisExtrema = cTag.KeepAxisExtrema
             KeepChartStyle = cTag.KeepLayout
+            If KeepChartStyle Then ChartStyle = cTag.ChartStyle
             ' With remembered extrema, auto scaling is switched off on all three axes before the
             ' stored limits are set, so the limits kept in cTag replace the range computed from
             ' the data.
@@ -248,6 +249,7 @@ Public Class Eigenschaften
             End If
         End With
 
+        If HaveCTag Then
         lblFontSizeX.Text = "Schriftgröße: " & cTag.ChoiceTitleXAchseFont.Size
         lblFontX.Text = "Schriftart: " & cTag.ChoiceTitleXAchseFont.Name
         lblFontSizeY.Text = "Schriftgröße: " & cTag.ChoiceTitleYAchseFont.Size
@@ -258,6 +260,7 @@ Public Class Eigenschaften
         ' SelectedIndex is used as the ChartOutputRatio value here and in
         ' inpcmbOutputFormat_ChangeCommitted, so each entry's index must equal its enum value.
         inpcmbOutputFormat.SelectedIndex = cTag.OutputFormat
+        End If
         inpchkMemExtrema.Checked = KeepAxisExtrema
         inpchkMemChartstyle.Checked = KeepChartStyle
         InternalCall = False
@@ -894,7 +897,11 @@ Public Class Eigenschaften
         Dim Outputsize As Size
         Select Case Ratio
             Case ChartOutputRatio.AsIs
-                Outputsize = _Item.Size
+                If ExternalChart IsNot Nothing Then
+                    Outputsize = ExternalChart.Size
+                Else
+                    Outputsize = _Item.Size
+                End If
             Case ChartOutputRatio.LandScape
                 Outputsize = New Size(605, 428)
             Case ChartOutputRatio.Portrait
@@ -980,10 +987,14 @@ Public Class Eigenschaften
 
             Clipboard.Clear()
             Clipboard.SetImage(bmOutput)
+            gr.Dispose()
+            iTemp.Dispose()
+            bmOutput.Dispose()
 
         Else
             cOut.SaveImage(Filename, System.Drawing.Imaging.ImageFormat.Png, Outputsize)
         End If
+        cOut.Dispose()
 
     End Sub
 
