@@ -131,6 +131,8 @@ Public Class ccMSGBox
         If _DialogDuration > 0 Then
             EnableTimer = True
             DurationVisible = 0
+        Else
+            EnableTimer = False
         End If
         ' Close, None and any unlisted result all map to Abort.
         Result = MyBase.Show(DialogOwner)
@@ -290,9 +292,9 @@ Public Class ccMSGBox
         ' Every icon bit ends up cleared here; otherwise the Select Case below would see an
         ' unknown value.
         iCompare = &H30 '= vbExclamation
-        If ((boxStyle And iCompare)) Then
+        If (boxStyle And iCompare) = iCompare Then
             boxStyle = boxStyle Xor iCompare
-            MainCommonIcon = TaskDialogCommonIcon.Information
+            MainCommonIcon = TaskDialogCommonIcon.Warning
         End If
 
         iCompare = &H40 '= vbInformation
@@ -310,7 +312,7 @@ Public Class ccMSGBox
         iCompare = &H10 '= vbCritical
         If ((boxStyle And iCompare)) Then
             boxStyle = boxStyle Xor iCompare
-            MainCommonIcon = TaskDialogCommonIcon.Information
+            MainCommonIcon = TaskDialogCommonIcon.Error
         End If
 
         ' Any leftover value leaves the single OK button set by SetStandards.
@@ -330,7 +332,7 @@ Public Class ccMSGBox
                 ' The common buttons have no Abort or Ignore. ShowIt turns Close into Abort.
                 Me.CommonButtons = TaskDialogCommonButtons.Cancel + TaskDialogCommonButtons.Close + TaskDialogCommonButtons.Retry
                 If defaultButton = 1 Then
-                    Me.SetDefaultButton(TaskDialogCommonButtons.OK)
+                    Me.SetDefaultButton(TaskDialogCommonButtons.Close)
                 ElseIf defaultButton = 2 Then
                     Me.SetDefaultButton(TaskDialogCommonButtons.Retry)
                 Else
