@@ -111,7 +111,7 @@ Public MustInherit Class FlexGridTools
                             StartCell = ColIndex
                             StartMerge = True
                         Else
-                            If ColIndex = Grid.Cols.Count - 1 Then
+                            If Empty AndAlso ColIndex = Grid.Cols.Count - 1 Then
                                 EndCell = ColIndex
                             Else
                                 EndCell = ColIndex - 1
@@ -154,7 +154,7 @@ Public MustInherit Class FlexGridTools
                             StartCell = RowIndex
                             StartMerge = True
                         Else
-                            If RowIndex = Grid.Rows.Count - 1 Then
+                            If Empty AndAlso RowIndex = Grid.Rows.Count - 1 Then
                                 EndCell = RowIndex
                             Else
                                 EndCell = RowIndex - 1
@@ -685,7 +685,11 @@ Public MustInherit Class FlexGridTools
             DecimalFormatString = "0.#"
         End If
 
-        Return Format(DecimalValue, DecimalFormatString) & " m"
+        If AddUnit Then
+            Return Format(DecimalValue, DecimalFormatString) & " m"
+        Else
+            Return Format(DecimalValue, DecimalFormatString)
+        End If
 
     End Function
 
@@ -1016,9 +1020,9 @@ Public MustInherit Class FlexGridTools
         End If
 
         If AddUnit Then
-            Return Format(Value, DecimalFormatString) & " mm"
+            Return Format(DecimalValue, DecimalFormatString) & " mm"
         Else
-            Return Format(Value, DecimalFormatString)
+            Return Format(DecimalValue, DecimalFormatString)
         End If
 
     End Function
@@ -1051,9 +1055,9 @@ Public MustInherit Class FlexGridTools
         End If
 
         If AddUnit Then
-            Return Format(Value, DecimalFormatString) & " min"
+            Return Format(DecimalValue, DecimalFormatString) & " min"
         Else
-            Return Format(Value, DecimalFormatString)
+            Return Format(DecimalValue, DecimalFormatString)
         End If
 
     End Function
@@ -1086,9 +1090,9 @@ Public MustInherit Class FlexGridTools
         End If
 
         If AddUnit Then
-            Return Format(Value, DecimalFormatString) & " s"
+            Return Format(DecimalValue, DecimalFormatString) & " s"
         Else
-            Return Format(Value, DecimalFormatString)
+            Return Format(DecimalValue, DecimalFormatString)
         End If
 
     End Function
@@ -1135,7 +1139,9 @@ Public MustInherit Class FlexGridTools
         ' The width is the measured text width rounded up, plus the margin on both sides: 37.2
         ' px with margin 2 gives 38 + 4 = 42. The grid's font is used, not the font of any
         ' cell style.
-        Return CInt(Math.Ceiling(Grid.CreateGraphics.MeasureString(Measurestring, Grid.Font).Width)) + (2 * TextMarging)
+        Using G As Graphics = Grid.CreateGraphics
+            Return CInt(Math.Ceiling(G.MeasureString(Measurestring, Grid.Font).Width)) + (2 * TextMarging)
+        End Using
 
     End Function
 
@@ -1163,7 +1169,9 @@ Public MustInherit Class FlexGridTools
         ' The default sample has a mark above the capital and a descender below, so the
         ' measured height covers both extremes of the font. Margins are added top and bottom
         ' as for the width.
-        Return CInt(Math.Ceiling(Grid.CreateGraphics.MeasureString(Measurestring, Grid.Font).Height)) + (2 * TextMarging)
+        Using G As Graphics = Grid.CreateGraphics
+            Return CInt(Math.Ceiling(G.MeasureString(Measurestring, Grid.Font).Height)) + (2 * TextMarging)
+        End Using
 
     End Function
 
