@@ -499,6 +499,10 @@ Public Class FlexgridToWord
                         theCell.SetRectBorder(CellFrameStyle, CellFrameColor, CellFrameWidth)
                         If UseGridColors Then
                             theCell.BackFilling = TheCellRange.StyleDisplay.BackColor
+                        ElseIf iscellfixed Then
+                            theCell.BackFilling = FixedCellsBackground
+                        Else
+                            theCell.BackFilling = CellsBackground
                         End If
 
                     End If
@@ -508,9 +512,9 @@ Public Class FlexgridToWord
         ' Every cell of a column gets the same width, the widest measured text plus 12.
         For lc As Integer = 0 To TTColIndex
             Dim w As Single = ColWidths(lc) + 12
-            For lr As Integer = 0 To TTRowIndex
+            For lr As Integer = 0 To RowsCount - 1
                 If Grid.Rows(lr).IsVisible Then
-                    Table(lr, lc).Width = w
+                    Table(Row2VisRow(lr), lc).Width = w
                 End If
             Next
         Next
