@@ -28,17 +28,20 @@ Public MustInherit Class ImageTools
         ' transparent. For 32x32 they are 7x7 pixels at (4,4), (12,12), (20,20), (4,20) and
         ' (20,4).
         If Background Then
-            Graph.FillRectangle(New SolidBrush(System.Drawing.Color.Red), 1 * ImageWidth \ 8, 1 * ImageWidth \ 8, ImageWidth \ 4 - 1, ImageHeight \ 4 - 1)
-            Graph.FillRectangle(New SolidBrush(System.Drawing.Color.Green), 3 * ImageWidth \ 8, 3 * ImageWidth \ 8, ImageWidth \ 4 - 1, ImageHeight \ 4 - 1)
-            Graph.FillRectangle(New SolidBrush(System.Drawing.Color.Blue), 5 * ImageWidth \ 8, 5 * ImageWidth \ 8, ImageWidth \ 4 - 1, ImageHeight \ 4 - 1)
-            Graph.FillRectangle(New SolidBrush(System.Drawing.Color.Cyan), 1 * ImageWidth \ 8, 5 * ImageWidth \ 8, ImageWidth \ 4 - 1, ImageHeight \ 4 - 1)
-            Graph.FillRectangle(New SolidBrush(System.Drawing.Color.Yellow), 5 * ImageWidth \ 8, 1 * ImageWidth \ 8, ImageWidth \ 4 - 1, ImageHeight \ 4 - 1)
+            FillSquare(Graph, System.Drawing.Color.Red, 1 * ImageWidth \ 8, 1 * ImageHeight \ 8, ImageWidth \ 4 - 1, ImageHeight \ 4 - 1)
+            FillSquare(Graph, System.Drawing.Color.Green, 3 * ImageWidth \ 8, 3 * ImageHeight \ 8, ImageWidth \ 4 - 1, ImageHeight \ 4 - 1)
+            FillSquare(Graph, System.Drawing.Color.Blue, 5 * ImageWidth \ 8, 5 * ImageHeight \ 8, ImageWidth \ 4 - 1, ImageHeight \ 4 - 1)
+            FillSquare(Graph, System.Drawing.Color.Cyan, 1 * ImageWidth \ 8, 5 * ImageHeight \ 8, ImageWidth \ 4 - 1, ImageHeight \ 4 - 1)
+            FillSquare(Graph, System.Drawing.Color.Yellow, 5 * ImageWidth \ 8, 1 * ImageHeight \ 8, ImageWidth \ 4 - 1, ImageHeight \ 4 - 1)
         End If
 
         Graph.FillRectangle(PatternBrush, BorderRect)
         ' The outline also covers the last column and row that the fill skipped.
         Graph.DrawRectangle(Border, BorderRect)
 
+        PatternBrush.Dispose()
+        Border.Dispose()
+        Graph.Dispose()
         Return Bmp
     End Function
 
@@ -59,6 +62,8 @@ Public MustInherit Class ImageTools
         ' No outline is drawn here, so the last pixel column and row stay transparent.
         Graph.FillRectangle(PatternBrush, BorderRect)
 
+        PatternBrush.Dispose()
+        Graph.Dispose()
         Return Bmp
     End Function
 
@@ -81,13 +86,17 @@ Public MustInherit Class ImageTools
         Graph.FillRectangle(BrushFill, BorderRect)
 
         If Border Then
-            Graph.DrawRectangle(New System.Drawing.Pen(System.Drawing.Color.Black), BorderRect)
+            Using BorderPen As New System.Drawing.Pen(System.Drawing.Color.Black)
+                Graph.DrawRectangle(BorderPen, BorderRect)
+            End Using
         End If
 
         ' Uses the caller's pen as given, so its width and dash style show in the sample. The pen
         ' is not disposed here.
         Graph.DrawLine(Pen, New PointF(0, MidY), New PointF(ImageWidth - 1, MidY))
 
+        BrushFill.Dispose()
+        Graph.Dispose()
         Return Bmp
     End Function
 
@@ -105,10 +114,19 @@ Public MustInherit Class ImageTools
         ' The brush stays owned by the caller and is not disposed here.
         Graph.FillRectangle(Brush, BorderRect)
         If Border Then
-            Graph.DrawRectangle(New System.Drawing.Pen(System.Drawing.Color.Black), BorderRect)
+            Using BorderPen As New System.Drawing.Pen(System.Drawing.Color.Black)
+                Graph.DrawRectangle(BorderPen, BorderRect)
+            End Using
         End If
 
+        Graph.Dispose()
         Return Bmp
     End Function
+
+    Private Shared Sub FillSquare(ByVal Graph As System.Drawing.Graphics, ByVal SquareColor As System.Drawing.Color, ByVal X As Integer, ByVal Y As Integer, ByVal W As Integer, ByVal H As Integer)
+        Using SquareBrush As New System.Drawing.SolidBrush(SquareColor)
+            Graph.FillRectangle(SquareBrush, X, Y, W, H)
+        End Using
+    End Sub
 
 End Class
