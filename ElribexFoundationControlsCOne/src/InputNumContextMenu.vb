@@ -63,6 +63,7 @@ Public Class InputNumContextMenu
         If NumBox IsNot Nothing Then
             Dim MyDialog As New InputNumDialog(NumBox)
             MyDialog.ShowDialog()
+            MyDialog.Dispose()
         End If
     End Sub
 
