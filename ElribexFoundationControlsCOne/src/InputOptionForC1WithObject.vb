@@ -146,7 +146,7 @@ Public Class InputOptionForC1WithObject
         Dim xValueFound As Boolean = False
 
         For Each xItem As InputOptionForC1WithObject In ComboBox.Items
-            If xItem.ValueAsObject.GetType = Value.GetType Then
+            If Object.Equals(xItem.ValueAsObject, Value) Then
                 ComboBox.SelectedItem = xItem
                 xValueFound = True
                 Exit For
@@ -157,7 +157,7 @@ Public Class InputOptionForC1WithObject
             If AddIfMissing Then
                 Dim xText As String = TextOfAddedItem
                 If xText = "" Then
-                    xText = CType(Value, String)
+                    xText = Convert.ToString(Value)
                 End If
                 ComboBox.Items.Add(New InputOptionForC1WithObject(xText, Value))
                 Return SelectItemFromValue(ComboBox, Value)
