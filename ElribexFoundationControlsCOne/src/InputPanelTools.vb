@@ -106,7 +106,7 @@ Public MustInherit Class InputPanelTools
 
         ' Format uses the current culture. 2.5 with "0.0" gives "2,5" under a German culture, and
         ' appending Unit " mm" gives "2,5 mm".
-        Dim str_Preset As String = Format(Preset, DisplayFormat)
+        Dim str_Preset As String = Format(Preset, DisplayFormat) & Unit
 
         For Each d As Double In List
 
@@ -180,7 +180,7 @@ Public MustInherit Class InputPanelTools
 
         ' The Double preset is formatted like the items. Preset 3.0 with "G" gives "3" and so
         ' selects the integer 3.
-        Dim str_Preset As String = Format(Preset, DisplayFormat)
+        Dim str_Preset As String = Format(Preset, DisplayFormat) & Unit
 
         For Each d As Integer In List
 
@@ -224,7 +224,7 @@ Public MustInherit Class InputPanelTools
             Dim idx As Integer = cmb.Items.AddText(d.Name)
 
             ' The preset wins when found. Otherwise Arial is the fallback, because idx_Preset = 0
-            ' stands for "nothing chosen yet".
+            ' stands for "nothing chosen yet" unless the first family is the preset.
             If d.Name = PresetFontFamily Then
 
                 'IndexPreset auch merken
@@ -232,7 +232,7 @@ Public MustInherit Class InputPanelTools
 
             End If
             If d.Name = "Arial" Then
-                If idx_Preset = 0 Then
+                If idx_Preset = 0 AndAlso allFonts.Families(0).Name <> PresetFontFamily Then
 
                     'IndexPreset auch merken
                     idx_Preset = idx
@@ -244,6 +244,8 @@ Public MustInherit Class InputPanelTools
         ' If neither the preset nor Arial is installed, the first family in
         ' InstalledFontCollection order is selected.
         cmb.SelectedIndex = idx_Preset
+
+        allFonts.Dispose()
 
     End Sub
 #End Region
