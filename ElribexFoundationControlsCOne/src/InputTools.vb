@@ -30,6 +30,7 @@ Public MustInherit Class InputTools
 
         Dim bmp = sw.GetSymbolBMP(.Text)
         .Image = bmp
+        .ImageAlign = eTextAlign
         Output = .Size
         ' The caption is kept in Tag before Text is cleared, so the button shows only the image.
         .Tag = .Text
