@@ -42,6 +42,7 @@ Public MustInherit Class ListControlBase
     Protected Overridable Sub InitializeGrid(lst As IList, type As Type)
 
         grfContent.BeginUpdate()
+        Try
         lblNoData.SuspendLayout()
         lblNoData.Visible = False
 
@@ -65,8 +66,10 @@ Public MustInherit Class ListControlBase
             grfContent.DataSource = Nothing
         End If
 
+        Finally
         lblNoData.ResumeLayout(False)
         grfContent.EndUpdate()
+        End Try
 
     End Sub
 
@@ -103,7 +106,7 @@ Public MustInherit Class ListControlBase
 
         ' The first manifest resource is taken as the string table, turning
         ' "X.Resources.resources" into "X.Resources".
-        Dim baseName As String = ResNames(0).Replace("Resources.resources", "Resources")
+        Dim baseName As String = If(ResNames.FirstOrDefault(Function(n) n.EndsWith("Resources.resources")), ResNames(0)).Replace("Resources.resources", "Resources")
         Dim rm As New ResourceManager(baseName, type.Assembly)
 
         grfContent.Rows.Fixed = 1 'Kopfzeile = Attributzeile
@@ -112,11 +115,11 @@ Public MustInherit Class ListControlBase
         Dim props = From pi As PropertyInfo In type.GetProperties
                     Where Not colsToHide.Any(Function(col) pi.Name Like col) _
                             And pi.GetCustomAttribute(Of DisplayAttribute) IsNot Nothing _
-                            AndAlso pi.GetCustomAttribute(Of DisplayAttribute).AutoGenerateField
-                    Order By pi.GetCustomAttribute(Of DisplayAttribute).Order
+                            AndAlso If(pi.GetCustomAttribute(Of DisplayAttribute).GetAutoGenerateField(), True)
+                    Order By pi.GetCustomAttribute(Of DisplayAttribute).GetOrder().HasValue Descending, pi.GetCustomAttribute(Of DisplayAttribute).GetOrder()
 
-        ' DisplayAttribute throws when Order or AutoGenerateField is read unset, so every
-        ' displayed property must set both.
+        ' Properties without an Order follow those with one; an unset AutoGenerateField counts
+        ' as shown.
         Dim LstProps As List(Of PropertyInfo) = props.ToList
 
         'Add one col for row headers
