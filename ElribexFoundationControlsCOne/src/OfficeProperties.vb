@@ -33,7 +33,7 @@ Public Class OfficeProperties
         ReadProperties = False
 
         Try
-            Dim l_Item As Microsoft.WindowsAPICodePack.Shell.ShellFile = Microsoft.WindowsAPICodePack.Shell.ShellFile.FromFilePath(Filename)
+            Using l_Item As Microsoft.WindowsAPICodePack.Shell.ShellFile = Microsoft.WindowsAPICodePack.Shell.ShellFile.FromFilePath(Filename)
 
             Authors = l_Item.Properties.System.Author.Value
 
@@ -69,6 +69,7 @@ Public Class OfficeProperties
             End If
 
             ReadProperties = True
+            End Using
         Catch ex As Exception
             Return False
         End Try
@@ -77,9 +78,10 @@ Public Class OfficeProperties
         WriteFileProperties = False
 
         Dim l_PropertyWriter As Microsoft.WindowsAPICodePack.Shell.PropertySystem.ShellPropertyWriter = Nothing
+        Dim l_Item As Microsoft.WindowsAPICodePack.Shell.ShellFile = Nothing
 
         Try
-            Dim l_Item As Microsoft.WindowsAPICodePack.Shell.ShellFile = Microsoft.WindowsAPICodePack.Shell.ShellFile.FromFilePath(Filename)
+            l_Item = Microsoft.WindowsAPICodePack.Shell.ShellFile.FromFilePath(Filename)
 
             l_Item.Properties.System.Author.Value = Authors
 
@@ -127,6 +129,9 @@ Public Class OfficeProperties
         ' outside the Try, so it reaches the caller instead of turning into False.
         If l_PropertyWriter IsNot Nothing Then
             l_PropertyWriter.Close()
+        End If
+        If l_Item IsNot Nothing Then
+            l_Item.Dispose()
         End If
     End Function
 End Class

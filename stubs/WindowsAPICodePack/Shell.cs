@@ -1,5 +1,5 @@
 // Stand-in, written from the callers: ShellFile.FromFilePath(path).Properties.System.<Name>.Value (get/set),
-// Properties.GetPropertyWriter().WriteProperty(SystemProperties.System.<Name>, value) and Close().
+// Properties.GetPropertyWriter().WriteProperty(SystemProperties.System.<Name>, value) and Close(), and Dispose().
 // The properties live in the Office Open XML package of the file: core properties (docProps/core.xml)
 // and extended properties (docProps/app.xml). Other files have no such properties: reading gives
 // null, writing throws. A property an Office package has no place for (FileVersion) reads null and is not written.
@@ -12,7 +12,7 @@ using Microsoft.WindowsAPICodePack.Shell.PropertySystem;
 
 namespace Microsoft.WindowsAPICodePack.Shell
 {
-    public class ShellFile
+    public class ShellFile : IDisposable
     {
         private ShellFile(string path) { Path = path; Properties = new ShellProperties(this); }
         public string Path { get; }
@@ -23,6 +23,9 @@ namespace Microsoft.WindowsAPICodePack.Shell
             if (!File.Exists(path)) throw new FileNotFoundException("File not found.", path);
             return new ShellFile(System.IO.Path.GetFullPath(path));
         }
+
+        /// <summary>The stand-in holds no shell handle, so there is nothing to release.</summary>
+        public void Dispose() { }
     }
 
     public class ShellProperties
