@@ -26,7 +26,7 @@ Public Class RibbonNumContextMenu
             .AutoToolTip = True
             .Text = "Editieren"
             .ToolTipText = "Inhalt bearbeiten"
-            .ShortcutKeys = Keys.Control Or Keys.C
+            .ShortcutKeys = Keys.Control Or Keys.E
             AddHandler .Click, AddressOf Editor_Click
         End With
         Me.Items.Add(MI)
@@ -38,12 +38,13 @@ Public Class RibbonNumContextMenu
         If NumBox IsNot Nothing Then
             ' Modal; decimal places chosen in the dialog are written to NumBox at once, before it
             ' closes.
-            Dim NumControlEditor As New InputNumDialog(NumBox)
-            NumControlEditor.ShowDialog()
+            Using NumControlEditor As New InputNumDialog(NumBox)
+                NumControlEditor.ShowDialog()
+            End Using
         End If
     End Sub
     Private Sub Copyr_Click(sender As Object, e As EventArgs)
         ' Copies the box's Text rather than its numeric Value.
-        If NumBox IsNot Nothing Then Clipboard.SetText(NumBox.Text)
+        If NumBox IsNot Nothing AndAlso Not String.IsNullOrEmpty(NumBox.Text) Then Clipboard.SetText(NumBox.Text)
     End Sub
 End Class
