@@ -95,6 +95,8 @@ Public MustInherit Class RibbonTools
          NoSize20 = New List(Of RibbonItem)
          NoSize32 = New List(Of RibbonItem)
       End If
+      If NoSize20 Is Nothing Then NoSize20 = New List(Of RibbonItem)
+      If NoSize32 Is Nothing Then NoSize32 = New List(Of RibbonItem)
 
       Dim Iconset As IconSet = Nothing
       For Each Item As RibbonItem In ImageOfItem.Keys
