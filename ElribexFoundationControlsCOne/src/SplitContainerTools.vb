@@ -9,7 +9,7 @@ Public MustInherit Class SplitContainerTools
         CON.SuspendLayout()
         Dim panels As New List(Of C1SplitterPanel)
         For Each pnl As C1SplitterPanel In CON.Panels
-            If Not pnl.Visible OrElse Not pnl.Collapsed Then
+            If pnl.Visible AndAlso Not pnl.Collapsed Then
                 panels.Add(pnl)
             End If
         Next
