@@ -12,7 +12,10 @@ Public Class StartForm
 
         InitializeComponent()
 
-        Me.TopLevel = False
+        If ParentWindow IsNot Nothing Then
+            Me.TopLevel = False
+            Me.Parent = ParentWindow
+        End If
 
         Me.StartPosition = FormStartPosition.CenterParent
         Me.Show()
@@ -50,6 +53,9 @@ Public Class StartForm
         Me.Size = New System.Drawing.Size(455, 285)
         ' Not in the Taskbar
         Me.ShowInTaskbar = False
+        If CenterParent Then
+            Me.StartPosition = FormStartPosition.CenterParent
+        End If
 
 
         'Bild festlegen.
