@@ -287,6 +287,7 @@ Public Class StartUpCCPrograms
 
             ' The header is only replaced when ShowHeader is True; otherwise the previous Header
             ' instance stays in use.
+            Header.Dispose()
             Header = New HtmlLabel
             Header.LinkType = IntroControlLinkType.None
             Header.Text = h & Application.ProductName & " Startseite</p>"
@@ -295,6 +296,9 @@ Public Class StartUpCCPrograms
 
         ' Cleared first so that repeated calls from the property setters do not stack duplicate
         ' entries.
+        For Each OldLabel As HtmlLabel In StandardLabels.Values
+            OldLabel.Dispose()
+        Next
         StandardLabels.Clear()
         If _ShowPyramideLink Then
 
@@ -608,7 +612,7 @@ Public Class StartUpCCPrograms
         Dim Top As Integer = 0
         Me.panHeader.Controls.Add(Header)
         With Header
-            .Top = 0 : .Left = 0 : .Visible = True
+            .Top = 0 : .Left = 0 : .Visible = _ShowHeader
         End With
         ' Standard labels start 40 px down, which leaves room for the three 32 px high buttons
         ' placed at the top of panStandard. With all four link groups enabled, the labels end at
@@ -764,7 +768,7 @@ Public Class StartUpCCPrograms
     ''' form, stored as the application theme and announced through NewTheme.
     ''' </summary>
     Private Sub cmdSelectTheme_Click(sender As Object, e As EventArgs) Handles cmdSelectTheme.Click
-        Dim Dlg As New DesignEdit(C1ThemeController.ApplicationTheme)
+        Using Dlg As New DesignEdit(C1ThemeController.ApplicationTheme)
 
         If Windows.Forms.DialogResult.OK = Dlg.ShowDialog Then
 
@@ -774,6 +778,7 @@ Public Class StartUpCCPrograms
             C1ThemeController.ApplicationTheme = CType(Dlg.SelectedItem, C1.Win.C1Themes.ThemeItem).Name
             RaiseEvent NewTheme(CType(Dlg.SelectedItem, C1.Win.C1Themes.ThemeItem).Name)
         End If
+        End Using
 
     End Sub
 
@@ -784,8 +789,9 @@ Public Class StartUpCCPrograms
     End Sub
 
     Private Sub cmdAppInfo_Click(sender As Object, e As EventArgs) Handles cmdApplicationInfo.Click
-        Dim f As New AppInfo(True)
-        f.ShowDialog()
+        Using f As New AppInfo(True)
+            f.ShowDialog()
+        End Using
 
     End Sub
 End Class
