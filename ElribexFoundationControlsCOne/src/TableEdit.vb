@@ -239,6 +239,7 @@ Public Class TableEdit
             .Add(panOutput, cmdOutput)
             .Add(panLayout, cmdLayout)
         End With
+        ActivePanel = panSorting
 
         With inpnumTest
             .Maximum = 500D
@@ -301,9 +302,9 @@ Public Class TableEdit
     Private Sub RefreshCTag()
         If _Item IsNot Nothing Then
             If _Item.Tag IsNot Nothing Then
-                ' Only an empty tag or a TableTag is replaced, so a tag set by other code is
-                ' kept.
-                If TypeOf _Item.Tag Is TableTag Then
+                ' Only an empty tag is replaced. A ChartTag is cTag itself and is already up to
+                ' date, and any other tag, a TableTag too, is kept.
+                If TypeOf _Item.Tag Is TableTag AndAlso HaveChartTag Then
                     _Item.Tag = cTag
                 Else
                     'FG Inside other Box?
