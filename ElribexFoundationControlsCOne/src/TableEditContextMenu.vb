@@ -386,9 +386,9 @@ Public Class TableEditContextMenu
     Private Sub ShowColumns(sender As Object, e As EventArgs)
         Dim SourceGrid As C1FlexGrid = Me.GetRelevantFlexGrid(sender)
         With SourceGrid
-            ' Walks from the cursor column to the selection end column. For a single selected
-            ' cell, only that column is affected.
-            For i = .Col To .ColSel
+            ' Walks every column between the cursor column and the selection end column, in either
+            ' order. For a single selected cell, only that column is affected.
+            For i = Math.Min(.Col, .ColSel) To Math.Max(.Col, .ColSel)
                 .Cols.Item(i).Visible = True
             Next
         End With
@@ -406,7 +406,7 @@ Public Class TableEditContextMenu
     Private Sub ShowRows(sender As Object, e As EventArgs)
         Dim SourceGrid As C1FlexGrid = Me.GetRelevantFlexGrid(sender)
         With SourceGrid
-            For i = .Row To .RowSel
+            For i = Math.Min(.Row, .RowSel) To Math.Max(.Row, .RowSel)
                 .Rows.Item(i).Visible = True
             Next
 
@@ -443,11 +443,10 @@ Public Class TableEditContextMenu
         Dim SourceGrid As C1FlexGrid = Me.GetRelevantFlexGrid(sender)
         Dim OldMode As ClipboardCopyModeEnum = SourceGrid.ClipboardCopyMode
         SourceGrid.BeginUpdate()
-        SourceGrid.ClipboardCopyMode = OldMode
-        ' The mode set here stays on the grid after the handler returns, so later copies from the
-        ' grid use it as well.
+        ' The mode set here is used for this copy only; the previous mode is put back afterwards.
         SourceGrid.ClipboardCopyMode = ClipboardCopyModeEnum.DataAndAllHeaders
         SourceGrid.Copy
+        SourceGrid.ClipboardCopyMode = OldMode
         SourceGrid.EndUpdate()
     End Sub
 
@@ -477,14 +476,14 @@ Public Class TableEditContextMenu
         Dim SourceGrid As C1FlexGrid = Me.GetRelevantFlexGrid(sender)
         ' AsDisplayed exports the cells as the grid shows them.
         Dim ExportFlags As FileFlags = FileFlags.AsDisplayed
-        Dim saveFileDialog1 As New SaveFileDialog()
+        Using saveFileDialog1 As New SaveFileDialog()
         With saveFileDialog1
             Dim Pfad as string = ""
             ' The dialog opens on the user's desktop folder.
             Pfad = GetFolderPath(SpecialFolder.Desktop)
             .InitialDirectory = Pfad
             .Title = "Export der Tabelle"
-            .Filter = "MS EXCEL Datei (*.xlm)|*.xlm"
+            .Filter = "MS EXCEL Datei (*.xls)|*.xls"
             
             Select Case .ShowDialog()
                 Case DialogResult.Cancel
@@ -507,16 +506,17 @@ Public Class TableEditContextMenu
                     End If
             End Select
         End With
+        End Using
     End Sub
 
     Private Sub CopySelectedRangeToClipboard(sender As Object, e As EventArgs)
         Dim SourceGrid As C1FlexGrid = Me.GetRelevantFlexGrid(sender)
         Dim OldMode As ClipboardCopyModeEnum = SourceGrid.ClipboardCopyMode
         SourceGrid.BeginUpdate()
-        SourceGrid.ClipboardCopyMode = OldMode
-        ' The mode set here stays on the grid after the handler returns.
+        ' The mode set here is used for this copy only; the previous mode is put back afterwards.
         SourceGrid.ClipboardCopyMode = ClipboardCopyModeEnum.DataOnly 
         SourceGrid.Copy
+        SourceGrid.ClipboardCopyMode = OldMode
         SourceGrid.EndUpdate()
     End Sub
 
@@ -543,14 +543,14 @@ Public Class TableEditContextMenu
         SourceGrid.Col = col
         SourceGrid.RowSel = RowSel
         SourceGrid.ColSel = ColSel
-        ' Only this copy command puts the previous clipboard mode back.
+        ' The previous clipboard mode is put back, as in the other copy commands.
         SourceGrid.ClipboardCopyMode = OldMode
         SourceGrid.EndUpdate()
     End Sub
     Private Sub HideColumns(sender As Object, e As EventArgs)
         Dim SourceGrid As C1FlexGrid = Me.GetRelevantFlexGrid(sender)
         With SourceGrid
-            For i = .Col To .ColSel
+            For i = Math.Min(.Col, .ColSel) To Math.Max(.Col, .ColSel)
                 .Cols.Item(i).Visible = False
             Next
         End With
@@ -558,7 +558,7 @@ Public Class TableEditContextMenu
     Private Sub HideRows(sender As Object, e As EventArgs)
         Dim SourceGrid As C1FlexGrid = Me.GetRelevantFlexGrid(sender)
         With SourceGrid
-            For i = .Row To .RowSel
+            For i = Math.Min(.Row, .RowSel) To Math.Max(.Row, .RowSel)
                 .Rows.Item(i).Visible = False
             Next
         End With
@@ -566,8 +566,8 @@ Public Class TableEditContextMenu
 
     ''' <summary>
     ''' Finds the grid a menu item acts on. The item's Tag is checked first, then the SourceControl
-    ''' of the ContextMenuStrip that owns the item. Items inside a submenu drop-down are owned by
-    ''' that drop-down, not by a ContextMenuStrip, so they depend on the Tag. When neither gives a
+    ''' of the ContextMenuStrip that owns the item. For items inside a submenu drop-down, the
+    ''' owning items are followed up to that ContextMenuStrip. When neither gives a
     ''' C1FlexGrid, an exception is thrown, so every handler below either gets a grid or never runs
     ''' its body.
     ''' </summary>
@@ -582,7 +582,11 @@ Public Class TableEditContextMenu
                 Return tablebyname
             End If
 
-            Dim StripParent As ContextMenuStrip = TryCast(Item.Owner, ContextMenuStrip)
+            Dim OwnerStrip As ToolStrip = Item.Owner
+            Do While TypeOf OwnerStrip Is ToolStripDropDown AndAlso Not TypeOf OwnerStrip Is ContextMenuStrip AndAlso DirectCast(OwnerStrip, ToolStripDropDown).OwnerItem IsNot Nothing
+                OwnerStrip = DirectCast(OwnerStrip, ToolStripDropDown).OwnerItem.Owner
+            Loop
+            Dim StripParent As ContextMenuStrip = TryCast(OwnerStrip, ContextMenuStrip)
             If StripParent IsNot Nothing Then
                 tablebyname = TryCast(StripParent.SourceControl, C1FlexGrid)
                 If tablebyname IsNot Nothing Then
@@ -601,9 +605,10 @@ Public Class TableEditContextMenu
         Dim SourceGrid As C1FlexGrid = GetRelevantFlexGrid(sender)
         Dim NewFont As Font
 
-        ' One point smaller per click. At a size of 1, the Font constructor throws, because a size
+        ' One point smaller per click. At a size of 1 or less, the font is left as it is, because a size
         ' must be greater than zero. Only the family and size are carried over; the two-argument
         ' constructor gives a regular style.
+        If SourceGrid.Font.Size <= 1 Then Return
         NewFont = New Font(SourceGrid.Font.FontFamily, SourceGrid.Font.Size - 1)
         ' Painting is suspended while the grid re-lays out its cells for the new font.
         SourceGrid.BeginUpdate()
@@ -648,8 +653,8 @@ Public Class TableEditContextMenu
     Private Sub AutoSizeSelectedCols(sender As Object, e As EventArgs)
         Dim SourceGrid As C1FlexGrid = Me.GetRelevantFlexGrid(sender)
         With SourceGrid
-            ' Each column from the cursor column to ColSel is sized on its own.
-            For i = .Col To .ColSel
+            ' Each column between the cursor column and ColSel, in either order, is sized on its own.
+            For i = Math.Min(.Col, .ColSel) To Math.Max(.Col, .ColSel)
                 FlexGridTools.AutoSizeSpecificCol(SourceGrid, i)
             Next
         End With
@@ -659,8 +664,8 @@ Public Class TableEditContextMenu
         Dim SourceGrid As C1FlexGrid = Me.GetRelevantFlexGrid(sender)
 
         With SourceGrid
-            ' Each row from the cursor row to RowSel is sized on its own.
-            For i = .Row To .RowSel
+            ' Each row between the cursor row and RowSel, in either order, is sized on its own.
+            For i = Math.Min(.Row, .RowSel) To Math.Max(.Row, .RowSel)
                 FlexGridTools.AutoSizeSpecificRow(SourceGrid, i)
             Next
         End With
