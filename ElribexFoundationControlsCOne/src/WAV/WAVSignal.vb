@@ -208,11 +208,9 @@ Namespace WAV
                     Next
                 Else
                     For i = 0 To OrigSamples.Length - 1
-                        If i Mod 2 = 0 Then
-                            ZeitWert = i * StepWidth
-                            zeiten.Add(OrigSamples(i))
-                            druecke.Add(ZeitWert)
-                        End If
+                        ZeitWert = i * StepWidth
+                        zeiten.Add(OrigSamples(i))
+                        druecke.Add(ZeitWert)
                     Next
 
                 End If
