@@ -122,7 +122,7 @@ Partial Public Class WavSignalViewer
                     .Increment = (.Maximum - .Minimum) / 100
                 End With
                 With Me.inpnumDuration
-                    .Increment = (.Maximum - .Minimum) / 100
+                    .Increment = (Me.WAV.OrigDuration - .Minimum) / 100
                 End With
                 With Me.inpnumTMax
                     .Increment = (.Maximum - .Minimum) / 100
@@ -260,7 +260,7 @@ Partial Public Class WavSignalViewer
         Dim grid As String = "TT"
 
         If Not ThereIsData Then
-            With Me.chtCH
+            With Me.chtRMS
                 .ChartGroups.Group0.ChartData.SeriesList.Clear()
                 .ChartGroups.Group1.ChartData.SeriesList.Clear()
             End With
@@ -404,13 +404,15 @@ Partial Public Class WavSignalViewer
                         For idx As Integer = 0 To sgn.ThirdOctaves.Count - 1
                             Dim v As Double = sgn.ThirdOctaves(idx)
                             ' Same reference as the fast curve: 400 · 10^-12 equals (2e-5 Pa)².
-                            ' Unlike the fast curve, there is no check for v ≤ 0 here.
-                            v = 10 * Math.Log10(v / 400 / 10 ^ -12)
-                            ' The x value is the position in ThirdOctaves. The axis shows only
-                            ' positions 10 to 40 and labels them through GetTerzInfo, so a list
-                            ' position must equal the band number GetTerzInfo expects.
-                            Dim p As New PointF(idx, CType(v, Single))
-                            lst.Add(p)
+                            ' As in the fast curve, bands with v ≤ 0 have no level and are dropped.
+                            If v > 0 Then
+                                v = 10 * Math.Log10(v / 400 / 10 ^ -12)
+                                ' The x value is the position in ThirdOctaves. The axis shows only
+                                ' positions 10 to 40 and labels them through GetTerzInfo, so a list
+                                ' position must equal the band number GetTerzInfo expects.
+                                Dim p As New PointF(idx, CType(v, Single))
+                                lst.Add(p)
+                            End If
                         Next
                         cds.PointData.CopyDataIn(lst.ToArray)
                         ' Every channel is labelled Z here, whatever sgn.Weighting is.
@@ -494,8 +496,10 @@ Partial Public Class WavSignalViewer
                         End If
                         ' 10 % headroom, rounded to whole units. Example: y = 3.7 gives
                         ' round(0.407, 1)·10 = 4.0. The empty-signal fallback y = 1 gives 1.0.
-                        ' Peaks below about 0.045 round to 0, and the axis range becomes 0 to 0.
+                        ' Peaks below about 0.45 would round to 0, so they keep the unrounded 10 %
+                        ' headroom instead; a silent signal falls back to 1.0.
                         Dim yy As Double = Math.Round(y * 1.1 / 10, 1) * 10
+                        If yy <= 0 Then yy = If(y > 0, y * 1.1, 1.0)
                         .y1Min = -yy
                         .y1Max = +yy
                     Case Configuration.Manual
