@@ -50,7 +50,10 @@ Public Class WavViewer
     End Sub
 
     Private Shadows Sub InitializeControl()
-        Me.Icon = Icon.FromHandle(New Bitmap(Iconing.GetImageAsPNG(Elribex.Resources.ShoMo.Ribbon.ControlImages.WaveEditor, New IconingSettings(24), "", Nothing, False)).GetHicon)
+        Using bmpIcon As New Bitmap(Iconing.GetImageAsPNG(Elribex.Resources.ShoMo.Ribbon.ControlImages.WaveEditor, New IconingSettings(24), "", Nothing, False))
+            Dim hIcon As IntPtr = bmpIcon.GetHicon
+            Me.Icon = CType(Icon.FromHandle(hIcon).Clone, Icon)
+        End Using
         SigSet = New SignalSetting
         Me.conMain.Dock = DockStyle.Fill
         Me.panSignal.Dock = C1.Win.C1SplitContainer.PanelDockStyle.Fill
@@ -230,11 +233,14 @@ Public Class WavViewer
     End Sub
 
     Private Sub ribburRemoveSignal_Click(sender As Object, e As EventArgs) Handles ribbutRemoveSignal.Click
-        If Not InternalCall Then
+        If Not InternalCall AndAlso Signals.ContainsKey(Current) Then
             With Signals(Current)
                 .Panel.Controls.Remove(.Viewer)
+                .Viewer.Dispose()
                 .Viewer = Nothing
                 Me.conSignals.Panels.Remove(.Panel)
+                RemoveHandler .Panel.HeaderClick, AddressOf pan_HeaderClick
+                .Panel.Dispose()
                 .Panel = Nothing
             End With
             ' The entry is removed before the search so the search cannot pick the removed track.
@@ -296,7 +302,7 @@ Public Class WavViewer
     End Sub
 
     Private Sub ribbutHideSelected_Click(sender As Object, e As EventArgs) Handles ribbutHideSelected.Click
-        If Not InternalCall Then
+        If Not InternalCall AndAlso Signals.ContainsKey(Current) Then
             ' The hidden track is then skipped by the search because its panel is no longer
             ' visible.
             Signals(Current).Panel.Visible = False
@@ -340,7 +346,7 @@ Public Class WavViewer
             ' The Quataza samples are shifted so that their highest sample lands on index Offset, at
             ' the middle of the second.
             For i As Integer = 0 To quatazaSignal.Length - 1
-                If dt * (i + Offset) < 1.0 Then
+                If i + Offset - OffsetMax >= 0 AndAlso i + Offset - OffsetMax <= SigSet.Rate Then
                     Signal(i + Offset - OffsetMax) = quatazaSignal(i)
                 End If
             Next
