@@ -87,9 +87,6 @@ Public Class XMLLoggerViewer
         ' Add any initialization after the InitializeComponent() call.
         _Logger = Logger
         _Schemaset = SchemaSet
-        If _Logger Is Nothing AndAlso _Schemaset Is Nothing Then
-            Me.Close()
-        End If
         SetToolTipps()
         Me.AddContextMenuToControl(Me.Controls)
     End Sub
@@ -278,9 +275,8 @@ Public Class XMLLoggerViewer
 
                         Dim objRow As Row = .Rows.Add()
                         objRow(ColSchema.Nr) = Counter
-                        ' Every schema must declare a prefix for its own target namespace, or this
-                        ' dictionary lookup throws.
-                        objRow(ColSchema.Prefix) = NamespaceHash(Depends)
+                        ' "?" marks a schema that declares no prefix for its own target namespace.
+                        objRow(ColSchema.Prefix) = If(Depends IsNot Nothing AndAlso NamespaceHash.ContainsKey(Depends), NamespaceHash(Depends), "?")
                         objRow(ColSchema.Namespace) = Depends
                         objRow(ColSchema.SourceFile) = Filename
                         objRow(ColSchema.Dependencies) = Prefixes
@@ -299,7 +295,7 @@ Public Class XMLLoggerViewer
                         Counter += 1
                         Dim s As String = _Schemaset.GlobalElements.Names.Cast(Of Object)().ElementAtOrDefault(i).ToString
                         Dim pos As Integer = InStrRev(s, ":")
-                        Dim prefix As String = Strings.Left(s, pos - 1)
+                        Dim prefix As String = Strings.Left(s, Math.Max(pos - 1, 0))
                         Dim name As String = Mid(s, pos + 1)
                         Dim Präfix As String = "?"
                         ' "?" marks a namespace that no schema in the set declares a prefix for.
@@ -333,7 +329,7 @@ Public Class XMLLoggerViewer
                         ' Values enumerating in the same order.
                         Dim sv As String = _Schemaset.GlobalTypes.Values.Cast(Of Object)().ElementAtOrDefault(i).ToString
                         Dim pos As Integer = InStrRev(s, ":")
-                        Dim prefix As String = Strings.Left(s, pos - 1)
+                        Dim prefix As String = Strings.Left(s, Math.Max(pos - 1, 0))
                         Dim name As String = Mid(s, pos + 1)
                         Dim Präfix As String = "?"
                         Dim Typ As String = "?"
@@ -458,6 +454,8 @@ Public Class XMLLoggerViewer
     ''' overrides the tab chosen in Load.
     ''' </summary>
     Private Sub XMLLoggerViewerShown(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Shown
+        ' Mono raises Shown also for a viewer that closed itself in Load.
+        If IsDisposed Then Exit Sub
         ribtogSchemaShowSchemas.Pressed = True
         C1Ribbon1.SelectedTab = ribtabMessageTable
         RefreshControls()
@@ -499,6 +497,10 @@ Public Class XMLLoggerViewer
     End Sub
 
     Private Sub XMLLoggerViewer_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        If _Logger Is Nothing AndAlso _Schemaset Is Nothing Then
+            Me.Close()
+            Return
+        End If
         C1Ribbon1.SelectedTab = TheActiveTab
     End Sub
     Private Sub grdSchema_RowColChange(sender As Object, e As EventArgs) Handles grdSchema.RowColChange
