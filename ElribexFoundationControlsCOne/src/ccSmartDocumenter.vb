@@ -96,7 +96,7 @@ Public Class ccSmartDocumenter
         Dim Message As String = ""
         With Taskdialog
             .WindowTitle = "Elribex - Smart Documenter"
-            .MainInstruction = "Aufgaben" & vbCrLf & vbCrLf & "Fenster: '" & TheForm.Text & "'"
+            .MainInstruction = "Aufgaben" & vbCrLf & vbCrLf & "Fenster: '" & If(TheForm IsNot Nothing, TheForm.Text, "") & "'"
             Message = "Die Dokumentationen, die der Documenter erzeugt, dienen insbesondere bei der Erstellung von Hilfe-Dateien zu dem aufrufenden Fenster/Dialog." & vbCrLf & vbCrLf
             Message += "Die Dokumentationen werden entweder in der Zwischenablage abgelegt oder als Datei auf den Desktop des Benutzers gespeichert." & vbCrLf & vbCrLf
             Message += "Dieses Fenster öffnet beim Drücken von {F10} bei allen Programmfenstern, die den Elribex-Smart-Documenter benutzen. Durch Drücken von {ALT}{F11} wird in der Titelleiste des Fensters der interne Name des Elements unter dem Mauszeiger angezeigt. Diese Anzeige kann zur Erstellung der Programmhilfe oder bei Rückmeldungen durch den Benutzer verwendet werden."
@@ -241,7 +241,7 @@ Public Class ccSmartDocumenter
         End If
 
         If DoHelpFiles = True Then
-            S = "Private Sub Private Sub SetRTFHelpFiles()" + vbCrLf
+            S = "Private Sub SetRTFHelpFiles()" + vbCrLf
         Else
             S = "Private Sub SetToolTippsFromSmartDocumenter()" + vbCrLf
         End If
@@ -373,7 +373,7 @@ Public Class ccSmartDocumenter
 
         If Name <> "" Then
             If DoHelpFiles Then
-                If MyRTFFiles.ContainsKey(Name) Then
+                If MyRTFFiles IsNot Nothing AndAlso MyRTFFiles.ContainsKey(Name) Then
                     TipText = MyRTFFiles(Name)
                 Else
                     TipText = "HelpOn" + Name
@@ -384,13 +384,21 @@ Public Class ccSmartDocumenter
                 ' With OnlyEmptyTips, only controls without any tip text get a line. Without it,
                 ' every control does.
                 If OnlyEmptyTips AndAlso TipText = "" Then
-                    s += "SetToolTip(" + Name + ", " + Chr(34) + TipText + Chr(34) + ")" + vbCrLf
+                    s += "SetToolTip(" + Name + ", " + ToVBStringLiteral(TipText) + ")" + vbCrLf
                 ElseIf Not OnlyEmptyTips Then
-                    s += "SetToolTip(" + Name + ", " + Chr(34) + TipText + Chr(34) + ")" + vbCrLf
+                    s += "SetToolTip(" + Name + ", " + ToVBStringLiteral(TipText) + ")" + vbCrLf
                 End If
             End If
         End If
         Return s
+    End Function
+
+    Private Function ToVBStringLiteral(Text As String) As String
+        Dim T As String = Text.Replace(Chr(34), Chr(34) & Chr(34))
+        T = T.Replace(vbCrLf, Chr(34) & " + vbCrLf + " & Chr(34))
+        T = T.Replace(vbCr, Chr(34) & " + vbCr + " & Chr(34))
+        T = T.Replace(vbLf, Chr(34) & " + vbLf + " & Chr(34))
+        Return Chr(34) & T & Chr(34)
     End Function
 
     ''' <summary>
@@ -541,9 +549,8 @@ Public Class ccImageManager
             If _ImagesRibbonItems Is Nothing Then
                 _ImagesRibbonItems = New Dictionary(Of C1.Win.Ribbon.RibbonItem, Guid)
             End If
-            ' Add throws when the item already has an image registered. In that case the bitmaps
-            ' below are not assigned.
-            _ImagesRibbonItems.Add(RibbonItem, Guid)
+            ' An image already registered for the item is replaced.
+            _ImagesRibbonItems(RibbonItem) = Guid
             ' Small and large bitmaps are rendered from one definition at SmallImageSize and
             ' LargeImageSize (16x16 and 32x32 by default) with ColorTheme. Images already assigned
             ' are not re-rendered when these properties change later.
@@ -581,8 +588,8 @@ Public Class ccImageManager
                 If _ImagesInputComponents Is Nothing Then
                     _ImagesInputComponents = New Dictionary(Of C1.Win.C1InputPanel.InputComponent, Guid)
                 End If
-                ' Add throws when the component already has an image registered.
-                _ImagesInputComponents.Add(InputComponent, Guid)
+                ' An image already registered for the component is replaced.
+                _ImagesInputComponents(InputComponent) = Guid
                 B.Image = Bitmaps.BitmapDefinition.DefinitionToBMP(_ImageDefinitionOfGUID(Guid), SmallImageSize, ColorTheme)
             End If
         End If
