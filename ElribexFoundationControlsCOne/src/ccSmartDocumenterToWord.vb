@@ -151,20 +151,23 @@ Public Class ccSmartDocumenterToWord
 		t(0, 1).Width = Word.CMToWordUnits * 5
 		t(0, 2).Width = Word.BodyWidth - t(0, 0).Width - t(0, 1).Width
 
-		Dim Pic As New RtfPicture(ImageOfControl(Item))
-		Pic.ProportionalScale = False
-		' Only the width is set, to fill the 5 cm column.
-		Pic.Width = t(0, 1).Width
+		Dim Bmp As Image = ImageOfControl(Item)
+		If Bmp IsNot Nothing Then
+			Dim Pic As New RtfPicture(Bmp)
+			Pic.ProportionalScale = False
+			' Only the width is set, to fill the 5 cm column.
+			Pic.Width = t(0, 1).Width
+			t(0, 1).Content.Add(Pic)
+		End If
 
 		t(0, 0).Content.Add(p)
-		t(0, 1).Content.Add(Pic)
 
 		p = New RtfParagraph
 
 		Dim r As New RtfString(ToolTipOfControl(Item))
 		p.Add(r)
 
-		Dim ColText As String() = Tooltipmanager.GetToolTipOfFlexGrid(Item)
+		Dim ColText As String() = If(Tooltipmanager IsNot Nothing, Tooltipmanager.GetToolTipOfFlexGrid(Item), Nothing)
 		If ColText IsNot Nothing Then
 			' Column texts are appended to the tooltip paragraph in index order starting at
 			' "Spalte 0"; a Nothing result adds no column lines.
@@ -190,12 +193,15 @@ Public Class ccSmartDocumenterToWord
 		p.Add(s)
 		AddControlName(p, Item)
 
-		Dim Pic As New RtfPicture(ImageOfControl(Item))
-		Pic.ProportionalScale = False
-		Pic.Width = t(0, 1).Width
+		Dim Bmp As Image = ImageOfControl(Item)
+		If Bmp IsNot Nothing Then
+			Dim Pic As New RtfPicture(Bmp)
+			Pic.ProportionalScale = False
+			Pic.Width = t(0, 1).Width
+			t(0, 1).Content.Add(Pic)
+		End If
 
 		t(0, 0).Content.Add(p)
-		t(0, 1).Content.Add(Pic)
 		t(0, 2).Content.Add(New RtfString(ToolTipOfControl(Item)))
 		Word.DOCX.Add(t)
 	End Sub
@@ -288,8 +294,10 @@ Public Class ccSmartDocumenterToWord
 	Private Function ImageOfInputComponent(Item As InputComponent) As Bitmap
 		Dim bmp2 As Bitmap = ImageOfControl(Item.InputPanel)
 		Dim bmp As Bitmap = New Bitmap(Item.Bounds.Width, Item.Bounds.Height)
-		Dim g As Graphics = Graphics.FromImage(bmp)
-		g.DrawImage(bmp2, 0, 0, Item.Bounds, GraphicsUnit.Pixel)
+		Using g As Graphics = Graphics.FromImage(bmp)
+			g.DrawImage(bmp2, 0, 0, Item.Bounds, GraphicsUnit.Pixel)
+		End Using
+		bmp2.Dispose()
 		Return bmp
 	End Function
 
