@@ -213,7 +213,7 @@ Public Class ccStatusbarManager
         With CType(RightPaneSlider, RibbonItem)
             .Name = "RightTrackBar"
         End With
-        STB.RightPaneItems.Add(RightPaneButtonR)
+        STB.RightPaneItems.Add(RightPaneSlider)
 
         With _Panel
             .Controls.Add(STB)
