@@ -297,13 +297,13 @@ Public Class ccTooltipManager
     Dim Text As String = Header & Line
 
     Text = Text & "Titel der Form/ des Dialogs: " & Baseform.Text & vbNewLine
-    Text = Text & "Name der FBaseform.Name" & vbTab & mainTooltip & vbNewLine
+    Text = Text & "Name der Form: " & Baseform.Name & vbTab & mainTooltip & vbNewLine
 
     Text = Text & "Windows Forms Controls" & vbNewLine
     If Not _ToolTipControls Is Nothing Then
       If _ToolTipControls.Count > 0 Then
         For Each CO As Control In _ToolTipControls.Keys
-          Text = Text & CO.Name & vbTab & CO.Text & vbTab & _ToolTipControls(CO).ToString & vbNewLine
+          Text = Text & CO.Name & vbTab & CO.Text & vbTab & _ToolTipControls(CO).GetToolTip(CO) & vbNewLine
         Next
       End If
     End If
@@ -332,7 +332,7 @@ Public Class ccTooltipManager
           If Not TCC.Contains(CC.InputPanel) Then
             For Each Comp1 As C1.Win.C1InputPanel.InputComponent In CC.InputPanel.Items
               If _ToolTipInputComponents.Keys.Contains(Comp1) Then
-                Text = Text & Comp1.Name & vbTab & Comp1.Text & vbTab & _ToolTipInputComponents(Comp1).ToString & vbNewLine
+                Text = Text & Comp1.Name & vbTab & Comp1.Text & vbTab & GetText(_ToolTipInputComponents(Comp1)) & vbNewLine
               Else
                 Text = Text & Comp1.Name & vbTab & Comp1.Text & vbNewLine
               End If
@@ -347,7 +347,7 @@ Public Class ccTooltipManager
     If Not _ToolTipRibbonTabs Is Nothing Then
       If _ToolTipRibbonTabs.Count > 0 Then
         For Each RT As C1.Win.Ribbon.RibbonTab In _ToolTipRibbonTabs.Keys
-          Text = Text & RT.Name & vbTab & RT.Text & vbTab & _ToolTipRibbonTabs(RT).ToString & vbNewLine
+          Text = Text & RT.Name & vbTab & RT.Text & vbTab & GetText(_ToolTipRibbonTabs(RT)) & vbNewLine
         Next
       End If
     End If
@@ -357,7 +357,7 @@ Public Class ccTooltipManager
     If Not _ToolTipRibbonGroups Is Nothing Then
       If _ToolTipRibbonGroups.Count > 0 Then
         For Each RG As C1.Win.Ribbon.RibbonGroup In _ToolTipRibbonGroups.Keys
-          Text = Text & RG.Name & vbTab & RG.Text & vbTab & _ToolTipRibbonGroups(RG).ToString & vbNewLine
+          Text = Text & RG.Name & vbTab & RG.Text & vbTab & GetText(_ToolTipRibbonGroups(RG)) & vbNewLine
         Next
       End If
     End If
@@ -367,7 +367,7 @@ Public Class ccTooltipManager
     If Not _ToolTipRibbonItems Is Nothing Then
       If _ToolTipRibbonItems.Count > 0 Then
         For Each RI As C1.Win.Ribbon.RibbonItem In _ToolTipRibbonItems.Keys
-          Text = Text & RI.Name & vbTab & RI.Description & vbTab & _ToolTipRibbonItems(RI).ToString & vbNewLine
+          Text = Text & RI.Name & vbTab & RI.Description & vbTab & GetText(_ToolTipRibbonItems(RI)) & vbNewLine
         Next
       End If
     End If
@@ -440,7 +440,7 @@ Public Class ccTooltipManager
         End If
       Next
     End If
-    If _IncludeControlNameInTipps Then Ret = PropertyName & ": " & Ret
+    If _IncludeControlNameInTipps AndAlso Not Found Then Ret = PropertyName & ": " & Ret
     Return Ret
   End Function
 
@@ -521,16 +521,15 @@ Public Class ccTooltipManager
           If _ToolTipRibbonGroups.Keys.Contains(RibbonGroup) Then
             R = GetText(_ToolTipRibbonGroups(RibbonGroup))
             If Launcher Then
-              R = GetText(_ToolTipRibbonGroupsLauncher(RibbonGroup))
+              R = ""
+              If _ToolTipRibbonGroupsLauncher.ContainsKey(RibbonGroup) Then R = GetText(_ToolTipRibbonGroupsLauncher(RibbonGroup))
             End If
           End If
         End If
       Case TooltipSource.Control
-        R = RibbonGroup.LauncherToolTip
-        If _ToolTipRibbonGroupsLauncher IsNot Nothing Then
-          If _ToolTipRibbonGroupsLauncher.Keys.Contains(RibbonGroup) Then
-            R = GetText(_ToolTipRibbonGroupsLauncher(RibbonGroup))
-          End If
+        R = RibbonGroup.GroupToolTip
+        If Launcher Then
+          R = RibbonGroup.LauncherToolTip
         End If
     End Select
     If _IncludeControlNameInTipps Then R = RibbonGroup.Name & ": " & R
