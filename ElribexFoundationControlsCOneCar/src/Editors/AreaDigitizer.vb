@@ -320,7 +320,7 @@ Partial Public Class AreaDigitizer
     ''' <remarks></remarks>
     Private Sub RefreshStatus()
         ' Editing buttons are active only for lines and areas. Deleting a corner is offered only
-        ' while more than three points remain, the same limit ribbutPointDelete_Click checks.
+        ' while more than three points remain, the limit ribbutPointDelete_Click checks for areas.
         Select Case Mode
             Case DigitizerMode.Line, DigitizerMode.Area
                 ribtogNewArea.Enabled = Not NewAreaMode
@@ -1247,15 +1247,17 @@ Partial Public Class AreaDigitizer
     End Sub
 
     Private Sub gmapMAP_OnMarkerClick(ByVal item As GMap.NET.WindowsForms.GMapMarker, ByVal e As System.Windows.Forms.MouseEventArgs) Handles gmapMAP.OnMarkerClick
+        ' Only a right click on a corner marker offers deletion.
+        If e.Button <> Windows.Forms.MouseButtons.Right OrElse Not Edges.ContainsKey(item) Then Exit Sub
         Select Case Mode
-            ' Point and Vector always keep their position point, so a click only shows a notice.
-            Case DigitizerMode.Point, DigitizerMode.Vector
+            ' Point, Vector and sector modes always keep their points, so a click only shows a notice.
+            Case DigitizerMode.Point, DigitizerMode.Vector, DigitizerMode.SectorAroundDirection
                 MSGBox("Der Punkt kann nicht gelöscht werden.", MsgBoxStyle.Exclamation, "Hinweis", "", "")
                 Exit Sub
         End Select
 
         ' Lines keep at least two points after deletion, and the other modes keep at least three.
-        ' Point and Vector never reach this line.
+        ' Point, Vector and sector modes never reach this line.
         If (Mode = DigitizerMode.Line AndAlso CurrentArea.Points.Count > 2) OrElse (Mode <> DigitizerMode.Line) AndAlso CurrentArea.Points.Count > 3 Then
             ' DefaultButton2 makes "No" the default, so pressing Return does not delete the point.
             If MsgBoxResult.Yes = MSGBox("Möchten Sie den Punkt wirklich löschen?", CType(MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, MsgBoxStyle), "Sicherheitsabfrage", "", "") Then
@@ -1272,7 +1274,7 @@ Partial Public Class AreaDigitizer
 #Region "Fläche bearbeiten"
 #Region "Bereich 'Fläche'"
     Private Sub ribtogNewArea_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ribtogNewArea.PressedChanged
-        NewAreaMode = True
+        NewAreaMode = ribtogNewArea.Pressed
     End Sub
 
     Private Sub ribbutAreaDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ribbutAreaDelete.Click
@@ -1286,7 +1288,7 @@ Partial Public Class AreaDigitizer
     ''' corners share the same position, the earlier one is removed, whatever marker was clicked.
     ''' </summary>
     Private Sub ribbutPointDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ribbutPointDelete.Click
-        If CurrentArea.Points.Count > 3 Then
+        If (Mode = DigitizerMode.Line AndAlso CurrentArea.Points.Count > 2) OrElse CurrentArea.Points.Count > 3 Then
             Dim P() = CurrentArea.Points.ToArray
             Dim Punkt As GMap.NET.PointLatLng = P(Edges(CurrentMarker))
             CurrentArea.Points.Remove(Punkt)
@@ -1312,9 +1314,9 @@ Partial Public Class AreaDigitizer
 
     ''' <summary>
     ''' Shoelace formula over the projected corners, closing from the last point back to the first.
-    ''' The result is signed: for (x,y) = (0,0),(10,0),(10,10),(0,10) the sum is 200 and the return
-    ''' value is -100, while the reverse order gives 100. No absolute value is taken, so the
-    ''' displayed area can be negative depending on point order. Fewer than three points return 0.
+    ''' The sum is signed: for (x,y) = (0,0),(10,0),(10,10),(0,10) the sum is 200, while the reverse
+    ''' order gives -200. The absolute value is taken, so both orders return 100. Fewer than three
+    ''' points return 0.
     ''' </summary>
     Private Function GetAreaContent(ByVal Points() As GMap.NET.PointLatLng) As Double
         Dim Content = 0.0
@@ -1327,7 +1329,7 @@ Partial Public Class AreaDigitizer
             Dim p11 As PlanePoint = Punkte(p1)
             Content += (p0.y + p11.y) * (p0.x - p11.x)
         Next
-        Content = -Content / 2
+        Content = Math.Abs(Content) / 2
         Return Content
     End Function
 
@@ -1461,8 +1463,9 @@ Partial Public Class AreaDigitizer
 #Region "Bearbeitung des Punktes"
     Private Sub ribtxtUTMMessage1_ChangeCommitted(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ribtxtUTMMessage1.ChangeCommitted
         ' PointIndexOfInput is set by RefreshControls from the selected marker. It is -1 when no
-        ' corner is selected, and then a committed grid reference is ignored.
-        If PointIndexOfInput > -1 Then
+        ' corner is selected, and then a committed grid reference is ignored. An invalid grid
+        ' reference is ignored as well.
+        If PointIndexOfInput > -1 AndAlso CoordinateSystems.IsValidUTMREF(ribtxtUTMMessage1.Text) Then
             Dim UTMMessage As String = ribtxtUTMMessage1.Text
             Dim Zone As Short = 0
             Dim Easting As Double = 0
@@ -1477,7 +1480,7 @@ Partial Public Class AreaDigitizer
             Punkte(PointIndexOfInput) = gp
 
             CurrentArea.Points = Punkte.ToList
-            PoliesOfArea(CurrentArea).Points(Edges(CurrentMarker)) = gp
+            PoliesOfArea(CurrentArea).Points(PointIndexOfInput) = gp
             CurrentMarker.Position = gp
             gmapMAP.UpdateMarkerLocalPosition(CurrentMarker)
 
