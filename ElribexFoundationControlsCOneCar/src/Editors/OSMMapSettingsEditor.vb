@@ -323,6 +323,7 @@ Public Class OSMMapSettingsEditor
             ' The editor is created only to render the preview image; it is not shown.
             Dim DSE As New DrawStyleEditor(CurrentTheme.DrawStyle, CurrentTheme.Text, True)
             inpImgExample.Image = DSE.Example(New Size(inpImgExample.Width, inpImgExample.Height))
+            DSE.Dispose()
             RefreshControls()
         End If
     End Sub
@@ -466,6 +467,7 @@ Public Class OSMMapSettingsEditor
             Dim DSE As New DrawStyleEditor(CurrentTheme.DrawStyle, CurrentTheme.Text, True)
 
             inpImgExample.Image = DSE.Example(New Size(inpImgExample.Width, inpImgExample.Height))
+            DSE.Dispose()
         Else
             ' Placeholder row without UserData. The grid is disabled by RefreshStatus while no map
             ' is loaded.
@@ -512,6 +514,7 @@ Public Class OSMMapSettingsEditor
         CurrentTheme.DrawStyle.LineAttribute = DSE.DrawStyle.LineAttribute
         CurrentTheme.DrawStyle.TextAttribute = DSE.DrawStyle.TextAttribute
         inpImgExample.Image = DSE.Example(New Size(inpImgExample.Width, inpImgExample.Height))
+        DSE.Dispose()
 
         Cursor = Cursors.Default
         Refresh()
@@ -777,6 +780,18 @@ Public Class OSMMapSettingsEditor
 
         ' Overlays are rebuilt from scratch on every call. Later overlays are drawn over earlier
         ' ones, so the dataset frames lie above the zoom frame, and both lie above the theme.
+        For Each oOverlay As GMap.NET.WindowsForms.GMapOverlay In gmapOSMTileMap.Overlays
+            ' Only the three overlays built here own their brushes and pens. The map control's own
+            ' overlays (ruler, grid, selection) keep theirs, which may be the library's defaults.
+            If oOverlay.Id <> "Theme" AndAlso oOverlay.Id <> "FrameHere" AndAlso oOverlay.Id <> "FrameOSM" Then Continue For
+            For Each oPolygon As GMap.NET.WindowsForms.GMapPolygon In oOverlay.Polygons
+                oPolygon.Fill.Dispose()
+                oPolygon.Stroke.Dispose()
+            Next
+            For Each oRoute As GMap.NET.WindowsForms.GMapRoute In oOverlay.Routes
+                oRoute.Stroke.Dispose()
+            Next
+        Next
         gmapOSMTileMap.Overlays.Clear()
         gmapOSMTileMap.Overlays.Add(GMAPTheme)
         gmapOSMTileMap.Overlays.Add(GMAPFrame)
@@ -816,6 +831,7 @@ Public Class OSMMapSettingsEditor
         KEF.Color = DrawStyleFrameOSM.AreaAttribute.ForeColor
         KEF.ShowDialog()
         DrawStyleFrameOSM.AreaAttribute.ForeColor = KEF.Color
+        KEF.Dispose()
         RefreshControls()
 
     End Sub
@@ -825,6 +841,7 @@ Public Class OSMMapSettingsEditor
         KEF.Color = DrawStyleFrameZoom.AreaAttribute.ForeColor
         KEF.ShowDialog()
         DrawStyleFrameZoom.AreaAttribute.ForeColor = KEF.Color
+        KEF.Dispose()
         RefreshControls()
 
     End Sub
@@ -835,6 +852,7 @@ Public Class OSMMapSettingsEditor
         }
         KEF.ShowDialog()
         DrawStyleCurrentTheme.AreaAttribute.ForeColor = KEF.Color
+        KEF.Dispose()
         RefreshControls()
 
     End Sub
@@ -842,11 +860,11 @@ Public Class OSMMapSettingsEditor
     Private Sub gmapOSMTileMap_MouseMove(sender As Object, e As MouseEventArgs) Handles gmapOSMTileMap.MouseMove
         With e
             Dim p = gmapOSMTileMap.FromLocalToLatLng(.X, .Y)
-            ' Right() with leading spaces right-aligns the text. For example, "5.12345°" (8
+            ' PadLeft right-aligns the text. For example, "5.12345°" (8
             ' characters) becomes " 5.12345°" at width 9. The decimal separator follows the
             ' current culture.
-            inptxtLatitude.Text = Strings.Right("   " & Format(p.Lat, "0.00000") & "°", 9)
-            inptxtLongitude.Text = Strings.Right("   " & Format(p.Lng, "0.00000") & "°", 10)
+            inptxtLatitude.Text = (Format(p.Lat, "0.00000") & "°").PadLeft(9)
+            inptxtLongitude.Text = (Format(p.Lng, "0.00000") & "°").PadLeft(10)
         End With
     End Sub
 
