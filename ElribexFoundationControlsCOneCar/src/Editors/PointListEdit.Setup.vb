@@ -34,7 +34,7 @@ Namespace Editors
         ''' The default name is a timestamp taken when the field is initialised; both constructors
         ''' keep it unless a named list, or none, is passed.
         ''' </summary>
-        Private _ListName As String = Format(Now(), "yyMMddhhmmss")
+        Private _ListName As String = Format(Now(), "yyMMddHHmmss")
         Private _ListComment As String = ""
         Private noRibbon As Boolean = False
         Private AutoScaleGraph As Boolean = True
