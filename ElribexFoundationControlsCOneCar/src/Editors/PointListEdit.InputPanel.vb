@@ -165,8 +165,8 @@ Namespace Editors
             .StandardFormat = C1.Win.C1InputPanel.InputNumberFormat.NoBuiltInFormat
             .Increment = 0.001D
             .DecimalPlaces = 5
-            ' Only 0 to 90 can be entered, so southern latitudes cannot be typed here.
-            .Minimum = 0
+            ' Latitude spans the full -90 to 90 degrees, including southern latitudes.
+            .Minimum = -90
             .Maximum = 90
             ' The Group break ends the longitude/latitude line; the heading controls start a new
             ' one.
