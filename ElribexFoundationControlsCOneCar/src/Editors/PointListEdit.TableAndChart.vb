@@ -148,7 +148,11 @@ Partial Public Class PointListEdit
 
                 ' Zeichne die Kartengrafik in den Bitmap-Hintergrund
                 Grafik.DrawImage(MapGraphics, Me.chtLocation.ChartArea.PlotArea.Location)
+                Grafik.Dispose()
+                MapGraphics.Dispose()
+                Dim OldBackground As Image = Me.chtLocation.BackgroundImage
                 Me.chtLocation.BackgroundImage = Bmp
+                If OldBackground IsNot Nothing Then OldBackground.Dispose()
             Else
                 Me.chtLocation.BackgroundImage = Nothing
             End If
@@ -664,7 +668,7 @@ Partial Public Class PointListEdit
                 ' any other value is passed to GetErrorMessage.
                 Dim PointsL As List(Of CalculationPoint) = CalculationPointListXML.LoadPointList(.FileName, Me.GeoReference, Me._ListName, Me._ListComment, DataType, Optionen)
                 Dim ListPicturesL As List(Of MapPicture) = CalculationPointListXML.LoadPictureList(.FileName, Me.GeoReference, Me._ListName, Me._ListComment, DataType, Optionen)
-                Me.PictureList = New Dictionary(Of String, GMAPOverLayPicture)
+                Dim PictureListL As New Dictionary(Of String, GMAPOverLayPicture)
 
                 ' Kopiere die Daten in get-richtige Form
                 For Each L As MapPicture In ListPicturesL
@@ -673,7 +677,7 @@ Partial Public Class PointListEdit
                     Dim D As New GMAPOverLayPicture(L.Filename) With {.Size = L.Size, .Text = L.Text, .Rotation = L.Rotation, .WGS84Latitude = L.WGS84Latitude, .WGS84Longitude = L.WGS84Longitude, .IsSetWGS84 = True, .TransparencyColor = L.TransparencyColor, .KeepRatio = L.KeepRatio, .ApplyTransparency = L.ApplyTransparency, .IsMap = L.IsMap, .OrigWidthInMeter = L.OrigWidthInMeter}
                     ' The key is the file name, so two pictures with the same Filename make
                     ' Dictionary.Add throw.
-                    Me.PictureList.Add(D.Filename, D)
+                    PictureListL.Add(D.Filename, D)
                 Next
 
                 ' Filtere handles raus, wenn man nur eine bestimmte Art zugewiesen bekommen will
@@ -695,6 +699,7 @@ Partial Public Class PointListEdit
 
                     ' Kopiere die Liste in den Datencontainer
                     Me._PointList = PointsL
+                    Me.PictureList = PictureListL
                     RegisterGroupNames()
 
                     ' Setze einen neuen GeoReferenzierungspunkt voraus
