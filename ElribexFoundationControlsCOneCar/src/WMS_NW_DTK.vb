@@ -24,7 +24,7 @@ Public Class WMS_NW_DTK
 
 	Public Overrides ReadOnly Property Id() As Guid
 		Get
-			Return System.Guid.NewGuid
+			Return _id
 		End Get
 	End Property
 
