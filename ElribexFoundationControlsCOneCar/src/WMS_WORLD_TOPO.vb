@@ -29,7 +29,7 @@ Public Class WMS_WORLD_TOPO
 
 	Public Overrides ReadOnly Property Id() As Guid
 		Get
-			Return Guid.NewGuid
+			Return _id
 		End Get
 	End Property
 
