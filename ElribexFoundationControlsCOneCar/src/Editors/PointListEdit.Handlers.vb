@@ -993,7 +993,7 @@ Partial Public Class PointListEdit
                 .Filter = "Bild Datei (*.png)|*.png"
                 .OverwritePrompt = True
                 If .ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-                Using Picture As New Bitmap(gmapOSMTileMap.ToImage())
+                Using MapImage As Image = gmapOSMTileMap.ToImage(), Picture As New Bitmap(MapImage)
                     Picture.Save(.FileName, Imaging.ImageFormat.Png)
                 End Using
             End With

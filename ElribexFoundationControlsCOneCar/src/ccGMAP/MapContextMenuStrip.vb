@@ -423,7 +423,7 @@ Public Class MapContextMenuStrip
     ''' </summary>
     Private Sub CreateImage(sender As Object, e As EventArgs)
         Dim Success As Boolean = False
-        Dim saveMap As SaveFileDialog = New SaveFileDialog()
+        Using saveMap As SaveFileDialog = New SaveFileDialog()
         With saveMap
             Dim strStartupPath As String = ""
             strStartupPath = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
@@ -448,12 +448,14 @@ Public Class MapContextMenuStrip
                         Success = True
                     End If
                     If Success Then
-                        Dim newImage As New Bitmap(Me.SourceMap.ToImage)
-                        newImage.Save(.FileName)
+                        Using mapImage As Image = Me.SourceMap.ToImage, newImage As New Bitmap(mapImage)
+                            newImage.Save(.FileName)
+                        End Using
                     End If
 
             End Select
         End With
+        End Using
     End Sub
 
 
@@ -489,16 +491,19 @@ Public Class MapContextMenuStrip
 
 
         With Map
-            If OnlyCurrentMarker AndAlso Me.SourceMap.SelectedMarker IsNot Nothing AndAlso Me.SourceMap.SelectedMarker IsNot Nothing Then
-                Me.SourceMap.SelectedMarker.IsVisible = Visible
-                Me.SourceMap.SelectedLabel.Visible = Visible
+            If OnlyCurrentMarker Then
+                If Me.SourceMap.SelectedMarker IsNot Nothing Then Me.SourceMap.SelectedMarker.IsVisible = Visible
+                If Me.SourceMap.SelectedLabel IsNot Nothing Then Me.SourceMap.SelectedLabel.Visible = Visible
             Else
-                ' Markers are changed in every overlay here. Only the labels below are filtered by
-                ' group.
+                ' Markers are changed in every overlay here, or only in the overlay of the selected
+                ' label's group ("#" and the group name, as MapLabeling.Paint names it). The labels
+                ' below are filtered by group.
                 For Each Overlay In Map.Overlays
-                    For Each Marker In Overlay.Markers
-                        Marker.IsVisible = Visible
-                    Next
+                    If Not OnlyCurrentMarkerGroup OrElse Overlay.Id = "#" & Me.SourceMap.SelectedLabel.ParentMapLabels.Overlayname Then
+                        For Each Marker In Overlay.Markers
+                            Marker.IsVisible = Visible
+                        Next
+                    End If
                 Next
 
                 If Map.Labeling IsNot Nothing Then
@@ -732,8 +737,8 @@ Public Class MapContextMenuStrip
                     End If
                     ' Cancelling the dialog leaves both flags as they were.
                     If .Show() = TaskDialogResult.OK Then
-                        ' "no" clears both flags. "G" sets only the group flag and "A" sets only
-                        ' the global one, so a flag that is already set stays set.
+                        ' "no" clears both flags. "G" sets the group flag and clears the global one.
+                        ' "A" sets only the global one, so a group flag that is already set stays set.
                         Select Case .SelectedRadioButton.Name
 
                             Case "no"
@@ -742,6 +747,7 @@ Public Class MapContextMenuStrip
 
                             Case "G"
                                 Me.SourceMap.SelectedLabel.ParentMapLabels.NoOverlap = True
+                                Me.SourceMap.Labeling.NoOverlap = False
                             Case "A"
                                 Me.SourceMap.Labeling.NoOverlap = True
                             Case Else
@@ -820,6 +826,8 @@ Public Class MapContextMenuStrip
 
                 End If
                 BrushEditor.EditNewDrawstyle(BrushStyle)
+                ' The editor is opened without its ribbon, so it has no OK or Cancel button and
+                ' ShowDialog never returns OK: closing it is how the user takes the edits.
                 BrushEditor.ShowDialog()
 
                 BrushStyle = BrushEditor.DrawStyle
