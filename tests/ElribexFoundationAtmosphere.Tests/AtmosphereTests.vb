@@ -42,6 +42,9 @@ Public Class AtmosphereTests
         atm.Add_Windspeed_point(10, 5)
         atm.Add_Windspeed_point(50, 7)
         atm.Add_Temperature_point_in_C(2, 15)
+        ' One point gives a neutral profile through it: constant theta, the dry-adiabatic lapse of T.
+        Assert.Equal(15.0, atm.T_in_C(2), 6)
+        Assert.InRange(atm.dT_dh(2), -0.0100, -0.0097)
         atm.Add_Temperature_point_in_C(100, 14)
         Assert.Equal(5.0, atm.v(10), 6)
         Assert.Equal(7.0, atm.v(50), 6)
@@ -70,6 +73,10 @@ Public Class AtmosphereTests
         Assert.Equal(downwind.LogarithmicFactor, harmonoise.EffectiveSoundSpeed_logarithmic_factor, 12)
         ' Refraction radius of a horizontal ray: c / (dc/dh).
         Assert.Equal(downwind.c(2) / downwind.dc_dh(2), downwind.DefaultRadius.Value, 9)
+        ' Copying in place through the base type copies the classes.
+        Dim target As New Atmosphere_Stratified_Harmonoise()
+        DirectCast(atm, Atmosphere_Stratified_BaseType).DeepCopyInPlace(CObj(target))
+        Assert.Equal(atm.StabilityClass.number, target.StabilityClass.number)
     End Sub
 
     <Theory>
@@ -89,6 +96,15 @@ Public Class AtmosphereTests
     <InlineData(730, 8, 0)>
     Public Sub WindRoseSector(direction As Double, sectors As Integer, expected As Double)
         Assert.Equal(expected, Wind.GetWindRoseClass(direction, sectors))
+    End Sub
+
+    <Fact>
+    Public Sub WindStrengthRoseTakesSharesInEverySector()
+        Dim rose As New WindStrengthRose(WindrosePartition.Parts12)
+        Assert.True(rose.SetValue(Windrose12.N330, Beaufort.Beaufort3, 10))
+        Assert.True(rose.SetValue(Windrose12.O90, Beaufort.Beaufort4, 20))
+        Assert.Equal(70.0, rose.Calms, 9)
+        Assert.True(rose.Valid)
     End Sub
 
     <Fact>

@@ -18,6 +18,8 @@ Public Class DecibelTests
         Assert.Equal(60 - 10 * Math.Log10(2), Levels.LEnergieMittel(Levels.NodB, 60), 9)
         Assert.Equal(Levels.NodB, Levels.LEnergieMittel(Levels.NodB, Levels.NodB))
         Assert.Equal(70.0, Levels.SumOfLevels({70, Levels.NodB}), 9)
+        ' No energy less some energy is no valid level.
+        Assert.True(Double.IsNaN(Levels.LminusLEnergie(Levels.NodB, 50)))
     End Sub
 
     <Fact>

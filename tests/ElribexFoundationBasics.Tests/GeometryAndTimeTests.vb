@@ -23,6 +23,11 @@ Public Class MarchingSquaresTests
         Assert.Null(MarchingSquares.GetContourLines(New Double(0, 0) {}, {0.5}, Nothing, Nothing, MarchingSquares.ContourLineCalculation.normal))
     End Sub
 
+    <Fact>
+    Public Sub TwoByTwoFieldHoldsOneSquare()
+        Assert.Single(MarchingSquares.GetContourLines({{0, 0}, {0, 1.0}}, 0.5))
+    End Sub
+
 End Class
 
 Public Class HolidayTests
@@ -44,6 +49,8 @@ Public Class HolidayTests
     <InlineData(2024, 11, 20, Holiday.Bundeslaender.Bayern, False)>
     <InlineData(2024, 1, 6, Holiday.Bundeslaender.BadenWuerttemberg, True)>
     <InlineData(2024, 1, 6, Holiday.Bundeslaender.none, False)>
+    <InlineData(2024, 10, 31, Holiday.Bundeslaender.Hamburg, True)>
+    <InlineData(2016, 10, 31, Holiday.Bundeslaender.Niedersachsen, False)>
     Public Sub RegionalHolidaysDependOnTheLand(year As Integer, month As Integer, day As Integer, land As Holiday.Bundeslaender, expected As Boolean)
         Assert.Equal(expected, Holiday.IsHolidayGermany(New Date(year, month, day), land))
     End Sub
@@ -126,6 +133,15 @@ Public Class AssessmentTimeFilterTests
         filter.CurrentHourIndex = filter.HoursInFilterCount - 1
         Assert.Equal(Date.MinValue, filter.GetNextHour())
         Assert.Equal(New Date(2024, 3, 11), filter.GetCurrentHour())
+    End Sub
+
+    <Fact>
+    Public Sub PeriodStartingAtTheMinimumDateIsListed()
+        Dim filter As New AssessmentTimeFilter()
+        filter.StartDate = Date.MinValue
+        filter.EndDate = Date.MinValue.AddHours(2)
+        Assert.Equal(3, filter.HoursInFilterCount)
+        Assert.Equal(Date.MinValue.AddHours(1), filter.GetNextHour())
     End Sub
 
 End Class

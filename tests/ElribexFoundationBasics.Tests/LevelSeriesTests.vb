@@ -24,6 +24,10 @@ Public Class LevelSeriesTests
         Dim series As New LevelSeries({60, 70}, AcousticDataType.Decibel)
         Assert.Equal(67.4036, series.GetStatisticsForLevel_EnergeticMethod().Average, 4)
         Assert.Equal(65.0, series.GetStatisticsForLevel_ArithmeticMethod().Average, 9)
+        Dim p = MeasuresOfADataSeries.StandardPercentileValues
+        Assert.Equal(70.0, series.GetStatisticsForLevel_EnergeticMethod().PercentileGT(Array.IndexOf(p, 90)), 6)
+        ' A single usable value has no spread.
+        Assert.True(Double.IsNaN(New LevelSeries({60, Double.NaN}, AcousticDataType.Decibel).GetStatisticsForLevel_EnergeticMethod().StandardDeviation))
     End Sub
 
     <Fact>

@@ -65,4 +65,25 @@ Public Class PhysicalQuantityTests
         Assert.Equal(1.0, viaInterface.X.Value(UnitsEnum.DefaultAndBase))
     End Sub
 
+    <Fact>
+    Public Sub DeepCopyInPlaceCopiesLimits()
+        Dim power As New PhysicalQuantityOfDoublePresentation_Power("P", 5, 0, 10, 0.5)
+        Dim powerTarget As New PhysicalQuantityOfDoublePresentation_Power("Q", 1)
+        power.DeepCopyInPlace(powerTarget)
+        Assert.Equal({0.0, 10.0, 0.5}, {powerTarget.MinValueInBaseUnit, powerTarget.MaxValueInBaseUnit, powerTarget.IncrementInBaseUnit})
+
+        Dim percent As New PhysicalQuantityOfDoublePresentation_Percent_readonly("R", 50, 0, 100, 5)
+        Dim percentTarget As New PhysicalQuantityOfDoublePresentation_Percent("S", 1)
+        percent.DeepCopyInPlace(percentTarget)
+        Assert.Equal({0.0, 100.0, 5.0}, {percentTarget.MinValueInBaseUnit, percentTarget.MaxValueInBaseUnit, percentTarget.IncrementInBaseUnit})
+
+        Dim polar As New PolarObservable(phase:=New PhysicalQuantityOfDoublePresentation_Angle("Phase", 1, 0, 6.0, 0.25))
+        Assert.Equal({0.0, 6.0, 0.25}, {polar.Phase.MinValueInBaseUnit, polar.Phase.MaxValueInBaseUnit, polar.Phase.IncrementInBaseUnit})
+
+        Dim source As New PhysicalQuantityOfDoublePresentation_Mass_readonly("Quelle", 5.0, 2.0, 8.0, 0.5)
+        Dim target As New PhysicalQuantityOfDoublePresentation_Mass("Ziel", 1.0)
+        source.DeepCopyInPlace(target)
+        Assert.Equal({5.0, 2.0, 8.0, 0.5}, {target.Value, target.MinValueInBaseUnit, target.MaxValueInBaseUnit, target.IncrementInBaseUnit})
+    End Sub
+
 End Class

@@ -1,5 +1,6 @@
 Imports System.Text
 Imports Elribex.Foundation.Basics
+Imports Elribex.Foundation.Basics.PhysicalQuantities
 Imports Xunit
 
 Public Class CosinusSinusTransformationTests
@@ -51,6 +52,7 @@ Public Class MemoryZipperTests
         Assert.Equal(text, MemoryZipper.UnZipToString(zipped, MemoryZipper.ZipMode.Pathword, "geheim"))
         Dim numbers = {1, -2, 300000, Integer.MaxValue}
         Assert.Equal(numbers, MemoryZipper.UnZipToINT32Array(MemoryZipper.Zip(numbers)))
+        Assert.Equal("", MemoryZipper.UnZipToString(MemoryZipper.Zip("")))
     End Sub
 
     <Fact>
@@ -82,6 +84,11 @@ Public Class EnumWrapperTests
         _Leer = 3
     End Enum
 
+    Public Enum Twin
+        Erste = 1
+        Zweite = 1
+    End Enum
+
     <Fact>
     Public Sub NamesAndValuesOfAnEnumeration()
         Assert.Equal("Nord Ost", EnumWrapper.GetNameOfValue(GetType(Sample), 1, True, False))
@@ -103,11 +110,97 @@ Public Class EnumWrapperTests
     End Sub
 
     <Fact>
+    Public Sub TwoNamesOfOneValue()
+        Assert.Equal(1, EnumWrapper.GetValueOfName(GetType(Twin), "Erste"))
+        Assert.Equal(1, EnumWrapper.GetValueOfName(GetType(Twin), "Zweite"))
+        Assert.Equal({"Erste", "Zweite"}, EnumWrapper.GetNameAndValues(GetType(Twin)).Select(Function(kv) kv.Value).OrderBy(Function(n) n))
+    End Sub
+
+    <Fact>
     Public Sub Boolean3MapsOntoBooleanAndNames()
         Assert.True(CBool(Boolean3.True))
         Assert.False(CBool(Boolean3.False))
         Assert.Equal("Undefined", EnumWrapper.GetNameOfValue(GetType(Boolean3), CInt(Boolean3.Undefined)))
         Assert.Equal(CInt(True), CInt(Boolean3.True))
+    End Sub
+
+End Class
+
+Public Interface IDecoratorSample
+    Function Size() As Double
+    Function Size(scale As Double) As Double
+End Interface
+
+Public Class DecoratorSample(Of X)
+    Implements IDecoratorSample
+    Public Overridable Function Size() As Double Implements IDecoratorSample.Size
+        Return 4
+    End Function
+    Public Function Size(scale As Double) As Double Implements IDecoratorSample.Size
+        Return 4 * scale
+    End Function
+End Class
+
+Public Class BigDecoratorSample
+    Inherits DecoratorSample(Of Integer)
+    Public Overrides Function Size() As Double
+        Return 9
+    End Function
+End Class
+
+Public Class DecoratorTests
+
+    <Fact>
+    Public Sub WrapperForwardsEveryMethodToTheWrappedObject()
+        ' an overload pair, an override in a subclass and two closed versions of one generic class
+        Dim big = DirectCast(Decorator_Basic(Of DecoratorSample(Of Integer)).CreateInstance(New BigDecoratorSample), IDecoratorSample)
+        Assert.Equal(9.0, big.Size())
+        Assert.Equal(8.0, big.Size(2))
+        Dim other = DirectCast(Decorator_Basic(Of DecoratorSample(Of String)).CreateInstance(New DecoratorSample(Of String)), IDecoratorSample)
+        Assert.Equal(12.0, other.Size(3))
+    End Sub
+
+    <Fact>
+    Public Sub QuantityInterfacesReachAQuantityObject()
+        Dim plain = Decorator_PhysicalQuantity(Of DecoratorSample(Of Integer), Length).CreateInstance(New DecoratorSample(Of Integer))
+        Assert.Equal(PhysicalQuantitiesAll.Length, DirectCast(plain, IPhysicalQuantity).PhysicalQuantitiesAll)
+        Dim named = Decorator_NamedPhysicalQuantity(Of DecoratorSample(Of Integer), Length).CreateInstance(New DecoratorSample(Of Integer), New Bare_NamingObject("Probe"))
+        Assert.Equal(PhysicalQuantitiesAll.Length, DirectCast(named, IPhysicalQuantity).PhysicalQuantitiesAll)
+    End Sub
+
+End Class
+
+Public Class StringsAndNumbersTests
+
+    <Fact>
+    Public Sub FormattedTextHasNoBlankLines()
+        Assert.Equal("eins zwei" & vbCrLf & "drei" & vbCrLf & "vier", StringsAndNumbers.GetFormattedText("eins zwei drei" & vbCrLf & "vier", 9))
+    End Sub
+
+End Class
+
+Public Class ObservableCollectionTests
+
+    Private Class Item
+        Implements ComponentModel.INotifyPropertyChanged
+        Public Event PropertyChanged As ComponentModel.PropertyChangedEventHandler Implements ComponentModel.INotifyPropertyChanged.PropertyChanged
+        Public Sub Touch()
+            RaiseEvent PropertyChanged(Me, New ComponentModel.PropertyChangedEventArgs("Value"))
+        End Sub
+    End Class
+
+    <Fact>
+    Public Sub ItemChangesAreReportedFromTheStartUntilCleared()
+        Dim first As New Item
+        Dim items As New Elribex.Foundation.Basics.ObservableCollection(Of Item)({first})
+        Dim reports As Integer = 0
+        AddHandler DirectCast(items, ComponentModel.INotifyPropertyChanged).PropertyChanged, Sub(s, e) reports += 1
+        first.Touch()
+        Assert.Equal(1, reports)
+        items.Clear()
+        reports = 0
+        first.Touch()
+        Assert.Equal(0, reports)
     End Sub
 
 End Class

@@ -115,4 +115,31 @@ Public Class CalculationPointTests
         Assert.True(label1.Rendering.BoundingBox.IsEmpty)
     End Sub
 
+    <Fact>
+    Public Sub Appearance_KeepsTheDashStyleOfEachType()
+        Dim route As New Pen(Color.Black)
+        CalculationLine.ApplyAppearance(route, CalculationLineType.Route)
+        Assert.Equal(Drawing2D.DashStyle.Dot, route.DashStyle)
+
+        Dim stroke As Pen = Nothing, fill As Brush = Nothing
+        CalculationPolygon.ApplyAppearance(stroke, fill, CalculationPolygonType.RangeSafeArea)
+        Assert.Equal(Drawing2D.DashStyle.DashDot, stroke.DashStyle)
+        ' Dashed types still get the pattern.
+        CalculationPolygon.ApplyAppearance(stroke, fill, CalculationPolygonType.GPXArea)
+        Assert.Equal(New Single() {4, 4, 4}, stroke.DashPattern)
+    End Sub
+
+    <Fact>
+    Public Sub MapLabels_UnnamedPointAfterARemovalIsAdded()
+        Dim labels As New MapLabels("Overlay")
+        labels.AddNewLabel("", New MapLabelGeoPoint())
+        labels.AddNewLabel("", New MapLabelGeoPoint())
+        labels.Labels.Remove("Label 0")
+        ' The count gives "Label 1" again, which is taken.
+        Dim point As New MapLabelGeoPoint()
+        Assert.Same(point, labels.AddNewLabel("", point).MapPoint)
+        Assert.Equal(2, labels.Labels.Count)
+        Assert.True(labels.Labels.ContainsKey("Label 2"))
+    End Sub
+
 End Class

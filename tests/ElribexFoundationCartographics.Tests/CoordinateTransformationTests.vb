@@ -113,4 +113,14 @@ Public Class CoordinateTransformationTests
         Assert.InRange(Cartographics.GetMathDirectionReEastIsZeroInDegreeFromCardinalDirection(cardinal) - (mathAngle + 360.0) Mod 360.0, -0.000001, 0.000001)
     End Sub
 
+    <Fact>
+    Public Sub PlanePoint_GeodeticPointFollowsTheDatum()
+        Dim point As New PlanePoint(32S, 500000.0, 5540000.0)
+        Dim wgs As GeodeticPoint = point.GetGeodeticPoint(GeoDatum.WGS84)
+        Dim ed50 As GeodeticPoint = point.GetGeodeticPoint(GeoDatum.ED50)
+        Dim expected As GeodeticPoint = CoordinateSystems.ProjectUTM2SPH(New PlanePoint(32S, 500000.0, 5540000.0), GeoDatum.ED50)
+        Assert.InRange(ShiftInMetres(ed50, expected), 0.0, 0.01)
+        Assert.InRange(ShiftInMetres(ed50, wgs), 50.0, 250.0)
+    End Sub
+
 End Class

@@ -115,4 +115,42 @@ Public Class OSMMapTests
         Assert.Equal(0, bmp.GetPixel(30, 50).A)
     End Sub
 
+    <Fact>
+    Public Sub Themes_ReReadAfterTheMapChanged()
+        Dim map As New OSMMap(WriteOsm(), bounds)
+        Assert.Single(map.Streets.WayDrawList())
+        map.MapWays.Remove(1008)
+        Assert.Empty(map.Streets.WayDrawList(True))
+        Assert.Equal(OSMMapTheme.Forest, map.Forests.Forest(1001).ObjectMeaning)
+    End Sub
+
+    <Fact>
+    Public Sub OsmFile_RelationsSkippedKeepTheirTagsOff()
+        Dim file As String = Path.Combine(folder, "skip.osm")
+        IO.File.WriteAllText(file, "<?xml version=""1.0""?>" & vbLf & "<osm version=""0.6"">" & vbLf &
+                             "<node id=""1"" lat=""50.001"" lon=""9.001""/><node id=""2"" lat=""50.002"" lon=""9.002""/>" & vbLf &
+                             "<way id=""10""><nd ref=""1""/><nd ref=""2""/><tag k=""highway"" v=""residential""/></way>" & vbLf &
+                             "<relation id=""20""><member type=""way"" ref=""10"" role=""outer""/><tag k=""landuse"" v=""forest""/></relation>" & vbLf &
+                             "</osm>")
+        Dim map As New OSMMap(file, SkipRelations:=True)
+        Assert.Equal("residential", Assert.Single(map.MapWays(10).tags).Value)
+        Assert.Empty(map.Forests.List)
+        Assert.Contains("skip.osm", map.GetReaderInfo(0))
+    End Sub
+
+    <Fact>
+    Public Sub Ways_PartialOverlapIsNoContainment()
+        Dim bigger As New OSMWay() With {.nodes = New List(Of Long) From {1, 2, 3, 4, 5}}
+        Dim smaller As New OSMWay() With {.nodes = New List(Of Long) From {3, 4, 9}}
+        Assert.Equal(0, OSMTools.Is_Way2PartOfWay1_OR_Way1PartOfWay2(bigger, smaller))
+        smaller.nodes = New List(Of Long) From {3, 4, 5}
+        Assert.Equal(1, OSMTools.Is_Way2PartOfWay1_OR_Way1PartOfWay2(bigger, smaller))
+    End Sub
+
+    <Fact>
+    Public Sub LayerSetFactory_WithoutThemeObjectsIsInvalid()
+        Dim factory As New UTMPeanoMap.OSMLayerSetFactory(New Global.Elribex.Foundation.Cartographics.UTMPeanoMap.MapSet(), "Set", Nothing, folder)
+        Assert.False(factory.IsValid)
+    End Sub
+
 End Class

@@ -59,4 +59,13 @@ Public Class BoundingBoxTests
         Assert.Throws(Of ArgumentNullException)(Function() New VectorLayerPoint(32, 50.0, Nothing, Nothing, Nothing))
     End Sub
 
+    <Fact>
+    Public Sub VectorLayerPoint_UTMInputKeepsNameAndID()
+        Dim id As Guid = Guid.NewGuid()
+        Dim p As New VectorLayerPoint(32, utmEasting:=500000, utmNorthing:=5538630.7, name:="P", id:=id)
+        Assert.Equal("P", p.Name)
+        Assert.Equal(id, p.ID)
+        Assert.NotEqual(Guid.Empty, New VectorLayerPoint(32, utmEasting:=500000, utmNorthing:=5538630.7).ID)
+    End Sub
+
 End Class

@@ -76,4 +76,25 @@ Public Class MapSetTests
         Assert.False(factory.WritePeanoMapSet(Nothing))
     End Sub
 
+    <Fact>
+    Public Sub Tiles_SectionWithoutItsChartTakeTheFallback()
+        Dim factory As PCMapMapSetFactory = GetFactory("Set")
+        Dim map As Map = Assert.Single(factory.GetPeanoMapSet(0).MapsForProduction.Cast(Of Map))
+        ' The source folder holds no chart of that name.
+        Dim noCharts As String = Path.Combine(root, "empty")
+        Directory.CreateDirectory(noCharts)
+        Dim tiles As New MapTileFactory(map, New BoundingBox(Of PlanePoint)(factory.ActualUTMBoundingBox), 256, noCharts, output)
+        Assert.True(tiles.Start(Nothing))
+        Assert.Empty(Directory.GetFiles(Path.Combine(output, "Color")))
+    End Sub
+
+    <Fact>
+    Public Sub MapSection_ChartRowsCountFromTheChartsLowerEdge()
+        Dim map As Map = Assert.Single(GetFactory("Set").GetPeanoMapSet(0).MapsForProduction.Cast(Of Map))
+        Dim pixels = Assert.Single(map.Sections).SourceMapSectionBoundingBox
+        For Each corner In {pixels.LowerLeft, pixels.LowerRight, pixels.UpperRight, pixels.UpperLeft}
+            Assert.InRange(corner.y, -0.5, TestChart.Size + 0.5)
+        Next
+    End Sub
+
 End Class

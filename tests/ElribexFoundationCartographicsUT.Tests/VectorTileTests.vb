@@ -37,4 +37,30 @@ Public Class VectorTileTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Tiles_GeometryOnTheLowerRightEdgeIsDrawnAndNoDataFails()
+        Dim output As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+        Directory.CreateDirectory(output)
+        Try
+            Dim red As Integer = Color.Red.ToArgb()
+            Dim style As New KMLStyle("red", New KMLLineStyle("red", red, red, 0, 1), New KMLPolygonStyle("red", red, True, True, red))
+            Dim box = BoundingBoxTests.UTMBox(32, 503000, 5000000, 504000, 5001000)
+            Dim square As New KMLLineGeometry(style, {box.LowerLeft, box.LowerRight, box.UpperRight, box.UpperLeft, box.LowerLeft}, box)
+            Dim layer As New DataLayer() With {.ZoomLevel = 1}
+            Dim mapBox = BoundingBoxTests.UTMBox(32, 500000, 5000000, 504000, 5004000)
+
+            Using factory As New KMLTileFactory(layer, mapBox, 256, New KMLData("1", "edge", {style}, {square}, {}), output)
+                Assert.True(factory.Start(Nothing))
+            End Using
+            Assert.Equal({"1-1-1.png"}, Directory.GetFiles(output).Select(Function(f) Path.GetFileName(f)).ToArray())
+
+            ' Nothing to draw is reported as failure.
+            Using factory As New KMLTileFactory(layer, mapBox, 256, New KMLData("2", "empty", {style}, {}, {}), output)
+                Assert.False(factory.Start(Nothing))
+            End Using
+        Finally
+            Directory.Delete(output, True)
+        End Try
+    End Sub
+
 End Class

@@ -29,6 +29,24 @@ Public Class BitmapEditorsTests
     End Sub
 
     <Fact>
+    Public Sub LoadingAResourceLeavesNoSelectionOnAMissingForm()
+        Using E As New BitmapEnhancedEditor()
+            E.Show()
+            Pump()
+            For i As Integer = 1 To 5
+                Click(E, E.ribbutAddForm)
+            Next
+            WhenShown(Of BitmapResourceEditor)(Sub(R)
+                                                   R.lstViewItem.Items(0).Selected = True
+                                                   Raise(R.lstViewItem, "OnDoubleClick", EventArgs.Empty)
+                                               End Sub)
+            Click(E, E.ribbutLoadFromResource)
+            ' The selection is back on key 0, so there is no form left to duplicate.
+            Click(E, E.ribbutDuplicateChild)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ResourcePickerListsTheVectorIconsAndReturnsTheChosenOne()
         Using E As New BitmapResourceEditor()
             E.Show()
@@ -38,6 +56,17 @@ Public Class BitmapEditorsTests
             Raise(E.lstViewItem, "OnDoubleClick", EventArgs.Empty)
             Assert.False(E.Visible)
             Assert.NotNull(E.SelectedItem)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResourcePickerShowsEachIconOnceInTheChosenSize()
+        Using E As New BitmapResourceEditor()
+            Dim Count As Integer = E.lstViewItem.Items.Count
+            E.ImageSize = 32
+            Assert.Equal(Count, E.lstViewItem.Items.Count)
+            Assert.Equal(Count, E.imglstItem.Images.Count)
+            Assert.Equal(New Size(32, 32), E.imglstItem.ImageSize)
         End Using
     End Sub
 

@@ -43,6 +43,22 @@ Public Class ChartEditorsTests
     End Sub
 
     <Fact>
+    Public Sub RoseEditorShowsTheGivenRoseKeepsEachRosesTitleAndClearsTheSelection()
+        Dim Given As Rose = Rose.DefaultRose()
+        Using E As New RoseEditor(Given)
+            E.Show()
+            Pump()
+            Assert.Same(Given, E.SelectedItem)
+            Dim Other As Rose = Rose.DefaultNoiseRose()
+            E.SelectItem(E.AddRose(Other))
+            Assert.Equal("Default-LärmRose", CType(Other.Tag, String())(0))
+            Assert.Equal("Default-Rose", CType(Given.Tag, String())(0))
+            E.Clear()
+            Assert.Null(E.SelectedItem)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EditorTemplateStartsOnItsDefaultItemAndKeepsAValidSelection()
         Using E As New EditorTemplateEditor()
             E.Show()

@@ -42,6 +42,25 @@ Public Class RulesTests
     End Sub
 
     <Fact>
+    Public Sub ItemListsKeepIndexAndItemInStep()
+        Dim D As New DirectivityCollection
+        Dim Second As Directivity = D.AddNew()
+        ' An item held at another index is not stored twice.
+        Assert.False(D.SetItem(1, D.Item(0)))
+        Assert.Equal(1, D.GetIndex(Second))
+        Assert.True(D.SetItem(1, Nothing))
+        Assert.Equal(-1, D.GetIndex(Nothing))
+        Assert.ThrowsAny(Of ArgumentException)(Sub() D.Add(D.Item(0)))
+        Assert.Equal(2, D.Count)
+        Dim R As New RoseCollection
+        R.Add()
+        R.SetItem(1, Nothing)
+        Assert.Equal(-1, R.GetIndex(Nothing))
+        Assert.ThrowsAny(Of ArgumentException)(Sub() R.Add(R.Item(0)))
+        Assert.Equal(2, R.Count)
+    End Sub
+
+    <Fact>
     Public Sub ColourEditorCancelRestoresTheStartColourAndFindsTheNearestKnownOne()
         Using E As New KnownColorEditor(CType(0, KnownColor), "", False)
             E.Color = Color.FromArgb(250, 2, 3)

@@ -34,6 +34,63 @@ Public Class WavTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub QuietTestSignalGetsAVisibleRangeAndFiniteBands()
+        Using V As New WavViewer()
+            V.Show()
+            Pump()
+            V.ribnumAmplitude.Value = 0.1D
+            Click(V, V.inpbutAddTestSignal)
+            Pump()
+            Dim Viewer As WavSignalViewer = All(V).OfType(Of WavSignalViewer).Last
+            ' Auto scaling: 10 % above the 0.1 Pa peak.
+            If Not Viewer.inpchkViewP.Checked Then Click(Viewer, Viewer.inpchkViewP)
+            Assert.Equal(0.11, Viewer.chtCH.ChartArea.AxisY.Max, 6)
+            ' The duration moves in 100 steps over the 1 s signal.
+            Assert.Equal(0.01D, Viewer.inpnumDuration.Increment)
+            If Not Viewer.inpchkViewThirdOctave.Checked Then Click(Viewer, Viewer.inpchkViewThirdOctave)
+            Dim Bands = CType(Viewer.chtThirdOctave.ChartGroups.Group0.ChartData.SeriesList(0).PointData.CopyDataOut, Drawing.PointF())
+            Assert.NotEmpty(Bands)
+            Assert.All(Bands, Sub(P) Assert.False(Single.IsInfinity(P.Y) OrElse Single.IsNaN(P.Y)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RemovingEveryTrackAndOnceMore()
+        Using V As New WavViewer()
+            V.Show()
+            Pump()
+            Click(V, V.inpbutAddTestSignal)
+            ' Two tracks are removed; the third click and hiding find no track left.
+            For i As Integer = 1 To 3
+                Click(V, V.ribbutRemoveSignal)
+            Next
+            Click(V, V.ribbutHideSelected)
+            Assert.Equal(0, V.conSignals.Panels.Count)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A 16-bit mono file: every sample, at the file's rate.
+    ''' </summary>
+    <Fact>
+    Public Sub MonoWavFileKeepsEverySample()
+        Dim F As String = Path.Combine(Path.GetTempPath, "editors-mono.wav")
+        Using W As New BinaryWriter(File.Create(F))
+            W.Write("RIFF".ToCharArray) : W.Write(36 + 16) : W.Write("WAVE".ToCharArray)
+            W.Write("fmt ".ToCharArray) : W.Write(16) : W.Write(CShort(1)) : W.Write(CShort(1)) : W.Write(8000) : W.Write(8000 * 2) : W.Write(CShort(2)) : W.Write(CShort(16))
+            W.Write("data".ToCharArray) : W.Write(16)
+            For i As Integer = 0 To 7
+                W.Write(CShort(i * 1000))
+            Next
+        End Using
+        Dim Signal As New WAVSignal(F, WavChannel.WavCH1, OscarChannel.CH1)
+        Assert.Equal(8, Signal.OrigSampleCount)
+        Assert.Equal(3000 / 32768.0, Signal.OrigSamples(3), 9)
+        Assert.Equal(5 / 8000.0, Signal.OrigTimeBase(5), 9)
+        File.Delete(F)
+    End Sub
+
     ''' <summary>
     ''' A 16-bit stereo file: the signal of the chosen track, one sample per frame, at the file's rate.
     ''' </summary>

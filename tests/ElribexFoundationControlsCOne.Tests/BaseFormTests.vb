@@ -138,6 +138,31 @@ Public Class BaseFormTests
     End Sub
 
     <Fact>
+    Public Sub TooltipManagerExportsAndReadsItsTexts()
+        Using f As New ProgramForm() With {.Name = "Rechner"}
+            f.Tip(f.Knob, "Startet die Berechnung.")
+            Dim tab As New C1.Win.Ribbon.RibbonTab With {.Name = "ribtabStart"}
+            Dim group As New C1.Win.Ribbon.RibbonGroup With {.Name = "ribgrpRechnen"}
+            Dim copy As New C1.Win.Ribbon.RibbonGroup With {.Name = "ribgrpKopie"}
+            With f.TooltipManager
+                .SetToolTip(tab, "Die Startseite")
+                .SetToolTip(group, "Rechnen", "Einstellungen")
+                .SetToolTip(copy, group)
+                .CopyToolTipsToClipboard("Kopf", "")
+                Dim text As String = Clipboard.GetText()
+                Assert.Contains("Name der Form: Rechner", text)
+                Assert.Contains("butKnob" & vbTab & "Knopf" & vbTab & "Startet die Berechnung.", text)
+                Assert.Contains("ribtabStart" & vbTab & vbTab & "Die Startseite", text)
+                ' The group's own tip, and no launcher tip for a copied group.
+                Assert.Equal("Rechnen", .GetToolTip(group, TooltipSource.Control))
+                Assert.Equal("", .GetToolTip(copy, TooltipSource.TooltipManager, True))
+                .IncludeControlNameInTipps = True
+                Assert.Equal("butKnob: Startet die Berechnung.", .GetToolTip("butKnob"))
+            End With
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AltF11ShowsTheControlNameInTheTitleForAWhile()
         Using f As New ProgramForm()
             f.Text = "Programm"
@@ -246,6 +271,10 @@ Public Class BaseFormTests
             UI.Click(cancel)
             Assert.True(f.StatusManager.LeftButtonClicked)
             Assert.False(f.StatusManager.LeftButtonClicked)
+            ' The right pane holds each of its items once, the track bar as well.
+            Dim right = UI.FindControl(Of C1.Win.Ribbon.C1StatusBar)(f.BottomPanel, Function(s) True).RightPaneItems.Cast(Of C1.Win.Ribbon.RibbonItem)
+            Assert.Single(right, Function(i) i.Name = "RightButtonR")
+            Assert.Contains(right, Function(i) i.Name = "RightTrackBar")
         End Using
     End Sub
 

@@ -89,6 +89,31 @@ Public Class ChartMenuTests
     End Sub
 
     <Fact>
+    Public Sub PropertySheetReadsItsTagAndExportsAtTheSourceSize()
+        Dim chart As C1Chart = Nothing
+        Using f = ChartForm(chart)
+            ' A Tag of another type is left alone.
+            chart.Tag = "fremd"
+            Using sheet As New Eigenschaften(chart)
+            End Using
+            Using first As New Eigenschaften()
+                chart.Tag = New ChartTag(first) With {.KeepLayout = True, .ChartStyle = ChartTools.ChartStyle.Purist}
+            End Using
+            Using sheet As New Eigenschaften(chart)
+                Assert.Equal(ChartTools.ChartStyle.Purist, CType(chart.Tag, ChartTag).ChartStyle)
+            End Using
+            Dim file As String = Path.Combine(Path.GetTempPath(), "chart" & Guid.NewGuid.ToString("N") & ".png")
+            Using sheet As New Eigenschaften()
+                sheet.OutputForOfficeAll(file, 0, 0, ChartOutputRatio.AsIs, chart)
+            End Using
+            Using img = Image.FromFile(file)
+                Assert.Equal(chart.Size, img.Size)
+            End Using
+            IO.File.Delete(file)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnnotationsAddALabelToTheChart()
         Dim chart As C1Chart = Nothing
         Using f = ChartForm(chart)
@@ -98,6 +123,40 @@ Public Class ChartMenuTests
             dlg.ribtxtLabelText.Text = "Spitze"
             dlg.Close()
             Assert.Equal(1, chart.ChartLabels.LabelsCollection.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnnotationsKeepTheFontOfTheLabelTheyShow()
+        Dim chart As C1Chart = Nothing
+        Using f = ChartForm(chart)
+            Dim label = chart.ChartLabels.LabelsCollection.AddNewLabel()
+            label.Text = "Spitze"
+            label.Style.Font = New Font(FontFamily.GenericSansSerif, 14, FontStyle.Bold)
+            Using dlg As New ChartAnnotiations(chart)
+                Dim font = dlg.chtChart.ChartLabels.LabelsCollection(0).Style.Font
+                Assert.True(font.Bold)
+                Assert.Equal(14, font.SizeInPoints)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnnotationsShapeCommandsWithoutASelectedShapeChangeNothing()
+        Dim chart As C1Chart = Nothing
+        Using f = ChartForm(chart)
+            chart.ChartArea.PlotArea.AlarmZones.AddNewZone()
+            chart.ChartArea.PlotArea.AlarmZones.AddNewZone()
+            Using dlg As New ChartAnnotiations(chart)
+                dlg.Show()
+                dlg.ribnumShapePosX.Value = dlg.ribnumShapePosX.Minimum
+                UI.RaiseClick(dlg.ribbutShapeMoveToFront)
+                Assert.Equal(2, dlg.chtChart.ChartArea.PlotArea.AlarmZones.Count)
+                UI.RaiseClick(dlg.ribbutNewShape)
+                UI.RaiseClick(dlg.ribbutSpapeDeleteAll)
+                ' The size boxes no longer show the deleted shape.
+                Assert.Equal(0D, dlg.ribnumShapeSizeX.Value)
+            End Using
         End Using
     End Sub
 
@@ -136,6 +195,86 @@ Public Class ChartMenuTests
         Finally
             Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", oldDesk)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub OutputDialogKeepsTheChartsHatchingBorderAndLinePattern()
+        Dim chart As C1Chart = Nothing
+        Using f = ChartForm(chart)
+            chart.ChartArea.PlotArea.HatchStyle = HatchStyleEnum.DiagonalCross
+            chart.ChartArea.Style.Border.BorderStyle = BorderStyleEnum.Raised
+            chart.ChartGroups(0).ChartData.SeriesList(0).LineStyle.Pattern = LinePatternEnum.Dash
+            Using dlg As New ChartDialog(chart)
+                Assert.Equal(HatchStyleEnum.DiagonalCross, dlg.chtChart.ChartArea.PlotArea.HatchStyle)
+                Assert.Equal(BorderStyleEnum.Raised, dlg.chtChart.ChartArea.Style.Border.BorderStyle)
+                Assert.Equal(ChartTools.GetNameOfLinePattern(LinePatternEnum.Dash), dlg.riblblDataseriesLinePattern.Text)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OutputDialogsYAxisColourButtonColoursTheYAxisOnly()
+        Dim chart As C1Chart = Nothing
+        Using f = ChartForm(chart)
+            Using dlg As New ChartDialog(chart)
+                dlg.Show()
+                Dim x As Color = dlg.chtChart.ChartArea.AxisX.ForeColor
+                UI.WhenOpen(Function(d) TypeOf d Is Editors.KnownColorEditor,
+                            Sub(d)
+                                CType(d, Editors.KnownColorEditor).Color = Color.Red
+                                d.Close()
+                            End Sub)
+                UI.RaiseClick(dlg.ribcolAxis1)
+                Assert.Equal(Color.Red.ToArgb, dlg.chtChart.ChartArea.AxisY.ForeColor.ToArgb)
+                Assert.Equal(x, dlg.chtChart.ChartArea.AxisX.ForeColor)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OutputDialogOverwritesNeitherADeclinedFileNorTheSavedLayout()
+        Dim chart As C1Chart = Nothing
+        Dim desk As String = Path.Combine(Path.GetTempPath(), "desk" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(desk)
+        Dim oldDesk As String = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desk)
+        Try
+            Using f = ChartForm(chart)
+                Using dlg As New ChartDialog(chart)
+                    dlg.Show()
+                    dlg.ribchkFilenameSelection.Checked = True
+                    dlg.ribchkFilenameSelection.Checked = False
+                    Dim name As String = dlg.ribtxtOutputFilename.Text
+                    File.WriteAllText(name, "alt")
+                    Dim layout As String = Path.Combine(desk, "Vorlage.chartlayout")
+                    UI.WhenOpen(Function(d) d.GetType.FullName.EndsWith("+DialogForm"),
+                                Sub(d)
+                                    UI.FindControl(Of ComboBox)(d, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = layout
+                                    UI.FindControl(Of Button)(d, Function(b) b.Text.Replace("&", "") = "Save").PerformClick()
+                                End Sub, dlg)
+                    UI.RaiseClick(dlg.ribbutLayoutSaveFile)
+                    Assert.True(File.Exists(layout))
+                    Assert.Equal(name, dlg.ribtxtOutputFilename.Text)
+                    ' The file exists: "No" asks for another name, and cancelling that writes nothing.
+                    UI.WhenOpen(Function(d) UI.FindControl(Of Button)(d, Function(b) b.Text = "No") IsNot Nothing,
+                                Sub(d)
+                                    UI.WhenOpen(Function(o) o.GetType.FullName.EndsWith("+DialogForm"),
+                                                Sub(o) UI.FindControl(Of Button)(o, Function(b) b.Text.Replace("&", "") = "Cancel").PerformClick(), dlg)
+                                    UI.FindControl(Of Button)(d, Function(b) b.Text = "No").PerformClick()
+                                End Sub, dlg)
+                    UI.RaiseClick(dlg.ribbutOutputToFile)
+                    Assert.Equal("alt", File.ReadAllText(name))
+                End Using
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", oldDesk)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StripOffersTheSquareOfficeSizes()
+        Dim strip = New ChartEditContextMenu().GetSimpleMenu()
+        Assert.Equal(4, strip.Items.OfType(Of ToolStripMenuItem).Count(Function(i) i.Text.Contains("Quadrat")))
     End Sub
 
     <Fact>

@@ -45,9 +45,14 @@ Public Class GridMenuTests
     Public Sub CopyPutsTheTableOnTheClipboard()
         Dim grid As C1FlexGrid = Nothing
         Using f = GridForm(grid)
+            grid.ClipboardCopyMode = ClipboardCopyModeEnum.DataAndColumnHeaders
             grid.Select(2, 2, 3, 3)
             Command(grid, "ausgewählten Bereich kopieren")
             Assert.Equal("r2c2" & vbTab & "r2c3" & vbCrLf & "r3c2" & vbTab & "r3c3", Clipboard.GetText().TrimEnd(vbCr, vbLf))
+            ' Each copy puts the grid's own copy mode back.
+            Assert.Equal(ClipboardCopyModeEnum.DataAndColumnHeaders, grid.ClipboardCopyMode)
+            Command(grid, "ausgewählten Bereich mit Kopfzeilen kopieren")
+            Assert.Equal(ClipboardCopyModeEnum.DataAndColumnHeaders, grid.ClipboardCopyMode)
             Command(grid, "gesamte Tabelle kopieren")
             Dim all As String = Clipboard.GetText()
             Assert.Contains("r1c1", all)
@@ -70,6 +75,29 @@ Public Class GridMenuTests
             Command(grid, "alle Zeilen einblenden")
             Assert.True(grid.Cols(3).Visible)
             Assert.True(grid.Rows(2).Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MenuMadeWithoutTheGridWorksOnBackwardSelections()
+        Dim grid As C1FlexGrid = Nothing
+        Using f = GridForm(grid)
+            ' The submenu commands find the grid the menu is opened on.
+            grid.ContextMenuStrip = New TableEditContextMenu().GetSimpleMenu()
+            GetType(ContextMenuStrip).GetField("source_control", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(grid.ContextMenuStrip, grid)
+            ' Selected from right to left and from bottom to top.
+            grid.Select(3, 3, 2, 2)
+            Command(grid, "ausgewählte Spalte(n) ausblenden")
+            Command(grid, "ausgewählte Zeile(n) ausblenden")
+            Assert.False(grid.Cols(2).Visible) : Assert.False(grid.Cols(3).Visible) : Assert.True(grid.Cols(1).Visible)
+            Assert.False(grid.Rows(2).Visible) : Assert.False(grid.Rows(3).Visible) : Assert.True(grid.Rows(1).Visible)
+            Command(grid, "alle Spalten zwischen den ausgewählten Spalten einblenden")
+            Command(grid, "alle Zeilen zwischen den ausgewählten Zeilen einblenden")
+            Assert.True(grid.Cols(2).Visible) : Assert.True(grid.Rows(2).Visible)
+            ' The widths fit the text on such a selection as well.
+            grid.Cols(2).Width = 10
+            Command(grid, "Spaltenbreite an Zelleninhalt anpassen")
+            Assert.True(grid.Cols(2).Width > 10)
         End Using
     End Sub
 
@@ -98,6 +126,10 @@ Public Class GridMenuTests
             Command(grid, "Schrift kleiner")
             Command(grid, "Schrift kleiner")
             Assert.Equal(size - 1, grid.Font.Size)
+            ' At one point the font stays as it is.
+            grid.Font = New Drawing.Font(grid.Font.FontFamily, 1)
+            Command(grid, "Schrift kleiner")
+            Assert.Equal(1.0F, grid.Font.Size)
         End Using
     End Sub
 
@@ -153,6 +185,18 @@ Public Class GridMenuTests
             Assert.Equal(ClipboardCopyModeEnum.DataAndAllHeaders, grid.ClipboardCopyMode)
             Assert.False(grid.Visible)
             Assert.IsType(Of ChartTag)(grid.Tag)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LayoutDialogKeepsTheTableTagOfTheGrid()
+        Dim grid As C1FlexGrid = Nothing
+        Using f = GridForm(grid), other As New TableEdit()
+            Dim tag As New TableTag(other)
+            grid.Tag = tag
+            UI.WhenOpen(Function(d) TypeOf d Is TableEdit, Sub(d) d.Close())
+            Command(grid, "Layout, Ausgabe und Sortierung ...")
+            Assert.Same(tag, grid.Tag)
         End Using
     End Sub
 

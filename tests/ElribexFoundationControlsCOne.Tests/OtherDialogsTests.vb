@@ -45,6 +45,8 @@ Public Class OtherDialogsTests
         Using main As New ApplicationForm(program)
             main.Show()
             Assert.Single(Application.OpenForms.OfType(Of StartForm))
+            ' The splash shows inside the window it was made for.
+            Assert.Same(main, Application.OpenForms.OfType(Of StartForm).Single.Parent)
             UI.Pump(400)
             Assert.Empty(Application.OpenForms.OfType(Of StartForm).Where(Function(s) s.Visible))
             Dim shown As Image = Nothing
@@ -56,6 +58,26 @@ Public Class OtherDialogsTests
             Dim button = main.Ribbon.Tabs(0).Groups(0).Items.Single(Function(i) i.Name = "ribbutStartExtraAbout")
             UI.RaiseClick(button)
             Assert.Same(program.IntroBMP, shown)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ApplicationWindowWithoutSplashOrProgramShowsItsPanelsAndTheAboutBox()
+        Using main As New ApplicationForm(New Startup.Application With {.IntroBMP = Picture()}, False)
+            Assert.Empty(main.Controls.OfType(Of StartForm))
+        End Using
+        Using main As New ApplicationForm()
+            main.Show()
+            Dim panels = UI.FindControl(Of C1.Win.C1SplitContainer.C1SplitContainer)(main, Function(c) True)
+            Assert.True(panels.Top < main.ClientSize.Height)
+            Dim opened As Boolean = False
+            UI.WhenOpen(Function(d) TypeOf d Is AboutForm,
+                        Sub(d)
+                            opened = True
+                            d.Close()
+                        End Sub)
+            UI.RaiseClick(main.Ribbon.Tabs(0).Groups(0).Items.Single(Function(i) i.Name = "ribbutStartExtraAbout"))
+            Assert.True(opened)
         End Using
     End Sub
 
@@ -95,6 +117,19 @@ Public Class OtherDialogsTests
             Assert.Equal("Office2016Black", chosen)
             Assert.Equal("Office2016Black", C1.Win.C1Themes.C1ThemeController.ApplicationTheme)
             C1.Win.C1Themes.C1ThemeController.ApplicationTheme = Nothing
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StartPageKeepsOneHeaderAndHidesIt()
+        Using page As New StartUpCCPrograms()
+            page.Show()
+            UI.Pump()
+            ' A rebuild replaces the header instead of stacking a new one behind the old.
+            page.ShowElribexLink = False
+            Assert.Single(page.panHeader.Controls.OfType(Of HtmlLabel))
+            page.ShowHeader = False
+            Assert.False(page.panHeader.Controls.OfType(Of HtmlLabel).Single.Visible)
         End Using
     End Sub
 
@@ -197,6 +232,28 @@ Public Class OtherDialogsTests
             UI.RaiseClick(viewer.ribtogMessagesShowError)
             Assert.Equal(3, Msgs(viewer).Rows.Count)
             Assert.Equal("?", Msgs(viewer)(2, 1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub XmlLoggerViewerListsASchemaWithoutNamespace()
+        Dim schemas As New Xml.Schema.XmlSchemaSet()
+        schemas.Add(Nothing, Xml.XmlReader.Create(New StringReader("<xs:schema xmlns:xs='http://www.w3.org/2001/XMLSchema'><xs:element name='Wurzel' type='Art'/><xs:complexType name='Art'/></xs:schema>"), Nothing, "file:///tmp/art.xsd"))
+        schemas.Compile()
+        Using viewer As New XMLLoggerViewer(Nothing, schemas)
+            viewer.Show()
+            UI.Pump()
+            Dim grid = UI.FindControl(Of C1FlexGrid)(viewer, Function(g) g.Name = "grdSchema")
+            Assert.Equal("?", grid(1, 1))
+            viewer.ribtogSchemaShowRoots.Pressed = True
+            Assert.Equal("Wurzel", grid(1, 2))
+            viewer.ribtogSchemaShowTypes.Pressed = True
+            Assert.Equal("Art", grid(1, 2))
+        End Using
+        ' Without messages and schemas the viewer closes itself once shown.
+        Using empty As New XMLLoggerViewer(Nothing, Nothing)
+            empty.Show()
+            Assert.False(empty.Visible)
         End Using
     End Sub
 

@@ -11,11 +11,6 @@ Imports Xunit
 Public Class RulesTests
     Inherits UITest
 
-    ''' <summary>The file-name generator starts in the desktop folder, which Windows always has; a fresh machine gets it here.</summary>
-    Public Sub New()
-        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop, Environment.SpecialFolderOption.DoNotVerify))
-    End Sub
-
     <Theory>
     <InlineData(MsgBoxStyle.YesNoCancel, "Cancel", MsgBoxResult.Cancel)>
     <InlineData(MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, "OK", MsgBoxResult.Ok)>
@@ -24,6 +19,28 @@ Public Class RulesTests
     Public Sub MessageBoxStylesGiveTheirButtonsAndResults(style As MsgBoxStyle, button As String, result As MsgBoxResult)
         UI.ClickWhenOpen(button)
         Assert.Equal(result, ccMSGBox.MSGBox("Frage", style, "Titel"))
+    End Sub
+
+    <Fact>
+    Public Sub MessageBoxShownAgainWithoutTimerWaitsAndAbortRetryIgnoreDefaultsToItsFirstButton()
+        Using box As New ccMSGBox()
+            ' The timed showing closes itself.
+            Assert.Equal(MsgBoxResult.Abort, box.ShowWithTimer(400))
+            UI.WhenOpen(Function(f) UI.FindControl(Of Button)(f, Function(b) b.Text = "OK") IsNot Nothing,
+                        Sub(f)
+                            UI.Pump(600)
+                            UI.FindControl(Of Button)(f, Function(b) b.Text = "OK").PerformClick()
+                        End Sub)
+            Assert.Equal(MsgBoxResult.Ok, box.ShowWithTimer(0))
+        End Using
+        Dim defaultButton As String = Nothing
+        UI.WhenOpen(Function(f) UI.FindControl(Of Button)(f, Function(b) b.Text = "Retry") IsNot Nothing,
+                    Sub(f)
+                        defaultButton = TryCast(f.AcceptButton, Button)?.Text
+                        UI.FindControl(Of Button)(f, Function(b) b.Text = "Retry").PerformClick()
+                    End Sub)
+        Assert.Equal(MsgBoxResult.Retry, ccMSGBox.MSGBox("Frage", MsgBoxStyle.AbortRetryIgnore, "Titel"))
+        Assert.Equal("Close", defaultButton)
     End Sub
 
     <Fact>
@@ -36,6 +53,7 @@ Public Class RulesTests
     <InlineData("Bild", "count", "Bild_13.png")>
     <InlineData("Bild", "none", "Bild.png")>
     <InlineData("", "none", "?.png")>
+    <InlineData("Bild/x", "none", "?.png")>
     Public Sub FileNameGeneratorNumbersAfterTheHighestFile(token As String, mode As String, expected As String)
         Dim folder As String = Path.Combine(Path.GetTempPath(), "names" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)
@@ -49,8 +67,9 @@ Public Class RulesTests
             gen.inpoptCountFiles.Checked = (mode = "count")
             gen.inptxtToken.Text = token
             Dim name As String = gen.FullName
-            ' An empty token is replaced by the program's name.
+            ' An empty token, or one that can't be a file name, is replaced by the program's name.
             Assert.NotEqual("", gen.inptxtToken.Text)
+            Assert.Equal(folder, Path.GetDirectoryName(name))
             Assert.Equal(Path.Combine(folder, expected.Replace("?", gen.inptxtToken.Text)), name)
         End Using
     End Sub
@@ -124,7 +143,7 @@ Public Class RulesTests
         Dim strip = New TableEditContextMenu().GetSimpleMenu(Nothing, True)
         Dim group = CType(strip.Items(0), ToolStripMenuItem)
         Dim ex = Assert.Throws(Of Exception)(Sub() group.DropDownItems(0).PerformClick())
-        Assert.Equal("Das ist kein Menu-Item", ex.Message)
+        Assert.Equal("Falsches Context Menü: Dieses gilt für C1 FlexGrids", ex.Message)
     End Sub
 
     <Fact>
@@ -151,6 +170,41 @@ Public Class RulesTests
             Assert.Equal(1, grid.Rows.Count)
             Assert.Equal("keine Meldungen", grid(0, 0))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub GridToolsMergeOnlyEmptyCellsAndFormatAsAsked()
+        Dim grid As New C1FlexGrid()
+        grid.Rows.Count = 3 : grid.Cols.Count = 3
+        grid(0, 0) = "A" : grid(0, 2) = "B" : grid(2, 0) = "C"
+        ' A cell that holds a value is never merged into the run before it, also in the last row or column.
+        FlexGridTools.MergeEmptyCells(grid, True, False)
+        Assert.True(grid.GetMergedRange(0, 2).IsSingleCell)
+        FlexGridTools.MergeEmptyCells(grid, False, True)
+        Assert.True(grid.GetMergedRange(2, 0).IsSingleCell)
+        Assert.Equal("12", FlexGridTools.ToCellAsMeter(12, 0, False, False))
+        Assert.Equal("2 mm", FlexGridTools.ToCellAsMillimeter(2.5, 0))
+    End Sub
+
+    <Fact>
+    Public Sub ComboBoxListsSelectTheirPresetAlsoWithAUnit()
+        Dim cmb As New C1.Win.C1InputPanel.InputComboBox()
+        InputPanelTools.FillComboBoxWithListOfDouble(cmb, New List(Of Double) From {1.0, 2.0, 3.0}, 2.0, "0", " mm")
+        Assert.Equal(1, cmb.SelectedIndex)
+        InputPanelTools.FillComboBoxWithListOfInteger(cmb, New List(Of Integer) From {1, 2, 3}, 3.0, "0", " mm")
+        Assert.Equal(2, cmb.SelectedIndex)
+    End Sub
+
+    <Fact>
+    Public Sub ComboBoxSelectsTheOptionOfAnObjectValue()
+        Dim cmb As New C1.Win.C1InputPanel.InputComboBox()
+        cmb.Items.Add(New InputOptionForC1WithObject("links", CObj(New Point(1, 2))))
+        cmb.Items.Add(New InputOptionForC1WithObject("rechts", CObj(New Point(3, 4))))
+        Assert.True(InputOptionForC1WithObject.SelectItemFromValue(cmb, CObj(New Point(3, 4))))
+        Assert.Equal(1, cmb.SelectedIndex)
+        ' A missing value is added with its own text.
+        Assert.True(InputOptionForC1WithObject.SelectItemFromValue(cmb, CObj(New Point(5, 6)), True))
+        Assert.Equal(2, cmb.SelectedIndex)
     End Sub
 
     <Fact>

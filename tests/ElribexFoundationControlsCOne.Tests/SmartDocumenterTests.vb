@@ -34,6 +34,10 @@ Public Class SmartDocumenterTests
                 inp.Items.Add(New C1.Win.C1InputPanel.InputTextBox With {.Name = "inptxtVersteckt"})
                 pane.Controls.Add(inp)
                 f.Controls.Add(pane)
+                ' A grid without size on a pane never shown, as in a collapsed panel, gets no picture.
+                Dim folded As New Panel With {.Visible = False}
+                folded.Controls.Add(New C1.Win.C1FlexGrid.C1FlexGrid With {.Name = "grdLeer", .Size = Drawing.Size.Empty})
+                f.Controls.Add(folded)
                 f.Text = "Testfenster"
                 f.Show()
                 UI.Pump()
@@ -49,6 +53,7 @@ Public Class SmartDocumenterTests
                 Assert.Contains("Das ist das Ende der Dokumentation", xml)
                 Assert.Contains("Rechnen", xml)
                 Assert.Contains("inptxtVersteckt", xml)
+                Assert.Contains("grdLeer", xml)
             End Using
             For i = 1 To 100
                 If File.Exists(opened) AndAlso File.ReadAllText(opened) <> "" Then Exit For
@@ -59,6 +64,28 @@ Public Class SmartDocumenterTests
             Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", oldDesk)
             Environment.SetEnvironmentVariable("PATH", oldPath)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub DocumenterScriptsQuotedTipsAndHelpFileLines()
+        Using f As New ProgramForm()
+            Dim ribbon As New C1Ribbon()
+            Dim tab As New RibbonTab With {.Text = "Start", .Name = "ribtabStart"}
+            ribbon.Tabs.Add(tab)
+            f.Controls.Add(ribbon)
+            f.TooltipManager.SetToolTip(tab, "Zeigt ""Start""")
+            f.Show()
+            ' Made for a tooltip manager alone, the documenter shows its dialog as well.
+            UI.WhenOpen(Function(d) UI.FindControl(Of Button)(d, Function(b) b.Text.StartsWith("WORD-Beschreibung")) IsNot Nothing, Sub(d) d.Close(), f)
+            Dim managerOnly As New Elribex.Foundation.Controls.COne.ccSmartDocumenter(f.TooltipManager)
+            UI.WhenOpen(Function(d) UI.FindControl(Of Button)(d, Function(b) b.Text.StartsWith("WORD-Beschreibung")) IsNot Nothing, Sub(d) d.Close(), f)
+            Dim doc As New Elribex.Foundation.Controls.COne.ccSmartDocumenter(CType(f, Form))
+            Assert.Contains("SetToolTip(ribtabStart, ""Zeigt """"Start"""""")", doc.Script_Sub_SetToolTipsToClipboard(f))
+            ' Help-file lines without a dictionary of files.
+            Dim help As String = doc.Script_Sub_SetToolTipsToClipboard(f, False, True)
+            Assert.StartsWith("Private Sub SetRTFHelpFiles()", help)
+            Assert.Contains("MyRTFFiles.Add(""ribtabStart"", ""HelpOnribtabStart"")", help)
+        End Using
     End Sub
 
 End Class

@@ -117,6 +117,11 @@ End Module
 ''' <summary>Base of the test classes: after each test its waits for dialogs end.</summary>
 Public MustInherit Class UITest
     Implements IDisposable
+    ''' <summary>The file-name generator starts in the desktop folder, which Windows always has; a fresh machine gets it here.</summary>
+    Public Sub New()
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop, Environment.SpecialFolderOption.DoNotVerify))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         UI.StopWaiting()
     End Sub

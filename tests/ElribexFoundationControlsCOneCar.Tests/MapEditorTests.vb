@@ -54,6 +54,69 @@ Public Class MapEditorTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Answers the next box: "Yes" to a question, "OK" to a notice.
+    ''' </summary>
+    Private Shared Sub AnswerYes(Owner As Form)
+        WhenOtherShown(Owner, Sub(F) All(F).OfType(Of Button).First(Function(b) b.Text = "Yes" OrElse b.Text = "OK").PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub AreaDigitizerRightClickDeletesALinePointButNoSectorPoint()
+        Dim Line As New List(Of PointLatLng) From {New PointLatLng(51.249, 6.58), New PointLatLng(51.247, 6.583), New PointLatLng(51.249, 6.586)}
+        Using D As New AreaDigitizer("Strecke", Line, DigitizerMode.Line)
+            D.Show()
+            Pump()
+            Dim P1 As Point = Local(D.gmapMAP, Line(1))
+            P1.Offset(0, -5)
+            AnswerYes(D)
+            Mouse(D.gmapMAP, "OnMouseClick", MouseButtons.Right, P1)
+            Assert.Equal(2, D.GetArea("Strecke").Count)
+        End Using
+        ' Position, direction, right and left bound: the sector needs all four.
+        Dim Sector As New List(Of PointLatLng) From {New PointLatLng(51.249, 6.58), New PointLatLng(51.251, 6.58), New PointLatLng(51.2505, 6.583), New PointLatLng(51.2505, 6.577)}
+        Using D As New AreaDigitizer("Sektor", Sector, DigitizerMode.SectorAroundDirection)
+            D.Show()
+            Pump()
+            Dim P2 As Point = Local(D.gmapMAP, Sector(2))
+            P2.Offset(0, -5)
+            AnswerYes(D)
+            Mouse(D.gmapMAP, "OnMouseClick", MouseButtons.Right, P2)
+            Assert.Equal(4, D.GetArea("Sektor").Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AreaDigitizerShowsAPositiveAreaAndTakesOnlyAValidGridReference()
+        ' The corners run counter-clockwise.
+        Dim Corners As New List(Of PointLatLng) From {New PointLatLng(51.249, 6.58), New PointLatLng(51.245, 6.5802), New PointLatLng(51.2481, 6.59)}
+        Using D As New AreaDigitizer("Feld", Corners, DigitizerMode.Area)
+            D.Show()
+            Pump()
+            Assert.False(D.ribtxtArea.Text.StartsWith("-"), D.ribtxtArea.Text)
+            ' Pressing and releasing "new area" leaves the editing buttons usable.
+            D.ribtogNewArea.Pressed = True
+            D.ribtogNewArea.Pressed = False
+            ' Over the first corner, then a refresh (the scale switch) before the grid reference is typed.
+            Dim P0 As Point = Local(D.gmapMAP, Corners(0))
+            P0.Offset(0, -5)
+            Mouse(D.gmapMAP, "OnMouseMove", MouseButtons.None, P0)
+            D.ribchkShowScale.Checked = True
+            Assert.True(D.ribbutAreaReset.Enabled)
+            Dim Ref As String = D.ribtxtUTMMessage1.Text
+            Dim Box As TextBox = Show(D, D.C1Ribbon1, D.ribtxtUTMMessage1).Controls.OfType(Of TextBox).Single
+            Box.Text = "32U"
+            Raise(Box, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            Assert.Equal(Corners(0), D.GetArea("Feld")(0))
+            ' 100 m further east: the easting is the five digits after zone, band and square.
+            Box.Text = Ref.Substring(0, 5) & (CInt(Ref.Substring(5, 5)) + 100).ToString("00000") & Ref.Substring(10)
+            Raise(Box, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+            Dim Moved As PointLatLng = D.GetArea("Feld")(0)
+            Assert.InRange(Moved.Lng, Corners(0).Lng + 0.001, Corners(0).Lng + 0.002)
+            Assert.InRange(Moved.Lat, Corners(0).Lat - 0.0002, Corners(0).Lat + 0.0002)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub TheMapsContextMenuAddsALabelAndOpensTheLabelEditor()
         Using F As New PointListEdit(PointListEditTests.SampleList())
@@ -83,6 +146,52 @@ Public Class MapEditorTests
                                          End Sub)
             Edit.PerformClick()
             Assert.Equal("Brunnen", Map.Labeling.LabelBook("#Temp").Labels.Values.Single.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheOSMSettingsShowSouthernAndWesternCoordinatesWithTheirSign()
+        Using F As New OSMMapSettingsEditor(Nothing, New Elribex.Foundation.Cartographics.GeoReferencePoint)
+            F.Show()
+            Pump()
+            Dim Map As ccGMAPControl = F.gmapOSMTileMap
+            Map.Position = New PointLatLng(-33.9, -118.2)
+            Mouse(Map, "OnMouseMove", MouseButtons.None, Local(Map, Map.Position))
+            Assert.StartsWith(Format(-33.9, "0.0"), F.inptxtLatitude.Text.Trim())
+            Assert.StartsWith(Format(-118.2, "0.0"), F.inptxtLongitude.Text.Trim())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheLabelMenuActsOnTheLabelsGroupOnly()
+        Using F As New PointListEdit(PointListEditTests.SampleList())
+            F.Show()
+            Pump()
+            Dim Map As ccGMAPControl = F.gmapOSMTileMap
+            Map.Labeling.NoOverlap = True
+            Dim Label As Elribex.Foundation.Cartographics.MapLabeling.MapLabel = Map.Labeling.AddNewLabel("Brunnen", "B", Map.Position.Lng, Map.Position.Lat)
+            Map.Refresh()
+            Pump()
+            Dim At As Point = Local(Map, Map.Overlays.Single(Function(o) o.Id = "#Brunnen").Markers.First.Position)
+            ' "in der Gruppe ... verhindern": the group's own pass replaces the global one.
+            Mouse(Map, "OnMouseMove", MouseButtons.None, At)
+            Mouse(Map, "OnMouseClick", MouseButtons.Right, At)
+            WhenOtherShown(F, Sub(D)
+                                  All(D).OfType(Of RadioButton).ElementAt(1).Checked = True
+                                  All(D).OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                              End Sub)
+            AllItems(Map.ContextMenuStrip.Items).Single(Function(i) i.Name = "noOverlap").PerformClick()
+            Map.ContextMenuStrip.Close()
+            Assert.True(Label.ParentMapLabels.NoOverlap)
+            Assert.False(Map.Labeling.NoOverlap)
+            ' Hiding the group's markers and labels leaves the point markers shown.
+            Mouse(Map, "OnMouseMove", MouseButtons.None, New Point(5, 5))
+            Mouse(Map, "OnMouseMove", MouseButtons.None, At)
+            Mouse(Map, "OnMouseClick", MouseButtons.Right, At)
+            AllItems(Map.ContextMenuStrip.Items).Single(Function(i) i.Name = "HideCurrentMarkerGroup").PerformClick()
+            Map.ContextMenuStrip.Close()
+            Assert.False(Label.Visible)
+            Assert.All(Map.Overlays.Single(Function(o) o.Id = "Markers").Markers, Sub(m) Assert.True(m.IsVisible))
         End Using
     End Sub
 

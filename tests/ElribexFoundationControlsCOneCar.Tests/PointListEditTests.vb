@@ -154,6 +154,10 @@ Public Class PointListEditTests
         CType(PanelControl("numCardinalDirection"), NumericUpDown).Value = 120D
         Pump()
         Assert.Equal(120.0, E.NamedPointlist.GeoReferenceOf000WGS84.CardinalDirection)
+        ' A southern latitude is taken as well.
+        CType(PanelControl("numLatitudeName"), NumericUpDown).Value = -33.9D
+        Pump()
+        Assert.Equal(-33.9, E.NamedPointlist.GeoReferenceOf000WGS84.GeoReferenceGEOWGS84.Point.y, 6)
     End Sub
 
     <Fact>
@@ -494,6 +498,12 @@ Public Class PointListEditTests
         E.Dispose()
         E = New PointListEdit(New NamedCalculationPointList, HandleOnlyFiletypeIndicator:=7)
         E.Show() : Pump()
+        Dim Picture As String = Path.Combine(Folder, "bild.png")
+        Using B As New Bitmap(400, 200)
+            B.Save(Picture, Imaging.ImageFormat.Png)
+        End Using
+        AnswerFileDialog(Picture)
+        ClickItem(E.ribbutOverlayAddPicture)
         Dim Message As Boolean = False
         WhenOtherShown(E, Sub(F)
                               Message = True
@@ -503,6 +513,9 @@ Public Class PointListEditTests
         ClickItem(E.ribbutLoadList)
         Assert.True(Message)
         Assert.Empty(E.PointList)
+        ' The refused file's pictures don't replace the ones shown; a zoom step draws them again.
+        E.gmapOSMTileMap.Zoom += 1
+        Assert.Single(Overlay("Picture").Markers)
     End Sub
 
     <Fact>

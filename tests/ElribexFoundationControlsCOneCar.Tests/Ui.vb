@@ -117,7 +117,8 @@ Friend Module Ui
         Dim Tick As New Timer With {.Interval = 50}
         AddHandler Tick.Tick, Sub()
                                   For Each F As Form In Application.OpenForms
-                                      If F IsNot Owner AndAlso F.Visible Then
+                                      ' A file dialog (Mono's DialogForm) is left to AnswerFileDialog.
+                                      If F IsNot Owner AndAlso F.Visible AndAlso F.GetType.Name <> "DialogForm" Then
                                           Tick.Stop() : Tick.Dispose()
                                           Work(F)
                                           Exit For
