@@ -94,14 +94,7 @@ Namespace Global.Elribex.Foundation.Cartographics.GeoOSMMapping
                             _DrawBrush = New SolidBrush(_Theme.DrawStyle.AreaAttribute.ForeColor)
                         Case Else
                     End Select
-                    If _DrawBrush IsNot Nothing Then
-                        _DrawBrush.Dispose()
-                        _DrawBrush = Nothing
-                    End If
-                    If _DrawPen IsNot Nothing Then
-                        _DrawPen.Dispose()
-                        _DrawPen = Nothing
-                    End If
+                    DisposeDrawingTools(_DrawBrush, _DrawPen)
                 End If
             Next
 
@@ -118,6 +111,21 @@ Namespace Global.Elribex.Foundation.Cartographics.GeoOSMMapping
             ' Zurueckgeben     
             Return Bmp
         End Function
+
+        ''' <summary>
+        ''' Disposes the brush and pen of one theme and clears both, so the next theme starts
+        ''' without them.
+        ''' </summary>
+        Private Shared Sub DisposeDrawingTools(ByRef DrawBrush As Brush, ByRef DrawPen As Pen)
+            If DrawBrush IsNot Nothing Then
+                DrawBrush.Dispose()
+                DrawBrush = Nothing
+            End If
+            If DrawPen IsNot Nothing Then
+                DrawPen.Dispose()
+                DrawPen = Nothing
+            End If
+        End Sub
 
         ''' <summary>
         ''' Fits the region box onto the bitmap. Points are scaled as longitude and latitude
@@ -184,14 +192,7 @@ Namespace Global.Elribex.Foundation.Cartographics.GeoOSMMapping
                             _DrawBrush = New SolidBrush(_Theme.DrawStyle.AreaAttribute.ForeColor)
                         Case Else
                     End Select
-                    If _DrawBrush IsNot Nothing Then
-                        _DrawBrush.Dispose()
-                        _DrawBrush = Nothing
-                    End If
-                    If _DrawPen IsNot Nothing Then
-                        _DrawPen.Dispose()
-                        _DrawPen = Nothing
-                    End If
+                    DisposeDrawingTools(_DrawBrush, _DrawPen)
                 End If
             Next
 
