@@ -291,24 +291,21 @@ Public Class Help
                     '############### Programm-chm kopieren
                     ServerFileName = _ElribexServerHelpFileFolder + Separator + EXEName + Separator + CHMSubfolder + Separator + EXEName + CHMExtension
                     LocalFileName = SuperPath + Separator + EXEName + Separator + EXEName + CHMExtension
+                    Dim ProgramCHMAvailable As Boolean
                     Try
-                        If CopyFromServerToLocal(ServerFileName, LocalFileName) Then
-                            _ProgramCHMFilename = LocalFileName
-                            _HaveValidProgramCHMFile = True
-                        Else
-                            _ProgramCHMFilename = ""
-                            _HaveValidProgramCHMFile = False
-                        End If
+                        ProgramCHMAvailable = CopyFromServerToLocal(ServerFileName, LocalFileName)
                     Catch ex As Exception
                         System.Diagnostics.Trace.WriteLine(ex.ToString())
-                        If File.Exists(LocalFileName) Then
-                            _ProgramCHMFilename = LocalFileName
-                            _HaveValidProgramCHMFile = True
-                        Else
-                            _ProgramCHMFilename = ""
-                            _HaveValidProgramCHMFile = False
-                        End If
+                        ' A failed copy still leaves an earlier local copy usable.
+                        ProgramCHMAvailable = File.Exists(LocalFileName)
                     End Try
+                    If ProgramCHMAvailable Then
+                        _ProgramCHMFilename = LocalFileName
+                        _HaveValidProgramCHMFile = True
+                    Else
+                        _ProgramCHMFilename = ""
+                        _HaveValidProgramCHMFile = False
+                    End If
 
                     '############### Pyramidehilfe kopieren
                     ServerFileName = _ElribexServerHelpFileFolder & Separator + PyramideSubFolder + Separator + CHMSubfolder + Separator + ElribexCHM
