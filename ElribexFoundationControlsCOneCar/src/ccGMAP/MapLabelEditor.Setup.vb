@@ -190,10 +190,12 @@ Partial Public Class MapLabelEditor
             BoxHatchstyle = System.Drawing.Drawing2D.HatchStyle.Horizontal
             BoxBackgroundColor = MyBrush.Color
             BoxForegroundColor = MyBrush.Color
+            MyBrush.Dispose()
         End If
 
         BoxShape = CurrentLabel.Style.Box.Shape
         BoxFrameColor = CurrentLabel.Style.Box.OutlinePen.Color
+        BoxFrameLineStyle = CurrentLabel.Style.Box.OutlinePen.DashStyle
         BoxFrameWidth = CurrentLabel.Style.Box.OutlinePen.Width
         BoxFrameRadius = CurrentLabel.Style.Box.FrameRadius
 
@@ -207,7 +209,9 @@ Partial Public Class MapLabelEditor
         BoxJoinSymbol = CurrentLabel.Style.DrawLineFromMarkerToBox
 
         BoxFont = CurrentLabel.Style.Label.Font
-        BoxTextColor = New Pen(CurrentLabel.Style.Label.FillBrush).Color
+        Using TextPen As New Pen(CurrentLabel.Style.Label.FillBrush)
+            BoxTextColor = TextPen.Color
+        End Using
 
         BoxTextAlignHorizontal = CurrentLabel.Style.Label.AlignHorizontal
         BoxTextAlignVertical = CurrentLabel.Style.Label.AlignVertical
@@ -220,7 +224,9 @@ Partial Public Class MapLabelEditor
         SymbolSize = CurrentLabel.Style.Symbol.Size.Width
 
 
-        SymbolFillColor = New Pen(CurrentLabel.Style.Symbol.FillBrush).Color
+        Using FillPen As New Pen(CurrentLabel.Style.Symbol.FillBrush)
+            SymbolFillColor = FillPen.Color
+        End Using
         SymbolOutlineColor = CurrentLabel.Style.Symbol.OutlinePen.Color
         SymbolOutlineWidth = CurrentLabel.Style.Symbol.OutlinePen.Width
         SymbolOutlineLineStyle = CurrentLabel.Style.Symbol.OutlinePen.DashStyle
@@ -282,9 +288,11 @@ Partial Public Class MapLabelEditor
         End If
 
         inpimgBrush.Image = ImageTools.GetBrushImage(Brush, inpimgBrush.Width, inpimgBrush.Height, True)
+        Brush.Dispose()
         Dim Pen As New Pen(BoxFrameColor, BoxFrameWidth)
         Pen.DashStyle = BoxFrameLineStyle
         inpimgPen.Image = ImageTools.GetPenImage(Pen, inpimgPen.Width, inpimgPen.Height, Color.Transparent, True)
+        Pen.Dispose()
 
         inpchkDoFillBox.Checked = BoxDoFill
         inpchkDoOutlineBox.Checked = BoxDoOutline
@@ -359,6 +367,7 @@ Partial Public Class MapLabelEditor
         Pen = New Pen(SymbolOutlineColor, SymbolOutlineWidth)
         Pen.DashStyle = SymbolOutlineLineStyle
         inpimgSymbolOutline.Image = ImageTools.GetPenImage(Pen, inpimgSymbolOutline.Width, inpimgSymbolOutline.Height, Color.Transparent, True)
+        Pen.Dispose()
         inpnumSymbolShiftX.Value = CType(SymbolShiftX, Decimal)
         ' The Y shift is shown with its sign flipped, so a stored Y of -5 appears as 5; a value
         ' taken back from this input has to be negated again to match the label.
@@ -380,6 +389,7 @@ Partial Public Class MapLabelEditor
         Pen = New Pen(PictureOutlineColor, PictureOutlineWidth)
         Pen.DashStyle = PictureOutlineLineStyle
         inpimgPictureOutline.Image = ImageTools.GetPenImage(Pen, inpimgPictureOutline.Width, inpimgPictureOutline.Height, Color.Transparent, True)
+        Pen.Dispose()
 
         RefreshStatus()
         MyClass.InternalCall = False
