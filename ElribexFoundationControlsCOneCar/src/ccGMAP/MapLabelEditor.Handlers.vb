@@ -560,7 +560,7 @@ Partial Public Class MapLabelEditor
     End Sub
 
     Private Sub inpbutPictureSelect_Click(ByVal sender As Object, ByVal e As EventArgs) Handles inpbutPictureSelect.Click
-        Dim Dialog As New Windows.Forms.OpenFileDialog
+        Using Dialog As New Windows.Forms.OpenFileDialog
         With Dialog
             .CheckFileExists = True
             .CheckPathExists = True
@@ -570,10 +570,11 @@ Partial Public Class MapLabelEditor
                 ' The filename and size are only taken once the file has loaded as an Image. If
                 ' loading throws, all picture fields stay as they were.
                 Try
-                    Dim NewBMP As Image = Image.FromFile(.FileName)
+                    Using NewBMP As Image = Image.FromFile(.FileName)
                     PictureFilename = .FileName
                     PictureSizeX = NewBMP.Width
                     PictureSizeY = NewBMP.Height
+                    End Using
                     ' Each axis is clamped on its own, so the aspect ratio is not kept. For
                     ' example, a 2000 x 500 image becomes 1000 x 500.
                     If PictureSizeX > 1000 Then PictureSizeX = 1000
@@ -586,6 +587,7 @@ Partial Public Class MapLabelEditor
                 End Try
             End If
         End With
+        End Using
     End Sub
 
     ''' <summary>
