@@ -83,7 +83,7 @@ Public MustInherit Class ColorScales
                 ' comma separator only the integer part of the "#.#" text survives. Range
                 ' texts such as "-18 bis -12 dB" yield their first number, and "unbestimmt dB"
                 ' yields 0.
-                Return Val(GetLevelRangeFromColorOfNoiseRose(valueColor, scale, "#.#"))
+                Return Val(GetLevelRangeFromColorOfNoiseRose(valueColor, scale, "#.#").TrimStart("<"c, ">"c))
             Case ColorScale.WLClassifiedBin5
         End Select
     End Function
@@ -100,7 +100,7 @@ Public MustInherit Class ColorScales
             Case ColorScale.NoiseRoseDetail, ColorScale.NoiseRoseStandard, ColorScale.Simple16
                 ' The number is turned back into text with the current culture, so
                 ' formatString shapes only the intermediate text.
-                Return Val(GetLevelRangeFromColorOfNoiseRose(valueColor, scale, formatString)).ToString()
+                Return Val(GetLevelRangeFromColorOfNoiseRose(valueColor, scale, formatString).TrimStart("<"c, ">"c)).ToString()
             Case ColorScale.WLClassifiedBin5
         End Select
         Return Nothing
@@ -205,10 +205,9 @@ Public MustInherit Class ColorScales
     Private Shared Function GetWinLarmColor(ByRef wert As Single, Optional minLimit As Single = 60.0, Optional maxLimit As Single = 150.0, Optional farbMode As ColorScale = ColorScale.WLTr, Optional red As Integer = -1, Optional green As Integer = -1, Optional blue As Integer = -1) As Color
         Dim colorValue As Integer
         colorValue = Farbe(wert, minLimit, maxLimit, farbMode, red, green, blue)
-        ' Farbe returns a packed Integer whose top byte is zero. FromArgb(Integer) takes that
-        ' byte as alpha, so without the next line forcing alpha to 255 the colour would be
-        ' fully transparent.
-        Dim tmp As Color = Color.FromArgb(colorValue)
+        ' Farbe returns a packed Integer with red in the low byte and a zero top byte, so it
+        ' is read as a Win32 colour, and the next line keeps alpha at 255.
+        Dim tmp As Color = ColorTranslator.FromWin32(colorValue)
         tmp = Color.FromArgb(255, tmp)
         GetWinLarmColor = tmp
     End Function
@@ -594,11 +593,10 @@ Public MustInherit Class ColorScales
                     Return Color.FromArgb(255 + col, 255, 255 + col)
                 End If
             Case ColorScale.NoiseRoseStandard
-                ' Classes are tested on level + 0.5. Select Case ranges are inclusive and the
+                ' Classes are tested on the level itself. Select Case ranges are inclusive and the
                 ' first match wins, so a shared bound goes to the lower class. Level 0 gives
-                ' 0.5 and yellow, level -1 gives -0.5 and full green, and level 1.5 gives 2
-                ' and (255,0,0).
-                Dim temp As Double = level + 0.5
+                ' yellow, level -1 gives full green, and level 1.5 gives (255,0,0).
+                Dim temp As Double = level
                 Select Case temp
                     Case Is < -18
                         Return Color.FromArgb(0, 64, 0)
