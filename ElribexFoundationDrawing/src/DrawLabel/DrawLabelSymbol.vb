@@ -57,6 +57,10 @@ Namespace DrawLabel
 
             G.DrawString(CharString, SymbolFont, BR, MidWidth, MidWidth, sf)
 
+            sf.Dispose()
+            G.Dispose()
+            BR.Dispose()
+
             Return IMG
         End Function
 
