@@ -99,8 +99,7 @@ Namespace OneD
                 x *= ScaleFactor
             End Sub
             Public Sub Translate(Translation As IVector) Implements IPoint.Translate
-                x -= CType(Translation, IPoint_and_Vector).x
-                Throw New Exception("hier ist die Schieberichtung verkehrt!")
+                x += CType(Translation, IPoint_and_Vector).x
             End Sub
             ''' <summary>
             ''' Mutating members change only the variable they are called on. Called through an
