@@ -105,8 +105,7 @@ Namespace OneD
                 x *= ScaleFactor
             End Sub
             Public Sub Translate(Translation As IVector) Implements IPoint.Translate
-                x -= CType(Translation, IPoint_and_Vector).x
-                Throw New Exception("hier ist die Schieberichtung verkehrt!")
+                x += CType(Translation, IPoint_and_Vector).x
             End Sub
             ''' <summary>
             ''' The argument must also implement IPoint_and_Vector, or the cast throws
