@@ -215,10 +215,9 @@ Namespace CoordinateTransformation
         End Sub
 
         Public Sub Translate(ByVal translation As IVector_readonly) Implements IPoint.Translate
-            dat.x -= translation.x
-            dat.y -= translation.y
-            dat.z -= translation.z
-            Throw New Exception("hier ist die Schieberichtung verkehrt!")
+            dat.x += translation.x
+            dat.y += translation.y
+            dat.z += translation.z
         End Sub
 
         ''' <summary>

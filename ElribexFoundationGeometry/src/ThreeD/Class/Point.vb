@@ -233,10 +233,9 @@ Namespace ThreeD.Class
         End Sub
 
         Public Sub Translate(ByVal translation As IVector_readonly) Implements IPoint.Translate
-            x -= translation.x
-            y -= translation.y
-            z -= translation.z
-            Throw New Exception("hier ist die Schieberichtung verkehrt!")
+            x += translation.x
+            y += translation.y
+            z += translation.z
         End Sub
 
         ''' <summary>
