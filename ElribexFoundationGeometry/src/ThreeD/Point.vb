@@ -277,11 +277,9 @@ Namespace Struct
 
 
         Public Sub Translate(translation As IVector_readonly) Implements IPoint.Translate
-            x -= translation.x
-            y -= translation.y
-            z -= translation.z
-
-            Throw New Exception("hier ist die Schieberichtung verkehrt!")
+            x += translation.x
+            y += translation.y
+            z += translation.z
         End Sub
 
 
