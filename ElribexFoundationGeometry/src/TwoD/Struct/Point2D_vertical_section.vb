@@ -169,9 +169,8 @@ Public Structure Point2D_vertical_section
     End Function
 
     Public Sub Translate(Translation As IVector) Implements IPoint.Translate
-        Me.x -= Translation.x
-        Me.h -= Translation.y
-        Throw New Exception("hier ist die Schieberichtung verkehrt!")
+        Me.x += Translation.x
+        Me.h += Translation.y
     End Sub
     Public Sub Add(a As IVector) Implements IPoint_and_Vector.Add
         Me.x += a.x
