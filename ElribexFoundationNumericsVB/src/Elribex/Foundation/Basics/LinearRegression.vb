@@ -64,7 +64,7 @@ Public Class LinearRegression
         ' unchanged. For example, x = {1, 2} with weights {2, 1} becomes {1, 1, 2}. Points with
         ' weight 0 or less are dropped. All-ones weights skip this step.
         If Me._Weight.Max() <> Me._Weight.Min() OrElse Me._Weight(0) <> 1 Then
-            Dim total As Integer = Math.Max(Me._Weight.Sum(), 0)
+            Dim total As Integer = Math.Max(Me._Weight.Where(Function(w) w > 0).Sum(), 0)
             Dim xExpanded(0 To total - 1) As Double
             Dim yExpanded(0 To total - 1) As Double
             Dim k As Integer = 0
