@@ -213,7 +213,7 @@ Public Module RootFinderModule
                     If result.new_root_set Then
                         If result.new_root = x Then
                             rightbound.value = TBoundaryType.tvalue.root
-                            If alt.points.Item(index - 1).x < 0 Then
+                            If alt.points.Item(index - 1).y < 0 Then
                                 rightbound.extremum = TBoundaryType.textremum.maximum
                             Else
                                 rightbound.extremum = TBoundaryType.textremum.minimum
@@ -257,7 +257,7 @@ Public Module RootFinderModule
                     If result.new_root_set Then
                         If result.new_root = x Then
                             leftbound.value = TBoundaryType.tvalue.root
-                            If alt.points.Item(index + 1).x < 0 Then
+                            If alt.points.Item(index + 1).y < 0 Then
                                 leftbound.extremum = TBoundaryType.textremum.maximum
                             Else
                                 leftbound.extremum = TBoundaryType.textremum.minimum
@@ -1136,8 +1136,10 @@ Public Module RootFinderModule
                 Return False
             End If
             ' The updated interval offered no probe, so each unfinished interval is asked in
-            ' order; results found along the way are recorded too.
-            For i As Integer = 0 To intervalle.Count - 1
+            ' order; results found along the way are recorded too. An interval that was split or
+            ' given a new job is asked again, until it offers a probe or is finished.
+            Dim i As Integer = 0
+            Do While i < intervalle.Count
                 ' finden des bearbeitungsfähigen Intervalls,
                 ' bei dem die Schrittweite vorgeschlagen werden kann.
 
@@ -1147,14 +1149,23 @@ Public Module RootFinderModule
                     If result_i.new_root_set Then roots.Add(result_i.new_root)
                     If result_i.new_minimum_set Then minima.Add(result_i.new_minimum)
                     If result_i.new_maximum_set Then maxima.Add(result_i.new_maximum)
+                    If result_i.split_at_index_set Then
+                        SplitIntervall(i, result_i.split_at_index, result_i)
+                    ElseIf result_i.new_root_set Then
+                        intervalle.Item(i).aufgabentyp = TIntervall.taufgabentyp.finished
+                    Else
+                        intervalle.Item(i).SetNewJob(Me.SearchCriteria)
+                    End If
                     ' Wurde ein neuer Calclauf gestartet?
                     ' Gib den Schrittweiten-Vorschlag zurück
                     If result_i.next_x_set Then
                         new_x = result_i.next_x
                         Return False
                     End If
+                Else
+                    i += 1
                 End If
-            Next i
+            Loop
             ' True here means no unfinished interval produced a point to measure.
             Return True
         End Function
