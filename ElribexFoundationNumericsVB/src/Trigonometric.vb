@@ -41,8 +41,8 @@ Public Module Trigonometric
     Public Function Coordinate_to_Orientation(x As Double, y As Double) As Double
         'gibt eine Orientierung bezogen auf die horizontale Achse von -Pi bis +Pi zurück
         If x = 0 Then
-            ' When x is 0, every y that is not positive, including the origin, returns pi.
-            Return If(y > 0, 0, Math.PI)
+            ' When x is 0, positive y returns pi/2, negative y returns -pi/2 and the origin returns pi.
+            Return If(y > 0, Math.PI / 2, If(y < 0, -Math.PI / 2, Math.PI))
         Else
             Dim tmp As Double = Math.Atan(y / x)
             ' Atan covers only (-pi/2, pi/2). Adding pi moves negative-x points into the left half
