@@ -55,13 +55,15 @@ Optional OutputDefinitionOnly As Boolean = False) As Image
             ' IsArray is true for any array. Arrays of another element type throw at the cast,
             ' which is outside the Try.
             If IsArray(Resource) = True Then
-                Return GetImageAsPNG(CType(Resource, Byte()), IconingSettings, DefiningCode, DefiningType)
+                Return GetImageAsPNG(CType(Resource, Byte()), IconingSettings, DefiningCode, DefiningType, OutputDefinitionOnly)
             Else
                 Try
                     ' Overloads are picked at compile time, so a Bitmap or Icon typed as Object
-                    ' arrives here and is turned into its type name, which renders nothing. Any
+                    ' arrives here and is handed on to its own overload. Any
                     ' exception from the text path, such as a malformed SVG, becomes Nothing.
                     ' OutputDefinitionOnly is not forwarded.
+                    If TypeOf Resource Is Bitmap Then Return GetImageAsPNG(DirectCast(Resource, Bitmap), IconingSettings)
+                    If TypeOf Resource Is Icon Then Return GetImageAsPNG(DirectCast(Resource, Icon), IconingSettings)
                     Dim input = Convert.ToString(Resource)
                     Return GetImageAsPNG(input, IconingSettings, DefiningCode, DefiningType)
                 Catch
@@ -272,9 +274,9 @@ Optional OutputDefinitionOnly As Boolean = False) As Image
                             End If
                             'Otherwise, get a Symbol again as default:
                             If result Is Nothing Then
-                                ' Without settings or with IconSize 0, prefered stays empty.
-                                ' Bitmap entries have non-empty names, so they are never chosen
-                                ' here.
+                                ' Without settings or with IconSize 0, prefered is the first
+                                ' bitmap entry in archive order.
+                                If prefered = "" AndAlso TypesInArchive.Contains(ResourceType.multipleResolution) Then prefered = NamesInArchive(TypesInArchive.IndexOf(ResourceType.multipleResolution))
                                 For sourceindex = 0 To NumberOfResources - 1
                                     If sourcesInArchive(sourceindex) = prefered Then
                                         Dim profileImageStream = zipentryarray(sourceindex).Open
@@ -556,6 +558,7 @@ Optional OutputDefinitionOnly As Boolean = False) As Image
                     Dim myBitmap As New Bitmap(buildingX, buildingY)
                     Dim g As Graphics = Graphics.FromImage(myBitmap)
                     g.DrawImage(Image, 0, 0, buildingX, buildingY)
+                    g.Dispose()
                     Return CType(myBitmap, Image)
                 Else
                     'The size is as defined. Nothing more can be done:
