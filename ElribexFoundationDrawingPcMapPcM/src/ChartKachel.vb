@@ -198,6 +198,7 @@ Partial Public Class ChartKachel
 	End Property
 
 	Private myData() As Byte = Nothing
+	Private myDataColored As Boolean = False
 	Private KachelImage As Bitmap = Nothing
 
 	''' <summary>
@@ -273,7 +274,11 @@ Partial Public Class ChartKachel
 		End If
 		If Not IsNothing(KachelImage) Then
 			KachelImage.RotateFlip(RotateFlipType.RotateNoneFlipY)
-			KachelImage.Save(Filename, ImageFormat.Bmp)
+			Try
+				KachelImage.Save(Filename, ImageFormat.Bmp)
+			Finally
+				KachelImage.RotateFlip(RotateFlipType.RotateNoneFlipY)
+			End Try
 		End If
 	End Sub
 
@@ -332,6 +337,7 @@ Partial Public Class ChartKachel
 				If IsNothing(b) Then Err = 2
 
 				If Err = 0 Then myData = GetKachelDataPlanesRearrange(b, TileLengthDecompressed, myPixelLvno)
+				myDataColored = False
 
 			End If
 		End If
@@ -371,6 +377,8 @@ Partial Public Class ChartKachel
 			b2 = KachelData
 
 		End If
+
+		If err <> 0 Then b2 = Nothing
 
 		Return b2
 
@@ -433,7 +441,8 @@ Partial Public Class ChartKachel
 	''' <remarks></remarks>
 	Private Sub SetKachelDataColor()
 
-		If Not IsNothing(myData) Then
+		If Not IsNothing(myData) AndAlso Not myDataColored Then
+			myDataColored = True
 
 			If myPixelNcol = 0 Then
 
