@@ -85,6 +85,7 @@ Partial Public Class Chart
             If KeyStartIndex > 0 Then
                 EqualIndex = InStr(KeyStartIndex, PcMapData, "=")
                 CRIndex = InStr(EqualIndex, PcMapData, Chr(13))
+                If CRIndex = 0 Then CRIndex = Len(PcMapData) + 1
                 Value = Trim(Mid(PcMapData, EqualIndex + 1, CRIndex - EqualIndex - 1))
             End If
         End If
@@ -151,6 +152,7 @@ Partial Public Class Chart
         KachelYH = -KachelYDouble * KachelScaAndZoom  ' Skalierung der Y-Koordinate aufs Control berücksichtigen
         ChartXW = ChartCols * KachelScaAndZoom
         ChartYH = ChartRows * KachelScaAndZoom
+        If ChartXW < 1 OrElse ChartYH < 1 Then Return
         XOffsetToUrAndCenter = CInt(ClientSize.Width / 2) + KachelXW
         YOffsetToUrAndCenter = CInt(ClientSize.Height / 2) + KachelYH
         XOffsetFirstKachelOutOfView = XOffsetToUrAndCenter
@@ -435,7 +437,7 @@ Partial Public Class Chart
             ' = 0 gives 0.
             If .COLS Then
                 Try
-                    MyChartKachelX = (CInt(ChartX)) Mod .COLS
+                    MyChartKachelX = (((CInt(ChartX)) Mod .COLS) + .COLS) Mod .COLS
                 Catch ex As Exception
                     MyChartKachelX = 0
                 End Try
@@ -457,7 +459,7 @@ Partial Public Class Chart
             ' Row counterpart using ROWS.
             If .ROWS Then
                 Try
-                    MyChartKachelY = (CInt(ChartY)) Mod .ROWS
+                    MyChartKachelY = (((CInt(ChartY)) Mod .ROWS) + .ROWS) Mod .ROWS
                 Catch ex As Exception
                     MyChartKachelY = 0
                 End Try
@@ -632,8 +634,8 @@ Partial Public Class Chart
                 'Hier das Array auf die Kachel mit dem gewählten Punkt setzen und das Farbarray kopieren.
                 CalcKachel = GetKachel(KachelX, KachelY)
                 ' Tile rows count from the bottom (see KACHEL-KOORDINATEN) while bitmap rows count
-                ' from the top, so y is mirrored against 127.
-                MyColor = CalcKachel.KachelBitmap.GetPixel(CInt(KachelsXY.X), 127 - CInt(KachelsXY.Y))
+                ' from the top, so y is mirrored against the last bitmap row.
+                MyColor = CalcKachel.KachelBitmap.GetPixel(CInt(KachelsXY.X), CalcKachel.KachelBitmap.Height - 1 - CInt(KachelsXY.Y))
 
                 'Die Farbe des Pixels zurückgeben.
             End If
