@@ -255,7 +255,7 @@ Friend Class LZWDecoder
 		''
 		'' LE-Dekomprimierungsschleife mit lzw.input_len Eingabebytes
 		''
-		For n = 1 To lzw.input_len
+		For n = i + 1 To lzw.input_len
 
 			'Einlesen lzw.codesize Bits vom Input-Array und Rechtschift 32-Bit-Container
 			'auf lzw.codesize Bits
