@@ -370,6 +370,7 @@ Partial Public Class Einzahl
                     ' 19 is passed as the number of periods the chain settles before the peak is
                     ' taken.
                     Amplifauktor = 19
+                    mySignalStore.faktor(Terznr) = 1
                     ClearSignalTerz()
                     Amplifauktor = GetSinusPeak2(Terznr, fTest, dT1, Amplifauktor)
                     mySignalStore.faktor(Terznr) = Amplifauktor
