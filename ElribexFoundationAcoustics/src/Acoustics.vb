@@ -135,7 +135,7 @@ Public Module Acoustics
         ' below, so the input stays in 0..1.
         C = HumidityRelative * 100
         'Kelvin to °C umrechnung
-        D = A - 273.16
+        D = A - 273.15
 
         ' E depends only on pressure and °C, not on humidity.
         E = 3.14E-08 * B + 1.00062 + D ^ 2 * 0.00000056
@@ -176,7 +176,7 @@ Public Module Acoustics
         ' 343.35 and a result of about 343.36 m/s.
         L = 0.603055 * D + 331.5024 - D ^ 2 * 0.000528 + (0.1495874 * D + 51.471935 - D ^ 2 * 0.000782) * J
 
-        Return L + ((-1.82E-07 + 3.73E-08 * D - D ^ 2 * 2.93E-10) * B + (-85.20931 - 0.228525 * D + D ^ 2 * 0.0000591) * K) - (J ^ 2 * 2.835149 - B ^ 2 * 2.15E-13 + K ^ 2 * 29.179762 + 0.000486 * J * B * K)
+        Return L + ((-1.82E-07 + 3.73E-08 * D - D ^ 2 * 2.93E-10) * B + (-85.20931 - 0.228525 * D + D ^ 2 * 0.0000591) * K) - (J ^ 2 * 2.835149 + B ^ 2 * 2.15E-13 - K ^ 2 * 29.179762 - 0.000486 * J * B * K)
     End Function
 
     ''' <summary>
