@@ -202,7 +202,7 @@ Public MustInherit Class LevelConversionEstimation
                         ' Example for row 3, between the columns for radius 1.01 (92.0) and
                         ' 1.11 (92.9): LX250 = 92.45 gives 1.01 + 0.45 / 0.9 * 0.10 = 1.06.
                         ' When the lower column is column 0, whose level is -infinity in rows
-                        ' 1 and 2, both numerator and denominator are infinite. Infinity
+                        ' 1 to 3, both numerator and denominator are infinite. Infinity
                         ' divided by infinity is NaN, so a level below the column-1 entry of
                         ' those rows returns NaN rather than throwing.
                         RWebEst = RWebFromInterval + (LX250 - LX250FromInterval) / (LX250ToInterval - LX250FromInterval) * (RWebToInterval - RWebFromInterval)
@@ -265,7 +265,7 @@ Public MustInherit Class LevelConversionEstimation
             ' Pointer to row 0, then step Pointer through rows 0 to 3.
             CountR = CountR + 1
             Pointer = 0
-            ' Column 0 is the radius-0 anchor. Its level of -infinity in rows 1 and 2 lies
+            ' Column 0 is the radius-0 anchor. Its level of -infinity in rows 1 to 3 lies
             ' below every finite level, so for those rows the I = 0 exception in
             ' EstimateQuatazaRadiusFromLX250m cannot be reached with a finite level.
             Levels250OfQuatazaRadius(Pointer, CountR) = 0
@@ -274,7 +274,7 @@ Public MustInherit Class LevelConversionEstimation
             Pointer = Pointer + 1
             Levels250OfQuatazaRadius(Pointer, CountR) = Double.NegativeInfinity
             Pointer = Pointer + 1
-            Levels250OfQuatazaRadius(CountR, Pointer) = Double.NegativeInfinity
+            Levels250OfQuatazaRadius(Pointer, CountR) = Double.NegativeInfinity
 
             CountR = CountR + 1
             Pointer = 0
