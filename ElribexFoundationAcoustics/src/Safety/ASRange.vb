@@ -109,12 +109,12 @@ Namespace Safety
                 SoursePoint = SP.Value
 
             Else
-                SoursePoint = New Point3D(RangeLength / 2, RangeWidth - 2, 1.6)
+                SoursePoint = New Point3D(RangeLength / 2, RangeWidth / 2 - 2, 1.6)
             End If
             If RP.HasValue Then
                 ReceiverPoint = RP.Value
             Else
-                ReceiverPoint = New Point3D(RangeLength / 2 - 2, RangeWidth - 2, 1.6)
+                ReceiverPoint = New Point3D(RangeLength / 2 - 2, RangeWidth / 2 - 2, 1.6)
             End If
 
             Dim DirectionsPure As New List(Of UnitVector3D)
@@ -546,7 +546,8 @@ Namespace Safety
                                     MetaD.Add(BaseDistance, RflName)
                                 End If
                             Catch ex As Exception
-                                Stop
+                                ' A wall that cannot be intersected is not a candidate.
+                                Continue For
                             End Try
                         End If
                     End If
