@@ -79,6 +79,7 @@ Public Class ASReflector
         Dim kp As New Vector3D
 
         Dim res As Boolean = True
+        Dim sgn As Integer = 0
         ' For i = 0 the last corner pairs with the first, so the closing edge is tested too.
         For i = 0 To PointCount - 1
             If i = 0 Then
@@ -91,6 +92,13 @@ Public Class ASReflector
             ' corners, is skipped rather than failing the test.
             If kp.Length > 0 Then
                 If Not kp.IsParallelTo(Me.Plane.Normal, 0.0000000001) Then
+                    res = False
+                    Exit For
+                End If
+                Dim s As Integer = Math.Sign(kp.X * Me.Plane.Normal.X + kp.Y * Me.Plane.Normal.Y + kp.Z * Me.Plane.Normal.Z)
+                If sgn = 0 Then
+                    sgn = s
+                ElseIf s <> sgn Then
                     res = False
                     Exit For
                 End If
