@@ -207,6 +207,7 @@ Namespace Basics
         End Sub
         Private Sub ReadIP()
             Dim d As List(Of String) = Directory.GetDirectories(_SubFolder).ToList
+            _Valid = True
             Dim NewFolder As FolderContent
             For Each SubFolder As String In d
                 NewFolder = New FolderContent(SubFolder, "", "", "", Me)
@@ -230,12 +231,14 @@ Namespace Basics
             Dim Listing As FtpListItem() = Nothing
             Using NewFTP As New FtpClient(_Server, Username, Password)
                 ' Without an internet connection, or when connecting or listing throws, Listing
-                ' stays Nothing and the folder stays empty. No message is recorded.
+                ' stays Nothing and the folder stays empty. A thrown error is kept in Message.
                 If Internet.InternetAccessTools.CheckForInternetConnection() Then
                     Try
                         NewFTP.Connect()
                         Listing = NewFTP.GetListing(_SubFolder)
-                    Catch
+                    Catch ex As Exception
+                        _Message = ex.Message
+                        _Valid = False
                     End Try
                 End If
             End Using
@@ -246,7 +249,7 @@ Namespace Basics
                     If NewListItem.Type = FtpFileSystemObjectType.Directory Then
                         Dim NewFolder As New FolderContent(NewListItem.FullName, "", "", "", Me)
                         NewFolder._FolderDate = NewListItem.Modified
-                        NewFolder._Valid = True
+                        If NewFolder._Message = "" Then NewFolder._Valid = True
                         _Folders.Add(NewFolder)
                     End If
                     If NewListItem.Type = FtpFileSystemObjectType.File Then
