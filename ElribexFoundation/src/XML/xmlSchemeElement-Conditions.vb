@@ -238,7 +238,7 @@ Namespace XML
             If Node Is Nothing Then
                 dResult = DefaultValue
             Else
-                If Double.TryParse(Node.InnerText, dResult) Then
+                If Double.TryParse(Node.InnerText, Globalization.NumberStyles.Float Or Globalization.NumberStyles.AllowThousands, XMLFormatting(), dResult) Then
                 Else
                     dResult = DefaultValue
                 End If
@@ -250,7 +250,7 @@ Namespace XML
             If Node Is Nothing Then
                 dResult = DefaultValue
             Else
-                If Single.TryParse(Node.InnerText, dResult) Then
+                If Single.TryParse(Node.InnerText, Globalization.NumberStyles.Float Or Globalization.NumberStyles.AllowThousands, XMLFormatting(), dResult) Then
                 Else
                     dResult = DefaultValue
                 End If
