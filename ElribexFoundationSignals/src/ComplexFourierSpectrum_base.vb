@@ -90,14 +90,15 @@ Public MustInherit Class ComplexFourierSpectrum_base
     Public ReadOnly Property SignalTimeLength() As Double
         Get
             ' There is no zero check here. A rate of 0 yields NaN or infinity.
-            Return NumberOfSamples / SamplingRate
+            Return NumberOfSamples / (NumberOfSamples * delta_f)
         End Get
     End Property
 
     Public ReadOnly Property Length_of_time_of_one_Sample() As Double
         Get
-            If SamplingRate <> 0 Then
-                Return 1 / SamplingRate
+            Dim rate As Double = NumberOfSamples * delta_f
+            If rate <> 0 Then
+                Return 1 / rate
             Else
                 Return [Double].NaN
             End If
