@@ -35,15 +35,15 @@ Public MustInherit Class ComplexSpectrum_base
         ReDim Data(n_lines - 1)
     End Sub
     ''' <summary>
-    ''' The setter keeps the given array by reference, without copying. Its length must equal the
-    ''' line count, otherwise it throws.
+    ''' The setter keeps the given array by reference, without copying. Nothing is accepted; any other
+    ''' array's length must equal the line count, otherwise it throws.
     ''' </summary>
     Public Property Data() As System.Numerics.Complex()
         Get
             Data = _data
         End Get
         Set(value As System.Numerics.Complex())
-            If value.Count = Number_of_Lines Then
+            If value Is Nothing OrElse value.Count = Number_of_Lines Then
                 _data = value
             Else
                 Throw ExceptionThrower.ForcedException("wrong number of lines")
@@ -62,7 +62,7 @@ Public MustInherit Class ComplexSpectrum_base
     Public Property Complex(index As Integer) As System.Numerics.Complex
         Get
             Dim i = Internal_Index(index)
-            If i > 0 AndAlso i < Data.Length Then
+            If i >= 0 AndAlso i < Data.Length Then
                 Complex = _data(i)
             Else
                 Complex = New System.Numerics.Complex
@@ -70,7 +70,7 @@ Public MustInherit Class ComplexSpectrum_base
         End Get
         Set(value As System.Numerics.Complex)
             Dim i = Internal_Index(index)
-            If i > 0 AndAlso i < Data.Length Then
+            If i >= 0 AndAlso i < Data.Length Then
                 _data(i) = value
             End If
 
@@ -87,7 +87,7 @@ Public MustInherit Class ComplexSpectrum_base
         End Get
         Set(value As Double)
             Dim i = Internal_Index(index)
-            If i > 0 AndAlso i < Data.Length Then
+            If i >= 0 AndAlso i < Data.Length Then
                 _data(i) = New System.Numerics.Complex(value, _data(i).Imaginary)
             End If
         End Set
@@ -99,7 +99,7 @@ Public MustInherit Class ComplexSpectrum_base
         End Get
         Set(value As Double)
             Dim i = Internal_Index(index)
-            If i > 0 AndAlso i < Data.Length Then
+            If i >= 0 AndAlso i < Data.Length Then
                 _data(i) = New System.Numerics.Complex(_data(i).Real, value)
             End If
         End Set
@@ -118,7 +118,7 @@ Public MustInherit Class ComplexSpectrum_base
         End Get
         Set(value As Cartesian)
             Dim i = Internal_Index(index)
-            If i > 0 AndAlso i < Data.Length Then
+            If i >= 0 AndAlso i < Data.Length Then
                 _data(i) = New System.Numerics.Complex(value.real, value.imag)
             End If
         End Set
@@ -136,7 +136,7 @@ Public MustInherit Class ComplexSpectrum_base
         End Get
         Set(value As Polar)
             Dim i = Internal_Index(index)
-            If i > 0 AndAlso i < Data.Length Then
+            If i >= 0 AndAlso i < Data.Length Then
                 ' FromPolarCoordinates takes the magnitude first and the phase in radians.
                 _data(i) = System.Numerics.Complex.FromPolarCoordinates(value.value, value.phase)
             End If
@@ -145,7 +145,7 @@ Public MustInherit Class ComplexSpectrum_base
 
     Public Sub SetVal(index As Integer, in_r As Double, in_i As Double) Implements IVectorOfComplex.SetVal
         Dim i = Internal_Index(index)
-        If i > 0 AndAlso i < Data.Length Then
+        If i >= 0 AndAlso i < Data.Length Then
             _data(i) = New System.Numerics.Complex(in_r, in_i)
         End If
     End Sub
@@ -155,13 +155,13 @@ Public MustInherit Class ComplexSpectrum_base
     Public ReadOnly Property Magnitude(index As Integer) As Double Implements IVectorOfComplex_readonly.Magnitude
         Get
             Dim i = Internal_Index(index)
-            Return Complex(i).Magnitude
+            Return _data(i).Magnitude
         End Get
     End Property
     Public ReadOnly Property Phase(index As Integer) As Double Implements IVectorOfComplex_readonly.Phase
         Get
             Dim i = Internal_Index(index)
-            Return Complex(i).Phase
+            Return _data(i).Phase
         End Get
     End Property
 
