@@ -28,6 +28,9 @@ Public Class MapTile
         _rightLowerCorner = RightLowerCorner
         _resolutionForPeano = resolutionForPeano
         _image = image
+        Me.Width = Width
+        Me.Height = Height
+        Me.PixelFormat = PixelFormat
 
     End Sub
 
@@ -189,6 +192,7 @@ Public Class MapTile
 
             Dim cur_element As String = Nothing
 
+            Try
             While objXmlTextReader.Read
 
                 With objXmlTextReader
@@ -247,7 +251,9 @@ Public Class MapTile
 
             End While
 
+            Finally
             objXmlTextReader.Close()
+            End Try
 
         End If
 
