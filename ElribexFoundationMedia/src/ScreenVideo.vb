@@ -61,6 +61,7 @@ Public Class ScreenVideo
     ''' </summary>
     Private Frames As Dictionary(Of Integer, Frame)
     Private WithEvents Timer As Timers.Timer = Nothing
+    Private ReadOnly TimerLock As New Object
     Private Watch As Stopwatch = Nothing
     Private PlayingFrameNumber As Integer = 0
     Private SpeedFactor As Double = 1
@@ -115,6 +116,8 @@ Public Class ScreenVideo
                 Frame.CompressedData = MemoryZipper.Zip(BitmapConverter.GetPixelValuesAsIntegerArrayFromPicture(bmp), MemoryZipper.ZipMode.Standard, "")
                 Frame.Size = bmp.Size
                 Frame.PixelFormat = bmp.PixelFormat
+                bmp.Dispose()
+                Frame.BitMap.Dispose()
                 Frame.BitMap = Nothing
             Case VideoStoreMode.difference, VideoStoreMode.compresseddifference
                 Dim bmp = Frame.BitMap.Clone(New Rectangle(New Point(0, 0), Frame.BitMap.Size), PixelFormat.Format32bppArgb)
@@ -122,6 +125,8 @@ Public Class ScreenVideo
                 Frame.BitmapData = BitmapConverter.GetPixelValuesAsIntegerArrayFromPicture(bmp)
                 Frame.Size = bmp.Size
                 Frame.PixelFormat = bmp.PixelFormat
+                bmp.Dispose()
+                Frame.BitMap.Dispose()
                 Frame.BitMap = Nothing
                 ' The first frame is stored in full. It is the base that all later differences
                 ' build on, and it seeds the comparison array.
@@ -264,10 +269,8 @@ Public Class ScreenVideo
                 ' that frame's interval.
                 Timer.Start()
                 PlayingFrameNumber += 1
-                If WithEvent Then RaiseEvent NewScreen(TempBM)
             Else
-                Playing = False
-                _Running = False
+                PlayingFrameNumber += 1
             End If
             If WithEvent Then RaiseEvent NewScreen(TempBM)
         Else
@@ -305,6 +308,14 @@ Public Class ScreenVideo
     ''' </summary>
     Public Sub Record(Optional ByVal Append As Boolean = False)
         If _Running = False Then
+            If Append AndAlso Frames.Count > 0 AndAlso (VideoMode = VideoStoreMode.difference OrElse VideoMode = VideoStoreMode.compresseddifference) Then
+                ' Appended frames are compared with the rebuilt picture of the last frame.
+                For f = 0 To Frames.Count - 1
+                    Dim rebuilt = RetrieveFrameFromVideo(f)
+                    If rebuilt IsNot Nothing Then rebuilt.Dispose()
+                    PreviuosAbsoluteFrameDataFrameNumber = f
+                Next
+            End If
             If _RecordMode = VideoRecordMode.Auto Then
                 'if the video is recorded in auto (or realtime or timer controlled) mode the framerate record delta time is nevessary
                 Timer = New Timers.Timer(_RecordDeltaTime)
@@ -429,21 +440,23 @@ Public Class ScreenVideo
     End Sub
 
     Private Sub StopProcessing()
-        If Watch IsNot Nothing Then
-            Watch.Stop()
-            Watch = Nothing
-        End If
-        If Timer IsNot Nothing Then
-            Timer.Dispose()
-            Timer = Nothing
-        End If
-        ' Screen is left as a blank 500x500 bitmap, so it is never Nothing after stopping.
-        _Screen = New Bitmap(500, 500)
-        _Running = False
-        Recording = False
-        Playing = False
-        PreviuosAbsoluteFrameData = Nothing
-        PreviuosAbsoluteFrameDataFrameNumber = 0
+        SyncLock TimerLock
+            If Watch IsNot Nothing Then
+                Watch.Stop()
+                Watch = Nothing
+            End If
+            If Timer IsNot Nothing Then
+                Timer.Dispose()
+                Timer = Nothing
+            End If
+            ' Screen is left as a blank 500x500 bitmap, so it is never Nothing after stopping.
+            _Screen = New Bitmap(500, 500)
+            _Running = False
+            Recording = False
+            Playing = False
+            PreviuosAbsoluteFrameData = Nothing
+            PreviuosAbsoluteFrameDataFrameNumber = 0
+        End SyncLock
     End Sub
 
     ''' <summary>
@@ -451,14 +464,16 @@ Public Class ScreenVideo
     ''' set. Frame capture and NewScreen handlers then run off the caller's thread.
     ''' </summary>
     Private Sub OnTimedEvent(ByVal source As Object, ByVal e As Timers.ElapsedEventArgs) Handles Timer.Elapsed
-        If Recording Then
-            AddNewFrame(_RecordDeltaTime)
-        ElseIf Playing Then
-            ' The timer is stopped before the frame is shown, because DisplayFrame sets the next
-            ' interval and starts it again.
-            Timer.Stop()
-            DisplayNextFrame()
-        End If
+        SyncLock TimerLock
+            If Recording Then
+                AddNewFrame(_RecordDeltaTime)
+            ElseIf Playing Then
+                ' The timer is stopped before the frame is shown, because DisplayFrame sets the next
+                ' interval and starts it again.
+                Timer.Stop()
+                DisplayNextFrame()
+            End If
+        End SyncLock
     End Sub
 
 
@@ -474,7 +489,7 @@ Public Class ScreenVideo
                 .Indent = True
                 .NewLineOnAttributes = True
             End With
-            Dim w = XmlWriter.Create(Filename, MySettings)
+            Using w = XmlWriter.Create(Filename, MySettings)
             With w
                 .WriteStartDocument()
                 .WriteDocType("Elribex_Consult_ScreenVideo", "", "", "")
@@ -515,13 +530,18 @@ Public Class ScreenVideo
                     .WriteValue(Frames(i).Size.Height)
                     .WriteEndElement()
                     .WriteStartElement("FrameBitmap")
-                    .WriteValue(Frames(i).BitMap)
+                    If Frames(i).BitMap IsNot Nothing Then
+                        Using ms As New MemoryStream
+                            Frames(i).BitMap.Save(ms, ImageFormat.Png)
+                            .WriteBase64(ms.ToArray(), 0, CInt(ms.Length))
+                        End Using
+                    End If
                     .WriteEndElement()
                     .WriteStartElement("FrameBitmapData")
-                    .WriteValue(Frames(i).BitmapData)
+                    If Frames(i).BitmapData IsNot Nothing Then .WriteValue(Frames(i).BitmapData)
                     .WriteEndElement()
                     .WriteStartElement("FrameCompressedData")
-                    .WriteValue(Frames(i).CompressedData)
+                    If Frames(i).CompressedData IsNot Nothing Then .WriteValue(Frames(i).CompressedData)
                     .WriteEndElement()
                     .WriteEndElement()
                 Next
@@ -530,6 +550,7 @@ Public Class ScreenVideo
                 .Flush()
                 .Close()
             End With
+            End Using
             RetVal = True
         Catch
             RetVal = False
