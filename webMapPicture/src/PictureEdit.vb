@@ -65,7 +65,7 @@ Public Class PictureEdit
 
             If Not _Picture Is Nothing Then
                 Call Me.LoadPicture()
-                Me.inptxtSize.Text = Me.picImage.Image.Width.ToString & " px mal " & Me.picImage.Image.Height.ToString & " px"
+                If Me.picImage.Image IsNot Nothing Then Me.inptxtSize.Text = Me.picImage.Image.Width.ToString & " px mal " & Me.picImage.Image.Height.ToString & " px"
                 Me.picImage.SizeMode = PictureBoxSizeMode.Zoom
                 Me.inptxtNameGerman.Text = _Picture.NameDE
                 Me.inptextNameEnglish.Text = _Picture.NameEN
@@ -155,7 +155,9 @@ Public Class PictureEdit
 
             img.Dispose()
 
+            Dim OldImage As System.Drawing.Image = picImage.Image
             picImage.Image = Picture2
+            If OldImage IsNot Nothing Then OldImage.Dispose()
             Me.picImage.Tag = FilePath
         End If
     End Sub
@@ -241,8 +243,9 @@ Public Class PictureEdit
         Me.gmapOSMTileMap.Refresh()
         Me.gmapOSMTileMap.Update()
         ' Stepping the zoom down and back up makes the control redraw at the same level.
-        Me.gmapOSMTileMap.Zoom = Me.gmapOSMTileMap.Zoom - 1
-        Me.gmapOSMTileMap.Zoom = Me.gmapOSMTileMap.Zoom + 1
+        Dim CurrentZoom As Double = Me.gmapOSMTileMap.Zoom
+        Me.gmapOSMTileMap.Zoom = CurrentZoom - 1
+        Me.gmapOSMTileMap.Zoom = CurrentZoom
 
     End Sub
 
@@ -269,8 +272,11 @@ Public Class PictureEdit
     Private Sub inptxtDate_TextChanged(sender As Object, e As EventArgs) Handles inptxtDate.TextChanged
 
         If Not InternalCall Then
-            _Picture.Datum = CDate(inptxtDate.Text)
-            Call Me.RefreshControls()
+            Dim NewDate As Date
+            If Date.TryParse(inptxtDate.Text, NewDate) Then
+                _Picture.Datum = NewDate
+                Call Me.RefreshControls()
+            End If
         End If
 
     End Sub

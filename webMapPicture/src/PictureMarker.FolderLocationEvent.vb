@@ -301,8 +301,9 @@ Partial Public Class PictureMarker
         gmapPicture.Refresh()
         gmapPicture.Update()
         'ein Workaround
-        gmapPicture.Zoom = gmapPicture.Zoom - 1
-        gmapPicture.Zoom = gmapPicture.Zoom + 1
+        Dim CurrentZoom As Double = gmapPicture.Zoom
+        gmapPicture.Zoom = CurrentZoom - 1
+        gmapPicture.Zoom = CurrentZoom
 
     End Sub
 
