@@ -280,6 +280,7 @@ Partial Public Class PictureMarker
             .ExtendLastCol = True
             .AutoResize = True
             If CurrentPicture IsNot Nothing AndAlso CurrentPicture.EXIFFile IsNot Nothing Then
+                txtStoredXML.Value = ""
                 For Each PropExif In CurrentPicture.EXIFFile.Properties
                     derow = .Rows.Add()
                     derow(0) = PropExif.Name
@@ -580,8 +581,10 @@ Partial Public Class PictureMarker
                 ribnumMarkerRowCount.Value = CurrentPicture.TagLegend.LegendRows
                 ribnumMarkerFontSize.Value = CurrentPicture.TagLegend.LegendFontSizeFraction * 100
                 ribfonMarkerLegendFont.Text = CurrentPicture.TagLegend.LegendfontFamily
-                Dim Index As Integer = DirectCast(ribcmbMarkerFontColor.SelectedItem.Tag, Integer)
-                CurrentPicture.TagLegend.LegendColor = ColorNames(Index)
+                ' The combo shows the picture's colour. A legend without a listed colour takes the
+                ' combo's, so it is not drawn invisible.
+                Dim Index As Integer = Array.IndexOf(ColorNames, CurrentPicture.TagLegend.LegendColor)
+                If Index >= 0 Then ribcmbMarkerFontColor.SelectedIndex = Index Else CurrentPicture.TagLegend.LegendColor = ColorNames(DirectCast(ribcmbMarkerFontColor.SelectedItem.Tag, Integer))
             End If
         End If
         RefreshStatus()
