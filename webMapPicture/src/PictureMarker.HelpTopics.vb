@@ -174,7 +174,7 @@ Partial Public Class PictureMarker
         MyRTFFiles.Add("inpcmbColor", "Marker.Eigenschaften.UmrandungDesMarkersymbols")
         MyRTFFiles.Add("InputLabel21", "Marker.Eigenschaften.UmrandungDesMarkersymbols")
         MyRTFFiles.Add("inpnumDrawWidth", "Marker.Eigenschaften.UmrandungDesMarkersymbols")
-        MyRTFFiles.Add("InputLabel22", "Marker.Eigenschaften.GrößeDesMarkersymbolsnpbutiso")
+        MyRTFFiles.Add("InputLabel22", "Marker.Eigenschaften.GrößeDesMarkersymbols")
         MyRTFFiles.Add("inpnumMarkerHeight", "Marker.Eigenschaften.GrößeDesMarkersymbols")
         ' All symbol-shape options, including the two triangle buttons further down, share
         ' "SymbolDesMarker".
