@@ -16,7 +16,6 @@ Partial Public Class PictureMarker
                     ' Dividing by the drawn picture size gives a 0..1 fraction, independent of
                     ' zoom.
                     CurrentPicturePosition = New PointF(CurrentMousePositionOfMouseMove.X / WidthOfPictureInBox, CurrentMousePositionOfMouseMove.Y / HeightOfPictureInBox)
-                End If
                 For Each Marker In CurrentPicture.Markers
                     Dim Left As Double = Marker.LeftFraction
                     Dim Top As Double = Marker.TopFraction
@@ -31,6 +30,7 @@ Partial Public Class PictureMarker
                         Exit For
                     End If
                 Next
+                End If
                 SetQControlsVisibility()
             End If
         End If
@@ -99,7 +99,9 @@ Partial Public Class PictureMarker
             ' A column is drawn after LegendRows entries or at the last marker. The next column
             ' starts one widest-entry width to the right, at the same top.
             If aRowCounter = aTagLegend.LegendRows OrElse aMarker Is CurrentPicture.Markers.Last Then
-                g.DrawString(aLine, aFont, New SolidBrush(Color.FromName(aTagLegend.LegendColor)), New Point(AlocationXStart, aLocation.Y))
+                Using aBrush As New SolidBrush(Color.FromName(aTagLegend.LegendColor))
+                    g.DrawString(aLine, aFont, aBrush, New Point(AlocationXStart, aLocation.Y))
+                End Using
                 AlocationXStart += aWidth
                 aLine = ""
                 aRowCounter = 0
@@ -107,5 +109,6 @@ Partial Public Class PictureMarker
             End If
 
         Next
+        aFont.Dispose()
     End Sub
 End Class
