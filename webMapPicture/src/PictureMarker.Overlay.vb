@@ -72,11 +72,13 @@ Partial Public Class PictureMarker
                         ' In numbering mode the ring replaces the shape. Its size comes from the
                         ' measured number, not from Marker.Width or Height.
                         If CurrentPicture.UseNumbering Then
+                            MarkerPen.Dispose()
                             MarkerPen = New Pen(Marker.Color, 2)
+                            BrushLabel.Dispose()
+                            BrushLabel = New SolidBrush(Marker.Color)
                             W = 0.025 * picPicture.Image.Width
                             H = W
-                            Dim TextFont As New Font("Arial", W / 3 + W / 8, FontStyle.Bold, GraphicsUnit.Pixel)
-                            TextFont = mFont
+                            Dim TextFont As Font = mFont
 
                             Dim NumberSize As PointF = g.MeasureString(Trim(Marker.Index.ToString), TextFont)
                             ' The ring diameter is 1.5 times the text height, so a 20 px high
@@ -123,7 +125,7 @@ Partial Public Class PictureMarker
                             End If
 
                             If HiTagLabelsShow Then g.DrawString(Trim(Marker.Index.ToString), TextFont,
-                                            New SolidBrush(Marker.Color),
+                                            BrushLabel,
                                             PointDest)
 
                         Else
@@ -323,6 +325,10 @@ Partial Public Class PictureMarker
                         If Marker Is CurrentMarker AndAlso HighlightMarker = True Then
                             MoveQsTo(L, T, W, H)
                         End If
+                        MarkerPen.Dispose()
+                        BrushBackground.Dispose()
+                        BrushLabel.Dispose()
+                        mFont.Dispose()
                     End If
                 Next
             End If
