@@ -191,6 +191,7 @@ Partial Public Class PictureMarker
   ''' </summary>
   Private Sub inpnumMarker_ValueChanged(sender As Object, e As EventArgs) Handles inpnumTop.ValueChanged, inpnumMarkerWidth.ValueChanged, inpnumLeft.ValueChanged, inpnumMarkerHeight.ValueChanged
     If InternalCall Then Return
+    If CurrentMarker Is Nothing Then Return
     CurrentMarker.LeftFraction = GetValueFromPercentNum(inpnumLeft)
     CurrentMarker.TopFraction = GetValueFromPercentNum(inpnumTop)
     CurrentMarker.Width = GetValueFromPercentNum(inpnumMarkerWidth)
@@ -215,6 +216,7 @@ Partial Public Class PictureMarker
 
   Private Sub inptxtMarkerName_TextChanged(sender As Object, e As EventArgs) Handles inptxtMarkerName.ChangeCommitted
     If InternalCall Then Return
+    If CurrentMarker Is Nothing Then Return
     Dim NewMarkerName As String = inptxtMarkerName.Text
     CurrentMarker.MarkerName = NewMarkerName
     CurrentPicture.Dirty = True
