@@ -116,13 +116,13 @@ Partial Public Class PictureMarker
         ' after saving. Otherwise the file is stamped with the current time.
         If RestoreFileDateToHistoric Then YourFileDate = IO.File.GetLastWriteTime(CurrentPicture.Filename) Else YourFileDate = Now()
         Try
-            ' CurrentPicture must not be Nothing here. Dirty is cleared even when the save fails.
+            ' CurrentPicture must not be Nothing here. Dirty is cleared only when the save succeeds.
             CurrentPicture.Save(False)
+            CurrentPicture.Dirty = False
             IO.File.SetLastWriteTime(CurrentPicture.Filename, YourFileDate)
         Catch ex As Exception
             Interaction.MsgBox("Beim Speichern des Bildes " & CurrentPicture.Filename & " ist ein Fehler aufgetreten.", MsgBoxStyle.Exclamation)
         End Try
-        CurrentPicture.Dirty = False
         RefreshEXIF()
         RefreshControls()
     End Sub
