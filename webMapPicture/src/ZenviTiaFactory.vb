@@ -221,7 +221,12 @@ Public Class ZenviTiaFactory
                     End Select
                     g.DrawString(hiMarker.MarkerName, font, TextColor, pText)
                 End If
+                pen.Dispose()
+                br.Dispose()
+                brhigh.Dispose()
+                font.Dispose()
             Next
+            g.Dispose()
 
             Return Piktogram
         Else
