@@ -25,7 +25,7 @@ Public NotInheritable Class ZenviTiaSplashScreen
             ApplicationTitle.Text = System.IO.Path.GetFileNameWithoutExtension(My.Application.Info.AssemblyName)
         End If
 
-        Version.Text = "Version  " & My.Application.Info.Version.Major.ToString() & "." & My.Application.Info.Version.Minor.ToString() & "." & My.Application.Info.Version.Revision.ToString()
+        Version.Text = "Version  " & My.Application.Info.Version.Major.ToString() & "." & My.Application.Info.Version.Minor.ToString() & "." & My.Application.Info.Version.Build.ToString()
 
         ' Version is added to the form last, so it lies behind the large title; this keeps it on
         ' top.
