@@ -56,8 +56,10 @@ Public Class ZenviTiaToWORD
         ' The header table holds the logo in cell 0, the title in cell 1 and the optional date in
         ' cell 2.
         Word.HeaderTable13(0, 0).Content.Add(rtfp)
-        Word.HeaderTable13(0, 1).Content.Add(rtfs)
-        Word.HeaderTable13(0, 1).Content.Add(New RtfLineBreak)
+        If GlobalFlags.Title Then
+            Word.HeaderTable13(0, 1).Content.Add(rtfs)
+            Word.HeaderTable13(0, 1).Content.Add(New RtfLineBreak)
+        End If
 
         If GlobalFlags.DateOfNowInHeader Then
             Word.HeaderTable13(0, 2).Content.Add(New RtfString(Format(Now(), "dd.MM.yyyy")))
@@ -95,8 +97,9 @@ Public Class ZenviTiaToWORD
                 If System.IO.Path.GetExtension(Pic.Filename).ToLower = ".png" Then
                     Dim tempname As String = System.IO.Path.GetTempFileName
                     b.Save(tempname)
-                    b = Nothing
-                    b = New Bitmap(tempname)
+                    b.Dispose()
+                    b = New Bitmap(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(tempname)))
+                    System.IO.File.Delete(tempname)
                 End If
                 pic1 = New RtfPicture(b)
                 p.Content.Add(pic1)
@@ -267,6 +270,7 @@ Public Class ZenviTiaToWORD
                         Next
                     Next
                     Word.DOCX.Add(MarkerTab)
+                    BorderColor = Color.LightGray
                 End If
             End If
             Word.DOCX.Add(New RtfPageBreak)
