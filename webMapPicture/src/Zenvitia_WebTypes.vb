@@ -53,24 +53,24 @@ Public Class WebPicture
     Public Function Clone() As WebPicture
         With Me
             Return New WebPicture With {
-            .SafeIndex = .SafeIndex,
-            .FilenameInAll = .FilenameInAll,
-            .FilenameIn1920 = .FilenameIn1920,
-            .FilenameIn1024 = .FilenameIn1024,
-            .FilenameIn0512 = .FilenameIn0512,
-            .PictureName = .PictureName,
-            .NameDE = .NameDE,
-            .NameEN = .NameEN,
-            .Ortsteil = .Ortsteil,
-            .PictureTheme = .PictureTheme,
-            .Datum = .Datum,
-            .Lat = .Lat,
-            .Lon = .Lon,
-            .Links = .Links,
-            .Autor = .Autor,
-            .ParentPictureBook = .ParentPictureBook,
-             .CanBeExported = .CanBeExported,
-             .OldFileName = .OldFileName
+            .SafeIndex = Me.SafeIndex,
+            .FilenameInAll = Me.FilenameInAll,
+            .FilenameIn1920 = Me.FilenameIn1920,
+            .FilenameIn1024 = Me.FilenameIn1024,
+            .FilenameIn0512 = Me.FilenameIn0512,
+            .PictureName = Me.PictureName,
+            .NameDE = Me.NameDE,
+            .NameEN = Me.NameEN,
+            .Ortsteil = Me.Ortsteil,
+            .PictureTheme = Me.PictureTheme,
+            .Datum = Me.Datum,
+            .Lat = Me.Lat,
+            .Lon = Me.Lon,
+            .Links = Me.Links,
+            .Autor = Me.Autor,
+            .ParentPictureBook = Me.ParentPictureBook,
+             .CanBeExported = Me.CanBeExported,
+             .OldFileName = Me.OldFileName
             }
         End With
     End Function
