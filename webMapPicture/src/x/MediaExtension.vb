@@ -9,6 +9,7 @@ Public MustInherit Class MediaExtension
 	Public Shared Function GetIPTC(Filename As String) As String
 		'IPTC-Daten auslesen
 		Dim fs As FileStream = New FileStream(Filename, FileMode.Open)
+		Try
 		' With BitmapCacheOption.None the frame is read from fs on demand, so fs must stay open
 		' until the metadata is read.
 		Dim decoder As JpegBitmapDecoder = New JpegBitmapDecoder(fs, BitmapCreateOptions.None, BitmapCacheOption.None)
@@ -16,7 +17,11 @@ Public MustInherit Class MediaExtension
 		Dim metadata As BitmapMetadata = CType(frame.Metadata, BitmapMetadata)
 		If metadata IsNot Nothing Then
 			Dim DateTimeTakenIPTC As String = metadata.Author(0)
+			Return DateTimeTakenIPTC
 		End If
+		Finally
+			fs.Close()
+		End Try
 	End Function
 
 End Class
