@@ -154,22 +154,24 @@ Public Class BitmapDefinition
                 Dim Cmd As String = ""
                 Dim LastSVGStartType As Integer = 0
                 For k As Integer = 0 To TheGraphicsPath.PointCount - 1
-                    ' GDI+ point types: 0 starts a figure, 3 is a Bezier point, and 131 is a
-                    ' Bezier point with the close-subpath flag 128 set. The first Bezier point
-                    ' after a start gets Q, further ones a space, and a closing one T.
-                    If TheGraphicsPath.PathTypes(k) = 0 Then
+                    ' GDI+ point types (low three bits): 0 starts a figure, 1 is a line point and
+                    ' 3 is a cubic Bezier point; flag bits such as close-subpath 128 are masked
+                    ' off. A start gets M, a line point L, the first Bezier point of a run C,
+                    ' further ones a space.
+                    Dim PointType As Integer = TheGraphicsPath.PathTypes(k) And 7
+                    If PointType = 0 Then
                         LastSVGStartType = 0
                         Cmd = "M"
-                    ElseIf TheGraphicsPath.PathTypes(k) = 3 Then
+                    ElseIf PointType = 1 Then
+                        LastSVGStartType = 0
+                        Cmd = "L"
+                    ElseIf PointType = 3 Then
                         If LastSVGStartType = 0 Then
                             LastSVGStartType = 1
-                            Cmd = "Q"
+                            Cmd = "C"
                         Else
                             Cmd = " "
                         End If
-                    ElseIf TheGraphicsPath.PathTypes(k) = 131 Then
-                        LastSVGStartType = 0
-                        Cmd = "T"
                     End If
                     ' Single.ToString uses the current culture; replacing "," keeps decimals as
                     ' ".", so 12,5 becomes 12.5. The comma between X and Y is added after the
@@ -178,6 +180,10 @@ Public Class BitmapDefinition
                 Next
                 ' A single z closes the path after all points.
                 Ret &= "z"
+
+                For Each CharacterPath As GraphicsPath In CharacterPaths
+                    CharacterPath.Dispose()
+                Next
 
                 .WriteStartElement("path")
                 .WriteAttributeString("d", Ret)
@@ -776,9 +782,7 @@ Public Class BitmapDefinition
     Public Shared Function DefinitionToICO(Definition As BitmapDefinition, Size As Size, Optional ColorScheme As Drawing.ColorTheme = Nothing) As Icon
         ' Icon.FromHandle does not take ownership of the HICON from GetHicon. Disposing the Icon
         ' leaves that handle allocated until DestroyIcon is called on it.
-        Return Icon.FromHandle(
-            DefinitionToBMP(Definition, Size, ColorScheme).GetHicon
-            )
+        Return BitmapToIcon(DefinitionToBMP(Definition, Size, ColorScheme))
     End Function
 
     Public Shared Function DefinitionToBMP(Definition As BitmapDefinition, Size As Size, Optional ColorScheme As Drawing.ColorTheme = Nothing) As Bitmap
@@ -828,13 +832,22 @@ Public Class BitmapDefinition
             Map = DefinitionToBMP(BmpDef, -1, SpecialWidth, SpecialHeight, SpecialColorTheme)
         End If
         ' The same handle ownership rule applies as in the Size overload.
-        Return System.Drawing.Icon.FromHandle(Map.GetHicon)
+        Return BitmapToIcon(Map)
     End Function
 
     Public Shared Function DefinitionToICO(Definition As BitmapDefinition, Optional ShowOnlyChild As Integer = -1, Optional SpecialWidth As Integer = Nothing, Optional SpecialHeight As Integer = Nothing, Optional SpecialColorTheme As Drawing.ColorTheme = Nothing) As Icon
-        Return Icon.FromHandle(
-            DefinitionToBMP(Definition, ShowOnlyChild, SpecialWidth, SpecialHeight, SpecialColorTheme).GetHicon
-            )
+        Return BitmapToIcon(DefinitionToBMP(Definition, ShowOnlyChild, SpecialWidth, SpecialHeight, SpecialColorTheme))
+    End Function
+
+    Private Shared Function BitmapToIcon(Map As Bitmap) As Icon
+        Dim HIcon As IntPtr = Map.GetHicon
+        Try
+            Using HandleIcon As Icon = Icon.FromHandle(HIcon)
+                Return CType(HandleIcon.Clone, Icon)
+            End Using
+        Finally
+            Map.Dispose()
+        End Try
     End Function
 #End Region
 
