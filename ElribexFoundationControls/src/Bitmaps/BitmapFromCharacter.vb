@@ -61,6 +61,7 @@ Namespace Elribex.Foundation.Controls.Bitmaps
 
             ' Measures again at the final size, so centring uses the real extent rather than a
             ' scaled estimate.
+            FontObj.Dispose()
             FontObj = New Font(Settings.CharacterFont.FontFamily, FontSize, FontStyle.Regular, GraphicsUnit.Pixel)
             cHeight = g.MeasureString(CharacterChar, FontObj).Height
             cWidth = g.MeasureString(CharacterChar, FontObj).Width
@@ -76,6 +77,12 @@ Namespace Elribex.Foundation.Controls.Bitmaps
             fBrush = New SolidBrush(Settings.ColorTheme.GetThemeColor(Settings.CharacterColor, Settings.ColorTransformation))
 
             g.DrawString(CharacterChar, FontObj, fBrush, drawingOrigin)
+            fBrush.Dispose()
+            FontObj.Dispose()
+            Transformator.Dispose()
+            Position.Dispose()
+            Rotator.Dispose()
+            g.Dispose()
             Return bmpBase
         End Function
         ''' <summary>
@@ -114,6 +121,7 @@ Namespace Elribex.Foundation.Controls.Bitmaps
 
             ' With GraphicsUnit.Pixel the size is the em height in pixels, the same unit
             ' AddString's emSize takes. The path therefore matches the measured text.
+            FontObj.Dispose()
             FontObj = New Font(Child.CharacterFontname, FontSize, Child.CharacterFontStyle, GraphicsUnit.Pixel)
             cHeight = g.MeasureString(CharacterChar, FontObj).Height
             cWidth = g.MeasureString(CharacterChar, FontObj).Width
@@ -123,7 +131,7 @@ Namespace Elribex.Foundation.Controls.Bitmaps
             g.Transform = Rotator
 
             Dim drawingPath As New GraphicsPath()
-            drawingPath.AddString(CharacterChar, FontObj.FontFamily, 0, FontSize, drawingOrigin, StringFormat.GenericDefault)
+            drawingPath.AddString(CharacterChar, FontObj.FontFamily, CInt(FontObj.Style), FontSize, drawingOrigin, StringFormat.GenericDefault)
             ' Closes every glyph contour so fill and outline treat each one as a closed shape.
             drawingPath.CloseAllFigures()
 
@@ -134,6 +142,12 @@ Namespace Elribex.Foundation.Controls.Bitmaps
             If Child.FormOutline Then
                 g.DrawPath(OutlinePen, drawingPath)
             End If
+            drawingPath.Dispose()
+            FontObj.Dispose()
+            Transformator.Dispose()
+            Position.Dispose()
+            Rotator.Dispose()
+            g.Dispose()
             Return bmpBase
         End Function
 
