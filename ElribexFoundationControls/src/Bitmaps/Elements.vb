@@ -345,6 +345,7 @@ Namespace Elribex.Foundation.Controls.Bitmaps
         Path.Transform(M1)
         Path.Transform(MR)
         Path.Transform(MT)
+        M1.Dispose()
       Next
 
       If Scaling.FormFill Then
@@ -356,6 +357,7 @@ Namespace Elribex.Foundation.Controls.Bitmaps
             ' FormGradientAngle.
             Dim BO As New LinearGradientBrush(Path.GetBounds, LGB.LinearColors(0), LGB.LinearColors(LGB.LinearColors.Count - 1), Scaling.FormGradientAngle)
             G.FillPath(BO, Path)
+            BO.Dispose()
           Else
             G.FillPath(FillBrush, Path)
           End If
@@ -368,6 +370,11 @@ Namespace Elribex.Foundation.Controls.Bitmaps
           G.DrawPath(OutlinePen, Path)
         Next
       End If
+
+      G.Dispose()
+      MS.Dispose()
+      MT.Dispose()
+      MR.Dispose()
 
       ' Flips act on the finished bitmap, after rotation and shift. Both flips together equal a
       ' 180° turn.
@@ -501,10 +508,16 @@ Namespace Elribex.Foundation.Controls.Bitmaps
             ' Each child bitmap is full size and drawn at the origin in child order, so later
             ' children lie on top.
             If BMP_1 IsNot Nothing Then G_Main.DrawImage(BMP_1, 0, 0)
+            If BMP_1 IsNot Nothing Then BMP_1.Dispose()
+            BMP_1 = Nothing
+            OP.Dispose()
+            FB.Dispose()
 
           End If
         End If
       Next
+
+      G_Main.Dispose()
 
       If Definition.BackgroundTransparent Then
         BMP_Main = MakePNG(BMP_Main)
@@ -523,6 +536,7 @@ Namespace Elribex.Foundation.Controls.Bitmaps
       If bmp.GetPixel(0, bmp.Height - 1).A = 255 Then bmp.MakeTransparent()
       Dim a As New System.IO.MemoryStream
       bmp.Save(a, Imaging.ImageFormat.Png)
+      a.Position = 0
 
       Return Image.FromStream(a, True)
 
