@@ -15,7 +15,11 @@ Namespace Elribex.Foundation.Controls.Bitmaps
         ''' Returns the designed logo bitmap, iconSize pixels square, as an icon.
         ''' </summary>
         Public Shared Function GetDesignedICO_ElribexLogo(ByVal iconSize As Integer) As System.Drawing.Icon
-            Return System.Drawing.Icon.FromHandle(GetDesignedBMP_ElribexLogo(iconSize).GetHicon)
+            Using bmp As Bitmap = GetDesignedBMP_ElribexLogo(iconSize)
+                Using tmp As System.Drawing.Icon = System.Drawing.Icon.FromHandle(bmp.GetHicon)
+                    Return CType(tmp.Clone, System.Drawing.Icon)
+                End Using
+            End Using
         End Function
 
 #End Region
