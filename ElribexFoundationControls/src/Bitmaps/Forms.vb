@@ -32,6 +32,11 @@ Namespace Elribex.Foundation.Controls.Bitmaps
             g.FillRectangle(br, 0, 0, w, h / 6)
             g.DrawLine(pg, w / 2, h / 6 + 3, w / 2, h - 1)
             g.DrawLine(pg, 0, h / 6 + 3, w, h / 6 + 3)
+            p.Dispose()
+            pg.Dispose()
+            br.Dispose()
+            brg.Dispose()
+            g.Dispose()
             Return b
         End Function
     End Class
