@@ -94,6 +94,7 @@ Namespace Elribex.Foundation.Controls.Bitmaps
 
             Dim outputPaths As List(Of GraphicsPath) = Path_Windrose_HalfN(w, h)
             Dim NBelements As Bitmap = Elements.ScaleBMP(outputPaths, w, h, OutlinePen, hpb, Child)
+            hpb.Dispose()
 
             outputPaths = Path_Windrose_HalfP(w, h)
 
@@ -106,6 +107,7 @@ Namespace Elribex.Foundation.Controls.Bitmaps
                 hpb = New SolidBrush(fc)
             End If
             Dim PBelements As Bitmap = Elements.ScaleBMP(outputPaths, w, h, OutlinePen, hpb, Child)
+            hpb.Dispose()
 
             Dim output As New Bitmap(Width, Height)
             Dim g As Graphics = Graphics.FromImage(output)
@@ -113,6 +115,9 @@ Namespace Elribex.Foundation.Controls.Bitmaps
             ' Order matters: the HalfP layer is drawn over the HalfN layer.
             g.DrawImage(NBelements, 0, 0)
             g.DrawImage(PBelements, 0, 0)
+            g.Dispose()
+            NBelements.Dispose()
+            PBelements.Dispose()
 
             Return output
         End Function
