@@ -46,9 +46,9 @@ Public Class ExtCheckedListBox
                             _value -= MemberStatus
                         End If
                     End If
-                    ' MemberStatus is an Integer. With more than 31 items the doubling exceeds
-                    ' Integer range.
-                    MemberStatus = MemberStatus * 2
+                    ' MemberStatus is an Integer. The shift reaches the sign bit at item 31 and
+                    ' becomes 0 beyond it, without leaving Integer range.
+                    MemberStatus = MemberStatus << 1
                 Next
             Catch ex As System.ArgumentException
                 Throw ex
@@ -72,7 +72,7 @@ Public Class ExtCheckedListBox
                     Else
                         Me.SetItemCheckState(i, CheckState.Unchecked)
                     End If
-                    MemberStatus = MemberStatus * 2
+                    MemberStatus = MemberStatus << 1
                 Next
             Catch ex As System.ArgumentException
                 Throw ex
