@@ -94,7 +94,7 @@ Public MustInherit Class HelpProcessor
         Dim Ergebnis As Boolean = False
 
         If Not Form Is Nothing Then
-            ' Compared against the first 7 characters of the lower-cased type full name, so the
+            ' Compared against the first 8 characters of the lower-cased type full name, so the
             ' match ignores case.
             Dim ElribexControlNameParts As String = "elribex."
             Dim MyControl As System.Windows.Forms.Control = Form.ActiveControl
@@ -108,7 +108,7 @@ Public MustInherit Class HelpProcessor
                     Ergebnis = ProcessHelpOnForm(Form, GenerateHelpSupport)
                     Exit Do
                 End If
-                If LCase(Left(MyControl.GetType.FullName, 7)) <> ElribexControlNameParts Then
+                If LCase(Left(MyControl.GetType.FullName, Len(ElribexControlNameParts))) <> ElribexControlNameParts Then
                     MyControl = MyControl.Parent
                 Else
                     Ergebnis = ProcessHelpOnControl(MyControl, GenerateHelpSupport)
