@@ -153,7 +153,10 @@ Public Class PictureboxEx
 
         ' Everything drawn so far is discarded. A new Bitmap(w, h) is 32bpp ARGB with all pixels
         ' transparent, so the BackColor of picBox shows through.
+        Dim oldPicture As Bitmap = Picture
         Picture = New Bitmap(Me.picBox.Width, Me.picBox.Height)
+        Me.picBox.Image = Picture
+        If oldPicture IsNot Nothing Then oldPicture.Dispose()
         Me.DrawBorder()
 
     End Sub
@@ -168,6 +171,7 @@ Public Class PictureboxEx
             Dim myPen As New Pen(_BorderColor, _BorderWidth)
             _G = Graphics.FromImage(Picture)
             _G.DrawRectangle(myPen, myRectangle)
+            myPen.Dispose()
             _G.Dispose()
         End If
 
@@ -278,9 +282,9 @@ Public Class PictureboxEx
               Optional ByVal LineColorname As String = "", Optional ByVal LineWidth As Integer = -1, _
               Optional ByVal FillColorname As String = "")
 
-        ' The Y radius in user units is Radius * DeltaY / DeltaX. With X 0..200 and Y 0..100, a
-        ' radius of 10 gives a Y radius of 5.
-        Ellipse(CenterX, CenterY, Radius, Radius * DeltaY / DeltaX, CircleFill, LineColorname, LineWidth, FillColorname)
+        ' The Y radius in user units is Radius * FX2W / FY2H, so both radii cover the same number
+        ' of pixels and the circle stays round on a control that is not square.
+        Ellipse(CenterX, CenterY, Radius, Radius * FX2W / FY2H, CircleFill, LineColorname, LineWidth, FillColorname)
         Dim Seitenverh As Double = Me.ClientSize.Height / Me.ClientSize.Width
 
     End Sub
