@@ -58,6 +58,23 @@ Public Class BitmapDefinitionTests
     End Sub
 
     <Fact>
+    Public Sub SvgOutlineUsesCubicCurveCommands()
+        Dim d As New BitmapDefinition
+        d.AddNewCharacter()
+        Dim svg As New System.Xml.XmlDocument
+        svg.LoadXml(d.GetSVGTrial())
+        Dim path As String = svg.GetElementsByTagName("path")(0).Attributes("d").Value
+        Assert.StartsWith("M", path)
+        Assert.Contains("C", path)
+        Assert.DoesNotContain("Q", path)
+        Assert.DoesNotContain("T", path)
+        ' Every C run holds whole cubic segments: three points each.
+        For Each run As System.Text.RegularExpressions.Match In System.Text.RegularExpressions.Regex.Matches(path, "C([^MLCz]*)")
+            Assert.Equal(0, run.Groups(1).Value.Split(" "c).Length Mod 3)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ShortXmlKeepsOnlyChangedValues()
         Dim d As New BitmapDefinition
         Dim id As Integer = d.AddNewForm()

@@ -34,6 +34,20 @@ Public Class ControlsTests
     End Sub
 
     <Fact>
+    Public Sub ExtCheckedListBoxValueOnAListOf33Items()
+        Using lb As New ExtCheckedListBox()
+            For i As Integer = 0 To 32
+                lb.Items.Add("item " & i)
+            Next
+            lb.Value = 5
+            Assert.True(lb.GetItemChecked(2))
+            Assert.False(lb.GetItemChecked(32))
+            lb.SetItemChecked(1, True)
+            Assert.Equal(7, lb.Value)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PictureboxExDrawsInUserCoordinates()
         Using f As New Form With {.ClientSize = New Size(500, 300)}
             Dim p As New PictureboxEx()
@@ -57,6 +71,34 @@ Public Class ControlsTests
             Assert.Equal(0, bmp.GetPixel(CInt(bmp.Width * 0.25), CInt(bmp.Height * 0.2)).A)
             Dim midLine As Color = bmp.GetPixel(CInt((bmp.Width - 1) * 0.75), CInt((bmp.Height - 1) * 0.5))
             Assert.Equal(Color.Blue.ToArgb(), midLine.ToArgb())
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PictureboxExCircleIsRoundOnAWideControl()
+        Using f As New Form With {.ClientSize = New Size(500, 300)}
+            Dim p As New PictureboxEx With {.Size = New Size(400, 200)}
+            f.Controls.Add(p)
+            f.Show()
+            Application.DoEvents()
+            ' Default ranges 0..100 on both axes, so a user unit is wider than it is high.
+            p.Circle(50, 50, 20, True, "Black", 1, "Red")
+            p.Refresh()
+            Application.DoEvents()
+            Dim bmp As Bitmap = CType(CType(p.Controls(0), PictureBox).Image, Bitmap)
+            Dim cx As Integer = CInt((bmp.Width - 1) / 2)
+            Dim cy As Integer = CInt((bmp.Height - 1) / 2)
+            Dim across As Integer = 0
+            For x As Integer = 0 To bmp.Width - 1
+                If bmp.GetPixel(x, cy).ToArgb() = Color.Red.ToArgb() Then across += 1
+            Next
+            Dim down As Integer = 0
+            For y As Integer = 0 To bmp.Height - 1
+                If bmp.GetPixel(cx, y).ToArgb() = Color.Red.ToArgb() Then down += 1
+            Next
+            Assert.True(across > 50)
+            Assert.InRange(down, across - 4, across + 4)
             f.Close()
         End Using
     End Sub
