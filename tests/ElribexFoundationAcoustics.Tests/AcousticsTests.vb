@@ -49,6 +49,8 @@ Public Class AcousticsTests
     <Fact>
     Public Sub SpeedOfSound()
         Assert.Equal(343.36, Acoustics.Schallgeschwindigkeit(293.15, 101325, 0), 2)
+        ' Cramer (1993) at 20 °C, 101.325 kPa, 50 % RH and 400 ppm CO2: 343.987 m/s.
+        Assert.Equal(343.987, Acoustics.Schallgeschwindigkeit(293.15, 101325, 0.5), 3)
         Assert.True(Acoustics.Schallgeschwindigkeit(293.15, 101325, 1) > Acoustics.Schallgeschwindigkeit(293.15, 101325, 0))
         Assert.Equal(20.05 * Math.Sqrt(288.16), Acoustics.SchallgeschwindigkeitLuftIso1996_2(), 9)
     End Sub
@@ -114,6 +116,14 @@ Public Class AcousticsTests
         Dim floor = range.Ways("Q-B-E")
         Assert.Equal(1.0, range.GetAref(floor.Name))
         Assert.Equal(3.0, range.GetAref("Q-B-D-E"))
+        ' A point in the floor plane counts only inside the floor's corners.
+        Assert.True(range.Reflectors("B").IsPointOnReflector(New Point3D(25, 0, 0)))
+        Assert.False(range.Reflectors("B").IsPointOnReflector(New Point3D(60, 0, 0)))
+        ' Without points the source sits 2 m from the wall Wr and the receiver 2 m beside it.
+        Dim defaults As New ASRange(RangeStandardsBFR.HSA, conditions)
+        defaults.TraceTheScene(Nothing, Nothing, False)
+        Assert.Equal(2.0, defaults.Ways("Q-E").TotalDistance, 9)
+        Assert.Equal(Math.Sqrt(20), defaults.Ways("Q-Wr-E").TotalDistance, 9)
     End Sub
 #End Region
 
@@ -135,6 +145,18 @@ Public Class AcousticsTests
         Dim low = Einzahl.CalcEinzahlLevels(Sine(100, 1, 48000, 2), 1 / 48000.0, AllLevels())
         Assert.Equal(low.l.Fmax - 19.1, low.a.Fmax, 0)
         Assert.Equal(low.l.Fmax - 0.3, low.c.Fmax, 0)
+    End Sub
+
+    <Fact>
+    Public Sub EinzahlThirdOctaveWithCalculatedDivisors()
+        ' Divisors calibrated by the first InitTerzFilter(True): the 1 Pa tone at 1 kHz gives 90.97 dB in its band.
+        Dim ez As New Einzahl(True)
+        ez.SignalSamplingTime = 1 / 48000.0
+        ez.ResetSignal()
+        ez.InitTerzFilter(True)
+        ez.Calculate(Sine(1000, 1, 48000, 2), AllLevels())
+        ez.WeightedResult()
+        Assert.Equal(90.97, ez.Levels.Terzen(31).Fmax, 0)
     End Sub
 #End Region
 
