@@ -48,4 +48,19 @@ Public Class XMLRangeRulesTests
         d.Value = #1/1/2010#
         Assert.Equal(Date.MinValue, d.Value)
     End Sub
+
+    <Fact>
+    Public Sub NumbersAreReadWithTheXmlCulture()
+        Dim doc As New System.Xml.XmlDocument()
+        doc.LoadXml("<v>1.5</v>")
+        Dim saved = Threading.Thread.CurrentThread.CurrentCulture
+        Try
+            ' A culture with a decimal comma must not take the dot for a group separator.
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            Assert.Equal(1.5, XMLTools.ReadContentAsDouble(doc.DocumentElement))
+            Assert.Equal(1.5F, XMLTools.ReadContentAsSingle(doc.DocumentElement))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = saved
+        End Try
+    End Sub
 End Class
