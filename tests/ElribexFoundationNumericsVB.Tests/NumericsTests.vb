@@ -109,7 +109,8 @@ Public Class StatisticsAndAngleTests
     <Theory>
     <InlineData(1.0, 1.0, 0.7853981633974483)>
     <InlineData(-1.0, 0.0, 3.141592653589793)>
-    <InlineData(0.0, 1.0, 0.0)>
+    <InlineData(0.0, 1.0, 1.5707963267948966)>
+    <InlineData(0.0, -1.0, -1.5707963267948966)>
     <InlineData(0.0, 0.0, 3.141592653589793)>
     Public Sub CoordinateToOrientation(x As Double, y As Double, expected As Double)
         Assert.Equal(expected, Trigonometric.Coordinate_to_Orientation(x, y), 12)
