@@ -19,6 +19,9 @@ Public Class LinearRegressionTests
         Dim r As New LinearRegression({0.0, 1, 2}, {0.0, 1, 5}, {1, 1, 0})
         Assert.Equal({0.0, 1}, r.xSeries)
         Assert.Equal(1.0, r.Slope, 12)
+        ' A negative weight drops its point like a zero weight.
+        Dim n As New LinearRegression({0.0, 1, 2}, {0.0, 1, 5}, {2, 1, -1})
+        Assert.Equal({0.0, 0, 1}, n.xSeries)
         ' Four points or fewer leave the residual spread undefined.
         Assert.True(Double.IsNaN(r.MeanDeviation))
     End Sub
@@ -67,6 +70,15 @@ Public Class RootFinderTests
         Assert.Equal(2, rf.roots.Count)
         Assert.Equal(Math.PI, rf.roots.Min(), 3)
         Assert.Equal(2 * Math.PI, rf.roots.Max(), 3)
+    End Sub
+
+    <Fact>
+    Public Sub EachRootAndExtremumIsRecordedOnce()
+        Dim rf As New RootFinderModule.RootFinder(1, 13, 0.0001, 0.000000001, False)
+        Solve(rf, Function(x) -Math.Sin(x), 1)
+        Assert.Equal({1.0, 2.0, 3.0, 4.0}, rf.roots.Select(Function(r) Math.Round(r / Math.PI, 3)).OrderBy(Function(r) r).ToArray())
+        Assert.Equal(rf.minima.Count, rf.minima.Distinct().Count())
+        Assert.Equal(rf.maxima.Count, rf.maxima.Distinct().Count())
     End Sub
 
     <Fact>
