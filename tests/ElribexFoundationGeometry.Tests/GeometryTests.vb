@@ -38,6 +38,19 @@ Public Class PointAndVectorTests
         Assert.Equal(0.0, a * b, 12)
     End Sub
 
+    <Fact>
+    Public Sub OtherPointsTranslateAlongTheVector()
+        Dim s As New ThreeD.Struct.Point(1, 2, 2)
+        s.Translate(New ThreeD.Struct.Vector(1, -1, 0.5))
+        Assert.Equal({2.0, 1.0, 2.5}, {s.x, s.y, s.z})
+        Dim c As New ThreeD.Class.Point(1, 2, 2)
+        c.Translate(New ThreeD.Class.Vector(1, -1, 0.5))
+        Assert.Equal({2.0, 1.0, 2.5}, {c.x, c.y, c.z})
+        Dim section As New TwoD.Struct.Point2D_vertical_section(3, 10)
+        section.Translate(New Vector(1, -4))
+        Assert.Equal({4.0, 6.0}, {section.x, section.h})
+    End Sub
+
     <Theory>
     <InlineData(-1)>
     <InlineData(2)>
