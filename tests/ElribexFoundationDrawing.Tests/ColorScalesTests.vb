@@ -31,6 +31,23 @@ Public Class ColorScalesTests
         Assert.Equal(expected, ColorScales.GetValueRangeString(c, ColorScale.NoiseRoseStandard))
     End Sub
 
+    <Theory>
+    <InlineData(0.2, "-0,5 bis 0,5 dB")>
+    <InlineData(-0.9, "-2 bis -0,5 dB")>
+    Public Sub NoiseRoseStandardClassHoldsTheLevel(level As Double, expected As String)
+        Dim c As Color = ColorScales.GetColor(level, ColorScale.NoiseRoseStandard)
+        Assert.Equal(expected, ColorScales.GetValueRangeString(c, ColorScale.NoiseRoseStandard))
+    End Sub
+
+    <Fact>
+    Public Sub NoiseRoseStandardOuterClassesReadBackTheirBound()
+        Dim Low As Color = ColorScales.GetColor(-30.0, ColorScale.NoiseRoseStandard)
+        Dim High As Color = ColorScales.GetColor(30.0, ColorScale.NoiseRoseStandard)
+        Assert.Equal(-18.0, ColorScales.GetValue(Low, ColorScale.NoiseRoseStandard))
+        Assert.Equal(18.0, ColorScales.GetValue(High, ColorScale.NoiseRoseStandard))
+        Assert.Equal((-18).ToString(), ColorScales.GetValueString(Low, ColorScale.NoiseRoseStandard))
+    End Sub
+
     <Fact>
     Public Sub DetailScaleRoundTripsAndClipsAtTen()
         Dim c As Color = ColorScales.GetColor(4.0, ColorScale.NoiseRoseDetail)
@@ -51,5 +68,10 @@ Public Class ColorScalesTests
         Assert.Equal(ColorScales.GetColor(0, ColorScale.Cmet), ColorScales.GetColor(-5, ColorScale.Cmet))
         Assert.NotEqual(ColorScales.GetColor(0, ColorScale.Cmet), ColorScales.GetColor(150, ColorScale.Cmet))
         Assert.Equal(255, ColorScales.GetColor(100, ColorScale.WLTr).A)
+    End Sub
+
+    <Fact>
+    Public Sub WinLarmOvershootIsRed()
+        Assert.Equal(Color.Red.ToArgb(), ColorScales.GetColor(5, ColorScale.WLOvershoot).ToArgb())
     End Sub
 End Class
