@@ -150,6 +150,16 @@ Public Class MapEditorTests
     End Sub
 
     <Fact>
+    Public Sub TheLabelEditorKeepsTheDashStyleOfTheBoxFrame()
+        Dim Label As New Elribex.Foundation.Cartographics.MapLabeling.MapLabel("Brunnen")
+        Label.Style.Box.OutlinePen = New Pen(Color.Navy, 2) With {.DashStyle = Drawing2D.DashStyle.Dash}
+        Using E As New MapLabelEditor(False)
+            E.Label = Label
+            Assert.Equal(Drawing2D.DashStyle.Dash, E.Label.Style.Box.OutlinePen.DashStyle)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheOSMSettingsShowSouthernAndWesternCoordinatesWithTheirSign()
         Using F As New OSMMapSettingsEditor(Nothing, New Elribex.Foundation.Cartographics.GeoReferencePoint)
             F.Show()
