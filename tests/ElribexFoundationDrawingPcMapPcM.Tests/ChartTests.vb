@@ -50,6 +50,64 @@ Public Class ChartTests
     End Sub
 
     <Fact>
+    Public Sub Chart_HeaderWithoutFinalReturnAndTilesOf64Rows()
+        Dim header As String = TestChart.Write(folder, "TEST", 64)
+        File.WriteAllText(header, File.ReadAllText(header).TrimEnd())
+        Dim chart As New Chart(header)
+        Assert.Equal(64, chart.ChartHeader.General.ROWS)
+        Assert.Equal(CByte(255), chart.ChartHeader.Color.B(1))
+        Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), chart.GetColorOfPixelFromUTM(ToUTM(9.003, 50.001)).ToArgb())
+        Assert.Equal(Color.FromArgb(0, 0, 255).ToArgb(), chart.GetColorOfPixelFromUTM(ToUTM(9.009, 50.006)).ToArgb())
+    End Sub
+
+    <Fact>
+    Public Sub Chart_NegativeChartCoordinateLiesInTheTileBefore()
+        Dim chart As New Chart(TestChart.Write(folder, "TEST"))
+        Assert.Equal(-1, chart.GetPcMapKachelCol(-50))
+        Assert.Equal(78, chart.GetPcMapKachelX(-50))
+        Assert.Equal(-2, chart.GetPcMapKachelRow(-200))
+        Assert.Equal(56, chart.GetPcMapKachelY(-200))
+    End Sub
+
+    <Fact>
+    Public Sub Kachel_ShortTileStreamDecodesAndSaveKeepsTheTileUpright()
+        Dim header As String = TestChart.Write(folder, "TEST")
+        Dim tiles As String = Path.ChangeExtension(header, ".chD")
+        Dim data As Byte() = File.ReadAllBytes(tiles)
+        Dim length As Integer = BitConverter.ToInt32(data, 4) - 100
+        Using w As New BinaryWriter(File.Create(tiles))
+            w.Write(8)
+            w.Write(length)
+            w.Write(data, 8, length)
+        End Using
+
+        Dim kachel As ChartKachel = New Chart(header).GetKachel(0, 0)
+        Dim tile As Bitmap = kachel.KachelBitmap
+        Assert.NotNull(tile)
+        Assert.Equal(Color.FromArgb(0, 0, 255).ToArgb(), tile.GetPixel(100, 0).ToArgb())
+        Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), tile.GetPixel(100, 127).ToArgb())
+
+        kachel.Save(Path.Combine(folder, "first.bmp"))
+        Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), tile.GetPixel(100, 127).ToArgb())
+        kachel.Save(Path.Combine(folder, "second.bmp"))
+        Assert.Equal(File.ReadAllBytes(Path.Combine(folder, "first.bmp")), File.ReadAllBytes(Path.Combine(folder, "second.bmp")))
+        Using saved As New Bitmap(Path.Combine(folder, "first.bmp"))
+            Assert.Equal(Color.FromArgb(255, 0, 0).ToArgb(), saved.GetPixel(100, 0).ToArgb())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Kachel_ColourRangeIsAppliedOnce()
+        Dim kachel As ChartKachel = New Chart(TestChart.Write(folder, "TEST", ncol:=0)).GetKachel(0, 0)
+        kachel.ColorLow = 100
+        Dim tile As Bitmap = kachel.KachelBitmap
+        kachel.Draw()
+        Assert.Equal(CByte(100), kachel.Data(0))
+        kachel.ColorLow = 50
+        Assert.Equal(Color.FromArgb(100, 100, 100).ToArgb(), tile.GetPixel(0, 0).ToArgb())
+    End Sub
+
+    <Fact>
     Public Sub Chart_PixelToGeodeticAndBack()
         Dim chart As New Chart(TestChart.Write(folder, "TEST"))
         Dim p As GeodeticPoint = chart.GetPcMapPoint(30.0, 100.0)

@@ -5,14 +5,15 @@ Imports System.IO
 ''' index 0 = red, right half index 1 = blue), covering 9°–9.0128° E and 50°–50.0128° N at 10000
 ''' pixels per degree. The tile file holds the offset and length tables and the tile, LZW-coded
 ''' as literal codes of 9 bits with a clear code every 200 literals.
+''' rows and ncol change the tile height and the number of palette colours (0 = no palette).
 ''' </summary>
 Public NotInheritable Class TestChart
     Public Const Size As Integer = 128
 
-    Public Shared Function Write(folder As String, name As String) As String
+    Public Shared Function Write(folder As String, name As String, Optional rows As Integer = Size, Optional ncol As Integer = 2) As String
         Dim header As String = Path.Combine(folder, name & ".chh")
         Dim lines As String() = {
-            "[GENERAL]", "CHID = TEST CHART", "TIWE = 1", "TINS = 1", "COLS = 128", "ROWS = 128", "SPXV = 8", "LVNO = 1",
+            "[GENERAL]", "CHID = TEST CHART", "TIWE = 1", "TINS = 1", "COLS = 128", "ROWS = " & rows, "SPXV = 8", "LVNO = 1",
             "LV(0) = colour", "SCAL = 1", "RODI = 0",
             "[GEODETIC]", "ELLI = WGS84", "GDAT = WGS84", "PROJ = GEO",
             "[TRANSFORM]", "MECL = POLY", "NCCL = 3", "CL(0) = 9", "CL(1) = 0.0001", "CL(2) = 0",
@@ -21,11 +22,11 @@ Public NotInheritable Class TestChart
             "MEPR = POLY", "NCPR = 3", "PR(0) = -500000", "PR(1) = 0", "PR(2) = 10000",
             "[BOUNDING]", "LON1 = 0090000.00", "LAT1 = 0500046.08", "LON2 = 0090046.08", "LAT2 = 0500046.08",
             "LON3 = 0090046.08", "LAT3 = 0500000.00", "LON4 = 0090000.00", "LAT4 = 0500000.00",
-            "[COLOR]", "CODE = RGB", "NCOL = 2", "R(0) = 255", "G(0) = 0", "B(0) = 0", "R(1) = 0", "G(1) = 0", "B(1) = 255"}
+            "[COLOR]", "CODE = RGB", "NCOL = " & ncol, "R(0) = 255", "G(0) = 0", "B(0) = 0", "R(1) = 0", "G(1) = 0", "B(1) = 255"}
         File.WriteAllText(header, String.Join(vbCrLf, lines) & vbCrLf)
 
-        Dim pixels(Size * Size - 1) As Byte
-        For row As Integer = 0 To Size - 1
+        Dim pixels(Size * rows - 1) As Byte
+        For row As Integer = 0 To rows - 1
             For col As Integer = Size \ 2 To Size - 1
                 pixels(row * Size + col) = 1
             Next
