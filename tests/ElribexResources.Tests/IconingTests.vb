@@ -49,6 +49,21 @@ Public Class IconingTests
     End Sub
 
     <Fact>
+    Public Sub ArchiveOfBitmapsWithoutSettingsGivesTheFirstBitmap()
+        Assert.Equal(16, Iconing.GetImageAsPNG(Zip("icon_16.png", Png(16), "icon_32.png", Png(32))).Width)
+    End Sub
+
+    <Fact>
+    Public Sub ObjectOverloadHandsOnBitmapsAndTheDefinitionOnlyFlag()
+        Dim bitmapAsObject As Object = New Bitmap(20, 20)
+        Assert.Equal(New Size(16, 16), Iconing.GetImageAsPNG(bitmapAsObject, New IconingSettings(16)).Size)
+        Dim archiveAsObject As Object = Zip("a.svg", RedSquare)
+        Dim code = ""
+        Assert.Null(Iconing.GetImageAsPNG(archiveAsObject, Nothing, code, Nothing, True))
+        Assert.Equal(RedSquare, code)
+    End Sub
+
+    <Fact>
     Public Sub DefinitionCodeComesFromTheFirstDefinitionInTheArchive()
         Dim archive = Zip("a.svg", RedSquare, "b.xml", "<CCIcon/>")
         Assert.Equal(RedSquare, Iconing.GetImageSVGCode(archive))
