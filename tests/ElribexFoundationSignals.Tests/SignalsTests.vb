@@ -94,6 +94,22 @@ Public Class SignalsTests
     End Sub
 
     <Fact>
+    Public Sub FirstLineAndFineLineSpacing()
+        ' A 2 Hz sine on an offset of 0.5, sampled at 8 Hz: line 0 holds the offset.
+        Dim spectrum = New PeriodicTimeSeries(8, New Double() {0.5, 1.5, 0.5, -0.5, 0.5, 1.5, 0.5, -0.5}).Spectrum
+        Assert.True(spectrum.Real(0) > 0)
+        Assert.Equal(spectrum.Real(0), spectrum.Magnitude(0), 12)
+        Assert.Equal(spectrum.Real(0), spectrum.Complex(0).Real, 12)
+        spectrum.SetVal(0, 0, 0)
+        Assert.Equal(0.0, spectrum.Timeseries.Data.Average(), 9)
+
+        ' 3 lines 0.1 Hz apart stand for 4 samples at 0.4 Hz: 10 s long, 2.5 s per sample.
+        Dim fine As New ComplexFourierSpectrum(3, 0.1)
+        Assert.Equal(10.0, fine.SignalTimeLength, 9)
+        Assert.Equal(2.5, fine.Length_of_time_of_one_Sample, 9)
+    End Sub
+
+    <Fact>
     Public Sub FrequencyLabels()
         Assert.Equal("1k", FrequencyUtilities.GetViewableStringFromDoublePrecisionFrequency(1000))
         Assert.Equal("2.5k", FrequencyUtilities.GetViewableStringFromDoublePrecisionFrequency(2500).Replace(",", "."))
