@@ -64,6 +64,8 @@ Public Class MediaTests
         Dim tile As New MapTile(New PlanePoint(32S, 500000, 5500100), New PlanePoint(32S, 500000, 5500000),
                                 New PlanePoint(32S, 500100, 5500100), New PlanePoint(32S, 500100, 5500000),
                                 "6", "4", PixelFormat.Format8bppIndexed, 25, pixels)
+        ' The constructor's size and format are enough to build the bitmap.
+        Assert.Equal(New Size(6, 4), tile.GetImageAsBitmap().Size)
         tile.Width = 6 : tile.Height = 4 : tile.PixelFormat = PixelFormat.Format8bppIndexed
         Dim file = Path.Combine(Path.GetTempPath(), "maptile_" & Guid.NewGuid().ToString("N") & ".xml")
         Try
@@ -86,11 +88,66 @@ Public Class MediaTests
     End Sub
 
     <Fact>
+    Public Sub ScreenVideoRecordsAppendsPlaysAndSaves()
+        Dim colours = {Color.Red, Color.Green, Color.Blue}
+        Dim video As New ScreenVideo With {.StoreMode = VideoStoreMode.difference}
+        video.Record()
+        For Each c In colours.Take(2)
+            video.Screen = Solid(c)
+            Assert.True(video.RecordNextFrame())
+        Next
+        video.StopRecording()
+        ' Appending after a stop compares the new frame with the last recorded one.
+        video.Record(True)
+        video.Screen = Solid(colours(2))
+        Assert.True(video.RecordNextFrame())
+        video.StopRecording()
+        Assert.Equal(3, video.FrameCount)
+
+        ' Manual playback shows each frame once per call, in order, then stops.
+        Dim shown As New List(Of Integer)
+        AddHandler video.NewScreen, Sub(b) shown.Add(b.GetPixel(1, 1).ToArgb())
+        video.Play()
+        For i = 0 To 2
+            Assert.True(video.DisplayNextFrame())
+        Next
+        Assert.Equal(colours.Select(Function(c) c.ToArgb()), shown)
+        video.DisplayNextFrame()
+        Assert.False(video.Running)
+
+        Dim file = Path.Combine(Path.GetTempPath(), "video_" & Guid.NewGuid().ToString("N") & ".xml")
+        Try
+            Assert.True(video.Save(file))
+            Assert.Equal(3, Xml.Linq.XDocument.Load(file).Descendants("Frame").Count())
+        Finally
+            If IO.File.Exists(file) Then IO.File.Delete(file)
+        End Try
+    End Sub
+
+    Private Shared Function Solid(c As Color) As Bitmap
+        Dim bmp As New Bitmap(4, 3, PixelFormat.Format32bppArgb)
+        Using g = Graphics.FromImage(bmp)
+            g.Clear(c)
+        End Using
+        Return bmp
+    End Function
+
+    <Fact>
     Public Sub RejectsBadFactorsAndFiles()
         Assert.Null(BitmapConverter.GetScaledPicture(TwoColours(), 0))
         Assert.False(New MapTile().Save(Path.Combine(Path.GetTempPath(), "no_such_dir_" & Guid.NewGuid().ToString("N"), "t.xml")))
         Dim empty As New MapTile
         Assert.ThrowsAny(Of Exception)(Sub() empty.Load(Path.Combine(Path.GetTempPath(), "missing_" & Guid.NewGuid().ToString("N") & ".xml")))
+        ' A file with bad image data throws, and the file is not left open.
+        Dim bad = Path.Combine(Path.GetTempPath(), "badtile_" & Guid.NewGuid().ToString("N") & ".xml")
+        IO.File.WriteAllText(bad, "<Tile><Image>no base64</Image></Tile>")
+        Try
+            Assert.ThrowsAny(Of Exception)(Sub() empty.Load(bad))
+            Using New FileStream(bad, FileMode.Open, FileAccess.ReadWrite, FileShare.None)
+            End Using
+        Finally
+            IO.File.Delete(bad)
+        End Try
     End Sub
 
 End Class
