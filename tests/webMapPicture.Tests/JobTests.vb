@@ -222,6 +222,11 @@ Public Class JobTests
             S.SelectPicture("a.jpg")
             NewMarker(S)
             Assert.True(S.Form.ribbutStartSavePicture.Enabled)
+            ' A save that fails leaves the picture unsaved.
+            Using Lock As New FileStream(S.File("a.jpg"), FileMode.Open, FileAccess.Read, FileShare.None)
+                S.Save()
+            End Using
+            Assert.True(S.Pic.Dirty)
             S.Save()
             Assert.False(S.Pic.Dirty)
             Dim Side = Path.Combine(S.Pics, "ZenviTia", "HiTag", "a.jpg.zenvitia")
@@ -311,6 +316,11 @@ Public Class JobTests
             S.Click(S.Form.picPicture)
             Assert.Same(M, S.GetField("CurrentMarker"))
             Assert.True(CType(S.GetField("Q"), Dictionary(Of Integer, C1.Win.C1Input.C1Button))(0).Visible)
+            ' A click below the photo selects nothing.
+            S.SetField("CurrentMarker", Nothing)
+            S.MoveTo(0.5, 1.2)
+            S.Click(S.Form.picPicture)
+            Assert.Null(S.GetField("CurrentMarker"))
         End Using
     End Sub
 
@@ -363,6 +373,10 @@ Public Class JobTests
             S.Click(S.Form.ribbutDeleteMarker)
             Assert.Empty(S.Pic.Markers)
             Assert.Null(S.GetField("CurrentMarker"))
+            ' With no marker selected, the position and name boxes change nothing.
+            S.Form.inpnumLeft.Value = 0.4
+            Session.Commit(S.Form.inptxtMarkerName, "Baum")
+            Assert.Empty(S.Pic.Markers)
         End Using
     End Sub
 
@@ -394,12 +408,21 @@ Public Class JobTests
             S.Form.ribtogMarkerNumbers.Pressed = True
             S.Form.ribtogMarkerShowLegend.Pressed = True
             S.Click(S.Form.ribtogMarkerShowLegend)
+            ' A legend without a colour of its own takes the one the combo shows.
+            Assert.Equal("DarkBlue", S.Pic.TagLegend.LegendColor)
             S.Form.ribnumMarkerRowCount.Value = 3
             S.Save()
             Dim Back = Reread(S, "a.jpg")
             Assert.True(Back.UseNumbering)
             Assert.True(Back.TagLegend.ShowLegend)
             Assert.Equal(3, Back.TagLegend.LegendRows)
+            ' Each picture keeps its own legend colour, and the combo shows it.
+            S.Form.ribcmbMarkerFontColor.SelectedIndex = 7
+            S.SelectPicture("b.png")
+            S.Form.ribcmbMarkerFontColor.SelectedIndex = 4
+            S.SelectPicture("a.jpg")
+            Assert.Equal("Red", S.Pic.TagLegend.LegendColor)
+            Assert.Equal(7, S.Form.ribcmbMarkerFontColor.SelectedIndex)
         End Using
     End Sub
 #End Region
