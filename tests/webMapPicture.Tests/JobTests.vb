@@ -643,6 +643,23 @@ Public Class JobTests
         End Using
     End Sub
 
+    ''' <summary>The info tables (place, event, date) keep their light gray borders after a picture's white-bordered marker table.</summary>
+    <Fact> Public Sub WordInfoTablesStayGrayAfterMarkerTables()
+        Using S As New Session
+            S.Form.ribtogStartWord.Pressed = False
+            For Each Name In {"a.jpg", "b.png"}
+                S.SelectPicture(Name)
+                NewMarker(S)
+            Next
+            S.Click(S.Form.ribbutToWord)
+            Using Z = ZipFile.OpenRead(Path.Combine(S.Pics, "ZenviTia", "ZenviTia Bilderdokumentation.docx"))
+                Dim Body = New StreamReader(Z.GetEntry("word/document.xml").Open).ReadToEnd
+                ' Three pictures with a table of three fields: 3 x 6 cells x 4 sides.
+                Assert.Equal(72, Text.RegularExpressions.Regex.Matches(Body, "w:color=""D3D3D3""").Count)
+            End Using
+        End Using
+    End Sub
+
     <Fact> Public Sub PicturesWithMarkersAreWritten()
         Using S As New Session
             S.SelectPicture("b.png")
