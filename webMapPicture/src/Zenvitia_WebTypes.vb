@@ -51,7 +51,6 @@ Public Class WebPicture
     End Sub
 
     Public Function Clone() As WebPicture
-        With Me
             Return New WebPicture With {
             .SafeIndex = Me.SafeIndex,
             .FilenameInAll = Me.FilenameInAll,
@@ -72,7 +71,6 @@ Public Class WebPicture
              .CanBeExported = Me.CanBeExported,
              .OldFileName = Me.OldFileName
             }
-        End With
     End Function
 
 End Class
