@@ -176,11 +176,7 @@ Public Class ChartMenuTests
     <Fact>
     Public Sub OutputDialogWritesTheChartUnderTheGeneratedName()
         Dim chart As C1Chart = Nothing
-        Dim desk As String = Path.Combine(Path.GetTempPath(), "desk" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(desk)
-        Dim oldDesk As String = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desk)
-        Try
+        UI.OnOwnDesktop(Sub(desk)
             Using f = ChartForm(chart)
                 UI.ClickMenuItem(chart.ContextMenu, chart, "Ausgabe-Dialog für das Diagramm")
                 Dim dlg = Application.OpenForms.OfType(Of ChartDialog).Single
@@ -192,9 +188,7 @@ Public Class ChartMenuTests
                 Assert.True(IO.File.Exists(name))
                 dlg.Close()
             End Using
-        Finally
-            Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", oldDesk)
-        End Try
+        End Sub)
     End Sub
 
     <Fact>
@@ -234,11 +228,7 @@ Public Class ChartMenuTests
     <Fact>
     Public Sub OutputDialogOverwritesNeitherADeclinedFileNorTheSavedLayout()
         Dim chart As C1Chart = Nothing
-        Dim desk As String = Path.Combine(Path.GetTempPath(), "desk" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(desk)
-        Dim oldDesk As String = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desk)
-        Try
+        UI.OnOwnDesktop(Sub(desk)
             Using f = ChartForm(chart)
                 Using dlg As New ChartDialog(chart)
                     dlg.Show()
@@ -266,9 +256,7 @@ Public Class ChartMenuTests
                     Assert.Equal("alt", File.ReadAllText(name))
                 End Using
             End Using
-        Finally
-            Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", oldDesk)
-        End Try
+        End Sub)
     End Sub
 
     <Fact>

@@ -148,11 +148,9 @@ Public Class GridMenuTests
     <Fact>
     Public Sub SaveAsExcelWritesAWorkbook()
         Dim grid As C1FlexGrid = Nothing
-        Dim desk As String = Path.Combine(Path.GetTempPath(), "desk" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(desk)
-        Dim file As String = Path.Combine(desk, "tabelle.xlm")
-        Dim oldDesk As String = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desk)
+        Dim file As String = Nothing
+        UI.OnOwnDesktop(Sub(desk)
+        file = Path.Combine(desk, "tabelle.xlm")
         Using f = GridForm(grid)
             UI.WhenOpen(Function(d) d.GetType.FullName.EndsWith("+DialogForm"),
                         Sub(d)
@@ -161,7 +159,7 @@ Public Class GridMenuTests
                         End Sub, f)
             Command(grid, "als EXCEL-Tabelle speichern")
         End Using
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", oldDesk)
+        End Sub)
         Assert.True(IO.File.Exists(file))
         Using zip = ZipFile.OpenRead(file)
             Dim all As String = String.Join("", zip.Entries.Where(Function(e) e.FullName.StartsWith("xl/")).Select(Function(e) New StreamReader(e.Open()).ReadToEnd()))

@@ -184,10 +184,7 @@ Public Class OtherDialogsTests
 
     <Fact>
     Public Sub AirAbsorptionTableAndExcelExport()
-        Dim desk As String = TempFolder()
-        Dim oldDesk As String = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
-        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desk)
-        Try
+        UI.OnOwnDesktop(Sub(desk)
             Using calc As New AirabsorptionCalculator()
                 calc.Show()
                 UI.Pump()
@@ -208,9 +205,7 @@ Public Class OtherDialogsTests
             Using zip = ZipFile.OpenRead(file)
                 Assert.NotNull(zip.GetEntry("xl/workbook.xml"))
             End Using
-        Finally
-            Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", oldDesk)
-        End Try
+        End Sub)
     End Sub
 
     Private Shared Function Msgs(viewer As XMLLoggerViewer) As C1FlexGrid

@@ -14,6 +14,20 @@ Public Module UI
         Waiting.Clear()
     End Sub
 
+    ''' <summary>Runs the action with XDG_DESKTOP_DIR pointed at a new empty folder, which it is handed,
+    ''' and restores the variable after.</summary>
+    Public Sub OnOwnDesktop(body As Action(Of String))
+        Dim desk As String = IO.Path.Combine(IO.Path.GetTempPath(), "desk" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(desk)
+        Dim oldDesk As String = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desk)
+        Try
+            body(desk)
+        Finally
+            Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", oldDesk)
+        End Try
+    End Sub
+
     Public Function FindControl(Of T As Control)(parent As Control, match As Func(Of T, Boolean)) As T
         For Each c As Control In parent.Controls
             Dim hit As T = TryCast(c, T)
