@@ -212,10 +212,10 @@ Namespace Elribex.Foundation.Controls.Bitmaps
 
             ' Both control points sit h/9 above the arm tops, so the shoulder arc peaks at 3/4 of
             ' that. For example, h = 36 gives a peak 3 px above bodyTop.
-            Dim p1 As PointF = New PointF(CSng(centerX + w / 8 + w / 16), CSng(bodyTop))
-            Dim p2 As PointF = New PointF(CSng(centerX + w / 8 + w / 16), CSng(bodyTop - h / 9))
-            Dim p3 As PointF = New PointF(CSng(centerX - w / 8 - w / 16), CSng(bodyTop - h / 9))
-            Dim p4 As PointF = New PointF(CSng(centerX - w / 8 - w / 16), CSng(bodyTop))
+            Dim p1 As PointF = New PointF(centerX + w / 8 + w / 16, bodyTop)
+            Dim p2 As PointF = New PointF(centerX + w / 8 + w / 16, bodyTop - h / 9)
+            Dim p3 As PointF = New PointF(centerX - w / 8 - w / 16, bodyTop - h / 9)
+            Dim p4 As PointF = New PointF(centerX - w / 8 - w / 16, bodyTop)
 
             bPath.AddBezier(p1, p2, p3, p4)
 
