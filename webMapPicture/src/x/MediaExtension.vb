@@ -16,8 +16,7 @@ Public MustInherit Class MediaExtension
 		Dim frame As BitmapFrame = decoder.Frames(0)
 		Dim metadata As BitmapMetadata = CType(frame.Metadata, BitmapMetadata)
 		If metadata IsNot Nothing Then
-			Dim DateTimeTakenIPTC As String = metadata.Author(0)
-			Return DateTimeTakenIPTC
+			Return metadata.Author(0)
 		End If
 		Finally
 			fs.Close()
