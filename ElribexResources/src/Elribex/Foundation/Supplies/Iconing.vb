@@ -559,7 +559,7 @@ Optional OutputDefinitionOnly As Boolean = False) As Image
                     Dim g As Graphics = Graphics.FromImage(myBitmap)
                     g.DrawImage(Image, 0, 0, buildingX, buildingY)
                     g.Dispose()
-                    Return CType(myBitmap, Image)
+                    Return myBitmap
                 Else
                     'The size is as defined. Nothing more can be done:
                     Return Image
