@@ -505,13 +505,13 @@ Partial Public Class DirectivityEditor
                 newAngle = Math.Round(newAngle, 2)
                 ' The loop runs 1 to ValueCount and writes index i - 1, filling exactly
                 ' PointData.Length points.
-                returnDatas.Y(i - 1) = CDbl(myDirectivity.GetValue(i - 1))
+                returnDatas.Y(i - 1) = myDirectivity.GetValue(i - 1)
                 returnDatas.X(i - 1) = newAngle
             Next
         Else
             For i As Integer = 1 To myDirectivity.ValueCount
-                returnDatas.Y(i - 1) = CDbl(myDirectivity.GetValue(i - 1))
-                returnDatas.X(i - 1) = CDbl(myDirectivity.GetAngle(i - 1))
+                returnDatas.Y(i - 1) = myDirectivity.GetValue(i - 1)
+                returnDatas.X(i - 1) = myDirectivity.GetAngle(i - 1)
 
             Next
         End If
@@ -543,13 +543,13 @@ Partial Public Class DirectivityEditor
                 ' Funktion wandelt Grad in RAD um.
                 Dim newAngle As Double = relatedDirectivity.GetAngle(i - 1) * (Math.PI / 180)
                 newAngle = Math.Round(newAngle, 2)
-                returnDatas.Y(i - 1) = CDbl(relatedDirectivity.GetValue(i - 1))
+                returnDatas.Y(i - 1) = relatedDirectivity.GetValue(i - 1)
                 returnDatas.X(i - 1) = newAngle
             Next
         Else
             For i As Integer = 1 To relatedDirectivity.ValueCount
-                returnDatas.Y(i - 1) = CDbl(relatedDirectivity.GetValue(i - 1))
-                returnDatas.X(i - 1) = CDbl(relatedDirectivity.GetAngle(i - 1))
+                returnDatas.Y(i - 1) = relatedDirectivity.GetValue(i - 1)
+                returnDatas.X(i - 1) = relatedDirectivity.GetAngle(i - 1)
 
             Next
         End If
