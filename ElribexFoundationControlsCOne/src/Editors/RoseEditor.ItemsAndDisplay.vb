@@ -406,14 +406,14 @@ Partial Public Class RoseEditor
             End If
             If TypeOf ic Is C1.Win.C1InputPanel.InputTextBox Then
                 With DirectCast(ic, C1.Win.C1InputPanel.InputTextBox)
-                    .Width = 100
+                    .Width = InputTextBoxWidth
                     .HorizontalAlign = C1.Win.C1InputPanel.InputContentAlignment.Center
                 End With
             End If
             If TypeOf ic Is C1.Win.C1InputPanel.InputNumericBox Then
                 With DirectCast(ic, C1.Win.C1InputPanel.InputNumericBox)
                     .DecimalPlaces = 2
-                    .Width = 100
+                    .Width = InputNumericWidth
                     Dim n = .Name
                     .CurrencySymbol = ""
                 End With
