@@ -495,10 +495,7 @@ Partial Public Class RoseEditor
         ' returned image is disposed, and the caller owns that image.
         chtRose.SaveImage(Filename, ImageFormat.Png, New Size(1200, 800))
 
-        Dim myImage As Image
-        myImage = Image.FromFile(Filename)
-
-        Return myImage
+        Return Image.FromFile(Filename)
     End Function
 
     Public Sub ExportTable(Filename As String, Sheetname As String)
