@@ -47,8 +47,7 @@ Public Class ASReflector
     ''' Returns v1 minus V0: (1,0,0) and (3,2,0) give (2,2,0).
     ''' </summary>
     Public Shared Function DifferenceVector(V0 As Vector3D, v1 As Vector3D) As Vector3D
-        Dim v2 As New Vector3D(v1.X - V0.X, v1.Y - V0.Y, v1.Z - V0.Z)
-        Return v2
+        Return New Vector3D(v1.X - V0.X, v1.Y - V0.Y, v1.Z - V0.Z)
     End Function
 
 
