@@ -71,8 +71,7 @@ Namespace OneD
             ''' Point minus Point yields a structure Vector; for 7 and 3 it holds 4.
             ''' </summary>
             Public Shared Operator -(a As Point, b As Point) As Vector
-                Dim R As New Vector(a.x - b.x)
-                Return R
+                Return New Vector(a.x - b.x)
             End Operator
             Public Overloads Shared Function Distance(a As Point, b As Point) As Double
                 Return (a - b).Norm

@@ -198,11 +198,9 @@ Namespace ThreeD
 
         <MethodImpl(MethodImplOptions.AggressiveInlining)>
         Public Shared Function Normalized(ByRef a As Datastruct) As Datastruct
-            Dim ret As Datastruct
             ' A zero norm gives NaN in every component of the result; a is not changed.
             Dim normValue As Double = Datastruct.Norm(a)
-            ret = New Datastruct(a.x / normValue, a.y / normValue, a.z / normValue)
-            Return ret
+            Return New Datastruct(a.x / normValue, a.y / normValue, a.z / normValue)
         End Function
 
 
