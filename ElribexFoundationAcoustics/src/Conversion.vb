@@ -14,7 +14,7 @@ Public Module Conversion
     ''' throws InvalidCastException.
     ''' </summary>
     Public Function ToLevel(ByVal a As IPhysicalQuantityOfDouble_Power_readonly) As Double
-        Return 10 * Math.Log10(CType(a, IPhysicalQuantityOfDoubleBaseWithUnitDefault_readonly).Value / 1.0E-12)
+        Return 10 * Math.Log10(CType(a, IPhysicalQuantityOfDoubleBaseWithUnitDefault_readonly).Value / BezugWatt)
     End Function
 
 End Module

@@ -5,7 +5,7 @@ Public MustInherit Class LevelConversion
     ''' </summary>
     Public Shared Function ToLevel(a As Double) As Double
         ' Reference is 1e-12 (one picowatt); e.g. 0.001 gives 90 dB, zero gives negative infinity.
-        Return 10 * Math.Log10(a / 0.000000000001)
+        Return 10 * Math.Log10(a / BezugWatt)
     End Function
 
 End Class
