@@ -119,19 +119,19 @@ Public Class StatisticsAndAngleTests
     End Sub
 
     <Theory>
-    <InlineData(1.0, 1.0, 0.7853981633974483)>
-    <InlineData(-1.0, 0.0, 3.141592653589793)>
-    <InlineData(0.0, 1.0, 1.5707963267948966)>
-    <InlineData(0.0, -1.0, -1.5707963267948966)>
-    <InlineData(0.0, 0.0, 3.141592653589793)>
+    <InlineData(1.0, 1.0, Math.PI / 4)>
+    <InlineData(-1.0, 0.0, Math.PI)>
+    <InlineData(0.0, 1.0, Math.PI / 2)>
+    <InlineData(0.0, -1.0, -Math.PI / 2)>
+    <InlineData(0.0, 0.0, Math.PI)>
     Public Sub CoordinateToOrientation(x As Double, y As Double, expected As Double)
         Assert.Equal(expected, Trigonometric.Coordinate_to_Orientation(x, y), 12)
     End Sub
 
     <Theory>
     <InlineData(0.0, False, True)>
-    <InlineData(3.141592653589793, True, False)>
-    <InlineData(1.5707963267948966, True, True)>
+    <InlineData(Math.PI, True, False)>
+    <InlineData(Math.PI / 2, True, True)>
     <InlineData(-2.0, False, False)>
     Public Sub UpAndRightHalves(angle As Double, up As Boolean, right As Boolean)
         Assert.Equal(up, Trigonometric.Is_Pointing_Up(angle))
