@@ -29,7 +29,7 @@ Public Class AcousticsTests
         Return 10 * Math.Log10(levels.Sum(Function(l) 10 ^ (l / 10)))
     End Function
 
-#Region "019"
+#Region "Acoustics, level conversion and ray tracing"
     <Fact>
     Public Sub AirAbsorptionPureToneAndBands()
         ' ISO 9613-1 at 20 °C, 70 % and 101.325 kPa: about 5 dB/km at 1 kHz.
@@ -127,7 +127,7 @@ Public Class AcousticsTests
     End Sub
 #End Region
 
-#Region "018"
+#Region "Einzahl"
     <Fact>
     Public Sub EinzahlLevelsOfGeneratedSine()
         ' 1 Pa amplitude: 1/√2 Pa rms = 90.97 dB, peak 93.98 dB, 2 s exposure +3 dB.
@@ -160,7 +160,7 @@ Public Class AcousticsTests
     End Sub
 #End Region
 
-#Region "002"
+#Region "Quataza"
     <Fact>
     Public Sub QuatazaRadiusSpectraAndTimeSignal()
         Dim r = Quataza.GetQuatazaRadius(1.0)
