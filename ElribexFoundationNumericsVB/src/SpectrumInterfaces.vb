@@ -1,5 +1,5 @@
 ''' <summary>
-''' A polar function of one angle that repeats every full turn (directivities of 019).
+''' A polar function of one angle that repeats every full turn (the directivities of Acoustics).
 ''' </summary>
 Public Interface IContinuousPeriodicPolarFunctionOfDouble1D_readonly
     Inherits IContinuousPolarFunctionOfDouble1D_readonly
