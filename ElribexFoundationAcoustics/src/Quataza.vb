@@ -860,9 +860,7 @@ Public Class Quataza
         LogQuataza -= 1
 
         ' Berechnung des gesuchten Ergebnisses, mit Quataza-Maßstabsfaktor (Quataza-Theorie)
-        Dim QuatazaRadius As Double = 10 ^ LogQuataza * 1.25992104989487
-
-        Return QuatazaRadius
+        Return 10 ^ LogQuataza * 1.25992104989487
 
     End Function
 
@@ -882,9 +880,7 @@ Public Class Quataza
         Dim QuellSchallIntensitaet As Double = EnergieQuell_QuadrStrahlungsintensitaet_Luft
 
         ' Formel nach Abstand (ACHTUNG: Dauer T0 = 1 schon integriert)        
-        Dim QuatazaRadius As Double = (QuellSchallIntensitaet / QuellEnergie) ^ (1.0 / 3.0)
-
-        Return QuatazaRadius
+        Return (QuellSchallIntensitaet / QuellEnergie) ^ (1.0 / 3.0)
     End Function
 
     Public Shared Function GetQuatazaRadius(levelSEL As Double,
