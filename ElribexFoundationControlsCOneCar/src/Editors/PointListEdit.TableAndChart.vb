@@ -76,7 +76,7 @@ Partial Public Class PointListEdit
                 NewRow = .Rows.Add
                 ' UserData keeps the point itself, so a row can be mapped back to its point after
                 ' sorting or editing.
-                CType(NewRow, Row).UserData = Point
+                NewRow.UserData = Point
                 ' Point.Name is read without a check, so every point needs a non-Nothing name.
                 NewRow(5) = Point.Name
                 ' Names with line breaks need word wrap and a taller row, or only the first line
