@@ -335,8 +335,7 @@ Public Class OSMMapSettingsEditor
             ' When the stored source is not an existing file, for example when it is a folder, the
             ' dialog starts in the current directory.
             If OSMSource = "" Or Not IO.File.Exists(OSMSource) Then
-                Dim dum As String = IO.Directory.GetCurrentDirectory
-                .InitialDirectory = dum
+                .InitialDirectory = IO.Directory.GetCurrentDirectory
             Else
                 .FileName = OSMSource
             End If
