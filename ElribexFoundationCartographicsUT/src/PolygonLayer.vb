@@ -31,14 +31,13 @@ Public MustInherit Class PolygonLayer
     ''' polygons are not copied.
     ''' </summary>
     Public Function AsPolygonLayerSettings() As SessionSettings.PolygonLayerSettings Implements IPolygonLayer.AsPolygonLayerSettings
-        Dim pls As New SessionSettings.PolygonLayerSettings With {
+        Return New SessionSettings.PolygonLayerSettings With {
             .ID = _id,
             .TypeOfList = _typeOfList,
             .Name = _Name,
         .ARGB = Me.ARGB,
         .Visible = Me.Visible
         }
-        Return pls
     End Function
 
 End Class
