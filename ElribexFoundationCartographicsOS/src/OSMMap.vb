@@ -36,8 +36,7 @@ Public Class OSMMap
     Public Sub New(Source As String,
                 Optional BoundingBox As OSMBounds = Nothing,
                 Optional SkipRelations As Boolean = False,
-                Optional SkipObjectAdministrationAttributes As Boolean _
-                    = False)
+                Optional SkipObjectAdministrationAttributes As Boolean = False)
         NewMap(Source, BoundingBox, SkipRelations, SkipObjectAdministrationAttributes)
     End Sub
 
@@ -72,8 +71,7 @@ Public Class OSMMap
                Source As String,
                Optional BoundingBox As OSMBounds = Nothing,
                Optional SkipRelations As Boolean = False,
-               Optional SkipObjectAdministrationAttributes As Boolean _
-                    = False)
+               Optional SkipObjectAdministrationAttributes As Boolean = False)
 
         ' This must run first, because the dictionaries it creates are filled by
         ' AddOSMDataSet.
@@ -183,13 +181,10 @@ Public Class OSMMap
         _MapWays = New Dictionary(Of Long, OSMWay)
         _MapRelations = New Dictionary(Of Long, OSMRelation)
         _MapDatasets = New Dictionary(Of Long, OSMDataset)
-        _MapNodesAdministration = New _
-          Dictionary(Of Long, OSMObjectAdministration)
+        _MapNodesAdministration = New Dictionary(Of Long, OSMObjectAdministration)
 
-        _MapWaysAdministration = New _
-          Dictionary(Of Long, OSMObjectAdministration)
-        _MapRelationsAdministration = New _
-          Dictionary(Of Long, OSMObjectAdministration)
+        _MapWaysAdministration = New Dictionary(Of Long, OSMObjectAdministration)
+        _MapRelationsAdministration = New Dictionary(Of Long, OSMObjectAdministration)
 
         ' Themes are created with a reference to this map while it is still empty. The
         ' parameterless constructor leaves it that way.
@@ -272,18 +267,14 @@ Public Class OSMMap
     ''' <param name="Reader">Reader, mit dem geöffneten OSM-Datensatz</param>
     ''' <returns>ID des hinzugefügten Datensatzes, -1 wenn kein Reader übergeben wurde.</returns>
     Public Function AddOSMDataSet(Reader As XmlTextReader,
-                                   Optional BoundingBox _
-                                        As OSMBounds _
-                                        = Nothing,
-                                   Optional SkipRelations _
-                                        As Boolean = False,
+                                   Optional BoundingBox As OSMBounds = Nothing,
+                                   Optional SkipRelations As Boolean = False,
                                        Optional SkipObjectAdministrationAttributes As Boolean = False
                                        ) As Long
         Dim _addeddatasetID As Long = 0
 
         If Reader IsNot Nothing Then
-            Dim _addeddataset As _
-                    OSMDataset = OSMTools.AddOSMDFiledataToMap(Me,
+            Dim _addeddataset As OSMDataset = OSMTools.AddOSMDFiledataToMap(Me,
                                                                 Reader,
                                                                 BoundingBox,
                                                                 SkipRelations, SkipObjectAdministrationAttributes
