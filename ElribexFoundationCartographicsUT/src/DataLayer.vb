@@ -1,6 +1,6 @@
 Imports Elribex.Foundation.Cartographics.CoordinateTransformation.Peano.PoPAG.General
 Imports Elribex.Foundation.Cartographics.Peano
-Partial Public Class DataLayer :
+Partial Public Class DataLayer
 	Implements IDataLayer
 
 #Region "Properties"

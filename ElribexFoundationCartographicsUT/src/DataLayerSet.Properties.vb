@@ -3,7 +3,7 @@ Imports Elribex.Foundation.Geometry.TwoD.Class
 Imports Elribex.Foundation.Cartographics.CoordinateTransformation.Peano.PoPAG
 Imports Elribex.Foundation.SessionSettings
 
-Partial Public Class DataLayerSet :
+Partial Public Class DataLayerSet
 	Implements IDataLayerSetForProduction
 
 #Region "Rigid members"
