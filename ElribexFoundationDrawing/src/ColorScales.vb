@@ -243,12 +243,11 @@ Public MustInherit Class ColorScales
         Dim rd As Integer = 0
 
         Dim unten As Single
-        Dim bereich As Single
+        Dim oben As Single
         Dim reverse As Boolean
 
         unten = minLimit
-        ' bereich holds maxLimit itself, the upper end of the scale, not a width.
-        bereich = maxLimit
+        oben = maxLimit
         ' Reverse mode starts only when all three channels are 0 or more. The -1 defaults keep
         ' calls from GetWinLarmColor in forward mode. In reverse mode the level is written
         ' back through the ByRef wert, and the Integer result is only a marker.
@@ -273,7 +272,7 @@ Public MustInherit Class ColorScales
                 ' 30, limit1 90 and limit2 120; level 75 gives rd = 15 / 30 * 254 = 127 and
                 ' RGB(0, 0, 127). Expects maxLimit above minLimit. Equal limits make schritt
                 ' 0, the division gives NaN, and the Integer conversion fails.
-                schritt = (bereich - unten) / 3
+                schritt = (oben - unten) / 3
                 limit1 = unten + schritt
                 limit2 = limit1 + schritt
                 If reverse Then    ' Revers?
@@ -296,7 +295,7 @@ Public MustInherit Class ColorScales
                     w = wert
                     ' Levels outside the scale clamp to its ends and take the end colours.
                     If w < unten Then w = unten
-                    If w > bereich Then w = bereich
+                    If w > oben Then w = oben
 
 
                     If w < limit1 Then
@@ -317,14 +316,14 @@ Public MustInherit Class ColorScales
                 ' band width from limit4 to limit7 at 10 or more, so no division below is by
                 ' zero or a negative. The fixed limits evaluate to -10, 0 and 10.
                 If unten > 20 - 40 Then unten = 20 - 40
-                If bereich < 40 - 20 Then bereich = 40 - 20
+                If oben < 40 - 20 Then oben = 40 - 20
                 limit1 = 20 - 30
                 limit2 = 20 - 20
                 limit3 = 20 - 10
                 limit4 = limit1 - unten
                 limit5 = limit2 - limit1
                 limit6 = limit3 - limit2
-                limit7 = bereich - limit3
+                limit7 = oben - limit3
                 If reverse Then   ' Revers?
                     ' (0,255,0), the top of the green band, is caught here and decodes to
                     ' unten + limit4, which equals limit1 where the yellow band starts. A
@@ -343,7 +342,7 @@ Public MustInherit Class ColorScales
                 Else
                     w = wert
                     If w < unten Then w = unten
-                    If w > bereich Then w = bereich
+                    If w > oben Then w = oben
                     If w < limit1 Then   ' Werte kleiner 20 dB
                         ' Green runs from 102 at unten up to 255 at -10. With unten -20 and w
                         ' -15: 5 / 10 * 153 + 102 = 178.5, stored as 178 after rounding half
@@ -380,7 +379,7 @@ Public MustInherit Class ColorScales
                     ' the 5 to 10 class. Each recursion removes only 40, so very large values
                     ' nest deeply. NaN matches no case and leaves the result at 0, which
                     ' GetWinLarmColor turns into opaque black.
-                    Farbe = Farbe(w2, unten, bereich, farbMode)
+                    Farbe = Farbe(w2, unten, oben, farbMode)
                 Else
                     Select Case w
                         Case 0 To 5
@@ -464,7 +463,7 @@ Public MustInherit Class ColorScales
             Case ColorScale.WLRainbow
                 ' Five equal bands. With 60 to 150: schritt 18 and limits 78, 96, 114 and 132.
                 ' Level 105 gives rd = 9 / 18 * 254 = 127 and RGB(0, 255, 128).
-                schritt = (bereich - unten) / 5
+                schritt = (oben - unten) / 5
                 limit1 = unten + schritt
                 limit2 = limit1 + schritt
                 limit3 = limit2 + schritt
@@ -496,7 +495,7 @@ Public MustInherit Class ColorScales
                 Else
                     w = wert
                     If w < unten Then w = unten
-                    If w > bereich Then w = bereich
+                    If w > oben Then w = oben
 
                     If w < limit1 Then
                         rd = (w - unten) / schritt * 254
