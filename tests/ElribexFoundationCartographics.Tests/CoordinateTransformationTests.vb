@@ -23,7 +23,7 @@ Public Class CoordinateTransformationTests
 
     <Fact>
     Public Sub DatumShift_ED50ToETRS89GoesThroughWGS84()
-        ' This pair used to come back as (0, 0).
+        ' Neither datum is WGS84, so the shift goes through WGS84, and ETRS89 lands on the WGS84 result.
         Dim ed50 As New GeodeticPoint(9.0012, 50.0009, 0.0)
         Dim etrs As GeodeticPoint = CoordinateSystems.ProjectSPHTransDatum(ed50, GeoDatum.ED50, GeoDatum.ETRS89)
         Dim wgs As GeodeticPoint = CoordinateSystems.ProjectSPHTransDatum(ed50, GeoDatum.ED50, GeoDatum.WGS84)
