@@ -13,7 +13,7 @@ Public NotInheritable Class TestChart
     Public Shared Function Write(folder As String, name As String, Optional rows As Integer = Size, Optional ncol As Integer = 2) As String
         Dim header As String = Path.Combine(folder, name & ".chh")
         Dim lines As String() = {
-            "[GENERAL]", "CHID = TEST CHART", "TIWE = 1", "TINS = 1", "COLS = 128", "ROWS = " & rows, "SPXV = 8", "LVNO = 1",
+            "[GENERAL]", "CHID = TEST CHART", "TIWE = 1", "TINS = 1", "COLS = " & Size, "ROWS = " & rows, "SPXV = 8", "LVNO = 1",
             "LV(0) = colour", "SCAL = 1", "RODI = 0",
             "[GEODETIC]", "ELLI = WGS84", "GDAT = WGS84", "PROJ = GEO",
             "[TRANSFORM]", "MECL = POLY", "NCCL = 3", "CL(0) = 9", "CL(1) = 0.0001", "CL(2) = 0",
