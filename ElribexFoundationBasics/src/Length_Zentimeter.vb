@@ -8,18 +8,16 @@ Imports Elribex.Foundation.Basics.PhysicalQuantities
 Imports Elribex.Foundation.Basics.PhysicalQuantities.Prefixes
 
 
-Namespace Global.Elribex.Foundation.Basics _
-    .PhysicalQuantities _
-    .Units
+Namespace Global.Elribex.Foundation.Basics.PhysicalQuantities.Units
 
 
     ''' <summary>
     ''' Centimetre as a proportional unit of Length. Its base is Length_Meter, so internal values
     ''' are metres and are scaled only for display. Example: 1.5 m internal shows as 150 cm.
     ''' </summary>
-    Public Class Length_Zentimeter _
-        : Inherits DerivedUnitProportional _
-        : Implements IPhysicalUnit(Of Length)
+    Public Class Length_Zentimeter
+        Inherits DerivedUnitProportional
+        Implements IPhysicalUnit(Of Length)
 
 #Region "Static"
 
@@ -100,13 +98,11 @@ Namespace Global.Elribex.Foundation.Basics _
 
 #Region "Conversions"
 
-        Public Overrides Function ConvertInternalToDisplayed(internal As Double) _
-                As Double
+        Public Overrides Function ConvertInternalToDisplayed(internal As Double) As Double
             Return internal * 100.0
         End Function
 
-        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) _
-                As Double
+        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) As Double
             ' Multiplying by 0.01 instead of dividing by 100 can differ from the exact quotient in
             ' the last binary digit. A centimetre-to-metre-to-centimetre round trip is therefore
             ' not always bit-identical.

@@ -7,17 +7,15 @@ Imports System.ComponentModel.DataAnnotations
 Imports Elribex.Foundation.Basics.PhysicalQuantities
 Imports Elribex.Foundation.Basics.PhysicalQuantities.Prefixes
 
-Namespace Global.Elribex.Foundation.Basics _
-    .PhysicalQuantities _
-    .Units
+Namespace Global.Elribex.Foundation.Basics.PhysicalQuantities.Units
 
     ''' <summary>
     ''' Base unit of LogLevel, so it has no BaseUnit and no conversion overrides. Stored values are
     ''' used without scaling.
     ''' </summary>
-    Public Class Loglevel_Decibel _
-        : Inherits BaseUnit _
-        : Implements IPhysicalUnit(Of LogLevel)
+    Public Class Loglevel_Decibel
+        Inherits BaseUnit
+        Implements IPhysicalUnit(Of LogLevel)
 
 #Region "Static"
 

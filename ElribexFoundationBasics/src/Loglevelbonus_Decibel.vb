@@ -7,17 +7,15 @@ Imports System.ComponentModel.DataAnnotations
 Imports Elribex.Foundation.Basics.PhysicalQuantities
 Imports Elribex.Foundation.Basics.PhysicalQuantities.Prefixes
 
-Namespace Global.Elribex.Foundation.Basics _
-    .PhysicalQuantities _
-    .Units
+Namespace Global.Elribex.Foundation.Basics.PhysicalQuantities.Units
 
     ''' <summary>
     ''' Base unit of LogLevelbonus, so it has no BaseUnit and no conversion overrides. Stored values
     ''' are used without scaling.
     ''' </summary>
-    Public Class Loglevelbonus_Decibel _
-        : Inherits BaseUnit _
-        : Implements IPhysicalUnit(Of LogLevelbonus)
+    Public Class Loglevelbonus_Decibel
+        Inherits BaseUnit
+        Implements IPhysicalUnit(Of LogLevelbonus)
 
 #Region "Static"
 

@@ -8,18 +8,16 @@ Imports Elribex.Foundation.Basics.PhysicalQuantities
 Imports Elribex.Foundation.Basics.PhysicalQuantities.Prefixes
 
 
-Namespace Global.Elribex.Foundation.Basics _
-    .PhysicalQuantities _
-    .Units
+Namespace Global.Elribex.Foundation.Basics.PhysicalQuantities.Units
 
 
     ''' <summary>
     ''' Gram as a proportional unit of Mass. Its base is Mass_Kilogramm, not the gram, so internal
     ''' values are kilograms. Example: 0.25 kg internal shows as 250 g.
     ''' </summary>
-    Public Class Mass_Gramm _
-        : Inherits DerivedUnitProportional _
-        : Implements IPhysicalUnit(Of Mass)
+    Public Class Mass_Gramm
+        Inherits DerivedUnitProportional
+        Implements IPhysicalUnit(Of Mass)
 
 #Region "Static"
 
@@ -101,13 +99,11 @@ Namespace Global.Elribex.Foundation.Basics _
 
 #Region "Conversions"
 
-        Public Overrides Function ConvertInternalToDisplayed(internal As Double) _
-                As Double
+        Public Overrides Function ConvertInternalToDisplayed(internal As Double) As Double
             Return internal * 1000.0
         End Function
 
-        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) _
-                As Double
+        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) As Double
             ' Multiplying by 0.001 instead of dividing by 1000 can differ from the exact quotient
             ' in the last binary digit, so gram input does not always round-trip exactly.
             Return displayed * 0.001
@@ -138,9 +134,9 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' Base unit of Mass. Gramm, Milligramm and Mikrogramm name it in BaseUnit and convert to and
     ''' from it, so it defines no conversions of its own.
     ''' </summary>
-    Public Class Mass_Kilogramm _
-        : Inherits BaseUnit _
-        : Implements IPhysicalUnit(Of Mass)
+    Public Class Mass_Kilogramm
+        Inherits BaseUnit
+        Implements IPhysicalUnit(Of Mass)
 
 #Region "Static"
 
@@ -215,9 +211,9 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' Microgram against the kilogram base, where 1 kg = 1e9 µg. Example: 2.5e-9 kg internal shows
     ''' as 2.5 µg.
     ''' </summary>
-    Public Class Mass_Mikrogramm _
-        : Inherits DerivedUnitProportional _
-        : Implements IPhysicalUnit(Of Mass)
+    Public Class Mass_Mikrogramm
+        Inherits DerivedUnitProportional
+        Implements IPhysicalUnit(Of Mass)
 
 #Region "Static"
 
@@ -296,15 +292,13 @@ Namespace Global.Elribex.Foundation.Basics _
 
 #Region "Conversions"
 
-        Public Overrides Function ConvertInternalToDisplayed(internal As Double) _
-                As Double
+        Public Overrides Function ConvertInternalToDisplayed(internal As Double) As Double
             ' This is Double arithmetic, so an oversized result becomes Infinity instead of
             ' throwing, and NaN passes through unchanged.
             Return internal * 1000000000.0
         End Function
 
-        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) _
-                As Double
+        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) As Double
             ' 1e-9 has no exact binary form, so converting a displayed value in and back out need
             ' not restore the input bit for bit.
             Return displayed * 0.000000001
@@ -335,9 +329,9 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' Milligram against the kilogram base, where 1 kg = 1e6 mg. Example: 0.0005 kg internal shows
     ''' as 500 mg, and 250 mg entered is stored as 0.00025 kg.
     ''' </summary>
-    Public Class Mass_Milligramm _
-        : Inherits DerivedUnitProportional _
-        : Implements IPhysicalUnit(Of Mass)
+    Public Class Mass_Milligramm
+        Inherits DerivedUnitProportional
+        Implements IPhysicalUnit(Of Mass)
 
 #Region "Static"
 
@@ -414,13 +408,11 @@ Namespace Global.Elribex.Foundation.Basics _
 
 #Region "Conversions"
 
-        Public Overrides Function ConvertInternalToDisplayed(internal As Double) _
-                As Double
+        Public Overrides Function ConvertInternalToDisplayed(internal As Double) As Double
             Return internal * 1000000.0
         End Function
 
-        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) _
-                As Double
+        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) As Double
             Return displayed * 0.000001
         End Function
 

@@ -7,16 +7,14 @@ Imports System.ComponentModel.DataAnnotations
 Imports Elribex.Foundation.Basics.PhysicalQuantities
 Imports Elribex.Foundation.Basics.PhysicalQuantities.Prefixes
 
-Namespace Global.Elribex.Foundation.Basics _
-    .PhysicalQuantities _
-    .Units
+Namespace Global.Elribex.Foundation.Basics.PhysicalQuantities.Units
     ''' <summary>
     ''' Dimensionless base unit of Number. It has no BaseUnit and no conversions, so the stored
     ''' value is the shown value.
     ''' </summary>
-    Public Class Number_ _
-        : Inherits BaseUnit _
-        : Implements IPhysicalUnit(Of Number)
+    Public Class Number_
+        Inherits BaseUnit
+        Implements IPhysicalUnit(Of Number)
 
 #Region "Static"
 

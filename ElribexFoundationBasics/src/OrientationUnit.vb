@@ -8,18 +8,16 @@ Imports Elribex.Foundation.Basics.PhysicalQuantities
 Imports Elribex.Foundation.Basics.PhysicalQuantities.Prefixes
 
 
-Namespace Global.Elribex.Foundation.Basics _
-    .PhysicalQuantities _
-    .Units
+Namespace Global.Elribex.Foundation.Basics.PhysicalQuantities.Units
 
 
     ''' <summary>
     ''' Degree as a proportional unit of Orientation. Its base is Orientation_radiant, so internal
     ''' values are radians. Example: π rad internal shows as 180°.
     ''' </summary>
-    Public Class Orientation_Degree _
-        : Inherits DerivedUnitProportional _
-        : Implements IPhysicalUnit(Of Orientation)
+    Public Class Orientation_Degree
+        Inherits DerivedUnitProportional
+        Implements IPhysicalUnit(Of Orientation)
 
 #Region "Static"
 
@@ -96,14 +94,12 @@ Namespace Global.Elribex.Foundation.Basics _
 
 #Region "Conversions"
 
-        Public Overrides Function ConvertInternalToDisplayed(internal As Double) _
-                As Double
+        Public Overrides Function ConvertInternalToDisplayed(internal As Double) As Double
             ' 57.2957795130823 is 180/π, the number of degrees per radian.
             Return internal * 57.2957795130823
         End Function
 
-        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) _
-                As Double
+        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) As Double
             ' 0.0174532925199433 is π/180. Both constants are rounded to 15 significant digits, so
             ' a degree-to-radian-to-degree round trip may drift in the last digits. For example,
             ' 90° is stored as about 1.5707963267949 rad.
@@ -133,9 +129,9 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' Base unit of Orientation. Orientation_Degree converts to and from it, so it defines no
     ''' conversions itself.
     ''' </summary>
-    Public Class Orientation_radiant _
-        : Inherits BaseUnit _
-        : Implements IPhysicalUnit(Of Orientation)
+    Public Class Orientation_radiant
+        Inherits BaseUnit
+        Implements IPhysicalUnit(Of Orientation)
 
 #Region "Static"
 

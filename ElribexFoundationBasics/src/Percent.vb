@@ -8,16 +8,14 @@ Imports Elribex.Foundation.Basics.PhysicalQuantities
 Imports Elribex.Foundation.Basics.PhysicalQuantities.Prefixes
 
 
-Namespace Global.Elribex.Foundation.Basics _
-    .PhysicalQuantities _
-    .Units
+Namespace Global.Elribex.Foundation.Basics.PhysicalQuantities.Units
     ''' <summary>
     ''' Dimensionless base unit of Percent, with an empty name and symbol and no conversions.
     ''' Percent_Gramm converts against it.
     ''' </summary>
-    Public Class Percent_ _
-        : Inherits BaseUnit _
-        : Implements IPhysicalUnit(Of Percent)
+    Public Class Percent_
+        Inherits BaseUnit
+        Implements IPhysicalUnit(Of Percent)
 
 #Region "Static"
 
@@ -90,9 +88,9 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' Proportional unit whose base is Percent_ and whose prefix is None. Shown values are the
     ''' internal value times 1000. Example: 0.0025 internal shows as 2.5 g.
     ''' </summary>
-    Public Class Percent_Gramm _
-        : Inherits DerivedUnitProportional _
-        : Implements IPhysicalUnit(Of Percent)
+    Public Class Percent_Gramm
+        Inherits DerivedUnitProportional
+        Implements IPhysicalUnit(Of Percent)
 
 #Region "Static"
 
@@ -167,13 +165,11 @@ Namespace Global.Elribex.Foundation.Basics _
 
 #Region "Conversions"
 
-        Public Overrides Function ConvertInternalToDisplayed(internal As Double) _
-                As Double
+        Public Overrides Function ConvertInternalToDisplayed(internal As Double) As Double
             Return internal * 1000.0
         End Function
 
-        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) _
-                As Double
+        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) As Double
             ' Multiplying by 0.001 instead of dividing by 1000 can differ in the last binary digit
             ' from the exact quotient.
             Return displayed * 0.001

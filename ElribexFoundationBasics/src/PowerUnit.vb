@@ -8,9 +8,7 @@ Imports Elribex.Foundation.Basics.PhysicalQuantities
 Imports Elribex.Foundation.Basics.PhysicalQuantities.Prefixes
 
 
-Namespace Global.Elribex.Foundation.Basics _
-    .PhysicalQuantities _
-    .Units
+Namespace Global.Elribex.Foundation.Basics.PhysicalQuantities.Units
 
 
     ''' <summary>
@@ -18,9 +16,9 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' shows as 2.5 kW. Because this unit is larger than its base, display multiplies by 0.001 and
     ''' input multiplies by 1000.
     ''' </summary>
-    Public Class Power_Kilowatt _
-        : Inherits DerivedUnitProportional _
-        : Implements IPhysicalUnit(Of Power)
+    Public Class Power_Kilowatt
+        Inherits DerivedUnitProportional
+        Implements IPhysicalUnit(Of Power)
 
 #Region "Static"
 
@@ -101,13 +99,11 @@ Namespace Global.Elribex.Foundation.Basics _
 
 #Region "Conversions"
 
-        Public Overrides Function ConvertInternalToDisplayed(internal As Double) _
-                As Double
+        Public Overrides Function ConvertInternalToDisplayed(internal As Double) As Double
             Return internal * 0.001
         End Function
 
-        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) _
-                As Double
+        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) As Double
             ' Example: 1.2 kW entered is stored as 1200 W.
             Return displayed * 1000.0
         End Function
@@ -137,9 +133,9 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' Milliwatt against the Power_Watt base. Example: 0.5 W internal shows as 500 mW, and 250 mW
     ''' entered is stored as 0.25 W.
     ''' </summary>
-    Public Class Power_Milliwatt _
-        : Inherits DerivedUnitProportional _
-        : Implements IPhysicalUnit(Of Power)
+    Public Class Power_Milliwatt
+        Inherits DerivedUnitProportional
+        Implements IPhysicalUnit(Of Power)
 
 #Region "Static"
 
@@ -216,13 +212,11 @@ Namespace Global.Elribex.Foundation.Basics _
 
 #Region "Conversions"
 
-        Public Overrides Function ConvertInternalToDisplayed(internal As Double) _
-                As Double
+        Public Overrides Function ConvertInternalToDisplayed(internal As Double) As Double
             Return internal * 1000.0
         End Function
 
-        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) _
-                As Double
+        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) As Double
             ' Multiplying by 0.001 instead of dividing by 1000 can differ from the exact quotient
             ' in the last binary digit.
             Return displayed * 0.001
@@ -253,9 +247,9 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' Base unit of Power. Kilowatt and Milliwatt both name it in BaseUnit, so it defines no
     ''' conversions of its own.
     ''' </summary>
-    Public Class Power_Watt _
-        : Inherits BaseUnit _
-        : Implements IPhysicalUnit(Of Power)
+    Public Class Power_Watt
+        Inherits BaseUnit
+        Implements IPhysicalUnit(Of Power)
 
 #Region "Static"
 

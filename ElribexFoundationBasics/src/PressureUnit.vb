@@ -8,9 +8,7 @@ Imports Elribex.Foundation.Basics.PhysicalQuantities
 Imports Elribex.Foundation.Basics.PhysicalQuantities.Prefixes
 
 
-Namespace Global.Elribex.Foundation.Basics _
-    .PhysicalQuantities _
-    .Units
+Namespace Global.Elribex.Foundation.Basics.PhysicalQuantities.Units
 
 
     ''' <summary>
@@ -18,9 +16,9 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' Pa internal shows as 101.325 kPa. Because this unit is larger than its base, display
     ''' multiplies by 0.001 and input by 1000.
     ''' </summary>
-    Public Class Pressure_Kilopascal _
-        : Inherits DerivedUnitProportional _
-        : Implements IPhysicalUnit(Of Pressure)
+    Public Class Pressure_Kilopascal
+        Inherits DerivedUnitProportional
+        Implements IPhysicalUnit(Of Pressure)
 
 #Region "Static"
 
@@ -101,13 +99,11 @@ Namespace Global.Elribex.Foundation.Basics _
 
 #Region "Conversions"
 
-        Public Overrides Function ConvertInternalToDisplayed(internal As Double) _
-                As Double
+        Public Overrides Function ConvertInternalToDisplayed(internal As Double) As Double
             Return internal * 0.001
         End Function
 
-        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) _
-                As Double
+        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) As Double
             ' Example: 2.5 kPa entered is stored as 2500 Pa.
             Return displayed * 1000.0
         End Function
@@ -137,9 +133,9 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' Millipascal against the Pressure_Pascal base. Example: 0.002 Pa internal shows as 2 mPa, and
     ''' 750 mPa entered is stored as 0.75 Pa.
     ''' </summary>
-    Public Class Pressure_Millipascal _
-        : Inherits DerivedUnitProportional _
-        : Implements IPhysicalUnit(Of Pressure)
+    Public Class Pressure_Millipascal
+        Inherits DerivedUnitProportional
+        Implements IPhysicalUnit(Of Pressure)
 
 #Region "Static"
 
@@ -217,13 +213,11 @@ Namespace Global.Elribex.Foundation.Basics _
 
 #Region "Conversions"
 
-        Public Overrides Function ConvertInternalToDisplayed(internal As Double) _
-                As Double
+        Public Overrides Function ConvertInternalToDisplayed(internal As Double) As Double
             Return internal * 1000.0
         End Function
 
-        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) _
-                As Double
+        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) As Double
             ' Multiplying by 0.001 instead of dividing by 1000 can differ from the exact quotient
             ' in the last binary digit.
             Return displayed * 0.001
@@ -254,9 +248,9 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' Base unit of Pressure. Kilopascal and Millipascal both name it in BaseUnit, so it defines no
     ''' conversions of its own.
     ''' </summary>
-    Public Class Pressure_Pascal _
-        : Inherits BaseUnit _
-        : Implements IPhysicalUnit(Of Pressure)
+    Public Class Pressure_Pascal
+        Inherits BaseUnit
+        Implements IPhysicalUnit(Of Pressure)
 
 #Region "Static"
 

@@ -8,17 +8,15 @@ Imports Elribex.Foundation.Basics.PhysicalQuantities
 Imports Elribex.Foundation.Basics.PhysicalQuantities.Prefixes
 
 
-Namespace Global.Elribex.Foundation.Basics _
-    .PhysicalQuantities _
-    .Units
+Namespace Global.Elribex.Foundation.Basics.PhysicalQuantities.Units
     ''' <summary>
     ''' Dimensionless base unit of RelativeHumidity, with an empty name and symbol and no
     ''' conversions. Relativehumidity_Percent multiplies its values by 100 for display, so 0.45 here
     ''' corresponds to 45 %.
     ''' </summary>
-    Public Class Relativehumidity_ _
-        : Inherits BaseUnit _
-        : Implements IPhysicalUnit(Of RelativeHumidity)
+    Public Class Relativehumidity_
+        Inherits BaseUnit
+        Implements IPhysicalUnit(Of RelativeHumidity)
 
 #Region "Static"
 
@@ -93,9 +91,9 @@ Namespace Global.Elribex.Foundation.Basics _
     ''' Percent display of relative humidity. Example: internal 0.45 shows as 45 %, and 62 % entered
     ''' is stored as 0.62.
     ''' </summary>
-    Public Class Relativehumidity_Percent _
-        : Inherits DerivedUnitProportional _
-        : Implements IPhysicalUnit(Of RelativeHumidity)
+    Public Class Relativehumidity_Percent
+        Inherits DerivedUnitProportional
+        Implements IPhysicalUnit(Of RelativeHumidity)
 
 #Region "Static"
 
@@ -176,13 +174,11 @@ Namespace Global.Elribex.Foundation.Basics _
 
 #Region "Conversions"
 
-        Public Overrides Function ConvertInternalToDisplayed(internal As Double) _
-                As Double
+        Public Overrides Function ConvertInternalToDisplayed(internal As Double) As Double
             Return internal * 100.0
         End Function
 
-        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) _
-                As Double
+        Public Overrides Function ConvertDisplayedToInternal(displayed As Double) As Double
             ' 0.01 has no exact binary form, so a percentage entered and shown again may differ in
             ' the last digit.
             Return displayed * 0.01

@@ -7,17 +7,15 @@ Imports System.ComponentModel.DataAnnotations
 Imports Elribex.Foundation.Basics.PhysicalQuantities
 Imports Elribex.Foundation.Basics.PhysicalQuantities.Prefixes
 
-Namespace Global.Elribex.Foundation.Basics _
-    .PhysicalQuantities _
-    .Units
+Namespace Global.Elribex.Foundation.Basics.PhysicalQuantities.Units
 
     ''' <summary>
     ''' Base unit of A-weighted sound energy level. It has no BaseUnit and no conversions, so stored
     ''' values are shown unscaled.
     ''' </summary>
-    Public Class Soundenergylevel_A_Filter_Decibel _
-        : Inherits BaseUnit _
-        : Implements IPhysicalUnit(Of SoundEnergyLevel_A_Filter)
+    Public Class Soundenergylevel_A_Filter_Decibel
+        Inherits BaseUnit
+        Implements IPhysicalUnit(Of SoundEnergyLevel_A_Filter)
 
 #Region "Static"
 
