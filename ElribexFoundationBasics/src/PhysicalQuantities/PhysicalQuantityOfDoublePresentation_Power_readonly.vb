@@ -43,8 +43,7 @@ Namespace PhysicalQuantities
 
         Public Property PresentationValue As Double
             Get
-                Return _
-                    Me(PresentationUnit)
+                Return Me(PresentationUnit)
             End Get
             Set(value As Double)
                 ' Writing always throws MemberAccessException, so this type never changes its
@@ -160,9 +159,7 @@ Namespace PhysicalQuantities
             MyBase.New(valueInBaseUnit)
             ' Starts in the base unit. With "######0.##", 1234.567 prints as "1234.57", 0.5 as
             ' "0.5" and 0 as "0", using the current culture's decimal separator.
-            _presentationSettings = New PresentationSettingsOfDouble(_baseunit.UnitsEnum,
-name,
-"######0.##")
+            _presentationSettings = New PresentationSettingsOfDouble(_baseunit.UnitsEnum, name, "######0.##")
             _maxValueInBaseUnit = maxValueInBaseUnit
             _minValueInBaseUnit = minValueInBaseUnit
             _incrementInBaseUnit = incrementInBaseUnit
@@ -176,9 +173,7 @@ name,
             Optional incrementInBaseUnit As Double = 1.0)
 
             MyBase.New(valueInBaseUnit)
-            _presentationSettings = New PresentationSettingsOfDouble(_baseunit.UnitsEnum,
-name,
-"######0.##")
+            _presentationSettings = New PresentationSettingsOfDouble(_baseunit.UnitsEnum, name, "######0.##")
             _maxValueInBaseUnit = maxValueInBaseUnit
             _minValueInBaseUnit = minValueInBaseUnit
             _incrementInBaseUnit = incrementInBaseUnit
@@ -207,8 +202,7 @@ name,
         Private Function ConvertPresentationValueToBaseValue(presentationValue As Double) As Double
             Return ConvertPresentationValueToBaseValue(PresentationUnit, presentationValue)
         End Function
-        Private Shared Function ConvertPresentationValueToBaseValue(presentationUnit As Units.UnitsEnum,
-presentationValue As Double) As Double
+        Private Shared Function ConvertPresentationValueToBaseValue(presentationUnit As Units.UnitsEnum, presentationValue As Double) As Double
             ' A power unit that is not a DerivedUnit is treated as the base unit, and the value
             ' passes through unchanged. A unit of any other quantity throws InvalidCastException.
             Dim u As PhysicalUnit = Units.PhysicalUnit.GetInstance(presentationUnit)
@@ -228,8 +222,7 @@ presentationValue As Double) As Double
         Private Function ConvertBaseValueToPresentationValue(baseValue As Double) As Double
             Return ConvertBaseValueToPresentationValue(PresentationUnit, baseValue)
         End Function
-        Private Shared Function ConvertBaseValueToPresentationValue(presentationUnit As Units.UnitsEnum,
-baseValue As Double) As Double
+        Private Shared Function ConvertBaseValueToPresentationValue(presentationUnit As Units.UnitsEnum, baseValue As Double) As Double
             Dim u As PhysicalUnit = Units.PhysicalUnit.GetInstance(presentationUnit)
             Select Case u.PhysicalQuantitiesEnum
                 Case PhysicalQuantities.Power
@@ -264,9 +257,7 @@ baseValue As Double) As Double
 
 #Region "Operatorüberladungen"
 
-        Public Shared Operator +(a As PhysicalQuantityOfDoublePresentation_Power_readonly,
-b As PhysicalQuantityOfDouble_Power_readonly) _
-            As PhysicalQuantityOfDoublePresentation_Power
+        Public Shared Operator +(a As PhysicalQuantityOfDoublePresentation_Power_readonly, b As PhysicalQuantityOfDouble_Power_readonly) As PhysicalQuantityOfDoublePresentation_Power
 
             ' The result takes a's name, unit, format, limits and step, and only the base values
             ' are combined, so b's unit does not matter. Example: 1500 + 500 in the base unit
@@ -276,9 +267,7 @@ b As PhysicalQuantityOfDouble_Power_readonly) _
             Return result
         End Operator
 
-        Public Shared Operator -(a As PhysicalQuantityOfDoublePresentation_Power_readonly,
-b As PhysicalQuantityOfDouble_Power_readonly) _
-            As PhysicalQuantityOfDoublePresentation_Power
+        Public Shared Operator -(a As PhysicalQuantityOfDoublePresentation_Power_readonly, b As PhysicalQuantityOfDouble_Power_readonly) As PhysicalQuantityOfDoublePresentation_Power
 
             Dim result As New PhysicalQuantityOfDoublePresentation_Power(a)
             result._value -= b._value

@@ -45,8 +45,7 @@ Namespace PhysicalQuantities
         ''' </summary>
         Public Overloads Property PresentationValue As Double
             Get
-                Return _
-                    Value(PresentationUnit)
+                Return Value(PresentationUnit)
             End Get
             Set(newValue As Double)
                 Value(PresentationUnit) = newValue
@@ -73,8 +72,7 @@ Namespace PhysicalQuantities
                 ' The base unit and DefaultAndBase both mean no conversion, so the stored base
                 ' value is returned directly. Or evaluates both comparisons, which has no side
                 ' effect here.
-                If PresentationUnit = _baseunit.UnitsEnum Or
-PresentationUnit = UnitsEnum.DefaultAndBase Then
+                If PresentationUnit = _baseunit.UnitsEnum Or PresentationUnit = UnitsEnum.DefaultAndBase Then
                     Return _minValueInBaseUnit
                 Else
                     Dim u As PhysicalUnit = PhysicalUnit.GetInstance(PresentationUnit)
@@ -98,8 +96,7 @@ PresentationUnit = UnitsEnum.DefaultAndBase Then
                 ' Converts with the active unit at call time, so set PresentationUnit before
                 ' assigning limits or step in presentation units. Max and increment follow the
                 ' same rule.
-                If PresentationUnit = _baseunit.UnitsEnum Or
-PresentationUnit = UnitsEnum.DefaultAndBase Then
+                If PresentationUnit = _baseunit.UnitsEnum Or PresentationUnit = UnitsEnum.DefaultAndBase Then
                     _minValueInBaseUnit = value
                 Else
                     Dim u As PhysicalUnit = PhysicalUnit.GetInstance(PresentationUnit)
@@ -116,8 +113,7 @@ PresentationUnit = UnitsEnum.DefaultAndBase Then
         End Property
         Public Property PresentationMaxValue As Double
             Get
-                If PresentationUnit = _baseunit.UnitsEnum Or
-PresentationUnit = UnitsEnum.DefaultAndBase Then
+                If PresentationUnit = _baseunit.UnitsEnum Or PresentationUnit = UnitsEnum.DefaultAndBase Then
                     Return _maxValueInBaseUnit
                 Else
                     Dim u As PhysicalUnit = PhysicalUnit.GetInstance(PresentationUnit)
@@ -132,8 +128,7 @@ PresentationUnit = UnitsEnum.DefaultAndBase Then
                 End If
             End Get
             Set(value As Double)
-                If PresentationUnit = _baseunit.UnitsEnum Or
-PresentationUnit = UnitsEnum.DefaultAndBase Then
+                If PresentationUnit = _baseunit.UnitsEnum Or PresentationUnit = UnitsEnum.DefaultAndBase Then
                     _maxValueInBaseUnit = value
                 Else
                     Dim u As PhysicalUnit = PhysicalUnit.GetInstance(PresentationUnit)
@@ -151,8 +146,7 @@ PresentationUnit = UnitsEnum.DefaultAndBase Then
 
         Public Property PresentationIncrement As Double
             Get
-                If PresentationUnit = _baseunit.UnitsEnum Or
-PresentationUnit = UnitsEnum.DefaultAndBase Then
+                If PresentationUnit = _baseunit.UnitsEnum Or PresentationUnit = UnitsEnum.DefaultAndBase Then
                     Return _incrementInBaseUnit
                 Else
                     Dim u As PhysicalUnit = PhysicalUnit.GetInstance(PresentationUnit)
@@ -167,8 +161,7 @@ PresentationUnit = UnitsEnum.DefaultAndBase Then
                 End If
             End Get
             Set(value As Double)
-                If PresentationUnit = _baseunit.UnitsEnum Or
-PresentationUnit = UnitsEnum.DefaultAndBase Then
+                If PresentationUnit = _baseunit.UnitsEnum Or PresentationUnit = UnitsEnum.DefaultAndBase Then
                     _incrementInBaseUnit = value
                 Else
                     Dim u As PhysicalUnit = PhysicalUnit.GetInstance(PresentationUnit)
@@ -242,9 +235,7 @@ PresentationUnit = UnitsEnum.DefaultAndBase Then
 
             MyBase.New(invalue)
             ' With "######0.##", 1234.567 prints as "1234.57" and 0 as "0".
-            _presentationSettings = New PresentationSettingsOfDouble(_baseunit.UnitsEnum,
-iname,
-"######0.##")
+            _presentationSettings = New PresentationSettingsOfDouble(_baseunit.UnitsEnum, iname, "######0.##")
             _maxValueInBaseUnit = maxValue
             _minValueInBaseUnit = minValue
             _incrementInBaseUnit = increment
@@ -262,9 +253,7 @@ iname,
             Optional increment As Double = 1.0)
 
             MyBase.New(invalue)
-            _presentationSettings = New PresentationSettingsOfDouble(_baseunit.UnitsEnum,
-iname,
-"######0.##")
+            _presentationSettings = New PresentationSettingsOfDouble(_baseunit.UnitsEnum, iname, "######0.##")
             _maxValueInBaseUnit = maxValue
             _minValueInBaseUnit = minValue
             _incrementInBaseUnit = increment
@@ -280,17 +269,14 @@ iname,
 
         Public Overloads Function [ToString](format As String) As String
             ' Prints only the number in the active unit, without the unit symbol.
-            Return (Value _
-                (_presentationSettings.ActiveUnit)).ToString(format)
+            Return (Value(_presentationSettings.ActiveUnit)).ToString(format)
         End Function
 
 #End Region
 
 #Region "Operatorüberladungen"
 
-        Public Shared Operator +(a As PhysicalQuantityOfDoublePresentation_Pressure,
-b As PhysicalQuantityOfDouble_Pressure_readonly) _
-            As PhysicalQuantityOfDoublePresentation_Pressure
+        Public Shared Operator +(a As PhysicalQuantityOfDoublePresentation_Pressure, b As PhysicalQuantityOfDouble_Pressure_readonly) As PhysicalQuantityOfDoublePresentation_Pressure
 
             ' The result takes a's settings, limits and step, and only the base values are
             ' combined, so b's unit does not matter. Example: 2.0 + 0.5 in the base unit gives
@@ -300,9 +286,7 @@ b As PhysicalQuantityOfDouble_Pressure_readonly) _
             Return result
         End Operator
 
-        Public Shared Operator -(a As PhysicalQuantityOfDoublePresentation_Pressure,
-b As PhysicalQuantityOfDouble_Pressure_readonly) _
-            As PhysicalQuantityOfDoublePresentation_Pressure
+        Public Shared Operator -(a As PhysicalQuantityOfDoublePresentation_Pressure, b As PhysicalQuantityOfDouble_Pressure_readonly) As PhysicalQuantityOfDoublePresentation_Pressure
 
             Dim result As New PhysicalQuantityOfDoublePresentation_Pressure(a)
             result._value -= b._value
