@@ -97,11 +97,7 @@ Namespace PhysicalQuantities
         ''' Adds the stored base values directly. Both operands are already in the base unit, so 2.5
         ''' plus 0.5 gives 3.0 whatever units they were entered in. Neither operand is changed.
         ''' </summary>
-        Public Shared Operator +(ByVal a As _
-                                 PhysicalQuantityOfDouble_Length_readonly, _
-                                 ByVal b As _
-                                 PhysicalQuantityOfDouble_Length_readonly) _
-                             As PhysicalQuantityOfDouble_Length
+        Public Shared Operator +(ByVal a As PhysicalQuantityOfDouble_Length_readonly, ByVal b As PhysicalQuantityOfDouble_Length_readonly) As PhysicalQuantityOfDouble_Length
             Dim result As New PhysicalQuantityOfDouble_Length
 
             result._value = a._value + b._value
@@ -109,11 +105,7 @@ Namespace PhysicalQuantities
             Return result
         End Operator
 
-        Public Shared Operator -(ByVal a As _
-                                 PhysicalQuantityOfDouble_Length_readonly, _
-                                 ByVal b As _
-                                 PhysicalQuantityOfDouble_Length_readonly) _
-                             As PhysicalQuantityOfDouble_Length
+        Public Shared Operator -(ByVal a As PhysicalQuantityOfDouble_Length_readonly, ByVal b As PhysicalQuantityOfDouble_Length_readonly) As PhysicalQuantityOfDouble_Length
             Dim result As New PhysicalQuantityOfDouble_Length
 
             result._value = a._value - b._value
@@ -144,26 +136,17 @@ Namespace PhysicalQuantities
             Return Me.DeepCopy
         End Function
 
-        Protected Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() _
-                       As IPhysicalQuantityOfDoubleWithUnitDefault(Of Length) _
-                       Implements _
-                           IDeepCloneable(Of _
-                               IPhysicalQuantityOfDoubleWithUnitDefault(Of [Length])). _
-                           DeepCopy
+        Protected Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() As IPhysicalQuantityOfDoubleWithUnitDefault(Of Length) Implements IDeepCloneable(Of IPhysicalQuantityOfDoubleWithUnitDefault(Of [Length])).DeepCopy
             Return DeepCopy()
         End Function
 
-        Protected Function IPhysicalQuantityOfDouble_Length_DeepCopy() As _
-                           IPhysicalQuantityOfDouble_Length _
-                           Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_Length).DeepCopy
+        Protected Function IPhysicalQuantityOfDouble_Length_DeepCopy() As IPhysicalQuantityOfDouble_Length Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_Length).DeepCopy
             Return Me.DeepCopy
         End Function
         ''' <summary>
         ''' A Nothing target is ignored without error.
         ''' </summary>
-        Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDouble_Length) _
-    Implements _
-    IDeepCloneAndDeepCopy(Of PhysicalQuantityOfDouble_Length).DeepCopyInPlace
+        Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDouble_Length) Implements IDeepCloneAndDeepCopy(Of PhysicalQuantityOfDouble_Length).DeepCopyInPlace
             If target IsNot Nothing Then
                 target._value = _value
             End If
@@ -172,12 +155,8 @@ Namespace PhysicalQuantities
         ''' Unlike the typed overload, a Nothing target throws here. A target of another type fails
         ''' earlier, in CType.
         ''' </summary>
-        Private Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(ByVal target As _
-    Object) _
-Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
-            Dim targetAsPhysicalQuantityOfDouble _
-                As PhysicalQuantityOfDouble_Length = CType(target,
-    PhysicalQuantityOfDouble_Length)
+        Private Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(ByVal target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
+            Dim targetAsPhysicalQuantityOfDouble As PhysicalQuantityOfDouble_Length = CType(target, PhysicalQuantityOfDouble_Length)
             If targetAsPhysicalQuantityOfDouble IsNot Nothing Then
                 targetAsPhysicalQuantityOfDouble._value = _value
             Else

@@ -97,11 +97,7 @@ Namespace PhysicalQuantities
         ''' conversion, so 60 plus an offset of 6 gives 66. Two levels cannot be added through this
         ''' operator.
         ''' </summary>
-        Public Shared Operator +(ByVal a As _
-                                 PhysicalQuantityOfDouble_LogLevel_readonly, _
-                                 ByVal b As _
-                                 PhysicalQuantityOfDouble_LogLevelbonus_readonly) _
-                             As PhysicalQuantityOfDouble_LogLevel
+        Public Shared Operator +(ByVal a As PhysicalQuantityOfDouble_LogLevel_readonly, ByVal b As PhysicalQuantityOfDouble_LogLevelbonus_readonly) As PhysicalQuantityOfDouble_LogLevel
             Dim result As New PhysicalQuantityOfDouble_LogLevel
 
             result._value = a._value + b._value
@@ -113,11 +109,7 @@ Namespace PhysicalQuantities
         ''' Subtracting an offset gives a level, so 60 minus 6 gives 54. The result is a new
         ''' writable level, and neither operand is changed.
         ''' </summary>
-        Public Shared Operator -(ByVal a As _
-                                 PhysicalQuantityOfDouble_LogLevel_readonly, _
-                                 ByVal b As _
-                                 PhysicalQuantityOfDouble_LogLevelbonus_readonly) _
-                             As PhysicalQuantityOfDouble_LogLevel
+        Public Shared Operator -(ByVal a As PhysicalQuantityOfDouble_LogLevel_readonly, ByVal b As PhysicalQuantityOfDouble_LogLevelbonus_readonly) As PhysicalQuantityOfDouble_LogLevel
             Dim result As New PhysicalQuantityOfDouble_LogLevel
 
             result._value = a._value - b._value
@@ -148,12 +140,7 @@ Namespace PhysicalQuantities
             Return Me.DeepCopy
         End Function
 
-        Protected Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() _
-                       As IPhysicalQuantityOfDoubleWithUnitDefault(Of LogLevel) _
-                       Implements _
-                           IDeepCloneable(Of _
-                               IPhysicalQuantityOfDoubleWithUnitDefault(Of [LogLevel])). _
-                           DeepCopy
+        Protected Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() As IPhysicalQuantityOfDoubleWithUnitDefault(Of LogLevel) Implements IDeepCloneable(Of IPhysicalQuantityOfDoubleWithUnitDefault(Of [LogLevel])).DeepCopy
             Return DeepCopy()
         End Function
 
@@ -161,22 +148,16 @@ Namespace PhysicalQuantities
             Return Me.DeepCopy()
         End Function
 
-        Protected Function IPhysicalQuantityOfDouble_LogLevel_readonly_DeepCopy() As _
-                           IPhysicalQuantityOfDouble_LogLevel _
-                           Implements IPhysicalQuantityOfDouble_LogLevel_readonly.DeepCopy
+        Protected Function IPhysicalQuantityOfDouble_LogLevel_readonly_DeepCopy() As IPhysicalQuantityOfDouble_LogLevel Implements IPhysicalQuantityOfDouble_LogLevel_readonly.DeepCopy
             Return Me.DeepCopy
         End Function
-        Protected Function IPhysicalQuantityOfDouble_LogLevel_DeepCopy() As _
-                           IPhysicalQuantityOfDouble_LogLevel _
-                           Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_LogLevel).DeepCopy
+        Protected Function IPhysicalQuantityOfDouble_LogLevel_DeepCopy() As IPhysicalQuantityOfDouble_LogLevel Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_LogLevel).DeepCopy
             Return Me.DeepCopy
         End Function
         ''' <summary>
         ''' A Nothing target is ignored without error.
         ''' </summary>
-        Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDouble_LogLevel) _
-    Implements _
-    IDeepCloneAndDeepCopy(Of PhysicalQuantityOfDouble_LogLevel).DeepCopyInPlace
+        Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDouble_LogLevel) Implements IDeepCloneAndDeepCopy(Of PhysicalQuantityOfDouble_LogLevel).DeepCopyInPlace
             If target IsNot Nothing Then
                 target._value = _value
             End If
@@ -184,12 +165,8 @@ Namespace PhysicalQuantities
         ''' <summary>
         ''' A Nothing target throws here. A target of another type fails earlier, in CType.
         ''' </summary>
-        Private Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(ByVal target As _
-    Object) _
-Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
-            Dim targetAsPhysicalQuantityOfDouble _
-                As PhysicalQuantityOfDouble_LogLevel = CType(target,
-    PhysicalQuantityOfDouble_LogLevel)
+        Private Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(ByVal target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
+            Dim targetAsPhysicalQuantityOfDouble As PhysicalQuantityOfDouble_LogLevel = CType(target, PhysicalQuantityOfDouble_LogLevel)
             If targetAsPhysicalQuantityOfDouble IsNot Nothing Then
                 targetAsPhysicalQuantityOfDouble._value = _value
             Else

@@ -96,11 +96,7 @@ Namespace PhysicalQuantities
         ''' Two offsets add to an offset. The stored base values are summed directly, so 3 plus 4
         ''' gives 7. The result is a new writable instance, and the operands are unchanged.
         ''' </summary>
-        Public Shared Operator +(ByVal a As _
-                                 PhysicalQuantityOfDouble_LogLevelbonus_readonly, _
-                                 ByVal b As _
-                                 PhysicalQuantityOfDouble_LogLevelbonus_readonly) _
-                             As PhysicalQuantityOfDouble_LogLevelbonus
+        Public Shared Operator +(ByVal a As PhysicalQuantityOfDouble_LogLevelbonus_readonly, ByVal b As PhysicalQuantityOfDouble_LogLevelbonus_readonly) As PhysicalQuantityOfDouble_LogLevelbonus
             Dim result As New PhysicalQuantityOfDouble_LogLevelbonus
 
             result._value = a._value + b._value
@@ -112,11 +108,7 @@ Namespace PhysicalQuantities
         ''' The difference of two offsets is an offset, so 3 minus 4 gives -1. Negative results are
         ''' kept as they are.
         ''' </summary>
-        Public Shared Operator -(ByVal a As _
-                                 PhysicalQuantityOfDouble_LogLevelbonus_readonly, _
-                                 ByVal b As _
-                                 PhysicalQuantityOfDouble_LogLevelbonus_readonly) _
-                             As PhysicalQuantityOfDouble_LogLevelbonus
+        Public Shared Operator -(ByVal a As PhysicalQuantityOfDouble_LogLevelbonus_readonly, ByVal b As PhysicalQuantityOfDouble_LogLevelbonus_readonly) As PhysicalQuantityOfDouble_LogLevelbonus
             Dim result As New PhysicalQuantityOfDouble_LogLevelbonus
 
             result._value = a._value - b._value
@@ -147,12 +139,7 @@ Namespace PhysicalQuantities
             Return Me.DeepCopy
         End Function
 
-        Protected Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() _
-                       As IPhysicalQuantityOfDoubleWithUnitDefault(Of LogLevelbonus) _
-                       Implements _
-                           IDeepCloneable(Of _
-                               IPhysicalQuantityOfDoubleWithUnitDefault(Of [LogLevelbonus])). _
-                           DeepCopy
+        Protected Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() As IPhysicalQuantityOfDoubleWithUnitDefault(Of LogLevelbonus) Implements IDeepCloneable(Of IPhysicalQuantityOfDoubleWithUnitDefault(Of [LogLevelbonus])).DeepCopy
             Return DeepCopy()
         End Function
 
@@ -160,22 +147,16 @@ Namespace PhysicalQuantities
             Return Me.DeepCopy()
         End Function
 
-        Protected Function IPhysicalQuantityOfDouble_LogLevelbonus_readonly_DeepCopy() As _
-                           IPhysicalQuantityOfDouble_LogLevelbonus _
-                           Implements IPhysicalQuantityOfDouble_LogLevelbonus_readonly.DeepCopy
+        Protected Function IPhysicalQuantityOfDouble_LogLevelbonus_readonly_DeepCopy() As IPhysicalQuantityOfDouble_LogLevelbonus Implements IPhysicalQuantityOfDouble_LogLevelbonus_readonly.DeepCopy
             Return Me.DeepCopy
         End Function
-        Protected Function IPhysicalQuantityOfDouble_LogLevelbonus_DeepCopy() As _
-                           IPhysicalQuantityOfDouble_LogLevelbonus _
-                           Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_LogLevelbonus).DeepCopy
+        Protected Function IPhysicalQuantityOfDouble_LogLevelbonus_DeepCopy() As IPhysicalQuantityOfDouble_LogLevelbonus Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_LogLevelbonus).DeepCopy
             Return Me.DeepCopy
         End Function
         ''' <summary>
         ''' A Nothing target is ignored without error.
         ''' </summary>
-        Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDouble_LogLevelbonus) _
-    Implements _
-    IDeepCloneAndDeepCopy(Of PhysicalQuantityOfDouble_LogLevelbonus).DeepCopyInPlace
+        Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDouble_LogLevelbonus) Implements IDeepCloneAndDeepCopy(Of PhysicalQuantityOfDouble_LogLevelbonus).DeepCopyInPlace
             If target IsNot Nothing Then
                 target._value = _value
             End If
@@ -183,12 +164,8 @@ Namespace PhysicalQuantities
         ''' <summary>
         ''' A Nothing target throws here. A target of another type fails earlier, in CType.
         ''' </summary>
-        Private Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(ByVal target As _
-    Object) _
-Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
-            Dim targetAsPhysicalQuantityOfDouble _
-                As PhysicalQuantityOfDouble_LogLevelbonus = CType(target,
-    PhysicalQuantityOfDouble_LogLevelbonus)
+        Private Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(ByVal target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
+            Dim targetAsPhysicalQuantityOfDouble As PhysicalQuantityOfDouble_LogLevelbonus = CType(target, PhysicalQuantityOfDouble_LogLevelbonus)
             If targetAsPhysicalQuantityOfDouble IsNot Nothing Then
                 targetAsPhysicalQuantityOfDouble._value = _value
             Else

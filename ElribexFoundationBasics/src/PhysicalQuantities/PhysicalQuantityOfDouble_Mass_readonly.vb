@@ -95,11 +95,7 @@ Namespace PhysicalQuantities
         ''' Adds the stored base values directly, so 1.2 plus 0.8 gives 2.0 in the base unit. The
         ''' result is new, and neither operand is changed.
         ''' </summary>
-        Public Shared Operator +(ByVal a As _
-                                 PhysicalQuantityOfDouble_Mass_readonly, _
-                                 ByVal b As _
-                                 PhysicalQuantityOfDouble_Mass_readonly) _
-                             As PhysicalQuantityOfDouble_Mass
+        Public Shared Operator +(ByVal a As PhysicalQuantityOfDouble_Mass_readonly, ByVal b As PhysicalQuantityOfDouble_Mass_readonly) As PhysicalQuantityOfDouble_Mass
             Dim result As New PhysicalQuantityOfDouble_Mass
 
             result._value = a._value + b._value
@@ -107,11 +103,7 @@ Namespace PhysicalQuantities
             Return result
         End Operator
 
-        Public Shared Operator -(ByVal a As _
-                                 PhysicalQuantityOfDouble_Mass_readonly, _
-                                 ByVal b As _
-                                 PhysicalQuantityOfDouble_Mass_readonly) _
-                             As PhysicalQuantityOfDouble_Mass
+        Public Shared Operator -(ByVal a As PhysicalQuantityOfDouble_Mass_readonly, ByVal b As PhysicalQuantityOfDouble_Mass_readonly) As PhysicalQuantityOfDouble_Mass
             Dim result As New PhysicalQuantityOfDouble_Mass
 
             result._value = a._value - b._value
@@ -142,26 +134,17 @@ Namespace PhysicalQuantities
             Return Me.DeepCopy
         End Function
 
-        Protected Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() _
-                       As IPhysicalQuantityOfDoubleWithUnitDefault(Of Mass) _
-                       Implements _
-                           IDeepCloneable(Of _
-                               IPhysicalQuantityOfDoubleWithUnitDefault(Of [Mass])). _
-                           DeepCopy
+        Protected Function IPhysicalQuantityOfDoubleWithUnitDefault_readonly_DeepCopy() As IPhysicalQuantityOfDoubleWithUnitDefault(Of Mass) Implements IDeepCloneable(Of IPhysicalQuantityOfDoubleWithUnitDefault(Of [Mass])).DeepCopy
             Return DeepCopy()
         End Function
 
-        Protected Function IPhysicalQuantityOfDouble_Mass_DeepCopy() As _
-                           IPhysicalQuantityOfDouble_Mass _
-                           Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_Mass).DeepCopy
+        Protected Function IPhysicalQuantityOfDouble_Mass_DeepCopy() As IPhysicalQuantityOfDouble_Mass Implements IDeepCloneable(Of IPhysicalQuantityOfDouble_Mass).DeepCopy
             Return Me.DeepCopy
         End Function
         ''' <summary>
         ''' A Nothing target is ignored without error.
         ''' </summary>
-        Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDouble_Mass) _
-    Implements _
-    IDeepCloneAndDeepCopy(Of PhysicalQuantityOfDouble_Mass).DeepCopyInPlace
+        Public Overloads Sub DeepCopyInPlace(ByVal target As PhysicalQuantityOfDouble_Mass) Implements IDeepCloneAndDeepCopy(Of PhysicalQuantityOfDouble_Mass).DeepCopyInPlace
             If target IsNot Nothing Then
                 target._value = _value
             End If
@@ -169,12 +152,8 @@ Namespace PhysicalQuantities
         ''' <summary>
         ''' A Nothing target throws here. A target of another type fails earlier, in CType.
         ''' </summary>
-        Private Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(ByVal target As _
-    Object) _
-Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
-            Dim targetAsPhysicalQuantityOfDouble _
-                As PhysicalQuantityOfDouble_Mass = CType(target,
-    PhysicalQuantityOfDouble_Mass)
+        Private Sub IDeepCloneAndDeepCopy_DeepCopyInPlace(ByVal target As Object) Implements IDeepCloneAndDeepCopy.DeepCopyInPlace
+            Dim targetAsPhysicalQuantityOfDouble As PhysicalQuantityOfDouble_Mass = CType(target, PhysicalQuantityOfDouble_Mass)
             If targetAsPhysicalQuantityOfDouble IsNot Nothing Then
                 targetAsPhysicalQuantityOfDouble._value = _value
             Else
