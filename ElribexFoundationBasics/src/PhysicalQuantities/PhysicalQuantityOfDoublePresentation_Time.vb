@@ -118,8 +118,7 @@ Namespace PhysicalQuantities
                     Return _minValueInBaseUnit
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(PresentationUnit)
-                    If _
-                        pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
+                    If pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
                         ' This implicit conversion throws InvalidCastException at run time if the
                         ' unit instance is not a DerivedUnit. The readonly class uses TryCast
                         ' instead and passes the value through unchanged.
@@ -138,8 +137,7 @@ Namespace PhysicalQuantities
                     _minValueInBaseUnit = value
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(PresentationUnit)
-                    If _
-                        pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
+                    If pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
                         Dim pud As Units.DerivedUnit = pu
                         _minValueInBaseUnit = pud.ConvertDisplayedToInternal(value)
 
@@ -164,8 +162,7 @@ Namespace PhysicalQuantities
                     Return _maxValueInBaseUnit
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(PresentationUnit)
-                    If _
-                        pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
+                    If pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
                         Dim pud As Units.DerivedUnit = pu
                         Return pud.ConvertInternalToDisplayed(_maxValueInBaseUnit)
 
@@ -180,8 +177,7 @@ Namespace PhysicalQuantities
                     _maxValueInBaseUnit = value
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(PresentationUnit)
-                    If _
-                        pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
+                    If pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
                         Dim pud As Units.DerivedUnit = pu
                         _maxValueInBaseUnit = pud.ConvertDisplayedToInternal(value)
                     Else
@@ -206,8 +202,7 @@ Namespace PhysicalQuantities
                     Return _incrementInBaseUnit
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(PresentationUnit)
-                    If _
-                        pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
+                    If pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
                         Dim pud As Units.DerivedUnit = pu
                         Return pud.ConvertInternalToDisplayed(_incrementInBaseUnit)
 
@@ -222,8 +217,7 @@ Namespace PhysicalQuantities
                     _incrementInBaseUnit = value
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(PresentationUnit)
-                    If _
-                        pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
+                    If pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
                         Dim pud As Units.DerivedUnit = pu
                         _incrementInBaseUnit = pud.ConvertDisplayedToInternal(value)
                     Else
@@ -399,8 +393,7 @@ Namespace PhysicalQuantities
                     Return _value
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(u)
-                    If _
-                        pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
+                    If pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
                         Dim pud As Units.DerivedUnit = pu
                         Return pud.ConvertInternalToDisplayed(_value)
                     Else
@@ -416,8 +409,7 @@ Namespace PhysicalQuantities
 
                 Else
                     Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(u)
-                    If _
-                        pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
+                    If pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
                         Dim pud As Units.DerivedUnit = pu
                         _value = pud.ConvertDisplayedToInternal(Value)
                     Else

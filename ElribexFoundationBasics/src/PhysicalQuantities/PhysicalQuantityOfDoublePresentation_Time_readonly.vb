@@ -272,8 +272,7 @@ Namespace PhysicalQuantities
             ByVal valueToConvert As Double) _
             As Double
             Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(unit)
-            If _
-                pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
+            If pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
                 Dim pud As Units.DerivedUnit = TryCast(pu, Units.DerivedUnit)
                 If Not pud Is Nothing Then
 
@@ -299,8 +298,7 @@ Namespace PhysicalQuantities
             ByVal baseValue As Double) _
             As Double
             Dim pu As Units.PhysicalUnit = Units.PhysicalUnit.GetInstance(unit)
-            If _
-                pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
+            If pu.PhysicalQuantitiesEnum = PhysicalQuantities.Time Then
                 Dim pud As Units.DerivedUnit = TryCast(pu, Units.DerivedUnit)
                 If Not pud Is Nothing Then
 
