@@ -780,7 +780,7 @@ Public Class Help
         Dim rStr As Integer = 0
         ' Windows overlap by this many bytes so that a name split across two windows is still
         ' found. For a 10-character topic the overlap is 20 and each step advances 4076 bytes.
-        Dim CharsNecessary As Integer = CInt(Len(Topic) + 10)
+        Dim CharsNecessary As Integer = Len(Topic) + 10
         Dim BufferLen As Integer = 4096
 
         Dim myFile As FileStream = File.OpenRead(CHMFilename)

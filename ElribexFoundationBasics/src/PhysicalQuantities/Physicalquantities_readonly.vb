@@ -249,7 +249,7 @@ Public Class PhysicalQuantityOfDouble_SoundEnergy_A_Filter
         MyBase.new(CType(sourceObject, PhysicalQuantityOfDouble_SoundEnergy_A_Filter_readonly))
     End Sub
     Public Sub New(ByVal sourceObject As PhysicalQuantityOfDouble_SoundEnergy_A_Filter_readonly)
-        MyBase.New(CType(sourceObject, PhysicalQuantityOfDouble_SoundEnergy_A_Filter_readonly))
+        MyBase.New(sourceObject)
     End Sub
     Public Sub New(ByVal sourceObject As IPhysicalQuantityOfDouble_SoundEnergy_A_Filter_readonly)
         MyBase.New(sourceObject)

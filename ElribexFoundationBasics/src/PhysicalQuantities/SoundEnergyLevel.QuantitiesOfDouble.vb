@@ -185,7 +185,7 @@ Namespace PhysicalQuantities
             If Not TypeOf Me Is PhysicalQuantityOfDouble_SoundEnergyLevel_A_Filter_readonly Then
                 Throw New Exception("wrong DeepCopy called")
             Else
-                Return New PhysicalQuantityOfDouble_SoundEnergyLevel_A_Filter(DirectCast(Me, PhysicalQuantityOfDouble_SoundEnergyLevel_A_Filter_readonly))
+                Return New PhysicalQuantityOfDouble_SoundEnergyLevel_A_Filter(Me)
             End If
 
         End Function
@@ -411,7 +411,7 @@ Namespace PhysicalQuantities
             If Not TypeOf Me Is PhysicalQuantityOfDouble_SoundEnergyLevel_C_Filter_readonly Then
                 Throw New Exception("wrong DeepCopy called")
             Else
-                Return New PhysicalQuantityOfDouble_SoundEnergyLevel_C_Filter(DirectCast(Me, PhysicalQuantityOfDouble_SoundEnergyLevel_C_Filter_readonly))
+                Return New PhysicalQuantityOfDouble_SoundEnergyLevel_C_Filter(Me)
             End If
 
         End Function
