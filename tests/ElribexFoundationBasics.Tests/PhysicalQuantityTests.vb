@@ -86,4 +86,18 @@ Public Class PhysicalQuantityTests
         Assert.Equal({5.0, 2.0, 8.0, 0.5}, {target.Value, target.MinValueInBaseUnit, target.MaxValueInBaseUnit, target.IncrementInBaseUnit})
     End Sub
 
+    <Fact>
+    Public Sub ReadOnlyTemperatureStepInCelsiusIsNotShifted()
+        Dim temperature As New PhysicalQuantityOfDoublePresentation_Temperature_readonly("T", 293.15)
+        temperature.PresentationUnit = UnitsEnum.Temperature_C
+        Assert.Equal(1.0, temperature.PresentationIncrement, 9)
+        temperature.PresentationIncrement = 0.5
+        Assert.Equal(0.5, temperature.IncrementInBaseUnit, 9)
+
+        Dim settings As New PresentationSettingsOfDouble(UnitsEnum.Temperature_C, "T")
+        Dim fromCelsius As New PhysicalQuantityOfDoublePresentation_Temperature_readonly(settings, 20, 0, 40, 2)
+        Assert.Equal(313.15, fromCelsius.MaxValueInBaseUnit, 9)
+        Assert.Equal(2.0, fromCelsius.IncrementInBaseUnit, 9)
+    End Sub
+
 End Class

@@ -432,10 +432,17 @@ Namespace PhysicalQuantities
 
         Public Property PresentationIncrement As Double Implements IPhysicalQuantityOfDoublePresentation_Temperature_readonly.PresentationIncrement
             Get
+                ' The increment is a step size, so a DerivedUnitShifted passes it through unchanged,
+                ' as in the mutable version.
+                If TypeOf PhysicalUnit.GetInstance(PresentationUnit) Is DerivedUnitShifted Then Return _incrementInBaseUnit
                 Return ConvertBaseValueToPresentationValue(_incrementInBaseUnit)
             End Get
             Set(value As Double)
-                _incrementInBaseUnit = ConvertPresentationValueToBaseValue(value)
+                If TypeOf PhysicalUnit.GetInstance(PresentationUnit) Is DerivedUnitShifted Then
+                    _incrementInBaseUnit = value
+                Else
+                    _incrementInBaseUnit = ConvertPresentationValueToBaseValue(value)
+                End If
             End Set
         End Property
 
@@ -511,7 +518,7 @@ Namespace PhysicalQuantities
             ' the instance overload takes the unit from PresentationUnit, which reads that field.
             _maxValueInBaseUnit = ConvertPresentationValueToBaseValue(maxValueInPresentationUnit)
             _minValueInBaseUnit = ConvertPresentationValueToBaseValue(minValueInPresentationUnit)
-            _incrementInBaseUnit = ConvertPresentationValueToBaseValue(incrementInPresentationUnit)
+            PresentationIncrement = incrementInPresentationUnit
         End Sub
 #End Region
 
