@@ -100,4 +100,10 @@ Public Class PhysicalQuantityTests
         Assert.Equal(2.0, fromCelsius.IncrementInBaseUnit, 9)
     End Sub
 
+    <Fact>
+    Public Sub CelsiusNamesKelvinAsItsBaseUnit()
+        Dim celsius = DirectCast(PhysicalUnit.GetInstance(UnitsEnum.Temperature_C), DerivedUnit)
+        Assert.Equal(GetType(Temperature_K), celsius.BaseUnit)
+    End Sub
+
 End Class

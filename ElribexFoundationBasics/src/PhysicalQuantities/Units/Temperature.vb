@@ -13,7 +13,7 @@ Namespace PhysicalQuantities.Units
         Private Shared _mytype As Type = System.Reflection.MethodBase.GetCurrentMethod.DeclaringType
         Private Shared _pqtype As Type = GetType(Temperature)
         Private Shared _none As None = Prefix.GetInstance(Prefixes.None)
-        Private Shared _baseunittype As Type = GetType(Temperature_C)
+        Private Shared _baseunittype As Type = GetType(Temperature_K)
 
         Public Overrides ReadOnly Property UnitName As String
             Get
