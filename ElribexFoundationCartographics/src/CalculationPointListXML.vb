@@ -21,6 +21,7 @@ Public Class CalculationPointListXML
             myXMLWriter = System.Xml.XmlWriter.Create(Filename, myXMLSettings)
             Return True
         Catch
+            ErrorStatus = -2
             Return False
         End Try
     End Function

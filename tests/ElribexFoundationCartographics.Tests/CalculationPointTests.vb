@@ -82,6 +82,15 @@ Public Class CalculationPointTests
     End Sub
 
     <Fact>
+    Public Sub PointList_SaveToUnwritablePathSetsTheErrorStatus()
+        ' The editor shows an error only from the status, so a file that cannot be opened must set it.
+        Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString(), "list.xml")
+        Dim status As Integer = 0
+        CalculationPointListXML.SavePointListToXMLFile(New List(Of CalculationPoint), New List(Of MapPicture), GetReference(), file, "List A", "Remark", 3, status)
+        Assert.Equal(-2, status)
+    End Sub
+
+    <Fact>
     Public Sub PictureOverlay_LoadedFromImageFile()
         Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".png")
         Using bmp As New Bitmap(800, 600)
