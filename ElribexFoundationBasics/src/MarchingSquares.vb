@@ -32,9 +32,12 @@ Public MustInherit Class MarchingSquares
         As List(Of PointF())
         ' Nothing for a Rectangle parameter gives the empty default, so the whole field is
         ' searched and no scaling is applied. The single contour value is then used as the key
-        ' into the result.
-        Return MarchingSquares.GetContourLines(Field, {ContourValue}, Nothing, Nothing,
-                                               ContourLineCalculation.normal)(ContourValue)
+        ' into the result. A field the main overload turns down, such as one of a single row or
+        ' column, holds no square and gives an empty list.
+        Dim Lines As Dictionary(Of Double, List(Of PointF())) =
+            MarchingSquares.GetContourLines(Field, {ContourValue}, Nothing, Nothing, ContourLineCalculation.normal)
+        If Lines Is Nothing Then Return New List(Of PointF())
+        Return Lines(ContourValue)
     End Function
 
 

@@ -28,6 +28,12 @@ Public Class MarchingSquaresTests
         Assert.Single(MarchingSquares.GetContourLines({{0, 0}, {0, 1.0}}, 0.5))
     End Sub
 
+    <Fact>
+    Public Sub FieldOfOneRowOrColumnGivesNoLine()
+        Assert.Empty(MarchingSquares.GetContourLines({{0, 1.0, 0}}, 0.5))
+        Assert.Empty(MarchingSquares.GetContourLines({{0}, {1.0}, {0}}, 0.5))
+    End Sub
+
 End Class
 
 Public Class HolidayTests
