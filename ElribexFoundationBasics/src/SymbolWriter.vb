@@ -101,12 +101,15 @@ Public Class SymbolWriter
 
     ''' <summary>
     ''' While ExternalGraphics is set, GetSymbolBMP draws onto that surface and creates no
-    ''' bitmap. It is cleared again so later calls draw into a bitmap of their own.
+    ''' bitmap. It is cleared again so later calls draw into a bitmap of their own, and G gets
+    ''' back the writer's own surface, which those calls measure with before making that bitmap.
     ''' </summary>
     Public Sub DrawSymbolToGraphics(ByVal Text As String, ByVal ExternalGraphics As Graphics)
+        Dim OwnGraphics As Graphics = G
         Me.ExternalGraphics = ExternalGraphics
         GetSymbolBMP(Text)
         Me.ExternalGraphics = Nothing
+        G = OwnGraphics
     End Sub
 
     Public Function GetSymbolBMP(ByVal Symbol As SpecialSymbol) As Bitmap

@@ -36,6 +36,21 @@ Public Class MarchingSquaresTests
 
 End Class
 
+Public Class SymbolWriterTests
+
+    <Fact>
+    Public Sub BitmapAfterDrawingOntoAnOuterSurface()
+        Dim font As New Font(FontFamily.GenericSansSerif, 12)
+        Dim writer As New SymbolWriter(Color.White, font, Brushes.Black)
+        Using surface As New Bitmap(200, 60), outer As Graphics = Graphics.FromImage(surface)
+            writer.DrawSymbolToGraphics("L_<i>p</i>,AF", outer)
+        End Using
+        Dim fresh As New SymbolWriter(Color.White, font, Brushes.Black)
+        Assert.Equal(fresh.GetSymbolBMP("r^2").Size, writer.GetSymbolBMP("r^2").Size)
+    End Sub
+
+End Class
+
 Public Class HolidayTests
 
     <Theory>
