@@ -88,9 +88,9 @@ Public MustInherit Class EnumWrapper
         For Each value As Integer In System.Enum.GetValues(Enumeration)
             Dim Name As String = System.Enum.GetName(Enumeration, value)
             If ConvertUnderscoreToSpace Then Name = UnderscoreToSpace(Name)
-            ' Dictionary.Add throws ArgumentException when GetValues yields the same value twice,
-            ' which happens when two names share a value.
-            items.Add(value, Name)
+            ' GetValues yields the same value twice when two names share a value. GetName gives
+            ' the same name both times, so the second pass only sets the entry again.
+            items(value) = Name
         Next
         Return items
     End Function
@@ -262,11 +262,11 @@ Public MustInherit Class EnumWrapper
     Public Shared Function IndexArraySortedByName(Enumeration As Type) As Integer()
         Dim tabValue As Integer() = [Enum].GetValues(Enumeration)
         ' SortedDictionary orders the names with the default culture-sensitive string comparer.
-        ' Add throws ArgumentException when two members share a value, because GetNameOfValue
-        ' returns the same name for both.
+        ' When two members share a value, GetValues yields it twice and GetNameOfValue returns
+        ' the same name for both, so the second pass only sets the entry again.
         Dim IndexByName As New SortedDictionary(Of String, Integer)
         For Each item In tabValue
-            IndexByName.Add(GetNameOfValue(Enumeration, item), item)
+            IndexByName(GetNameOfValue(Enumeration, item)) = item
         Next
         Return IndexByName.Values.ToArray
     End Function

@@ -117,6 +117,12 @@ Public Class EnumWrapperTests
     End Sub
 
     <Fact>
+    Public Sub TwoNamesOfOneValueInValueLists()
+        Assert.Equal({1}, EnumWrapper.GetValueNameDictionary(GetType(Twin)).Keys)
+        Assert.Equal({1}, EnumWrapper.IndexArraySortedByName(GetType(Twin)))
+    End Sub
+
+    <Fact>
     Public Sub Boolean3MapsOntoBooleanAndNames()
         Assert.True(CBool(Boolean3.True))
         Assert.False(CBool(Boolean3.False))
