@@ -131,14 +131,14 @@ Public MustInherit Class EnumWrapper
     End Function
 
     ''' <summary>
-    ''' Returns 0 for an empty or unknown name and also for a member whose value is 0 or -1, so a
+    ''' Returns 0 for an empty or unknown name and also for a member whose value is 0, so a
     ''' result of 0 does not prove a match.
     ''' </summary>
     Public Shared Function GetValueOfName(Enumeration As Type, Name As String) As Integer
         If Name Is Nothing OrElse Name = "" Then Return 0
         ' Reverses the display conversions: spaces become underscores and commas become "dot".
         Dim SearchString As String = CommaToDot(SpaceToUnderscore(Name))
-        Dim MinorValue As Integer = -1
+        Dim MinorValue As Integer? = Nothing
         Dim NameValue As IReadOnlyDictionary(Of String, Integer) = GetNameValueDictionary(Enumeration, False)
         For Each Name_ As String In NameValue.Keys
             ' The comparison ignores case and also accepts a member name with one leading
@@ -147,10 +147,10 @@ Public MustInherit Class EnumWrapper
             If LCase(Name_) = LCase(SearchString) OrElse LCase(Name_) = "_" & LCase(SearchString) Then _
                     MinorValue = NameValue.Item(Name_)
         Next
-        If MinorValue = -1 Then
+        If Not MinorValue.HasValue Then
             Return 0
         End If
-        Return MinorValue
+        Return MinorValue.Value
     End Function
 
     ''' <summary>

@@ -123,6 +123,12 @@ Public Class EnumWrapperTests
     End Sub
 
     <Fact>
+    Public Sub MemberOfValueMinusOneIsFound()
+        Assert.Equal(CInt(Boolean3.True), EnumWrapper.GetValueOfName(GetType(Boolean3), "True"))
+        Assert.Equal({-1, 0, 1}, EnumWrapper.GetList(GetType(Boolean3)).Select(Function(e) e.Key).OrderBy(Function(k) k))
+    End Sub
+
+    <Fact>
     Public Sub Boolean3MapsOntoBooleanAndNames()
         Assert.True(CBool(Boolean3.True))
         Assert.False(CBool(Boolean3.False))
