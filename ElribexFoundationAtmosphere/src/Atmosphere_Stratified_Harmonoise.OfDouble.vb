@@ -138,7 +138,7 @@ Public Partial Class Atmosphere_Stratified_Harmonoise
     End Property
 
 
-    Public Shadows Function DeepCopy() As Atmosphere_Stratified_Harmonoise
+    Public Overrides Function DeepCopy() As Atmosphere_Stratified_BaseType
         Dim result = Activator.CreateInstance(Me.GetType, New Object() {Me})
         Return DirectCast(result, Atmosphere_Stratified_Harmonoise)
     End Function

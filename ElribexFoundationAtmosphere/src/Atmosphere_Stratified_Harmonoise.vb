@@ -204,7 +204,7 @@ Public Class Atmosphere_Stratified_Harmonoise
 
 #End Region
 
-    Public Overloads Function DeepCopy() As Atmosphere_Stratified_Harmonoise
+    Public Overrides Function DeepCopy() As Atmosphere_Stratified_BaseType
         Return Activator.CreateInstance(Me.GetType, Me)
     End Function
 

@@ -79,6 +79,16 @@ Public Class AtmosphereTests
         Assert.Equal(atm.StabilityClass.number, target.StabilityClass.number)
     End Sub
 
+    <Fact>
+    Public Sub HarmonoiseAtmosphereClones()
+        Dim atm As New Atmosphere_Stratified_Harmonoise(HarmonoiseStabilityClass.S2, HarmonoiseWindSpeedClass.W1, New PhysicalQuantityOfDouble_Orientation_readonly(0))
+        Dim copy = DirectCast(atm.Clone(), Atmosphere_Stratified_Harmonoise)
+        Assert.NotSame(atm, copy)
+        Assert.Equal(atm.StabilityClass.number, copy.StabilityClass.number)
+        Assert.Equal(atm.WindSpeedClass.number, copy.WindSpeedClass.number)
+        Assert.IsType(Of Atmosphere_Stratified_Harmonoise)(DirectCast(atm, Atmosphere_Stratified_BaseType).DeepCopy())
+    End Sub
+
     <Theory>
     <InlineData(0.2, 0)>
     <InlineData(5.5, 4)>
