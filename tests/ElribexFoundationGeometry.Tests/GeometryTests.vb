@@ -137,6 +137,13 @@ Public Class CircleTests
     End Sub
 
     <Fact>
+    Public Sub PointsOfASectorLieOnTheCircle()
+        Dim circle As New Circle(5, 1, 2)
+        Assert.All(Circle.GetCircleSector(circle, 0, Math.PI / 2), Sub(p) Assert.True(circle.IsPointOnCircle(p)))
+        Assert.False(circle.IsPointOnCircle(New Point(1, 2)))
+    End Sub
+
+    <Fact>
     Public Sub DegenerateLineGivesNoPoint()
         Assert.Empty(Circle.GetCrossPointCircleWithStraightline(New Line(1, 1, 1, 1), New Circle(5, 0, 0)))
     End Sub

@@ -79,10 +79,11 @@ Namespace TwoD
             End Function
             Public Function IsPointOnCircle(Point As Point) As Boolean
                 Dim DeltaR As Double
+                Dim d As Double = 0.000001
                 DeltaR = Point.GetDistanceBetweenPoints(_Centre, Point) - Radius
-                ' Double.Epsilon is the smallest positive Double, so this test passes only when
-                ' the distance equals Radius exactly; NaN gives False.
-                If DeltaR < Double.Epsilon And DeltaR > -Double.Epsilon Then Return True
+                ' The distance may differ from Radius by d, so points computed on the circle
+                ' with rounding still count; NaN gives False.
+                If DeltaR < d And DeltaR > -d Then Return True
                 Return False
             End Function
 
