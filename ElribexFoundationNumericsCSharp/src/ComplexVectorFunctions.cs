@@ -94,25 +94,24 @@ namespace Elribex.Foundation.Numerics.CSharp
         }
 
         /// <summary>
-        /// Negates only the real part, so each value becomes minus its conjugate: a+bi becomes
-        /// -a+bi.
+        /// Multiplies each value by i, turning it a quarter turn forward: a+bi becomes -b+ai.
         /// </summary>
         public static void Phaseshift_PI_half_in_Place(Complex[] spectrum)
         {
             for (int i = 0; i < spectrum.Length; i++)
             {
-                spectrum[i] = new Complex(-spectrum[i].Real, spectrum[i].Imaginary);
+                spectrum[i] = new Complex(-spectrum[i].Imaginary, spectrum[i].Real);
             }
         }
 
         /// <summary>
-        /// Negates only the imaginary part, so each value becomes its conjugate.
+        /// Multiplies each value by -i, turning it a quarter turn back: a+bi becomes b-ai.
         /// </summary>
         public static void Phaseshift_PI_half_minus_in_Place(Complex[] spectrum)
         {
             for (int i = 0; i < spectrum.Length; i++)
             {
-                spectrum[i] = new Complex(spectrum[i].Real, -spectrum[i].Imaginary);
+                spectrum[i] = new Complex(spectrum[i].Imaginary, -spectrum[i].Real);
             }
         }
     }

@@ -51,4 +51,15 @@ public class FourierTests
         Assert.Equal(new Complex(2, 4), a[0]);
         Assert.Equal(6.0, ComplexVectorFunctions.L1Norm(new[] { new Complex(3, 4), new Complex(1, 0) }), 12);
     }
+
+    [Fact]
+    public void PhaseShiftsTurnByAQuarter()
+    {
+        var plus = new[] { new Complex(1, 2), new Complex(-3, 0.5) };
+        ComplexVectorFunctions.Phaseshift_PI_half_in_Place(plus);
+        Assert.Equal(new[] { new Complex(-2, 1), new Complex(-0.5, -3) }, plus);
+        var minus = new[] { new Complex(1, 2), new Complex(-3, 0.5) };
+        ComplexVectorFunctions.Phaseshift_PI_half_minus_in_Place(minus);
+        Assert.Equal(new[] { new Complex(2, -1), new Complex(0.5, 3) }, minus);
+    }
 }
