@@ -268,7 +268,7 @@ Public MustInherit Class BitmapConverter
 
          Dim Graphics1 As Graphics
          Graphics1 = Graphics.FromImage(CroppedPicture)
-         Graphics1.DrawImage(Picture, 0, 0, Section, GraphicsUnit.Pixel)
+         Graphics1.DrawImage(Picture, 0, 0, If(ClipSection, ValidSection, Section), GraphicsUnit.Pixel)
          Graphics1.Dispose()
 
 

@@ -39,6 +39,14 @@ Public Class MediaTests
     End Sub
 
     <Fact>
+    Public Sub ClippedSectionBeyondTheTopLeftKeepsItsContent()
+        Dim crop = BitmapConverter.GetPictureSectionCopy(TwoColours(), New Rectangle(-5, -3, 20, 10), True)
+        Assert.Equal(New Size(15, 7), crop.Size)
+        Assert.Equal(Color.Red.ToArgb(), crop.GetPixel(2, 2).ToArgb())
+        Assert.Equal(Color.Blue.ToArgb(), crop.GetPixel(12, 2).ToArgb())
+    End Sub
+
+    <Fact>
     Public Sub CircleMaskSetsAlpha()
         Dim mask = BitmapConverter.GetCircleMask(21, 21, 0)
         ' Outside the circle opaque, inside rising from 0 at the top row to the bottom.
