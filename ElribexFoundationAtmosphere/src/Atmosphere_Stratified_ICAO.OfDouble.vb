@@ -102,7 +102,7 @@ Partial Public Class Atmosphere_Stratified_ICAO
         Return 9.78049 * (1 + 0.0052884 * Pow(Sin(geographicalLatitude * PI / 180), 2) - 0.0000059 * Pow(Sin(2 * geographicalLatitude * PI / 180), 2))
     End Function
 
-    Public Shadows Function DeepCopy() As Atmosphere_Stratified_ICAO
+    Public Overrides Function DeepCopy() As Atmosphere_Stratified_BaseType
         ' Needs a public constructor on the runtime type that takes this instance. Without one,
         ' Activator throws.
         Return CType(Activator.CreateInstance(Me.GetType, New Object() {Me}), Atmosphere_Stratified_ICAO)

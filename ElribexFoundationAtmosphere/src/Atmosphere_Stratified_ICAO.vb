@@ -137,7 +137,7 @@ Public Class Atmosphere_Stratified_ICAO
     ''' Needs a public constructor on the runtime type that accepts this instance. Every derived
     ''' type must declare one, or this fails at run time.
     ''' </summary>
-    Public Overloads Function DeepCopy() As Atmosphere_Stratified_ICAO
+    Public Overrides Function DeepCopy() As Atmosphere_Stratified_BaseType
         Return Activator.CreateInstance(Me.GetType, Me)
     End Function
 

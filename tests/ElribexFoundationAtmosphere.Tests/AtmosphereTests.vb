@@ -80,13 +80,14 @@ Public Class AtmosphereTests
     End Sub
 
     <Fact>
-    Public Sub HarmonoiseAtmosphereClones()
+    Public Sub HarmonoiseAndICAOAtmospheresClone()
         Dim atm As New Atmosphere_Stratified_Harmonoise(HarmonoiseStabilityClass.S2, HarmonoiseWindSpeedClass.W1, New PhysicalQuantityOfDouble_Orientation_readonly(0))
         Dim copy = DirectCast(atm.Clone(), Atmosphere_Stratified_Harmonoise)
         Assert.NotSame(atm, copy)
         Assert.Equal(atm.StabilityClass.number, copy.StabilityClass.number)
         Assert.Equal(atm.WindSpeedClass.number, copy.WindSpeedClass.number)
         Assert.IsType(Of Atmosphere_Stratified_Harmonoise)(DirectCast(atm, Atmosphere_Stratified_BaseType).DeepCopy())
+        Assert.IsType(Of Atmosphere_Stratified_ICAO)(New Atmosphere_Stratified_ICAO().Clone())
     End Sub
 
     <Theory>
