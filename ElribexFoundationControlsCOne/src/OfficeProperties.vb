@@ -26,7 +26,6 @@ Public Class OfficeProperties
     ''' Reads the defined office properties into the assignable properties
     ''' </summary>
     ''' <returns>boolean</returns>
-    ''' <remarks>the document property 'Title' is missing due to problems of READ operation</remarks>
     Public Function ReadProperties() As Boolean
         ' Stays False if anything throws. Properties assigned before the failing line keep
         ' their new values, so a failed read can leave a partly filled object.
@@ -38,6 +37,7 @@ Public Class OfficeProperties
             Authors = l_Item.Properties.System.Author.Value
 
             ApplicationName = l_Item.Properties.System.ApplicationName.Value
+            Title = l_Item.Properties.System.Title.Value
             Company = l_Item.Properties.System.Company.Value
 
             Categories = l_Item.Properties.System.Category.Value

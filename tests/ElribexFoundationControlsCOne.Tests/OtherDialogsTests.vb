@@ -345,4 +345,19 @@ Public Class OtherDialogsTests
         Assert.Equal({"Lärm", "Prognose"}, again.Keywords)
     End Sub
 
+    <Fact>
+    Public Sub OfficePropertiesKeepTheTitleOfTheFile()
+        Dim file As String = Path.Combine(TempFolder(), "bericht.docx")
+        Dim word As New FlexgridToWord()
+        word.ExportToWord(file)
+        Dim props As New OfficeProperties(file)
+        props.Title = "Bericht"
+        Assert.True(props.WriteFileProperties())
+        ' Read again and written with another company only: the title stays.
+        Dim again As New OfficeProperties(file)
+        again.Company = "Elribex Consult"
+        Assert.True(again.WriteFileProperties())
+        Assert.Equal("Bericht", New OfficeProperties(file).Title)
+    End Sub
+
 End Class
