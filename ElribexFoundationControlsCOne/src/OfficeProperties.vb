@@ -48,7 +48,7 @@ Public Class OfficeProperties
             Subject = l_Item.Properties.System.Subject.Value
             Language = l_Item.Properties.System.Language.Value
 
-            Version = CStr(l_Item.Properties.System.FileVersion.Value)
+            Version = CStr(l_Item.Properties.System.Document.Version.Value)
 
             Manager = l_Item.Properties.System.Document.Manager.Value
 
@@ -62,8 +62,8 @@ Public Class OfficeProperties
             End If
 
             ' VB string "=" treats Nothing as equal to "", so a missing and an empty value
-            ' both get a default. Version falls back to the running CLR version, not a version
-            ' taken from the file.
+            ' both get a default. A file without a document version gets the running CLR
+            ' version.
             If Version = "" Then
                 Version = Environment.Version.ToString
             End If

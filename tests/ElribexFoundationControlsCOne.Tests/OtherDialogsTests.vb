@@ -360,4 +360,17 @@ Public Class OtherDialogsTests
         Assert.Equal("Bericht", New OfficeProperties(file).Title)
     End Sub
 
+    <Fact>
+    Public Sub OfficePropertiesKeepTheVersionOfTheFile()
+        Dim file As String = Path.Combine(TempFolder(), "bericht.docx")
+        Dim word As New FlexgridToWord()
+        word.ExportToWord(file)
+        Dim props As New OfficeProperties(file)
+        props.Version = "2.1"
+        Assert.True(props.WriteFileProperties())
+        ' Read again and written unchanged: the document keeps its version.
+        Assert.True(New OfficeProperties(file).WriteFileProperties())
+        Assert.Equal("2.1", New OfficeProperties(file).Version)
+    End Sub
+
 End Class
