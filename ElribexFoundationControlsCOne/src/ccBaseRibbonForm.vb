@@ -552,8 +552,8 @@ Partial Public Class ccBaseRibbonForm
         ' dann das Ribbon-Element
         If TheRe AndAlso TypeOf (TheWindowElement) Is RibbonItem Then
             Dim NewElement As RibbonItem = CType(TheWindowElement, RibbonItem)
-            RibbonTools.AssignSmallImageToRibbonItem(NewElement, SmallImageObject)
-            RibbonTools.AssignLargeImageToRibbonItem(NewElement, LargeImageObject)
+            If NeedsSmallImage Then RibbonTools.AssignSmallImageToRibbonItem(NewElement, SmallImageObject)
+            If NeedsLargeImage Then RibbonTools.AssignLargeImageToRibbonItem(NewElement, LargeImageObject)
             TheRe = False
         End If
 

@@ -67,6 +67,9 @@ Public Class ProgramForm
     Public Sub Progress(text As String, value As Integer)
         ReportProgress(1, text, value, 0, 100, 0)
     End Sub
+    Public Sub Images(item As Object, large As Image, small As Image)
+        SetImage(item, large, small)
+    End Sub
 End Class
 
 <Collection("UI")>
@@ -234,6 +237,16 @@ Public Class BaseFormTests
             Assert.Equal(New Size(640, 420), second.Size)
             Assert.Equal(77, second.LeftPanel.MinWidth)
             Assert.Equal(width, second.LeftPanel.Width)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RibbonItemKeepsBothOfItsTwoImages()
+        Using f As New ProgramForm(), large As New Bitmap(32, 32), small As New Bitmap(16, 16)
+            Dim button As New C1.Win.Ribbon.RibbonButton()
+            f.Images(button, large, small)
+            Assert.Same(large, button.LargeImage)
+            Assert.Same(small, button.SmallImage)
         End Using
     End Sub
 
