@@ -63,7 +63,7 @@ Public Class cntStatusBarMessenger : Inherits CCBaseControl
             lblMessage.Text = CurrentMessage.Message
             lblMessage.Visible = True
         Else
-            lblMessage.Visible = True
+            lblMessage.Visible = False
         End If
 
         If CurrentMessage.Description <> "" Then

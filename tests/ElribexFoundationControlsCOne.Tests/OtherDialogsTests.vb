@@ -268,6 +268,21 @@ Public Class OtherDialogsTests
     End Sub
 
     <Fact>
+    Public Sub StatusMessengerHidesTheTextOfAMessageWithoutText()
+        Using f As New Form(), messenger As New cntStatusBarMessenger With {.Dock = DockStyle.Fill}
+            f.Controls.Add(messenger)
+            f.Show()
+            Dim first As New StatusMessage("Lade Datei", StatusMessageIcon.Busy)
+            ' A message with a description only: no text of the first one stays in view.
+            Dim second As New StatusMessage("", StatusMessageIcon.Busy)
+            second.Description = "Schritt 2"
+            Assert.False(messenger.lblMessage.Visible)
+            second.Invalidate()
+            first.Invalidate()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PredictionFilterControlShowsAndEditsTheFilter()
         Using f As New Form(), edit As New PredictionFilterEdit With {.Dock = DockStyle.Fill}
             f.Controls.Add(edit)
