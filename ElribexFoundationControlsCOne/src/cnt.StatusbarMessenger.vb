@@ -114,8 +114,8 @@ Public Class cntStatusBarMessenger : Inherits CCBaseControl
                 NewCursor = Cursors.Default
         End Select
 
-        ' ParentForm must not be Nothing here, so the control has to sit on a form.
-        If Me.ParentForm.Cursor <> NewCursor Then
+        ' A messenger without a form (not yet placed, or its form closed) has no cursor to set.
+        If Me.ParentForm IsNot Nothing AndAlso Me.ParentForm.Cursor <> NewCursor Then
             Me.ParentForm.Cursor = NewCursor
         End If
     End Sub

@@ -283,6 +283,17 @@ Public Class OtherDialogsTests
     End Sub
 
     <Fact>
+    Public Sub StatusMessengerOfAClosedFormLetsLaterMessagesBegin()
+        Dim f As New Form()
+        f.Controls.Add(New cntStatusBarMessenger With {.Dock = DockStyle.Fill})
+        f.Show()
+        f.Close()
+        ' The messenger still hears every message, but no longer sits on a form.
+        Dim later As New StatusMessage("Speichere", StatusMessageIcon.Busy)
+        later.Invalidate()
+    End Sub
+
+    <Fact>
     Public Sub PredictionFilterControlShowsAndEditsTheFilter()
         Using f As New Form(), edit As New PredictionFilterEdit With {.Dock = DockStyle.Fill}
             f.Controls.Add(edit)
