@@ -160,6 +160,19 @@ Public Class MapEditorTests
     End Sub
 
     <Fact>
+    Public Sub TheLabelEditorPutsTheTextPanelBackAfterTheTabView()
+        Using E As New MapLabelEditor(False)
+            E.Show()
+            Pump()
+            ' A double click on the symbol panel switches to the tab view, a second one back.
+            Raise(E.inppanSymbol, "OnDoubleClick", EventArgs.Empty)
+            Raise(E.inppanSymbol, "OnDoubleClick", EventArgs.Empty)
+            Assert.True(E.conMain.Visible)
+            Assert.Same(E.panTextDesign, E.inppanBoxtext.Parent)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheOSMSettingsShowSouthernAndWesternCoordinatesWithTheirSign()
         Using F As New OSMMapSettingsEditor(Nothing, New Elribex.Foundation.Cartographics.GeoReferencePoint)
             F.Show()

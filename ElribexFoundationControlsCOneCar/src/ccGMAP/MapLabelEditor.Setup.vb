@@ -153,6 +153,7 @@ Partial Public Class MapLabelEditor
             Else
                 Me.panSymbolDesign.Controls.Add(Me.inppanSymbol)
                 Me.panLabelbox.Controls.Add(Me.inppanLabelbox)
+                Me.panTextDesign.Controls.Add(Me.inppanBoxtext)
                 Me.panPictureDesign.Controls.Add(Me.inppanPicture)
 
                 Me.conMain.Visible = True
