@@ -58,6 +58,11 @@ Public Class BitmapDefinitionTests
     End Sub
 
     <Fact>
+    Public Sub XmlWithoutChildrenStillHasTheFirstChild()
+        Assert.True(BitmapDefinition.FromXML("<CCIcon><Name>a</Name></CCIcon>").Children.ContainsKey(0))
+    End Sub
+
+    <Fact>
     Public Sub SvgOutlineUsesCubicCurveCommands()
         Dim d As New BitmapDefinition
         d.AddNewCharacter()

@@ -715,6 +715,9 @@ Public Class BitmapDefinition
                 End Select
 
             End While
+            ' XML without a Child element, such as <CCIcon/>, still gets the child 0 every new
+            ' definition starts with.
+            If RetDef.Children.Count = 0 Then RetDef.Children.Add(0, New BitmapChildDefinition)
 
         Catch
             ' Any failure, whether malformed XML or non-numeric text, discards the partly read
