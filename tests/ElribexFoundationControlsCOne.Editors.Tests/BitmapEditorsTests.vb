@@ -29,6 +29,20 @@ Public Class BitmapEditorsTests
     End Sub
 
     <Fact>
+    Public Sub AnEditAfterOpeningAndAddingAFormIsDrawn()
+        Using E As New BitmapEnhancedEditor()
+            E.Show()
+            Pump()
+            ' Opening the editor resizes the preview: the next edits must still be drawn.
+            Click(E, E.ribbutAddForm)
+            Dim Before As Image = E.pic48.Image
+            E.inpnumFRotation.Value = 45
+            Pump()
+            Assert.NotSame(Before, E.pic48.Image)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LoadingAResourceLeavesNoSelectionOnAMissingForm()
         Using E As New BitmapEnhancedEditor()
             E.Show()

@@ -26,8 +26,9 @@ Partial Public Class BitmapEnhancedEditor
         Else
 
             ' The size is stored before the rebuild so the next resize event compares against the
-            ' size drawn now.
+            ' size drawn now. The rebuild also uses up the resize flag, so the next edit is drawn.
             OSize = picResizable.Size
+            ResizeEvent = False
 
             ' Encode Values from last iteration to Controls
             MyBase.RefreshControls()
