@@ -46,4 +46,15 @@ Public Class DrawStyleEditorTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AnAreaWithoutALineIsFilledAndShowsNoLineSettings()
+        Dim Style As New DrawStyle(AttributeType.Area)
+        Style.AreaAttribute.ForeColor = Color.Blue
+        Using E As New DrawStyleEditor(Style, "Test", True)
+            Dim B As Bitmap = E.Example(New Size(200, 200))
+            Assert.Equal(Color.Blue.ToArgb, B.GetPixel(60, 100).ToArgb)
+            Assert.Equal(C1.Win.C1InputPanel.Visibility.Collapsed, E.inpbutPenColor.Visibility)
+        End Using
+    End Sub
+
 End Class

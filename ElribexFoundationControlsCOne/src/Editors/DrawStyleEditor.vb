@@ -158,6 +158,17 @@ Public Class DrawStyleEditor : Inherits ccBaseRibbonForm
         inplblFillColor.Visibility = V
         inplblFillmode.Visibility = V
         inpimgHatch.Visibility = V
+        V = CType(IIf(HasLine, C1.Win.C1InputPanel.Visibility.Visible, C1.Win.C1InputPanel.Visibility.Collapsed), C1.Win.C1InputPanel.Visibility)
+        InputGroupHeader1.Visibility = V
+        InputLabel4.Visibility = V
+        inpimgPenColor.Visibility = V
+        inpbutPenColor.Visibility = V
+        InputLabel5.Visibility = V
+        inpimgPenThickness.Visibility = V
+        inpbutPenThickness.Visibility = V
+        InputLabel6.Visibility = V
+        inpimgPenDashStyle.Visibility = V
+        inpbutDashStyle.Visibility = V
         If ShowText Then
             V = CType(IIf(HasText, C1.Win.C1InputPanel.Visibility.Visible, C1.Win.C1InputPanel.Visibility.Collapsed), C1.Win.C1InputPanel.Visibility)
             inpgrpText.Visibility = V
@@ -315,12 +326,14 @@ Public Class DrawStyleEditor : Inherits ccBaseRibbonForm
                 SBrush = New System.Drawing.SolidBrush(_DrawStyle.AreaAttribute.ForeColor)
             End If
             G.FillPolygon(SBrush, ScaledArea(Size))
-            ' The pen width is derived from the DrawingLineWidth member through
-            ' EnumWrapper.GetIntegerNumberInName.
-            Dim LineWidth As Integer = EnumWrapper.GetIntegerNumberInName(GetType(DrawingLineWidth), _DrawStyle.LineAttribute.Width)
-            Dim Stift As New System.Drawing.Pen(_DrawStyle.LineAttribute.Color, LineWidth)
-            Stift.DashStyle = _DrawStyle.LineAttribute.DashStyle
-            G.DrawPolygon(Stift, ScaledArea(Size))
+            If HasLine Then
+                ' The pen width is derived from the DrawingLineWidth member through
+                ' EnumWrapper.GetIntegerNumberInName.
+                Dim LineWidth As Integer = EnumWrapper.GetIntegerNumberInName(GetType(DrawingLineWidth), _DrawStyle.LineAttribute.Width)
+                Dim Stift As New System.Drawing.Pen(_DrawStyle.LineAttribute.Color, LineWidth)
+                Stift.DashStyle = _DrawStyle.LineAttribute.DashStyle
+                G.DrawPolygon(Stift, ScaledArea(Size))
+            End If
         Else
             If HasLine Then
                 Dim LineWidth As Integer = EnumWrapper.GetIntegerNumberInName(GetType(DrawingLineWidth), _DrawStyle.LineAttribute.Width)
