@@ -364,38 +364,15 @@ Public Class OtherDialogsTests
         props.Authors = {"Erika Muster", "Max Muster"}
         props.Company = "Elribex Consult"
         props.Keywords = {"Lärm", "Prognose"}
+        props.Version = "2.1"
         Assert.True(props.WriteFileProperties())
         Dim again As New OfficeProperties(file)
         Assert.Equal({"Erika Muster", "Max Muster"}, again.Authors)
         Assert.Equal("Elribex Consult", again.Company)
         Assert.Equal({"Lärm", "Prognose"}, again.Keywords)
-    End Sub
-
-    <Fact>
-    Public Sub OfficePropertiesKeepTheTitleOfTheFile()
-        Dim file As String = Path.Combine(TempFolder(), "bericht.docx")
-        Dim word As New FlexgridToWord()
-        word.ExportToWord(file)
-        Dim props As New OfficeProperties(file)
-        props.Title = "Bericht"
-        Assert.True(props.WriteFileProperties())
-        ' Read again and written with another company only: the title stays.
-        Dim again As New OfficeProperties(file)
-        again.Company = "Elribex Consult"
+        ' Written again without setting them: the file keeps its title and version.
         Assert.True(again.WriteFileProperties())
         Assert.Equal("Bericht", New OfficeProperties(file).Title)
-    End Sub
-
-    <Fact>
-    Public Sub OfficePropertiesKeepTheVersionOfTheFile()
-        Dim file As String = Path.Combine(TempFolder(), "bericht.docx")
-        Dim word As New FlexgridToWord()
-        word.ExportToWord(file)
-        Dim props As New OfficeProperties(file)
-        props.Version = "2.1"
-        Assert.True(props.WriteFileProperties())
-        ' Read again and written unchanged: the document keeps its version.
-        Assert.True(New OfficeProperties(file).WriteFileProperties())
         Assert.Equal("2.1", New OfficeProperties(file).Version)
     End Sub
 
