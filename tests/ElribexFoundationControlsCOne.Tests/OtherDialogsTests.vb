@@ -260,25 +260,15 @@ Public Class OtherDialogsTests
             Dim first As New StatusMessage("Lade Datei", StatusMessageIcon.Busy)
             Dim second As New StatusMessage("Rechne", StatusMessageIcon.Busy)
             Assert.Equal("Rechne", messenger.lblMessage.Text)
+            ' A message with a description only: no text of the others stays in view.
+            Dim third As New StatusMessage("", StatusMessageIcon.Busy)
+            third.Description = "Schritt 2"
+            Assert.False(messenger.lblMessage.Visible)
+            third.Invalidate()
             second.Invalidate()
             Assert.Equal("Lade Datei", messenger.lblMessage.Text)
             first.Invalidate()
             Assert.False(messenger.lblMessage.Visible)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub StatusMessengerHidesTheTextOfAMessageWithoutText()
-        Using f As New Form(), messenger As New cntStatusBarMessenger With {.Dock = DockStyle.Fill}
-            f.Controls.Add(messenger)
-            f.Show()
-            Dim first As New StatusMessage("Lade Datei", StatusMessageIcon.Busy)
-            ' A message with a description only: no text of the first one stays in view.
-            Dim second As New StatusMessage("", StatusMessageIcon.Busy)
-            second.Description = "Schritt 2"
-            Assert.False(messenger.lblMessage.Visible)
-            second.Invalidate()
-            first.Invalidate()
         End Using
     End Sub
 
