@@ -69,6 +69,11 @@ Public Class ChartEditorsTests
             E.SelectedIndex = 7
             Assert.Equal(0, E.SelectedIndex)
         End Using
+        ' A template handed to the constructor is the one shown.
+        Dim Given As EditorTemplate = EditorTemplate.DefaultEditorTemplate
+        Using E As New EditorTemplateEditor(Given)
+            Assert.Same(Given, E.SelectedItem)
+        End Using
     End Sub
 
     <Fact>
