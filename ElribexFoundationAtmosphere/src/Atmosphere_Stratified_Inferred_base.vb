@@ -44,7 +44,7 @@ Public Class Atmosphere_Stratified_Profile_ICAO_pressure
     End Function
     Function val(h As Double) As Double Implements IAtmosphere_Stratified_Profile_readonly.val
         If (h < 11000) Then
-            Return p0 * (Temperature(h) / Temperature0m) ^ 5.2561
+            Return p0 * (Temperature(h) / T0) ^ 5.2561
         Else
             ' Pressure drops by a factor of 10 every 14602 m above 11000 m: 226.32 hPa at 11000 m,
             ' 22.632 hPa at 25602 m.
@@ -55,7 +55,7 @@ Public Class Atmosphere_Stratified_Profile_ICAO_pressure
     Function dval_dh(h As Double) As Double Implements IAtmosphere_Stratified_Profile_readonly.dval_dh
         If (h < 11000) Then
             ' 0.03416465 = 5.2561 * 0.0065, the chain-rule factor of the lower branch of val.
-            Return -0.03416465 * p0 * ((T0 - 0.0065 * (h - h0)) / Temperature0m) ^ 4.2561 / Temperature0m
+            Return -0.03416465 * p0 * ((T0 - 0.0065 * (h - h0)) / T0) ^ 4.2561 / T0
         Else
             ' 2^(x-1) * 5^x equals 10^x / 2, so this is -P11 * 10^x * ln10 / 14602, the derivative
             ' of the upper branch of val.
