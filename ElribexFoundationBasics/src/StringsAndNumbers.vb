@@ -44,8 +44,8 @@ Public MustInherit Class StringsAndNumbers
 	End Function
 
 	''' <summary>
-	''' Collects unbroken runs of the uppercase letters I, V, X, L and M; any other character ends a
-	''' run and is consumed, so "MIX" is one run and "IVCX" gives "IV" and "X". Runs are not checked
+	''' Collects unbroken runs of the uppercase letters I, V, X, L, C, D and M; any other character ends
+	''' a run and is consumed, so "MIX" is one run and "IV-X" gives "IV" and "X". Runs are not checked
 	''' as numerals.
 	''' </summary>
 	Public Shared Function FindAnyNumericRomansInString(ByVal TheString As String) As List(Of String)
@@ -59,7 +59,7 @@ Public MustInherit Class StringsAndNumbers
 			c = t.Substring(i, 1)
 			If romanstart Then
 				Select Case c
-					Case "I", "X", "L", "M", "V"
+					Case "I", "X", "L", "C", "D", "M", "V"
 						romstring &= c
 					Case Else
 						erg.Add(romstring)
@@ -68,7 +68,7 @@ Public MustInherit Class StringsAndNumbers
 				End Select
 			Else
 				Select Case c
-					Case "I", "X", "L", "M", "V"
+					Case "I", "X", "L", "C", "D", "M", "V"
 						romanstart = True
 						romstring = c
 				End Select

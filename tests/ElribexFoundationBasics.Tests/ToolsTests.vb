@@ -189,6 +189,11 @@ Public Class StringsAndNumbersTests
         Assert.Equal("eins zwei" & vbCrLf & "drei" & vbCrLf & "vier", StringsAndNumbers.GetFormattedText("eins zwei drei" & vbCrLf & "vier", 9))
     End Sub
 
+    <Fact>
+    Public Sub RomanNumeralWithCAndDIsOneRun()
+        Assert.Equal({"MCMXCIX", "DC"}, StringsAndNumbers.FindAnyNumericRomansInString("Anno MCMXCIX, DC"))
+    End Sub
+
 End Class
 
 Public Class ObservableCollectionTests
