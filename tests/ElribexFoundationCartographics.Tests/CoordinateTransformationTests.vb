@@ -64,6 +64,8 @@ Public Class CoordinateTransformationTests
     Public Sub MGRS_FormatParseAndValidity()
         Dim utmref As String = CoordinateSystems.ProjectUTM2UTMREF(500000.0, 5538630.7, 32)
         Assert.Equal("32UNA 00000 38631", utmref)
+        ' 99 960 m at 100 m steps stays at the far end of its square.
+        Assert.Equal("32UNA 999 386", CoordinateSystems.GetUTMREF("32UNA", 99960.0, 38630.7, 3))
 
         Dim e, n As Double, zone As Short
         Assert.Equal(0, CoordinateSystems.ProjectUTMREF2UTM("32UNA0000038631", e, n, zone))

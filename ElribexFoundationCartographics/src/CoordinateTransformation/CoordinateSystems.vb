@@ -1103,9 +1103,10 @@ Public Class CoordinateSystems
         y = y Mod 100000#
         If y < 0 Then y += 100000#
         ' With DecimalPlaces 3, x = 12 345 becomes 123, and shorter values are left-padded with
-        ' zeros.
-        Dim sx As Integer = CInt(x * 10 ^ (DecimalPlaces - 5))
-        Dim sy As Integer = CInt(y * 10 ^ (DecimalPlaces - 5))
+        ' zeros. A value that rounds up to the full square width (99 960 gives 1000) keeps the
+        ' last step of the square, 999.
+        Dim sx As Integer = Math.Min(CInt(x * 10 ^ (DecimalPlaces - 5)), CInt(10 ^ DecimalPlaces) - 1)
+        Dim sy As Integer = Math.Min(CInt(y * 10 ^ (DecimalPlaces - 5)), CInt(10 ^ DecimalPlaces) - 1)
         Dim xs As String = Right(StrDup(DecimalPlaces, "0") & sx, DecimalPlaces)
         Dim ys As String = Right(StrDup(DecimalPlaces, "0") & sy, DecimalPlaces)
         If WithSpaces Then
