@@ -216,7 +216,7 @@ Partial Public Class PCMapMapSetFactory
             Dim isUTMBBValid = BoundingBoxAssistant.IsValidUTMBoundingBox(ActualUTMBoundingBox)
             If isGeodBBValid AndAlso isUTMBBValid Then
                 If _selectedCharts?.Any() = True Then
-                    For currentKey As PrecisionOfPeano = LowestPeanoPrecision To HighestPeanoPrecision
+                    For currentKey As PrecisionOfPeano = LowestPeanoPrecision To HighestPeanoPrecision Step -1
                         If Not _selectedCharts.ContainsKey(currentKey) Then _
                             Return False
                     Next

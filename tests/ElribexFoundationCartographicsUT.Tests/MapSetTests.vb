@@ -51,6 +51,11 @@ Public Class MapSetTests
         ' The section is the part of the chart inside the map set (a 4 km square around the area).
         Assert.InRange(section.BoundingBox.LowerLeft.UTMEasting, 499999.9, 500000.1)
         Assert.Equal(4000.0, BoundingBoxAssistant.GetMaxEastingDistance(factory.ActualUTMBoundingBox), 6)
+
+        ' A gap between the selected precisions (no P31_25m chart) makes the set invalid.
+        Dim chart As Chart = factory.SelectedCharts(PrecisionOfPeano.P15_625m)
+        factory.SelectedCharts = New Dictionary(Of PrecisionOfPeano, Chart) From {{PrecisionOfPeano.P15_625m, chart}, {PrecisionOfPeano.P62_5m, chart}}
+        Assert.False(factory.IsValid)
     End Sub
 
     <Fact>
