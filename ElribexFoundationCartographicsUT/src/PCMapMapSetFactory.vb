@@ -34,7 +34,7 @@ Partial Public Class PCMapMapSetFactory
         End Get
         Set(Value As Int16)
             _zone = Value
-            If ActualGeodeticBoundingBox IsNot Nothing Then Call SetGeodeticBoundingBox(ActualGeodeticBoundingBox)
+            If BoundingBoxAssistant.IsValidGeodeticBoundingBox(GeodeticBoundingBox) Then Call SetGeodeticBoundingBox(GeodeticBoundingBox)
         End Set
     End Property
 

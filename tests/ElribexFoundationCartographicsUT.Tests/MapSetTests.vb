@@ -52,6 +52,9 @@ Public Class MapSetTests
         Assert.InRange(section.BoundingBox.LowerLeft.UTMEasting, 499999.9, 500000.1)
         Assert.Equal(4000.0, BoundingBoxAssistant.GetMaxEastingDistance(factory.ActualUTMBoundingBox), 6)
 
+        ' A new zone projects the given area again, not the enlarged actual box.
+        factory.Zone = 32
+        Assert.Equal(9.002, factory.GeodeticBoundingBox.LowerLeft.Lon, 6)
         ' A gap between the selected precisions (no P31_25m chart) makes the set invalid.
         Dim chart As Chart = factory.SelectedCharts(PrecisionOfPeano.P15_625m)
         factory.SelectedCharts = New Dictionary(Of PrecisionOfPeano, Chart) From {{PrecisionOfPeano.P15_625m, chart}, {PrecisionOfPeano.P62_5m, chart}}
@@ -79,6 +82,9 @@ Public Class MapSetTests
         Assert.False(factory.IsValid)
         Assert.Null(factory.GetPeanoMapSet(0))
         Assert.False(factory.WritePeanoMapSet(Nothing))
+        ' Without any area a new zone has nothing to project again.
+        factory.Zone = 33
+        Assert.Equal(33S, factory.Zone)
     End Sub
 
     <Fact>
