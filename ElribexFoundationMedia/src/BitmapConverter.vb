@@ -516,7 +516,9 @@ Public MustInherit Class BitmapConverter
    ''' <param name="Picture">Das Picture, von dem ausgelesen werden soll</param>
    ''' <returns>Eine Byte-Matrix (2-Dimensionales Byte-Array)</returns>
    Public Shared Function GetPixelValuesAsByteMatrixFromPicture(ByVal Picture As Bitmap) As Byte(,)
-      Return ConvertPixelArrayToPixelMatrix(GetPixelValuesAsByteArrayFromPicture(Picture), Picture.Width)
+      ' The array holds Height rows of Stride bytes each, so one matrix row per picture row.
+      Dim PixelValues = GetPixelValuesAsByteArrayFromPicture(Picture)
+      Return ConvertPixelArrayToPixelMatrix(PixelValues, PixelValues.Length \ Picture.Height)
    End Function
 
    ''' <summary>
@@ -525,7 +527,8 @@ Public MustInherit Class BitmapConverter
    ''' <param name="Picture">Das Picture, von dem ausgelesen werden soll</param>
    ''' <returns>Eine Matrix (2-Dimensionales Short-Array)</returns>
    Public Shared Function GetPixelValuesAsShortMatrixFromPicture(ByVal Picture As Bitmap) As Short(,)
-      Return ConvertPixelArrayToPixelMatrix(GetPixelValuesAsShortArrayFromPicture(Picture), Picture.Width)
+      Dim PixelValues = GetPixelValuesAsShortArrayFromPicture(Picture)
+      Return ConvertPixelArrayToPixelMatrix(PixelValues, PixelValues.Length \ Picture.Height)
    End Function
 
    ''' <summary>
@@ -534,9 +537,10 @@ Public MustInherit Class BitmapConverter
    ''' <param name="Picture">Das Picture, von dem ausgelesen werden soll</param>
    ''' <returns>Eine Matrix (2-Dimensionales Integer-Array)</returns>
    Public Shared Function GetPixelValuesAsIntegerMatrixFromPicture(ByVal Picture As Bitmap) As Integer(,)
-      ' The matrix rows are Picture.Width elements long. For a 32bppArgb picture read as
-      ' Integer, that is one picture row per matrix row.
-      Return ConvertPixelArrayToPixelMatrix(GetPixelValuesAsIntegerArrayFromPicture(Picture), Picture.Width)
+      ' The matrix rows are one Stride long, so one picture row per matrix row. For a
+      ' 32bppArgb picture read as Integer, that is Picture.Width elements.
+      Dim PixelValues = GetPixelValuesAsIntegerArrayFromPicture(Picture)
+      Return ConvertPixelArrayToPixelMatrix(PixelValues, PixelValues.Length \ Picture.Height)
    End Function
 
 

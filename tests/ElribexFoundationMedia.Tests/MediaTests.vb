@@ -67,6 +67,19 @@ Public Class MediaTests
     End Sub
 
     <Fact>
+    Public Sub PixelMatrixRowsArePictureRows()
+        ' 5 pixels of 24 bpp take 15 bytes, padded to a stride of 16.
+        Dim picture As New Bitmap(5, 2, PixelFormat.Format24bppRgb)
+        picture.SetPixel(0, 1, Color.FromArgb(10, 20, 30))
+        Dim bytes = BitmapConverter.GetPixelValuesAsByteMatrixFromPicture(picture)
+        Assert.Equal(2, bytes.GetLength(0))
+        Assert.Equal(CByte(30), bytes(1, 0))
+        Assert.Equal(CByte(10), bytes(1, 2))
+        Assert.Equal(2, BitmapConverter.GetPixelValuesAsShortMatrixFromPicture(picture).GetLength(0))
+        Assert.Equal(2, BitmapConverter.GetPixelValuesAsIntegerMatrixFromPicture(picture).GetLength(0))
+    End Sub
+
+    <Fact>
     Public Sub MapTileSaveAndLoadRoundTrip()
         Dim pixels = Enumerable.Range(0, 6 * 4).Select(Function(i) CByte(i Mod 256)).ToArray()
         Dim tile As New MapTile(New PlanePoint(32S, 500000, 5500100), New PlanePoint(32S, 500000, 5500000),
