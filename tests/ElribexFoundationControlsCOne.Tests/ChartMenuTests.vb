@@ -207,7 +207,7 @@ Public Class ChartMenuTests
     End Sub
 
     <Fact>
-    Public Sub OutputDialogsYAxisColourButtonColoursTheYAxisOnly()
+    Public Sub OutputDialogsColourButtonsColourTheirOwnPartOnly()
         Dim chart As C1Chart = Nothing
         Using f = ChartForm(chart)
             Using dlg As New ChartDialog(chart)
@@ -221,6 +221,13 @@ Public Class ChartMenuTests
                 UI.RaiseClick(dlg.ribcolAxis1)
                 Assert.Equal(Color.Red.ToArgb, dlg.chtChart.ChartArea.AxisY.ForeColor.ToArgb)
                 Assert.Equal(x, dlg.chtChart.ChartArea.AxisX.ForeColor)
+                UI.WhenOpen(Function(d) TypeOf d Is Editors.KnownColorEditor,
+                            Sub(d)
+                                CType(d, Editors.KnownColorEditor).Color = Color.Blue
+                                d.Close()
+                            End Sub)
+                UI.RaiseClick(dlg.ribcolAxis2)
+                Assert.Equal(Color.Blue.ToArgb, dlg.chtChart.ChartArea.AxisY2.ForeColor.ToArgb)
             End Using
         End Using
     End Sub
