@@ -300,7 +300,7 @@ Partial Public Class ChartDialog
         ApplySettingsToChart(CurrentSettings)
     End Sub
 
-    Private Sub ribFooterChanged(sender As Object, e As EventArgs) Handles ribfonFooter.TextChanged, ribnumFooterFontSize.ValueChanged, ribtxtFooter.TextChanged, ribtogFooterVisible.Click
+    Private Sub ribFooterChanged(sender As Object, e As EventArgs) Handles ribfonFooter.TextChanged, ribcolFooter.SelectedColorChanged, ribnumFooterFontSize.ValueChanged, ribtxtFooter.TextChanged, ribtogFooterVisible.Click
         If InternalCall Then Exit Sub
         If CurrentSettings Is Nothing Then Exit Sub
 
@@ -319,7 +319,7 @@ Partial Public Class ChartDialog
         ApplySettingsToChart(CurrentSettings)
     End Sub
 
-    Private Sub ribHeaderChanged(sender As Object, e As EventArgs) Handles ribfonHeader.TextChanged, ribnumHeaderFontSize.ValueChanged, ribtxtHeader.TextChanged, ribtogHeaderVisible.Click
+    Private Sub ribHeaderChanged(sender As Object, e As EventArgs) Handles ribfonHeader.TextChanged, ribcolHeader.SelectedColorChanged, ribnumHeaderFontSize.ValueChanged, ribtxtHeader.TextChanged, ribtogHeaderVisible.Click
         If InternalCall Then Exit Sub
         If CurrentSettings Is Nothing Then Exit Sub
 

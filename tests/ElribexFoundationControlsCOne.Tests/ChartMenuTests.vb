@@ -228,6 +228,11 @@ Public Class ChartMenuTests
                             End Sub)
                 UI.RaiseClick(dlg.ribcolAxis2)
                 Assert.Equal(Color.Blue.ToArgb, dlg.chtChart.ChartArea.AxisY2.ForeColor.ToArgb)
+                ' The title colour pickers colour the header and footer.
+                dlg.ribcolHeader.Color = Color.Green
+                dlg.ribcolFooter.Color = Color.Olive
+                Assert.Equal(Color.Green.ToArgb, dlg.chtChart.Header.Style.ForeColor.ToArgb)
+                Assert.Equal(Color.Olive.ToArgb, dlg.chtChart.Footer.Style.ForeColor.ToArgb)
             End Using
         End Using
     End Sub
