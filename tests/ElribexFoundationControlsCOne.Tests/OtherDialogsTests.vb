@@ -316,8 +316,9 @@ Public Class OtherDialogsTests
         Using picker As New Elribex.Foundation.Controls.COne.FileSelectSpecial(root, "", ".txt")
             picker.Show()
             Dim shown As New List(Of String)
+            ' The names stand in the tree column 1, not in the fixed header column 0.
             For r As Integer = 0 To picker.grdFiles.Rows.Count - 1
-                shown.Add(CStr(picker.grdFiles(r, 0)))
+                shown.Add(CStr(picker.grdFiles(r, 1)))
             Next
             Assert.Contains("a.txt", shown)
             Assert.Contains("c.txt", shown)

@@ -58,13 +58,13 @@ Public Class FileSelectSpecial
 
         Row = grdFiles.Rows.Add
         Row.IsNode = True
-        Row(0) = Folder
+        Row(1) = Folder
 
         For Each FileName As String In FileList
 
             If IO.Path.GetExtension(FileName) = _Extension Then
                 Row = grdFiles.Rows.Add()
-                Row(0) = IO.Path.GetFileName(FileName)
+                Row(1) = IO.Path.GetFileName(FileName)
             End If
         Next
 
