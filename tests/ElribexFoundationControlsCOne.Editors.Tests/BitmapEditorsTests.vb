@@ -39,6 +39,10 @@ Public Class BitmapEditorsTests
             E.inpnumFRotation.Value = 45
             Pump()
             Assert.NotSame(Before, E.pic48.Image)
+            ' The icon settings show the definition's: no background gradient on a new icon.
+            E.inpchkBApplyGradient.Checked = True
+            Click(E, E.ribbutNew)
+            Assert.False(E.inpchkBApplyGradient.Checked)
         End Using
     End Sub
 

@@ -62,7 +62,7 @@ Partial Public Class BitmapEnhancedEditor
             inpnumResolutionFrom.Value = G.VisibleFromSize
             inpnumResolutionUpTo.Value = G.VisibleUpToSize
 
-            inpchkApplyGradient.Checked = Definition.ApplyBackgroundGradient
+            inpchkBApplyGradient.Checked = Definition.ApplyBackgroundGradient
             inpnumBGradientAngle.Value = Definition.BackgroundGradientAngle
             inpnumBGradientOpaqueness.Value = Definition.BackgroundGradientOpaqueness
 
