@@ -39,7 +39,9 @@ Public Class BitmapEditorsTests
             E.inpnumFRotation.Value = 45
             Pump()
             Assert.NotSame(Before, E.pic48.Image)
-            ' The icon settings show the definition's: no background gradient on a new icon.
+            ' The icon settings show the definition's: each colour box its own flag, no background gradient on a new icon.
+            E.inpchkAlternatePair.Checked = True
+            Assert.False(E.inpchkInvertColors.Checked)
             E.inpchkBApplyGradient.Checked = True
             Click(E, E.ribbutNew)
             Assert.False(E.inpchkBApplyGradient.Checked)
