@@ -25,6 +25,17 @@ Public Class ChartEditorsTests
             Click(E, XY)
             Assert.Equal(Chart2DTypeEnum.XYPlot, E.ChartDirectivity.ChartGroups(0).ChartType)
         End Using
+        ' An editor opened on a list offers that list's curves and shows the one picked.
+        Dim List As New DirectivityCollection
+        Dim Given As Directivity = Directivity.DefaultDirectivity(0.3, 5)
+        Given.Labeling.Name = "Given"
+        List.Add(Given)
+        Using E As New DirectivityEditor(List)
+            E.Show()
+            Pump()
+            E.cmbDirectivityList.SelectedIndex = 1
+            Assert.Equal("Given", E.ChartDirectivity.Header.Text)
+        End Using
     End Sub
 
     <Fact>

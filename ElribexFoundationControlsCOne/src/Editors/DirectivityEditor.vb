@@ -82,15 +82,16 @@ Partial Public Class DirectivityEditor
         MyBase.New()
         InitializeComponent()
 
+        ' The list is taken before InitializeControl, which builds the series dictionary, the
+        ' combo options and the context menu from it.
+        _ItemList = DirectivityList
         InitializeControl()
 
         Updatable = True
         TopLevel = True
 
-
-        ' This assignment runs after InitializeControl, so the series dictionary, the combo
-        ' options and the context menu were built from the list that existed before it.
-        _ItemList = DirectivityList
+        SelectedIndex = 0
+        Call RefreshControls()
     End Sub
 
     ''' <summary>
