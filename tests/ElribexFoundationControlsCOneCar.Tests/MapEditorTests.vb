@@ -192,9 +192,13 @@ Public Class MapEditorTests
             Pump()
             Dim Map As ccGMAPControl = F.gmapOSMTileMap
             Map.Labeling.NoOverlap = True
+            ' A hidden label ahead of it in the group is never painted and has no marker.
+            Map.Labeling.AddNewLabel("Brunnen", "A", Map.Position.Lng, Map.Position.Lat).Visible = False
             Dim Label As Elribex.Foundation.Cartographics.MapLabeling.MapLabel = Map.Labeling.AddNewLabel("Brunnen", "B", Map.Position.Lng, Map.Position.Lat)
             Map.Refresh()
             Pump()
+            Dim Marker As GMapMarker = Map.Overlays.Single(Function(o) o.Id = "#Brunnen").Markers.First
+            Assert.Same(Label, Map.Labeling.FindLabelWithMarkerByPosition("Brunnen", Marker))
             Dim At As Point = Local(Map, Map.Overlays.Single(Function(o) o.Id = "#Brunnen").Markers.First.Position)
             ' "in der Gruppe ... verhindern": the group's own pass replaces the global one.
             Mouse(Map, "OnMouseMove", MouseButtons.None, At)

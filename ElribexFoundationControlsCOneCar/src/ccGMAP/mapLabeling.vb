@@ -700,6 +700,8 @@ Public Class MapLabeling
                 With MLs.Labels
                     For Each key As String In .Keys
                         Dim MarkerFromLabel As GMapMarker = TryCast(.Item(key).Marker, GMapMarker)
+                        ' A label that was never painted has no marker yet and cannot match.
+                        If MarkerFromLabel Is Nothing Then Continue For
                         ' A position match wins before identity. With several labels at the same
                         ' coordinates, the first key in enumeration order is returned.
                         If MarkerFromLabel.Position.Lng = Marker.Position.Lng AndAlso MarkerFromLabel.Position.Lat = Marker.Position.Lat Then
