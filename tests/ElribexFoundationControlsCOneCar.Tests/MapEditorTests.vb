@@ -195,10 +195,18 @@ Public Class MapEditorTests
             ' A hidden label ahead of it in the group is never painted and has no marker.
             Map.Labeling.AddNewLabel("Brunnen", "A", Map.Position.Lng, Map.Position.Lat).Visible = False
             Dim Label As Elribex.Foundation.Cartographics.MapLabeling.MapLabel = Map.Labeling.AddNewLabel("Brunnen", "B", Map.Position.Lng, Map.Position.Lat)
+            Label.Style.Picture.Filename = IO.Path.GetTempFileName()
+            Using B As New Bitmap(8, 8)
+                B.Save(Label.Style.Picture.Filename, Imaging.ImageFormat.Png)
+            End Using
             Map.Refresh()
             Pump()
             Dim Marker As GMapMarker = Map.Overlays.Single(Function(o) o.Id = "#Brunnen").Markers.First
             Assert.Same(Label, Map.Labeling.FindLabelWithMarkerByPosition("Brunnen", Marker))
+            ' The next paint builds the picture anew and lets go of the one before.
+            Dim Picture As Bitmap = Label.Rendering.PictureBMP
+            Map.Refresh()
+            Assert.Throws(Of ArgumentException)(Function() Picture.Width)
             Dim At As Point = Local(Map, Map.Overlays.Single(Function(o) o.Id = "#Brunnen").Markers.First.Position)
             ' "in der Gruppe ... verhindern": the group's own pass replaces the global one.
             Mouse(Map, "OnMouseMove", MouseButtons.None, At)
@@ -219,6 +227,7 @@ Public Class MapEditorTests
             Map.ContextMenuStrip.Close()
             Assert.False(Label.Visible)
             Assert.All(Map.Overlays.Single(Function(o) o.Id = "Markers").Markers, Sub(m) Assert.True(m.IsVisible))
+            IO.File.Delete(Label.Style.Picture.Filename)
         End Using
     End Sub
 

@@ -589,14 +589,21 @@ Public Class MapLabeling
                 Dim ScaleFactorHeight As Double = LP.Size.Height / BMP.Height
 
 
+                ' The loaded bitmap holds the file open; it is disposed once the scaled copy exists.
+                Dim Loaded As Bitmap = BMP
                 BMP = Elribex.Foundation.Media.BitmapConverter.GetScaledPicture(BMP, ScaleFactorWidth, ScaleFactorHeight)
+                Loaded.Dispose()
                 Label.Rendering.PicturedBMPScaledSize = CType(BMP.Size, SizeF)
                 If LP.RotationAngle <> 0 Then
+                    Dim Scaled As Bitmap = BMP
                     BMP = Elribex.Foundation.Media.BitmapConverter.GetRotatedPicture(BMP, LP.RotationAngle, Elribex.Foundation.Media.BitmapConverter.SizingOption.PreserveSize, Color.Transparent)
+                    Scaled.Dispose()
                 End If
                 If LP.MakeTransparent Then
                     BMP.MakeTransparent(LP.TransparencyColor)
                 End If
+                ' The bitmap of the previous paint is no longer drawn once it is replaced.
+                If Label.Rendering.PictureBMP IsNot Nothing Then Label.Rendering.PictureBMP.Dispose()
                 Label.Rendering.PictureBMP = BMP
             End If
 
