@@ -35,6 +35,9 @@ Public Class ChartEditorsTests
             Pump()
             E.cmbDirectivityList.SelectedIndex = 1
             Assert.Equal("Given", E.ChartDirectivity.Header.Text)
+            ' In radians the X axis ends at 2 pi, where the converted angles end.
+            Click(E, E.IrbChangetoRadians)
+            Assert.Equal(2 * Math.PI, E.ChartDirectivity.ChartArea.AxisX.Max)
         End Using
     End Sub
 

@@ -266,6 +266,7 @@ Partial Public Class DirectivityEditor
             ElseIf _isRadians = True Then
                 With .ChartArea
                     With .AxisX
+                        .Max = 2 * Math.PI
                     End With
                     ChartDirectivity.ChartArea.AxisX.Text = "Winkel in Rad"
 
