@@ -22,9 +22,14 @@ Public Class DrawStyleEditorTests
     Public Sub TheDashDialogSetsTheLineStyleAndThePreviewDrawsIt()
         Dim Style As New DrawStyle(AttributeType.Line Or AttributeType.Area)
         Style.LineAttribute.Color = Color.Blue
+        Style.LineAttribute.Width = Elribex.Foundation.Basics.DrawingLineWidth._3_Pixel
         Using E As New DrawStyleEditor(Style, "Test", True)
             E.Show()
             Pump()
+            ' The width dialog opens on the style's width: OK alone keeps it.
+            WhenShown(Of LineWidthEditor)(Sub(D) CType(D.AcceptButton, Button).PerformClick())
+            Click(E, E.inpbutPenThickness)
+            Assert.Equal(Elribex.Foundation.Basics.DrawingLineWidth._3_Pixel, E.DrawStyle.LineAttribute.Width)
             WhenShown(Of LineDashEditor)(Sub(D) Pick(D, "Dash"))
             Click(E, E.inpbutDashStyle)
             Assert.Equal(DashStyle.Dash, E.DrawStyle.LineAttribute.DashStyle)

@@ -273,10 +273,12 @@ Public Class DrawStyleEditor : Inherits ccBaseRibbonForm
         ' One colour editor serves all three colour buttons. Each click loads the current colour
         ' into it before showing it.
         ColorEditor = New KnownColorEditor(CType(0, System.Drawing.KnownColor), "", False)
-        ' The dash and width editors start at Solid and DrawingLineWidth._1_Pixel, not at the style's
-        ' values. The sample images in RefreshControls show the editor's selection.
-        LineDashEditor = New LineDashEditor(System.Drawing.Drawing2D.DashStyle.Solid)
-        LineWidthEditor = New LineWidthEditor(DrawingLineWidth._1_Pixel, "")
+        ' The dash and width editors exist only when the style has a line and start at its values.
+        ' The sample images in RefreshControls show the editor's selection.
+        If HasLine Then
+            LineDashEditor = New LineDashEditor(_DrawStyle.LineAttribute.DashStyle)
+            LineWidthEditor = New LineWidthEditor(_DrawStyle.LineAttribute.Width, "")
+        End If
     End Sub
 #Region "Properties"
     ''' <summary>
