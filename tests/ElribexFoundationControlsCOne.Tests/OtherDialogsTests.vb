@@ -324,6 +324,8 @@ Public Class OtherDialogsTests
             Assert.Contains("c.txt", shown)
             Assert.DoesNotContain("b.dat", shown)
             Assert.Contains(Path.Combine(root, "sub"), shown)
+            ' The subfolder hangs one level below its folder in the tree.
+            Assert.Equal(1, picker.grdFiles.Rows(shown.IndexOf(Path.Combine(root, "sub"))).Node.Level)
         End Using
     End Sub
 

@@ -41,7 +41,7 @@ Public Class FileSelectSpecial
             .ExtendLastCol = True
 
             .Tree.Column = 1
-            FilGrid(_TopFolder)
+            FilGrid(_TopFolder, 0)
             .Redraw = True
         End With
     End Sub
@@ -49,7 +49,7 @@ Public Class FileSelectSpecial
     ''' <summary>
     ''' Recursive, depth first. Folder rows hold the full path; file rows hold only the file name.
     ''' </summary>
-    Private Sub FilGrid(Folder As String)
+    Private Sub FilGrid(Folder As String, Level As Integer)
 
         Dim Row As Row = Nothing
 
@@ -58,6 +58,7 @@ Public Class FileSelectSpecial
 
         Row = grdFiles.Rows.Add
         Row.IsNode = True
+        Row.Node.Level = Level
         Row(1) = Folder
 
         For Each FileName As String In FileList
@@ -72,7 +73,7 @@ Public Class FileSelectSpecial
                 System.IO.Directory.GetDirectories(Folder).ToList()
 
         For Each FolderName As String In FolderList
-            FilGrid(FolderName)
+            FilGrid(FolderName, Level + 1)
         Next
     End Sub
 End Class
