@@ -53,8 +53,13 @@ Public Class FileSelectSpecial
 
         Dim Row As Row = Nothing
 
-        Dim FileList As List(Of String) =
-            System.IO.Directory.GetFiles(Folder, "*" & _Extension, IO.SearchOption.TopDirectoryOnly).ToList()
+        Dim FileList As List(Of String)
+        Try
+            FileList = System.IO.Directory.GetFiles(Folder, "*" & _Extension, IO.SearchOption.TopDirectoryOnly).ToList()
+        Catch ex As UnauthorizedAccessException
+            ' A folder the user may not read is left out of the tree.
+            Exit Sub
+        End Try
 
         Row = grdFiles.Rows.Add
         Row.IsNode = True
