@@ -50,6 +50,7 @@ Public Class cntStatusBarMessenger : Inherits CCBaseControl
             imgbutStatus.Visible = HaveMessage
             barProgress.Visible = HaveMessage
             lblMessage.Visible = HaveMessage
+            lblStatusText.Visible = HaveMessage
 
         End If
         ' Restarted after each refresh, so ReactOnAliveTime measures the time since the previous

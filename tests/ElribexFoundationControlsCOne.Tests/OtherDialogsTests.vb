@@ -257,7 +257,7 @@ Public Class OtherDialogsTests
         Using f As New Form(), messenger As New cntStatusBarMessenger With {.Dock = DockStyle.Fill}
             f.Controls.Add(messenger)
             f.Show()
-            Dim first As New StatusMessage("Lade Datei", StatusMessageIcon.Busy)
+            Dim first As New StatusMessage("Lade Datei", "Datei 1", StatusMessageIcon.Busy)
             Dim second As New StatusMessage("Rechne", StatusMessageIcon.Busy)
             Assert.Equal("Rechne", messenger.lblMessage.Text)
             ' A message with a description only: no text of the others stays in view.
@@ -269,6 +269,7 @@ Public Class OtherDialogsTests
             Assert.Equal("Lade Datei", messenger.lblMessage.Text)
             first.Invalidate()
             Assert.False(messenger.lblMessage.Visible)
+            Assert.False(messenger.lblStatusText.Visible)
         End Using
     End Sub
 
