@@ -3,6 +3,7 @@ Imports System.Windows.Forms
 Imports Elribex.Foundation.Controls.COne.Cartographics
 Imports Elribex.Foundation.Controls.COne.Cartographics.ccGMAP
 Imports Elribex.Foundation.Controls.COne.Cartographics.Editors
+Imports Elribex.Foundation.Drawing
 Imports GMap.NET
 Imports GMap.NET.WindowsForms
 Imports Xunit
@@ -207,6 +208,19 @@ Public Class MapEditorTests
             Dim Picture As Bitmap = Label.Rendering.PictureBMP
             Map.Refresh()
             Assert.Throws(Of ArgumentException)(Function() Picture.Width)
+            ' An outlined box without fill is framed in the outline colour.
+            Label.Style.DrawLineFromMarkerToBox = False
+            Label.Style.Box.Fill = False
+            Label.Style.Box.Outline = True
+            Label.Style.Box.OutlinePen = New Pen(Color.Red, 4)
+            For Each Shape As BoxShape In {BoxShape.Rectangle}
+                Label.Style.Box.Shape = Shape
+                Using B As New Bitmap(Map.Width, Map.Height), G As Graphics = Graphics.FromImage(B)
+                    Map.Labeling.Paint(G, Map)
+                    Dim Box As Rectangle = Label.Rendering.BoundingBox
+                    Assert.Equal(Color.Red.ToArgb(), B.GetPixel(Box.X + Box.Width \ 2, Box.Y).ToArgb())
+                End Using
+            Next
             Dim At As Point = Local(Map, Map.Overlays.Single(Function(o) o.Id = "#Brunnen").Markers.First.Position)
             ' "in der Gruppe ... verhindern": the group's own pass replaces the global one.
             Mouse(Map, "OnMouseMove", MouseButtons.None, At)

@@ -500,10 +500,9 @@ Public Class MapLabeling
                                     Path.StartFigure()
                                     Path.AddLine(JoinBegin, JoinEnd)
                                 End If
-                                If Label.Style.Box.Fill Then
+                                If Label.Style.Box.Fill OrElse Label.Style.Box.Outline Then
                                     Path.StartFigure()
-                                    ' The rectangle joins the path only when Fill is set. With
-                                    ' Fill off, Outline draws only the join line.
+                                    ' The rectangle joins the path when it is filled or outlined.
                                     Path.AddRectangle(BoundingBox)
                                 End If
                             Case BoxShape.RoundedRectangle
