@@ -213,7 +213,7 @@ Public Class MapEditorTests
             Label.Style.Box.Fill = False
             Label.Style.Box.Outline = True
             Label.Style.Box.OutlinePen = New Pen(Color.Red, 4)
-            For Each Shape As BoxShape In {BoxShape.Rectangle}
+            For Each Shape As BoxShape In {BoxShape.Rectangle, BoxShape.Ellipse}
                 Label.Style.Box.Shape = Shape
                 Using B As New Bitmap(Map.Width, Map.Height), G As Graphics = Graphics.FromImage(B)
                     Map.Labeling.Paint(G, Map)

@@ -532,14 +532,15 @@ Public Class MapLabeling
                                 Path.AddLine(New Point(BoundingBox.Left, BoundingBox.Bottom - FrameRadius), New Point(BoundingBox.Left, BoundingBox.Top + FrameRadius))
                                 Path.AddArc(R1, 180, 90)
                                 Path.CloseFigure()
-                            ' No ellipse shape is added to the path here. The join line runs to
-                            ' the box centre instead of its edge.
+                            ' The join line runs to the box centre instead of its edge.
                             Case BoxShape.Ellipse
                                 If Label.Rendering.NeedJoin Then
                                     JoinEnd = New Point(CInt(BoundingBox.X + BoundingBox.Width / 2), CInt(BoundingBox.Y + BoundingBox.Height / 2))
                                     Path.StartFigure()
                                     Path.AddLine(JoinBegin, JoinEnd)
                                 End If
+                                Path.StartFigure()
+                                Path.AddEllipse(BoundingBox)
                         End Select
                         ' NoTextOutput suppresses only the box and text. The picture and symbol
                         ' above are still painted.
