@@ -109,6 +109,7 @@ Public MustInherit Class Atmosphere_Stratified_Inferred_base
 
     Public Sub New(inatm As Atmosphere_Stratified_Inferred_base)
         MyBase.New(inatm)
+        inatm.DeepCopyInPlace(Me)
     End Sub
 
     Protected Function pressure_vs_h(h As Double) As Double
@@ -251,7 +252,16 @@ Public MustInherit Class Atmosphere_Stratified_Inferred_base
         If target Is Nothing Then Throw ExceptionThrower.ForcedException(Nothing)
         MyBase.DeepCopyInPlace(target)
 
-        Throw ExceptionThrower.ForcedException("not implemented")
+        ' The point lists are new, the points and the strata are shared: Update sets p and theta of
+        ' the points from the same pressure profile and builds its strata in new lists.
+        target.temperatures = New List(Of TemperaturePoint)(temperatures)
+        target.windspeeds = New List(Of WindspeedPoint)(windspeeds)
+        target.winddirections = New List(Of WinddirectionPoint)(winddirections)
+        target.humidities = New List(Of HumidityPoint)(humidities)
+        target.pressure_profile = pressure_profile
+        target.strata_temperature = strata_temperature
+        target.strata_windspeed = strata_windspeed
+        target.z0 = z0
     End Sub
 
     ''' <summary>

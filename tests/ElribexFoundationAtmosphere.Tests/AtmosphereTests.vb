@@ -53,6 +53,13 @@ Public Class AtmosphereTests
         Assert.Equal(14.0, atm.T_in_C(100), 6)
         ' Two temperature points give one stratum: 1 K less over 98 m.
         Assert.Equal(-1 / 98, atm.dT_dh(50), 4)
+        ' A copy keeps the points, strata, z0 and pressure profile, and takes further points on its own.
+        Dim copy = atm.DeepCopy()
+        Assert.Equal(14.0, copy.T_in_C(100), 6)
+        copy.Add_Temperature_point_in_C(200, 13)
+        Assert.Equal(13.0, copy.T_in_C(200), 6)
+        Assert.Equal(5.0, copy.v(10), 6)
+        Assert.Equal(-1 / 98, atm.dT_dh(150), 4)
         ' A pressure profile from 1000 hPa at 293.16 K starts at 1000 hPa, with slope -5.2561 * 0.0065 * p0 / T0.
         Dim p As New Atmosphere_Stratified_Profile_ICAO_pressure(0, 1000, 293.16)
         Assert.Equal(1000.0, p.val(0), 9)
