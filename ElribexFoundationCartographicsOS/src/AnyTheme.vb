@@ -352,15 +352,13 @@ Public MustInherit Class AnyTheme
     ''' <summary>
     ''' Falls back to the fixed element name when no display text has been set.
     ''' </summary>
-    Public ReadOnly Property ToString As String
-        Get
-            If _Text = "" Then
-                Return Me.ElementOfTheme
-            Else
-                Return _Text
-            End If
-        End Get
-    End Property
+    Public Overrides Function ToString() As String
+        If _Text = "" Then
+            Return Me.ElementOfTheme
+        Else
+            Return _Text
+        End If
+    End Function
 
 
 #End Region

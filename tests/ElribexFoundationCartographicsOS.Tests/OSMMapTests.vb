@@ -86,6 +86,8 @@ Public Class OSMMapTests
         Dim map As New OSMMap(WriteOsm(), bounds)
         AssertNineThemes(map)
         Assert.True(map.MapWays(1010).Incomplete)
+        ' A list box shows a theme through Object.ToString: its text.
+        Assert.Equal("Wasserfläche", CObj(map.Lakes).ToString())
     End Sub
 
     <Fact>
