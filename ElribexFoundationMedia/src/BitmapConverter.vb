@@ -165,10 +165,10 @@ Public MustInherit Class BitmapConverter
       ' shift and clipped to the canvas.
       If GfxTrg IsNot Nothing Then
          If Bitmap1 IsNot Nothing Then
-            GfxTrg.DrawImage(Bitmap1, New Point(HorizontalShiftOfBackgroundPicture, VerticalShiftOfBackgroundPicture))
+            GfxTrg.DrawImage(Bitmap1, New Rectangle(New Point(HorizontalShiftOfBackgroundPicture, VerticalShiftOfBackgroundPicture), Bitmap1.Size))
          End If
          If Bitmap2 IsNot Nothing Then
-            GfxTrg.DrawImage(Bitmap2, New Point(HorizontalShiftOfForegroundPicture, VerticalShiftOfForegroundPicture))
+            GfxTrg.DrawImage(Bitmap2, New Rectangle(New Point(HorizontalShiftOfForegroundPicture, VerticalShiftOfForegroundPicture), Bitmap2.Size))
          End If
       End If
 
@@ -268,7 +268,7 @@ Public MustInherit Class BitmapConverter
 
          Dim Graphics1 As Graphics
          Graphics1 = Graphics.FromImage(CroppedPicture)
-         Graphics1.DrawImage(Picture, 0, 0, If(ClipSection, ValidSection, Section), GraphicsUnit.Pixel)
+         Graphics1.DrawImage(Picture, New Rectangle(Point.Empty, If(ClipSection, ValidSection, Section).Size), If(ClipSection, ValidSection, Section), GraphicsUnit.Pixel)
          Graphics1.Dispose()
 
 
@@ -431,7 +431,7 @@ Public MustInherit Class BitmapConverter
       Gfx.MultiplyTransform(NewRotationMatrix)
       ' The offsets centre the original on the new canvas before the transform applies. With
       ' PreserveSize the rotated corners are cut off.
-      Gfx.DrawImage(NewBmp, New Point((NewBmpWidth - OldBmpWidth) / 2, (NewBmpHeight - OldBmpHeight) / 2))
+      Gfx.DrawImage(NewBmp, New Rectangle(New Point((NewBmpWidth - OldBmpWidth) / 2, (NewBmpHeight - OldBmpHeight) / 2), NewBmp.Size))
       Gfx.Dispose()
 
       Return NewPicture
