@@ -553,8 +553,8 @@ Public Class HiTag
             For Each EXIFPropertyROC In EXIFFile.Properties
                 If EXIFPropertyROC.Tag = ExifLibrary.ExifTag.GPSLongitude Then
                     ' The value holds degrees, minutes and seconds as fractions, and ToFloat
-                    ' combines them into decimal degrees. The latitude and longitude reference
-                    ' tags are not consulted here.
+                    ' combines them into decimal degrees. The reference tags give the sign after
+                    ' this loop.
                     Dim EXIFW As MathEx.UFraction32() = CType(EXIFPropertyROC.Value, MathEx.UFraction32())
                     GLL = New ExifLibrary.GPSLatitudeLongitude(ExifTag.GPSLongitude, EXIFW)
                     TagLocation.EXIFLongitude = GLL.ToFloat
@@ -571,6 +571,11 @@ Public Class HiTag
                     Dim EXIFW As DateTime = DirectCast(EXIFPropertyROC.Value, DateTime)
                     EXIFDate = EXIFW
                 End If
+            Next
+            ' The reference tags "S" and "W" put the coordinate in the southern or western hemisphere.
+            For Each EXIFPropertyROC In EXIFFile.Properties
+                If EXIFPropertyROC.Name = "GPSLatitudeRef" AndAlso EXIFPropertyROC.Value.ToString = "S" Then TagLocation.EXIFLatitude = -TagLocation.EXIFLatitude
+                If EXIFPropertyROC.Name = "GPSLongitudeRef" AndAlso EXIFPropertyROC.Value.ToString = "W" Then TagLocation.EXIFLongitude = -TagLocation.EXIFLongitude
             Next
 
         Catch ex As Exception
