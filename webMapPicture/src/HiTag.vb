@@ -629,6 +629,7 @@ Public Class HiTag
                     Dim fsi As New FileStream(Filename, FileMode.Open)
                     If fsi IsNot Nothing Then
                         EXIFFile.Save(fsi)
+                        fsi.SetLength(fsi.Position)
                         fsi.Close()
                     End If
                 End If
@@ -651,6 +652,7 @@ Public Class HiTag
                     Dim fsi As New FileStream(Filename, FileMode.Open)
                     If fsi IsNot Nothing Then
                         EXIFFile.Save(fsi)
+                        fsi.SetLength(fsi.Position)
                         fsi.Close()
                     End If
                 End If
@@ -686,6 +688,7 @@ Public Class HiTag
                 Dim fsi As New FileStream(Filename, FileMode.Open)
                 If fsi IsNot Nothing Then
                     EXIFFile.Save(fsi)
+                    fsi.SetLength(fsi.Position)
                     fsi.Close()
                 End If
             End If
@@ -720,6 +723,7 @@ Public Class HiTag
                 Dim fsi As New FileStream(Filename, FileMode.Open)
                 If fsi IsNot Nothing Then
                     EXIFFile.Save(fsi)
+                    fsi.SetLength(fsi.Position)
                     fsi.Close()
                 End If
             End If
@@ -1175,6 +1179,7 @@ Public Class HiTag
         Dim buffer(CInt(Outputstream.Length)) As Byte
         Outputstream.Read(buffer, 0, CInt(Outputstream.Length))
         WriteBackStream.Write(buffer, 0, buffer.Length)
+        WriteBackStream.SetLength(WriteBackStream.Position)
         WriteBackStream.Close()
         Outputstream.Close()
 
