@@ -561,7 +561,12 @@ Public Class JobTests
 
 #Region "EXIF"
     <Fact> Public Sub ExifTabShowsPropertiesAndHiTag()
-        Using S As New Session
+        Dim Prepare As Action(Of String) = Sub(Pics)
+                                                Dim H As New HiTag(Path.Combine(Pics, "b.png"))
+                                                H.EXIFFile.Properties.Add(ExifLibrary.ExifTag.UserComment, "Hallo")
+                                                H.ApplyDateToEXIF()
+                                            End Sub
+        Using S As New Session(Prepare:=Prepare)
             S.SelectPicture("a.jpg")
             NewMarker(S)
             S.Save()
@@ -571,6 +576,9 @@ Public Class JobTests
             Assert.Contains("M 1", S.Form.txtXMLCurrent.Text)
             S.Click(S.Form.ribbutEXIFCopy)
             Assert.StartsWith("EXIF Informationen", Clipboard.GetText())
+            ' A comment from another program is no XML and leaves the XML box empty.
+            S.SelectPicture("b.png")
+            Assert.Equal("", S.Form.txtStoredXML.Text)
         End Using
     End Sub
 

@@ -290,8 +290,12 @@ Partial Public Class PictureMarker
                         Case ExifTag.UserComment
                             derow(1) = PropExif.Value.ToString
                             ' The UserComment tag is also shown formatted as XML in the stored-XML
-                            ' box.
-                            txtStoredXML.Value = HiTag.FormatAsXML(PropExif.Value.ToString)
+                            ' box. A comment that is not XML, such as one from another program,
+                            ' leaves the box empty.
+                            Try
+                                txtStoredXML.Value = HiTag.FormatAsXML(PropExif.Value.ToString)
+                            Catch ex As Xml.XmlException
+                            End Try
                         Case ExifTag.GPSLatitude, ExifTag.GPSLongitude
                             ' EXIF stores latitude and longitude as three unsigned rationals:
                             ' degrees, minutes and seconds.
