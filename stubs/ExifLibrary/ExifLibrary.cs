@@ -42,7 +42,7 @@ namespace ExifLibrary
     {
         public GPSLatitudeLongitude(ExifTag tag, MathEx.UFraction32[] value) : base(tag, value) { }
         public GPSLatitudeLongitude(ExifTag tag, float degrees, float minutes, float seconds)
-            : base(tag, new[] { new MathEx.UFraction32(degrees), new MathEx.UFraction32(minutes), new MathEx.UFraction32(seconds) }) { Negative = degrees < 0; }
+            : base(tag, new[] { new MathEx.UFraction32(degrees), new MathEx.UFraction32(minutes), new MathEx.UFraction32(seconds) }) { Negative = degrees < 0 || minutes < 0 || seconds < 0; }
         internal bool Negative;
         MathEx.UFraction32 Part(int i) { var v = (MathEx.UFraction32[])Value; return v != null && v.Length > i ? v[i] : default(MathEx.UFraction32); }
         public double ToFloat() => Part(0).ToDouble() + Part(1).ToDouble() / 60 + Part(2).ToDouble() / 3600;

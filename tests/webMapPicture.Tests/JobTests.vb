@@ -585,15 +585,12 @@ Public Class JobTests
     <Fact> Public Sub LocationIsWrittenToExifGps()
         Using S As New Session("a.jpg d.jpg")
             S.SelectPicture("a.jpg")
-            ' Southern and western coordinates come back with their sign.
-            S.Form.inpnumLocationLongitude.Value = 151.2D
+            ' Southern and western coordinates come back with their sign, also west of 1 degree.
+            S.Form.inpnumLocationLongitude.Value = -0.12D
             S.Form.inpnumLocationLatitude.Value = -33.9D
             S.Click(S.Form.ribbutEXIFSaveLocoationInEXIFGPS)
             Assert.Equal(-33.9, Reread(S, "a.jpg").TagLocation.EXIFLatitude, 0.001)
-            S.Form.inpnumLocationLongitude.Value = -11.5D
-            S.Form.inpnumLocationLatitude.Value = 48.1D
-            S.Click(S.Form.ribbutEXIFSaveLocoationInEXIFGPS)
-            Assert.Equal(-11.5, Reread(S, "a.jpg").TagLocation.EXIFLongitude, 0.001)
+            Assert.Equal(-0.12, Reread(S, "a.jpg").TagLocation.EXIFLongitude, 0.001)
             S.Form.inpnumLocationLongitude.Value = 6.25D
             S.Form.inpnumLocationLatitude.Value = 50.5D
             S.Click(S.Form.ribbutEXIFSaveLocoationInEXIFGPS)
